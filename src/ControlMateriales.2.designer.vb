@@ -1,0 +1,53 @@
+Partial Class ControlMateriales
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SplitContainer2 As SplitContainer
+    Friend WithEvents SplitContainer3 As SplitContainer
+    Friend WithEvents SplitContainer4 As SplitContainer
+    Friend WithEvents SplitContainer5 As SplitContainer
+    Friend WithEvents Button117 As Button
+    Friend WithEvents SplitContainer16 As SplitContainer
+    Friend WithEvents TextBox64 As TextBox
+    Friend WithEvents SplitContainer17 As SplitContainer
+    Friend WithEvents Button101 As Button
+    Friend WithEvents RadioButton76 As RadioButton
+    Friend WithEvents RadioButton77 As RadioButton
+    Friend WithEvents DataGridView24 As DataGridView
+    Friend WithEvents SplitContainer19 As SplitContainer
+    Friend WithEvents SplitContainer10 As SplitContainer
+    Friend WithEvents Button105 As Button
+    Friend WithEvents TextBox67 As TextBox
+    Friend WithEvents Label271 As Label
+    Friend WithEvents TextBox65 As TextBox
+    Friend WithEvents Button103 As Button
+    Friend WithEvents Button104 As Button
+    Friend WithEvents TextBox66 As TextBox
+    Friend WithEvents DataGridView23 As DataGridView
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents Button108 As Button
+    Friend WithEvents Button115 As Button
+    Friend WithEvents Button109 As Button
+    Friend WithEvents TextBox69 As TextBox
+    Friend WithEvents Button107 As Button
+    Friend WithEvents TextBox68 As TextBox
+    Friend WithEvents Button106 As Button
+    Friend WithEvents TextBox63 As TextBox
+    Friend WithEvents Label269 As Label
+    Friend WithEvents Panel43 As Panel
+    Friend WithEvents RadioButton72 As RadioButton
+    Friend WithEvents RadioButton71 As RadioButton
+    Friend WithEvents RadioButton70 As RadioButton
+    Friend WithEvents DataGridView22 As DataGridView
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
+    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
+    Friend WithEvents Button100 As Button
+    Friend WithEvents SplitContainer25 As SplitContainer
+    Friend WithEvents Button9 As Button
+    Friend WithEvents Button8 As Button
+    Friend WithEvents Button7 As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Button4 As Button
+    Friend WithEvents Button3 As Button
+End Class

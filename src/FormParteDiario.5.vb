@@ -1,0 +1,131 @@
+Imports System.Data.OleDb
+Imports System.Net.Mail
+Imports MySqlConnector
+Imports System.Runtime.InteropServices
+Imports System.Drawing.Printing
+
+Partial Public Class FormParteDiario
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Button67_Click(sender As Object, e As EventArgs) Handles Button67.Click
+        'marcar un parte de producción que no se va marcar en las horas automáticas
+        If fijar_cybenor = 0 Then
+            sender.BackColor = Color.Magenta
+            sender.ForeColor = Color.White
+            fijar_cybenor = 1
+            Form_Produccion.guardar_Cybenor = 1
+        Else
+            If fijar_cybenor = 1 Then
+                sender.BackColor = Color.SkyBlue
+                sender.ForeColor = SystemColors.ControlText
+                fijar_cybenor = 0
+                Form_Produccion.guardar_Cybenor = 0
+            End If
+
+        End If
+    End Sub
+
+    Private Sub Button78_Click(sender As Object, e As EventArgs) Handles Button78.Click
+        ' Builds the date as year-MM-dd, so month 3 and day 5 become "03" and "05".
+        Dim p_f As String() = New String(4) {}
+        p_f(0) = DateTimePicker6.Value.Year
+        p_f(1) = "-"
+        p_f(2) = Format(DateTimePicker6.Value.Month, "00")
+        p_f(3) = "-"
+        p_f(4) = Format(DateTimePicker6.Value.Day, "00")
+        Dim fecha As String
+        fecha = String.Concat(p_f)
+        ' Parsing fails on empty or non-numeric text, so nothing is generated or saved.
+        Dim id_e As Integer = Integer.Parse(TextBox94.Text)
+        Dim parte_diario As New Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
+        Dim parte_produccion As Integer = parte_diario.generar_parte_produccion(fecha, id_e)
+
+        ' The parte number returned above is used by every later step, so it must be saved first.
+        parte_diario.guardar_parte_de_produccion2(parte_produccion)
+        'guardar los asuntos con observaciones
+        parte_diario.cargar_asuntos_parte(parte_produccion)
+
+
+        'conformar el parte que se acaba de generar
+        'se obtienen los datos de las órdenes
+        Dim datos_ots As New DataTable
+        datos_ots = parte_diario.datos_ot_partes_a_conformar(-1, parte_produccion)
+
+        Dim consulta As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+        For Each p_p In datos_ots.Rows
+            Dim id_NOT As Integer = p_p("id_not")
+            Dim n_ot As String = p_p("n_ot")
+            Dim id_subasunto As Integer = p_p("id_subasunto")
+            Dim subasunto As String = p_p("subasunto")
+            Dim id_asunto As Integer = parte_diario.extraer_asunto(id_subasunto)
+            Dim cod_e As Integer = p_p("cod_empleado")
+            Dim id_linea As Integer = p_p("id_linea")
+            ' dato_parte is split on "_" and read by position; it must hold at least 14 fields (0
+            ' to 11 and 13 are read), or indexing throws before any hours are booked for this
+            ' line.
+            Dim hr_N As Double = p_p("dato_parte").split("_")(0)
+            Dim N As Integer = p_p("dato_parte").split("_")(1)
+            Dim hr_E As Double
+            ' A field of 1 books the whole hr_N as normal hours; any other value books none. Field
+            ' 2 does the same for extra hours below, so both can be set at once.
+            If N = 1 Then
+                hr_E = hr_N
+            Else
+                hr_E = 0
+            End If
+            Dim es_extra As Integer = p_p("dato_parte").split("_")(2)
+            Dim hr_H As Double
+            If es_extra = 1 Then
+                hr_H = hr_N
+                'pasar el dato a horas extras
+            Else
+                hr_H = 0
+            End If
+            Dim N_E As Integer = p_p("dato_parte").split("_")(3)
+            Dim Nh_E As Integer = p_p("dato_parte").split("_")(4)
+            Dim tipo_h As Integer = 0
+            Dim anomalía_tarea As Integer = p_p("dato_parte").split("_")(5)
+            Dim error_tarea As Integer = p_p("dato_parte").split("_")(6)
+            Dim cliente_tarea As Integer = p_p("dato_parte").split("_")(7)
+            Dim res_n As Double = 0
+            Dim res_h As Double = 0
+            Dim leido As Integer = p_p("dato_parte").split("_")(8)
+            ' Confirmed hours count only when field 8 is 1, e.g. 3.5 normal hours with field 8 at
+            ' 0 leave res_n at 0.
+            If N = 1 And leido = 1 Then
+                res_n = hr_N
+            End If
+            If es_extra = 1 And leido = 1 Then
+                res_h = hr_N
+            End If
+            Dim es_ap As Integer = IIf(p_p("dato_parte").split("_")(9) = 0, 0, p_p("dato_parte").split("_")(9))
+            Dim es_apb As Integer = p_p("dato_parte").split("_")(10)
+            Dim el_b_a As Integer = IIf(p_p("dato_parte").split("_")(11) = -1, -1, p_p("dato_parte").split("_")(11))
+            Dim e_añadido As Integer = IIf(p_p("dato_parte").split("_")(13) = 0, 0, p_p("dato_parte").split("_")(13))
+
+            Dim dt_h As DataTable
+            dt_h = consulta.GetTotal_Horas_Empleados(cod_e, fecha)
+            For Each item In dt_h.Rows
+                Dim hr_N_p As Double = item("hr_N")
+                Dim hr_E_p As Double = item("hr_E")
+                Dim hcl_N_p As Double = item("hcl_N")
+                Dim hcl_E_p As Double = item("hcl_E")
+            Next
+            Dim coment_cliente As String = consulta.Getgrabar(CheckBox23, 1, cod_e, id_obra_generica)
+            Dim hr_tr_n As Double = hr_E
+            Dim hr_tr_h As Double = hr_H
+            Dim d_a As Integer = 14
+            Dim com_al_cliente As String = Nothing
+            Form_Produccion.introducir_horas_produccion(cod_e, N_E, anomalía_tarea, id_subasunto, fecha, cliente_tarea, Nh_E, tipo_h, com_al_cliente, es_ap, d_a, id_e, hr_E, hr_H, hr_tr_n, hr_tr_h, res_n, res_h, es_apb, el_b_a, id_NOT, id_asunto, coment_cliente, e_añadido)
+            parte_diario.marcar_linea_conformada(id_linea)
+            ' This runs once per row with that row's asunto. With no rows nothing is booked or
+            ' marked, though the message still appears.
+            parte_diario.marcar_parte_conformado(parte_produccion, id_asunto)
+        Next
+
+        MsgBox("Se ha generado el parte  con número " & parte_produccion & " y conformado completamente")
+
+    End Sub
+
+
+End Class

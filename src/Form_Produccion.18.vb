@@ -1,0 +1,317 @@
+Imports NorlaLor.Utilidades
+Imports System.Net.Mail
+Imports weldatro.Utilidades
+Imports System.Runtime.InteropServices.ComTypes
+Imports WeldaTro.Utilidades.JVMAvisos
+Imports System.Drawing.Printing
+Imports System.Drawing.Imaging
+
+Partial Public Class Form_Produccion
+    Inherits System.Windows.Forms.Form
+
+
+    Private Sub Button47_Click(sender As Object, e As EventArgs) Handles Button47.Click
+        Button47.BackColor = Color.Aqua
+
+        Dim mi_ParteDiario As New Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
+        ' Busco el Numero del Partre
+        Dim NPARTE As String = TextBox96.Text
+        Dim NumerosNP() As String = NPARTE.Split("_")
+        Dim NP As Integer = NumerosNP(1)
+        Dim FECHA As Date
+        FECHA = DateTimePicker7.Value
+        Dim USER_FECHA As String = FECHA.ToString("yyyy-MM-dd")
+        Dim id_parte As Integer = TextBox102.Text
+
+        Dim id_linea_parte, orden, operario, regmo, regci, tiempo_muerto, carimbo_tm, carimbo_fin_he, pieces, flag_final As Integer
+        Dim horas_extra, descripcion As String
+        Dim weight_ini, weight_fin, estimadas, conformadas, rechazadas, horas As Double
+
+        For Each opRow In DataGridView11.Rows
+            id_linea_parte = opRow.cells(1).value
+            operario = opRow.cells(2).value
+            pieces = opRow.cells(3).value
+            orden = opRow.cells(4).value
+            carimbo_tm = opRow.cells(5).value
+            weight_ini = opRow.cells(7).value
+            weight_fin = opRow.cells(8).value
+            estimadas = opRow.cells(9).value
+            conformadas = opRow.cells(10).value
+            rechazadas = opRow.cells(11).value
+            horas = opRow.cells(12).value
+            horas_extra = IIf(opRow.cells(13).value = "False", "N", "S")
+            regmo = IIf(opRow.cells(14).value = "False", 0, 1)
+            regci = IIf(opRow.cells(15).value = "False", 0, 1)
+            carimbo_fin_he = IIf(opRow.cells(16).value = "False", 0, 1)
+            flag_final = IIf(opRow.cells(17).value = "False", 0, 1)
+            tiempo_muerto = IIf(opRow.cells(18).value = "False", 0, 1)
+            tiempo_muerto = IIf(opRow.cells(19).value = 0, -1, opRow.cells(19).value)
+            descripcion = opRow.cells(20).value
+            Dim descr_tiempo_muerto As Boolean = opRow.cells(21).value
+
+            Dim refe_miinvoice As String = Nothing
+            Dim root As Integer = 0
+            Dim material As Integer = 14
+
+            Dim id_padre As Integer
+
+            id_padre = IIf(opRow.cells(26).value = 0, -1, opRow.cells(26).value)
+            introducir_horas_produccion(operario, regmo, regci, pieces, USER_FECHA, carimbo_fin_he, flag_final, root, refe_miinvoice, tiempo_muerto, material, NP, weight_ini, weight_fin, estimadas, conformadas, rechazadas, horas, carimbo_tm, descripcion, id_linea_parte, asunto, horas_extra, id_padre)
+            mi_ParteDiario.marcar_linea_conformada(orden)
+        Next
+
+        mi_ParteDiario.marcar_parte_conformado(id_parte, asunto)
+        actualizar_datos()
+        Button47.BackColor = Color.YellowGreen
+
+    End Sub
+
+
+    Private Sub DataGridView11_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DataGridView11.DataError
+    End Sub
+
+    Private Sub Button54_Click(sender As Object, e As EventArgs) Handles Button54.Click
+    End Sub
+
+    Private Sub CheckBox19_CheckedChanged(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub CheckBox24_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CheckBox24.CheckedChanged
+        Dim not1 As Integer = ComboBox5.SelectedValue
+        If sender.Checked Then
+            Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+            Dim todosnot_proyecto As DataTable
+            todosnot_proyecto = New DataTable
+
+            todosnot_proyecto = Consulta.GetTNP(not1)
+
+            Dim bindingSource1 As New BindingSource
+            bindingSource1.DataSource = todosnot_proyecto
+
+            ComboBox14.DataSource = bindingSource1
+            ComboBox14.DisplayMember = "nombre"
+            ComboBox14.ValueMember = "codigo"
+        ElseIf Not sender.Checked Then
+            ComboBox14.ResetText()
+        End If
+    End Sub
+
+    Private Sub CheckBox26_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CheckBox26.CheckedChanged
+        RemoveHandler ComboBox16.SelectedIndexChanged, AddressOf ComboBox16_SelectedIndexChanged
+
+        ComboBox16.DataSource = Nothing
+
+        If sender.Checked Then
+            Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+            todosEmpleadosObraGenerica = Consulta.GetEmpleados_ObraGenerica(id_obra_generica)
+
+            Dim bindingSource2 As New BindingSource
+            bindingSource2.DataSource = todosEmpleadosObraGenerica
+
+            ComboBox16.DataSource = bindingSource2
+            ComboBox16.DisplayMember = "nombre"
+            ComboBox16.ValueMember = "codigo"
+            ComboBox16.ResetText()
+
+        ElseIf Not sender.Checked Then
+            Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+            todosEmpleados = Consulta.GetEmpleados()
+
+            Dim bindingSource As New BindingSource
+            bindingSource.DataSource = todosEmpleados
+
+            ComboBox16.DataSource = todosEmpleados
+            ComboBox16.DisplayMember = "nombre"
+            ComboBox16.ValueMember = "codigo"
+            ComboBox16.ResetText()
+        End If
+
+        AddHandler ComboBox16.SelectedIndexChanged, AddressOf ComboBox16_SelectedIndexChanged
+    End Sub
+
+    Private Sub Button90_Click(sender As Object, e As EventArgs)
+    End Sub
+
+    Private Sub Button77_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Button89_Click(sender As Object, e As EventArgs)
+    End Sub
+
+    Private Sub Button86_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Label66_DoubleClick(sender As Object, e As EventArgs) Handles Label66.DoubleClick
+
+        NumericUpDown1.Value = 0
+        NumericUpDown4.Value = 0
+    End Sub
+
+    Private Sub Label65_DoubleClick(sender As Object, e As EventArgs) Handles Label65.DoubleClick
+
+        NumericUpDown2.Value = 0
+        NumericUpDown3.Value = 0
+    End Sub
+
+    Private Sub Label33_DoubleClick(sender As Object, e As EventArgs) Handles Label33.DoubleClick
+
+        NumericUpDown5.Value = 0
+        NumericUpDown6.Value = 0
+    End Sub
+
+    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
+
+        If CheckBox2.Checked Then
+            guardar_Cybenor = 1
+        ElseIf Not CheckBox2.Checked Then
+            guardar_Cybenor = 0
+        End If
+    End Sub
+
+    Private Sub Label56_DoubleClick(sender As Object, e As EventArgs) Handles Label56.DoubleClick
+        SplitContainer1.Visible = True
+        SplitContainer1.Location = New Point(800, 100)
+
+        observ_improductivos = Nothing
+        loto = 0
+        CheckBox15.Checked = False
+        TextBox94.ResetText()
+        TextBox94.Focus()
+    End Sub
+
+    Private Sub TextBox94_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox94.KeyDown
+        If e.KeyData = Keys.Escape Then
+            SplitContainer1.Visible = False
+            If TextBox94.Text = "" Then
+                observ_improductivos = Nothing
+            Else
+                observ_improductivos = TextBox94.Text
+            End If
+        End If
+    End Sub
+
+    Private Sub CheckBox15_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CheckBox15.CheckedChanged
+        If sender.Checked Then
+            loto = 1
+        ElseIf Not sender.Checked Then
+            loto = 0
+        End If
+    End Sub
+
+    Private Sub CheckBox15_KeyDown(sender As Object, e As KeyEventArgs) Handles CheckBox15.KeyDown
+        If e.KeyData = Keys.Escape Then
+            SplitContainer1.Visible = False
+        End If
+    End Sub
+
+    Private Sub CheckBox16_CheckedChanged(sender As CheckBox, e As EventArgs) Handles CheckBox16.CheckedChanged
+        If sender.Checked Then
+            Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+            todosConceptosTipo = Consulta.GetConceptosTipo()
+
+            ComboBox7.DataSource = todosConceptosTipo
+            ComboBox7.DisplayMember = "nombre"
+            ComboBox7.ValueMember = "codigo"
+            ComboBox7.ResetText()
+            ComboBox7.Visible = True
+            TextBox12.Visible = False
+
+            Button49.Enabled = True
+            Button50.Enabled = True
+            Button51.Enabled = True
+        Else
+            ComboBox7.Visible = False
+            TextBox12.Visible = True
+
+            Button49.Enabled = False
+            Button50.Enabled = False
+            Button51.Enabled = False
+
+
+        End If
+    End Sub
+
+    Private Function descripcion_tipo(ByVal accion As Integer)
+        Dim concepto As String = ComboBox7.Text.Replace("\", "\\").Replace("'", "''")
+        id_concepto = ComboBox7.SelectedValue
+
+        Dim mi_connection As New Conexion
+        If Not mi_connection.isOpen() Then
+            mi_connection.abrirConexion()
+        End If
+        Dim mi_sql As String
+
+        If accion = 1 Then
+            mi_sql = "INSERT gstpr_prod_descripciones_tipo (concepto, asunto, empleado_crear, fecha_crear) VALUES ('" & concepto & "', " & asunto & ", " & _auth_id & ", Now())"
+        ElseIf accion = 2 Then
+            mi_sql = "UPDATE gstpr_prod_descripciones_tipo SET empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_concepto_predefinido = " & id_concepto
+        ElseIf accion = 3 Then
+            mi_sql = "UPDATE gstpr_prod_descripciones_tipo SET concepto = '" & concepto & "', empleado_modificar = " & _auth_id & ", fecha_modificar = Now() WHERE id_concepto_predefinido = " & id_concepto
+        End If
+
+        Try
+            mi_connection.mytrans = mi_connection.conexion.BeginTransaction
+            mi_connection.manipuladorDatos(mi_sql)
+            mi_connection.mytrans.Commit()
+            mi_connection.cerrarConexion()
+            Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+            todosConceptosTipo = Consulta.GetConceptosTipo()
+
+            ComboBox7.DataSource = todosConceptosTipo
+            ComboBox7.DisplayMember = "nombre"
+            ComboBox7.ValueMember = "codigo"
+            ComboBox7.ResetText()
+        Catch ex As Exception
+            mi_connection.mytrans.Rollback()
+            MsgBox("No se ha podido llevar a cabo la acción: " & ex.Message)
+            mi_connection.cerrarConexion()
+        End Try
+
+    End Function
+
+    Private Sub Button49_Click(sender As Object, e As EventArgs) Handles Button49.Click
+        Dim accion As Integer = 1
+        descripcion_tipo(accion)
+    End Sub
+
+    Private Sub Button50_Click(sender As Object, e As EventArgs) Handles Button50.Click
+        Dim accion As Integer = 2
+        descripcion_tipo(accion)
+    End Sub
+
+    Private Sub Button51_Click(sender As Object, e As EventArgs) Handles Button51.Click
+        Dim accion As Integer = 3
+        descripcion_tipo(accion)
+    End Sub
+
+    Private Sub editar_pintura()
+
+    End Sub
+
+    Private Sub Button53_Click(sender As Object, e As EventArgs) Handles Button53.Click
+        Dim not1 As String = ComboBox5.Text
+        Dim not_id As String = ComboBox5.SelectedValue
+
+        Dim fecha As String = (DateTimePicker1.Value)
+        Dim user_FECHA As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
+        Dim jefe As Integer = ComboBox1.SelectedValue
+
+        Dim res As Integer = MsgBox("Va a cambiar el Jefe de Equipo de la OT " & not1 & " en el dia " & fecha, MsgBoxStyle.YesNoCancel, Nothing)
+        If res = MsgBoxResult.Yes Then
+            Dim mi_connection As New Conexion
+            If Not mi_connection.isOpen() Then
+                mi_connection.abrirConexion()
+            End If
+            Dim mi_sql As String
+            mi_sql = "UPDATE gstpr_prod_produccion SET id_jefeequipo = " & jefe & ", fecha_modifica= Now(), empleado_modifica= " & _auth_id & " WHERE fecha_elimina IS NULL AND fecha = '" & user_FECHA & "' AND id_not = " & not_id
+            mi_connection.manipuladorDatos(mi_sql)
+            mi_connection.cerrarConexion()
+            MsgBox("Jefe de equipo modificado")
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,66 @@
+Partial Class Isometrico
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label151 As Label
+    Friend WithEvents Label141 As Label
+    Friend WithEvents Label150 As Label
+    Friend WithEvents Label149 As Label
+    Friend WithEvents Label142 As Label
+    Friend WithEvents Label145 As Label
+    Friend WithEvents Label144 As Label
+    Friend WithEvents Label143 As Label
+    Friend WithEvents TabPage8 As TabPage
+    Friend WithEvents Label36 As Label
+    Friend WithEvents ComboBox65 As ComboBox
+    Friend WithEvents Button25 As Button
+    Friend WithEvents Label28 As Label
+    Friend WithEvents ComboBox64 As ComboBox
+    Friend WithEvents Label165 As Label
+    Friend WithEvents Label164 As Label
+    Friend WithEvents Label163 As Label
+    Friend WithEvents Label159 As Label
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Label162 As Label
+    Friend WithEvents Label161 As Label
+    Friend WithEvents Label158 As Label
+    Friend WithEvents Button26 As Button
+    Friend WithEvents Button28 As Button
+    Friend WithEvents GroupBox6 As GroupBox
+    Friend WithEvents RadioButton6 As RadioButton
+    Friend WithEvents RadioButton5 As RadioButton
+    Friend WithEvents GroupBox16 As GroupBox
+    Friend WithEvents GroupBox15 As GroupBox
+    Friend WithEvents Label33 As Label
+    Friend WithEvents ComboBox38 As ComboBox
+    Friend WithEvents Column9 As DataGridViewTextBoxColumn
+    Friend WithEvents Column10 As DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As DataGridViewTextBoxColumn
+    Friend WithEvents Column12 As DataGridViewTextBoxColumn
+    Friend WithEvents Column13 As DataGridViewTextBoxColumn
+    Friend WithEvents Column16 As DataGridViewTextBoxColumn
+    Friend WithEvents Column17 As DataGridViewTextBoxColumn
+    Friend WithEvents Button4 As Button
+    Friend WithEvents TabPage10 As TabPage
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents RichTextBox1 As RichTextBox
+    Friend WithEvents RichTextBox12 As RichTextBox
+    Friend WithEvents RichTextBox11 As RichTextBox
+    Friend WithEvents RichTextBox10 As RichTextBox
+    Friend WithEvents RichTextBox9 As RichTextBox
+    Friend WithEvents RichTextBox8 As RichTextBox
+    Friend WithEvents RichTextBox7 As RichTextBox
+    Friend WithEvents RichTextBox6 As RichTextBox
+    Friend WithEvents RichTextBox5 As RichTextBox
+    Friend WithEvents RichTextBox4 As RichTextBox
+    Friend WithEvents RichTextBox3 As RichTextBox
+    Friend WithEvents RichTextBox2 As RichTextBox
+    Friend WithEvents Label40 As Label
+    Friend WithEvents Label47 As Label
+    Friend WithEvents Label48 As Label
+    Friend WithEvents Button7 As Button
+    Friend WithEvents TabPage11 As TabPage
+    Friend WithEvents GroupBox7 As GroupBox
+    Friend WithEvents ListBox1 As ListBox
+
+    Friend WithEvents Button32 As Button
+End Class

@@ -1,0 +1,357 @@
+Imports MySqlConnector
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports System.DirectoryServices
+Imports DataGridViewAutoFilter
+Imports System.Data.OleDb
+
+Imports System.Net.Mail
+Imports System.Drawing.Printing
+Imports System.Data.Sql
+Imports System.Runtime.InteropServices
+Imports System.Diagnostics.Process
+Imports System.ComponentModel
+Imports System.Math
+
+
+Partial Public Class Resumen_Asunto
+    Inherits System.Windows.Forms.Form
+
+    Private Sub resumen_consulta_general()
+        Dim c As New Conexion
+        If Panel16.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked).Text = "Hr" Then
+        End If
+
+        Dim rb2 As RadioButton
+        rb2 = Panel215.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
+        Dim tipo_2, filtro_estado As String
+        ' Ejecutado and Certificado read different tables. Certificado also requires a non-null
+        ' n.fecha_fin.
+        If rb2.Text = "Ejecutado" Then
+            tipo_2 = "gstpr_prod_ejecutado"
+            filtro_estado = ""
+        ElseIf rb2.Text = "Certificado" Then
+            tipo_2 = "gstpr_prod_certificado"
+            filtro_estado = " AND n.fecha_fin IS NOT NULL "
+        End If
+        Dim labor As String
+        Dim labor_0 As String
+        If CheckBox1.Checked = True Then
+            ' This is an hours-weighted average price. For example, 10 h at 30 and 30 h at 50 give
+            ' (300 + 1500) / 40 = 45.00. If the employee has no hours, the division yields NULL,
+            ' which the text box shows as 0.
+            labor = ",
+ROUND(sum(z.hcl_empleado*z.precio_hora)/sum(z.hcl_empleado),2) AS precio_medio_empleado,
+sum(z.hcl_empleado) AS hcl_empleado "
+            ' The employee filter sits in the LEFT JOIN condition rather than in WHERE. Work
+            ' orders without that employee's hours are kept, with hcl_empleado NULL, so the
+            ' contract totals stay the same whatever employee is chosen.
+            labor_0 = " LEFT JOIN gstpr_prod_produccion as pp on pp.id_not=y.id_not AND pp.fecha_elimina IS NULL AND pp.id_empleado= @id_empleado"
+        Else
+            labor = ""
+            labor_0 = " LEFT JOIN gstpr_prod_produccion as pp on pp.id_not=y.id_not AND pp.fecha_elimina IS NULL "
+        End If
+        Dim campo_ten As String
+        Dim contrato_1 As String
+        If id_asunto_ = 10504 Then
+            ' Each order's mod_contrato is scaled by the employee's share of its hours. For
+            ' example, mod 20, hcl 40 and employee 10 give 5.00. Orders where the employee has no
+            ' hours add 0.
+            campo_ten = ",
+sum(if(z.hcl_empleado IS NULL, 0, ROUND((z.mod_contrato/z.hcl)*z.hcl_empleado,2))) as mod_contrato"
+            contrato_1 = ",
+SUM(x.cantidad*x.tiempo_estimado_dorranix) AS mod_contrato"
+        Else
+            campo_ten = ""
+            contrato_1 = ""
+        End If
+        ' campo2 adds the grouping column to the innermost SELECT, and subasuntos joins its name
+        ' and groups the outer result. When both are empty, the query returns a single total row
+        ' with a blank name.
+        Dim campo1, campo2, subasuntos As String
+
+        Dim rb3 As RadioButton
+        rb3 = TabPage4.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
+
+        If rb3.Text = "General" Then
+            campo1 = "'' AS nombre,"
+            campo2 = ""
+            subasuntos = ""
+        ElseIf rb3.Text = "Subasuntos" Then
+            campo1 = " s.nombre_subasunto AS nombre, "
+            campo2 = "p.id_subasunto,"
+            subasuntos = "LEFT JOIN subasuntos as s on s.id_subasunto=z.id_subasunto
+GROUP BY z.id_subasunto"
+        ElseIf rb3.Text = "Supervisores" Then
+            campo1 = " s.cod_supervisor AS nombre, "
+            campo2 = "n.id_supervisor,"
+            subasuntos = "LEFT JOIN gstpr_prod_supervisores as s on s.id_supervisor=z.id_supervisor
+GROUP BY z.id_supervisor"
+        ElseIf rb3.Text = "Jefes Equipo" Then
+            campo1 = " s.apellidos AS nombre, "
+            campo2 = "p.id_jefeequipo,"
+            subasuntos = "LEFT JOIN empleados as s on s.cod_empleado=z.id_jefeequipo
+GROUP BY z.id_jefeequipo"
+        ElseIf rb3.Text = "Improductivos" Then
+            campo1 = "'' AS nombre,"
+            campo2 = ""
+            subasuntos = ""
+        ElseIf rb3.Text = "Carga Trabajo" Then
+            campo1 = "'' AS nombre,"
+            campo2 = ""
+            subasuntos = ""
+        End If
+
+        If Not c.isOpen Then c.abrirConexion()
+
+
+
+        ' The innermost level groups by order and price line. x then collapses to one row per
+        ' order, with certificado and precio_hora = certificado / hcl. y adds the employee hours,
+        ' and the outer SELECT aggregates. For example, 1200 certified over 40 h gives
+        ' Precio_medio_contrato 30.00.
+        Dim consulta3 As String = "SELECT
+" & campo1 & " ROUND(sum(z.certificado)/sum(z.hcl),2) AS Precio_medio_contrato, 
+sum(z.hcl) AS hcl_contrato" & labor & campo_ten & " FROM
+(SELECT
+y.*,
+SUM(pp.hcl) as hcl_empleado
+FROM
+(SELECT
+x.*,
+COUNT(DISTINCT x.id_not) AS Total_OT,
+SUM(x.cantidad*x.precio_unitario) AS certificado,
+SUM(x.cantidad*x.precio_unitario)/x.hcl AS precio_hora " & contrato_1 & " FROM
+(SELECT
+YEAR(n.fecha) AS _AÑO,
+MONTH(n.fecha) AS _MES,
+CONCAT(YEAR(n.fecha), '-', MONTH(n.fecha)) as PERIODO,
+COUNT(n.id_not) AS total_ot1,
+n.id_not,
+c1.cantidad,
+p1.precio_unitario,
+p1.tiempo_estimado_dorranix,
+" & campo2 & " SUM(p.hcl) AS hcl
+FROM
+gstpr_prod_not AS n
+LEFT JOIN " & tipo_2 & " AS c1 ON c1.id_not=n.id_not AND c1.fecha_eliminacion IS NULL
+LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=n.id_not AND p.grabar_cliente = 'S' AND p.fecha_elimina IS NULL
+LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea AND c1.asunto= " & id_asunto_ & "
+WHERE n.fecha_eliminacion IS NULL " & filtro_estado & " AND n.certificacion IS NOT NULL 
+AND n.id_not IN (SELECT c.id_not FROM " & tipo_2 & " AS c WHERE c.fecha_eliminacion IS NULL AND c.asunto= " & id_asunto_ & ")
+GROUP BY n.id_not, p1.id_preciario) AS x
+GROUP BY x.id_not) as y " & labor_0 & " GROUP BY y.id_not) as z " & subasuntos
+
+        Dim da3 As New MySqlDataAdapter(consulta3, c.conexion)
+        If CheckBox1.Checked = True Then
+            ' The parameter is added only when labor_0 references it. A NULL SelectedValue is sent
+            ' as DBNull, and `pp.id_empleado = NULL` matches no row, so every hcl_empleado comes
+            ' back NULL.
+            da3.SelectCommand.Parameters.AddWithValue("@id_empleado", If(ComboBox1.SelectedValue, DBNull.Value))
+        End If
+
+
+        ' The table is cleared before Fill so rows from the previous run do not pile up.
+        tabla05.Clear()
+        da3.Fill(tabla05)
+        c.cerrarConexion()
+
+        Dim right_1 As New Integer
+        right_1 = 10
+        ' Earlier columns are removed so each run draws only the current rows.
+        Panel3.Controls.Clear()
+        ' Each result row becomes one column 100 px wide. Columns step 110 px from x = 10, so they
+        ' sit at 10, 120, 230 and so on.
+        For Each dataRow1 As Object In tabla05.Rows
+
+            Dim mydynamicTextBox As New TextBox()
+            ' A NULL name (an unmatched join) shows as "Vacío". The General, Improductivos and
+            ' Carga Trabajo modes return '' instead, so their header is blank.
+            mydynamicTextBox.Name = "Encabezado_" & IIf(IsDBNull(dataRow1("nombre")) = True, "Vacío", dataRow1("nombre"))
+            mydynamicTextBox.Text = IIf(IsDBNull(dataRow1("nombre")) = True, "Vacío", dataRow1("nombre"))
+            mydynamicTextBox.Height = 20
+            mydynamicTextBox.Width = 100
+            mydynamicTextBox.Location = New System.Drawing.Point(right_1, 5)
+            mydynamicTextBox.Visible = True
+            mydynamicTextBox.ReadOnly = True
+            mydynamicTextBox.TextAlign = HorizontalAlignment.Center
+            Panel3.Controls.Add(mydynamicTextBox)
+
+            Dim mydynamicTextBox1 As New TextBox()
+            mydynamicTextBox1.Name = "Hcl_contrato" & right_1
+            ' DBNull is mapped to 0 before Decimal.Parse. "N" formats with the current culture's
+            ' separators and two decimals.
+            mydynamicTextBox1.Text = Format(Decimal.Parse(If(IsDBNull(dataRow1("hcl_contrato")), 0, dataRow1("hcl_contrato"))), "N")
+            mydynamicTextBox1.Height = 20
+            mydynamicTextBox1.Width = 100
+            mydynamicTextBox1.Location = New System.Drawing.Point(right_1, 30)
+            mydynamicTextBox1.Visible = True
+            mydynamicTextBox1.ReadOnly = True
+            mydynamicTextBox1.TextAlign = HorizontalAlignment.Right
+            Panel3.Controls.Add(mydynamicTextBox1)
+
+            Dim mydynamicTextBox2 As New TextBox()
+            mydynamicTextBox2.Name = "precio_medio_contrato_" & right_1
+            mydynamicTextBox2.Text = Format(Decimal.Parse(IIf(IsDBNull(dataRow1("Precio_medio_contrato")) = True, 0, dataRow1("Precio_medio_contrato"))), "N") & " €"
+            mydynamicTextBox2.Height = 20
+            mydynamicTextBox2.Width = 100
+            mydynamicTextBox2.Location = New System.Drawing.Point(right_1, 55)
+            mydynamicTextBox2.Visible = True
+            mydynamicTextBox2.ReadOnly = True
+            mydynamicTextBox2.TextAlign = HorizontalAlignment.Right
+            Panel3.Controls.Add(mydynamicTextBox2)
+
+            ' The rows at y = 85 and 110 exist only with the employee filter, because only then
+            ' does the query return hcl_empleado and precio_medio_empleado.
+            If CheckBox1.Checked = True Then
+                Dim mydynamicTextBox3 As New TextBox()
+                mydynamicTextBox3.Name = "Hcl_empleado" & right_1
+                mydynamicTextBox3.Text = Format(Decimal.Parse(If(IsDBNull(dataRow1("hcl_empleado")), 0, dataRow1("hcl_empleado"))), "N")
+                mydynamicTextBox3.Height = 20
+                mydynamicTextBox3.Width = 100
+                mydynamicTextBox3.Location = New System.Drawing.Point(right_1, 85)
+                mydynamicTextBox3.Visible = True
+                mydynamicTextBox3.ReadOnly = True
+                mydynamicTextBox3.TextAlign = HorizontalAlignment.Right
+                Panel3.Controls.Add(mydynamicTextBox3)
+
+                Dim mydynamicTextBox4 As New TextBox()
+                mydynamicTextBox4.Name = "precio_medio_empleado_" & right_1
+                mydynamicTextBox4.Text = Format(Decimal.Parse(IIf(IsDBNull(dataRow1("precio_medio_empleado")) = True, 0, dataRow1("precio_medio_empleado"))), "N") & " €"
+                mydynamicTextBox4.Height = 20
+                mydynamicTextBox4.Width = 100
+                mydynamicTextBox4.Location = New System.Drawing.Point(right_1, 110)
+                mydynamicTextBox4.Visible = True
+                mydynamicTextBox4.ReadOnly = True
+                mydynamicTextBox4.TextAlign = HorizontalAlignment.Right
+                Panel3.Controls.Add(mydynamicTextBox4)
+
+                ' mod_contrato is selected only for asunto 10504, so this box must stay under the
+                ' same condition.
+                If id_asunto_ = 10504 Then
+                    Dim mydynamicTextBox5 As New TextBox()
+                    mydynamicTextBox5.Name = "MOD_empleado" & right_1
+                    mydynamicTextBox5.Text = Format(Decimal.Parse(If(IsDBNull(dataRow1("mod_contrato")), 0, dataRow1("mod_contrato"))), "N")
+                    mydynamicTextBox5.Height = 20
+                    mydynamicTextBox5.Width = 100
+                    mydynamicTextBox5.Location = New System.Drawing.Point(right_1, 135)
+                    mydynamicTextBox5.Visible = True
+                    mydynamicTextBox5.ReadOnly = True
+                    mydynamicTextBox5.TextAlign = HorizontalAlignment.Right
+                    Panel3.Controls.Add(mydynamicTextBox5)
+                End If
+
+            End If
+            right_1 = right_1 + 110
+        Next
+
+        ' The pie shows contract hours per name. Chart2 is rebound only with the employee filter;
+        ' otherwise it keeps its previous data.
+        Chart1.DataSource = tabla05
+
+        Chart1.Series(0).Points.Clear()
+        Chart1.Series(0).IsValueShownAsLabel = False
+        Chart1.Series(0).ChartType = DataVisualization.Charting.SeriesChartType.Pie
+        Chart1.Series(0).Color = Color.RoyalBlue
+        Chart1.ChartAreas(0).Area3DStyle.Enable3D = True
+        Chart1.Series(0).XValueMember = "nombre"
+        Chart1.Series(0).YValueMembers = "hcl_contrato"
+        Chart1.Series(0).ToolTip = "hcl_contrato"
+
+        If CheckBox1.Checked = True Then
+            Chart2.DataSource = tabla05
+            Chart2.Series(0).Points.Clear()
+            Chart2.Series(0).IsValueShownAsLabel = False
+            Chart2.Series(0).ChartType = DataVisualization.Charting.SeriesChartType.Pie
+            Chart2.Series(0).Color = Color.RoyalBlue
+            Chart2.ChartAreas(0).Area3DStyle.Enable3D = True
+            Chart2.Series(0).XValueMember = "nombre"
+            Chart2.Series(0).YValueMembers = "hcl_empleado"
+            Chart2.Series(0).ToolTip = "hcl_empleado"
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' This builds a pie of one employee's hours per supervisor over certified, finished orders.
+    ''' The INNER JOIN drops every order in which that employee has no hours.
+    ''' </summary>
+    Private Sub graficos()
+        Dim c As New Conexion
+        If Not c.isOpen Then c.abrirConexion()
+
+
+        Dim id_empleado As Integer
+
+        Dim consulta3 As String = "SELECT
+z.PERIODO,
+z.id_supervisor,
+round(sum(z.hcl_empleado*z.precio_hora),2) as certificado_empleado,
+sum(z.hcl_empleado) as hcl_empleado,
+ROUND(sum(z.hcl_empleado*z.precio_hora)/sum(z.hcl_empleado),2) AS precio_medio
+FROM
+(SELECT
+y.*,
+SUM(pp.hcl) as hcl_empleado
+FROM
+(SELECT
+x.*,
+COUNT(DISTINCT x.id_not) AS Total_OT,
+SUM(x.cantidad*x.precio_unitario) AS certificado,
+SUM(x.cantidad*x.precio_unitario)/x.hcl AS precio_hora
+FROM
+(SELECT
+YEAR(n.fecha) AS _AÑO,
+MONTH(n.fecha) AS _MES,
+CONCAT(YEAR(n.fecha), '-', MONTH(n.fecha)) as PERIODO,
+COUNT(n.id_not) AS total_ot1,
+n.id_not,
+c1.cantidad,
+p1.precio_unitario,
+n.id_supervisor,
+SUM(p.hcl) AS hcl
+FROM
+gstpr_prod_not AS n
+LEFT JOIN gstpr_prod_certificado AS c1 ON c1.id_not=n.id_not AND c1.fecha_eliminacion IS NULL
+LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=n.id_not AND p.grabar_cliente = 'S' AND p.fecha_elimina IS NULL
+LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea AND c1.asunto=  " & id_asunto_ & "  WHERE n.fecha_eliminacion IS NULL AND p.fecha_elimina IS NULL AND n.fecha_fin IS NOT NULL AND n.certificacion IS NOT NULL AND n.id_not IN (SELECT c.id_not FROM gstpr_prod_certificado AS c WHERE c.fecha_eliminacion IS NULL AND c.asunto= " & id_asunto_ & ")
+GROUP BY n.id_not, p1.id_preciario) AS x
+GROUP BY x.id_not)as y
+INNER JOIN gstpr_prod_produccion as pp on pp.id_not=y.id_not AND pp.fecha_elimina IS NULL AND pp.id_empleado= " & id_empleado & " GROUP BY y.id_not)as z
+GROUP BY z.id_supervisor ORDER BY z._AÑO, z._MES"
+        Dim da3 As New MySqlDataAdapter(consulta3, c.conexion)
+
+        ' The table is cleared before Fill so earlier rows are not kept.
+        tabla04.Clear()
+        da3.Fill(tabla04)
+        c.cerrarConexion()
+        Chart1.DataSource = tabla04
+
+        Chart1.Series(0).Points.Clear()
+        Chart1.Series(0).IsValueShownAsLabel = True
+        Chart1.Series(0).ChartType = DataVisualization.Charting.SeriesChartType.Pie
+        Chart1.Series(0).Color = Color.RoyalBlue
+        Chart1.ChartAreas(0).Area3DStyle.Enable3D = True
+        Chart1.Series(0).XValueMember = "id_supervisor"
+        Chart1.Series(0).YValueMembers = "hcl_empleado"
+    End Sub
+
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        ' consulta_general runs before the summary is rebuilt.
+        consulta_general()
+
+        resumen_consulta_general()
+
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        consulta_general()
+
+        ' The export receives the asunto, user and client ids held by this form.
+        Dim e_2 As New Exportar(id_asunto_, _auth_id, id_cliente)
+        e_2.imprimir_resumen_consulta_general()
+
+
+    End Sub
+
+
+End Class

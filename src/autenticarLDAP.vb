@@ -1,0 +1,65 @@
+Public Class autenticarLDAP
+
+    Public id_empleado_auth As Integer
+    Public validado As Boolean = False
+    Dim cnx As New Conexion
+    Dim lect As MySqlConnector.MySqlDataReader
+
+    Public Function autenticarUsuarioLDAP(ByVal path As String, ByVal dominio As String, ByVal email As String, ByVal contrasena As String) As Boolean
+
+        If String.IsNullOrEmpty(contrasena) Then
+            Return False
+        End If
+
+        Dim dc = "dc=empresa,dc=example"
+        Dim email1 = ""
+        Dim dominio1 = ""
+
+        If email.Contains("@") Then
+            Dim vEmail As String() = Split(email, "@")
+            Dim vDominio As String() = Split(vEmail(1), ".")
+            dc = "dc=" & EscaparValorDN(vDominio(0)) & ",dc=" & EscaparValorDN(vDominio(1))
+            email1 = vEmail(0)
+            dominio1 = vDominio(0) & "." & vDominio(1)
+        Else
+            email1 = email
+            dominio1 = "empresa.example"
+        End If
+
+        Dim srng = "uid=" & EscaparValorDN(email1) & ",ou=people," & dc
+
+        Dim oRoot = New System.DirectoryServices.DirectoryEntry("LDAP://" & dominio, srng, contrasena, System.DirectoryServices.AuthenticationTypes.None)
+
+        Try
+            Dim null1 = oRoot.NativeObject
+
+            validado = True
+
+            lect = cnx.consulta("SELECT cod_empleado FROM empleados WHERE email LIKE '" & MySqlConnector.MySqlHelper.EscapeString(email1 & "@" & dominio1) & "'")
+            While lect.Read
+                id_empleado_auth = Long.Parse(lect.Item("cod_empleado"))
+            End While
+            lect.Close()
+            cnx.cerrarConexion()
+        Catch e As Exception
+            Return False
+        End Try
+
+        Return True
+
+    End Function
+
+    Private Shared Function EscaparValorDN(ByVal valor As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For i As Integer = 0 To valor.Length - 1
+            Dim c As Char = valor(i)
+            If c = ","c OrElse c = "+"c OrElse c = """"c OrElse c = "\"c OrElse c = "<"c OrElse c = ">"c OrElse c = ";"c OrElse c = "="c _
+                OrElse (i = 0 AndAlso (c = " "c OrElse c = "#"c)) OrElse (i = valor.Length - 1 AndAlso c = " "c) Then
+                sb.Append("\"c)
+            End If
+            sb.Append(c)
+        Next
+        Return sb.ToString()
+    End Function
+
+End Class
