@@ -1,5 +1,4 @@
 Imports MySql.Data.MySqlClient
-Imports System.Runtime.InteropServices.ComTypes.IEnumFORMATETC
 Imports System.Security.AccessControl
 Imports Microsoft.Office.Interop
 Imports System.Windows.Forms.Design

@@ -2,11 +2,6 @@ Imports MySqlConnector
 Partial Public Class Rendimientos
     Inherits System.Windows.Forms.Form
 
-    Dim rdto_btn_jefeequipo As Integer
-    Dim rdto_btn_supervisor As Integer
-    Dim rdto_btn_subasunto As Integer
-    Dim rdto_btn_seleccionado As Integer
-    Dim comp_btn_seleccionado As Integer
 
     Private Sub Rendimientos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The range is captured as yyyy-MM-dd text when the form loads. For example, 5 March 2024
