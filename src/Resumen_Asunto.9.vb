@@ -70,7 +70,7 @@ Partial Public Class Resumen_Asunto
 		p1.id_asunto = @id_asunto" & filtroFechas & " AND em.obra_generica = @id_obra_generica AND p1.fecha_elimina IS NULL 
 	GROUP BY p1.id_not"
 
-        Dim connection = conect.conectionString()
+        Dim connection = conect.conectionString
         Dim dataadapter As New MySqlDataAdapter
         Dim bindingsource As New BindingSource()
         dataadapter = New MySqlDataAdapter(consulta, connection)
@@ -157,7 +157,7 @@ Partial Public Class Resumen_Asunto
 		p1.id_asunto = @id_asunto" & filtroFechas & " AND em.obra_generica = @id_obra_generica AND p1.fecha_elimina IS NULL 
 	GROUP BY PERIODO"
 
-        Dim connection1 = conect.conectionString()
+        Dim connection1 = conect.conectionString
         Dim dataadapter1 As New MySqlDataAdapter
         Dim bindingsource1 As New BindingSource()
         dataadapter1 = New MySqlDataAdapter(consulta, connection1)
