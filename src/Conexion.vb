@@ -9,7 +9,7 @@ Public Class Conexion
     Public Sub New()
         conexion = New MySqlConnection()
         ' Configuración de la conexión a la base de datos
-        conexion.ConnectionString = "server=203.0.113.10;port=23306;database=intranet;user id=app.user;password=<DB_PASSWORD>;SslMode = none;UseCompression=True;Allow User Variables=True"
+        conexion.ConnectionString = My.Settings.CadenaConexion
         db = "Produccion"
         conectionString = conexion.ConnectionString
         ' Tratamos de abrir la conexión principal sin trans

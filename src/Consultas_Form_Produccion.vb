@@ -1476,7 +1476,7 @@ WHERE fecha_eliminacion IS NULL AND id_asunto= " & asunto
         ' when those are also valid mail credentials.
         SmtpServer.Credentials = New System.Net.NetworkCredential(userMail, userPassword)
         SmtpServer.Port = 587
-        SmtpServer.Host = "mail.empresa.example"
+        SmtpServer.Host = My.Settings.ServidorSmtp
         SmtpServer.EnableSsl = True
 
         SmtpServer.Send(mail)

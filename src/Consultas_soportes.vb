@@ -444,7 +444,7 @@ WHERE s.id_soporte_ingenieria = " & id_name
         ' this id.
         id_upload = con.ultimo_id("uploads")
 
-        Dim sftpClient As New Renci.SshNet.SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+        Dim sftpClient As New Renci.SshNet.SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
         sftpClient.Connect()
 
         sftpClient.ChangeDirectory("/var/www/html/portalSolvirel/uploads/darwing/")

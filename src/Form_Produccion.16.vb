@@ -395,7 +395,7 @@ Partial Public Class Form_Produccion
 
             'INICIO CODIGO FTP
 
-            Dim SFTP As New SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+            Dim SFTP As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
 
             SFTP.Connect()
             SFTP.ChangeDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
@@ -478,7 +478,7 @@ Partial Public Class Form_Produccion
 
         ''''INICIO CODIGO FTP
 
-        Dim SFTP As New SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+        Dim SFTP As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
 
         SFTP.Connect()
 

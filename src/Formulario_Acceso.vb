@@ -41,7 +41,7 @@ Public Class Formulario_Acceso
         'Compruebo que el email y el password esten rellenos
         If email.Text <> Nothing And password.Text <> Nothing Then
             'Se autentica contra el servidor LDAP de la empresa
-            If auth.autenticarUsuarioLDAP("LDAP://", "mail.solvirel-e.example", email.Text, password.Text) Then
+            If auth.autenticarUsuarioLDAP("LDAP://", My.Settings.ServidorLdap, email.Text, password.Text) Then
                 recuperar_permisos()
                 My.Settings.ChkUser = True
                 My.Settings.StrUser = email.Text

@@ -80,7 +80,7 @@ Partial Public Class HomologacionSoldador
                     conex.manipuladorDatos(insert_uploads)
 
                     ultimo_id = conex.ultimo_id("uploads")
-                    Dim client As New SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+                    Dim client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
                     client.Connect()
                     client.ChangeDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
                     Dim fs As New System.IO.FileStream(sFileName, System.IO.FileMode.Open)
@@ -161,7 +161,7 @@ Partial Public Class HomologacionSoldador
         If existe_nuevo_doc <> -1 Then
 
             Dim descripcionregistro As String = consultas.IdentificarRegistroporHash(consultas.ExisteDocumentoEnGestor(ruta_fichero, proceso, "#", 0))
-            Dim client As New SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+            Dim client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
             client.Connect()
             Dim files As IEnumerable(Of Renci.SshNet.Sftp.ISftpFile) = client.ListDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
             For Each fileName As Renci.SshNet.Sftp.ISftpFile In files
@@ -213,7 +213,7 @@ Partial Public Class HomologacionSoldador
         If existe_nuevo_doc <> -1 Then
 
             Dim descripcionregistro As String = consultas.IdentificarRegistroporHash(consultas.ExisteDocumentoEnGestor(ruta_fichero, proceso, "#", 0))
-            Dim client As New SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+            Dim client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
             client.Connect()
             Dim files As IEnumerable(Of Renci.SshNet.Sftp.ISftpFile) = client.ListDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
             For Each fileName As Renci.SshNet.Sftp.ISftpFile In files

@@ -422,8 +422,8 @@ Out:
 
                 Dim REMOTE_USER As String = "usuario_sftp1"
                 Dim REMOTE_PASSWORD As String = "<SFTP_PASSWORD>"
-                Dim REMOTE_HOST As String = "203.0.113.10"
-                Dim REMOTE_PORT As Integer = 222
+                Dim REMOTE_HOST As String = My.Settings.ServidorSftp
+                Dim REMOTE_PORT As Integer = My.Settings.PuertoSftp
                 Dim REMOTE_File As String = "/var/www/html/portal/uploads/ficheros/"
 
                 ' A new SFTP session is opened and closed for each file in the list.
@@ -495,8 +495,8 @@ Out:
 
             Dim REMOTE_USER As String = "usuario_sftp2"
             Dim REMOTE_PASSWORD As String = "<SFTP_PASSWORD>"
-            Dim REMOTE_HOST As String = "203.0.113.10"
-            Dim REMOTE_PORT As Integer = 222
+            Dim REMOTE_HOST As String = My.Settings.ServidorSftp
+            Dim REMOTE_PORT As Integer = My.Settings.PuertoSftp
             Dim REMOTE_File As String = "/var/www/html/portal/uploads/ficheros/"
 
             Dim SftpClient As SftpClient = New SftpClient(REMOTE_HOST, REMOTE_PORT, REMOTE_USER, REMOTE_PASSWORD)

@@ -54,7 +54,7 @@ Partial Public Class Isometrico
         ' Port 587 with EnableSsl makes SmtpClient upgrade the connection with STARTTLS before
         ' authenticating.
         smtp.Port = 587
-        smtp.Host = "mail.empresa.example"
+        smtp.Host = My.Settings.ServidorSmtp
         smtp.EnableSsl = True
         smtp.Send(message)
 

@@ -61,7 +61,7 @@ Partial Public Class Isometrico
                 ' Read this right after the insert, because the new upload id names the remote
                 ' file: id 1532 with extension "png" becomes "1532.png".
                 Dim id_upload_imagen As Long = cnx.ultimo_id("uploads")
-                Dim client As New SftpClient("203.0.113.10", 222, "sftp_usuario", "SFTP_PASSWORD")
+                Dim client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "sftp_usuario", "SFTP_PASSWORD")
                 client.Connect()
                 client.ChangeDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
                 Dim ImageFileSourcePath As String = path_Imagen & ImagenActualizada
@@ -144,7 +144,7 @@ Partial Public Class Isometrico
                           EscaparSql(namePDF) & "', '" & EscaparSql(extensionPDF) & "', 1, " & _auth_id & ", 45 ," & " '" & hora & "')"
             cnx.manipuladorDatos(comandstr)
             Dim id_upload_imagen As Long = cnx.ultimo_id("uploads")
-            Dim client As New SftpClient("203.0.113.10", 222, "sftp_usuario", "SFTP_PASSWORD")
+            Dim client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "sftp_usuario", "SFTP_PASSWORD")
             client.Connect()
             client.ChangeDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
             Dim ImageFileSourcePath As String = txtruta

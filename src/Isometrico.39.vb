@@ -329,7 +329,7 @@ Partial Public Class Isometrico
         If System.IO.Directory.Exists("C:\temporal") = False Then
             System.IO.Directory.CreateDirectory("C:\temporal")
         End If
-        Dim objSftp As New Renci.SshNet.SftpClient("203.0.113.10", 222, "usuario_sftp", "<SFTP_PASSWORD>")
+        Dim objSftp As New Renci.SshNet.SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
         objSftp.Connect()
         Dim list = objSftp.ListDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
         Dim fileStrem As FileStream

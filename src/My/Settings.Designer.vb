@@ -87,6 +87,51 @@ Namespace My
                 Me("ChkPass") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("server=127.0.0.1;port=3306;database=intranet;user id=app.user;password=<DB_PASSWORD>;SslMode = none;UseCompression=True;Allow User Variables=True")>  _
+        Public ReadOnly Property CadenaConexion() As String
+            Get
+                Return CType(Me("CadenaConexion"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ServidorSftp() As String
+            Get
+                Return CType(Me("ServidorSftp"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("222")>  _
+        Public ReadOnly Property PuertoSftp() As Integer
+            Get
+                Return CType(Me("PuertoSftp"),Integer)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ServidorLdap() As String
+            Get
+                Return CType(Me("ServidorLdap"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public ReadOnly Property ServidorSmtp() As String
+            Get
+                Return CType(Me("ServidorSmtp"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
