@@ -51,3 +51,20 @@ CREATE TABLE IF NOT EXISTS relacion_empleado_delegacion (
   cod_empleado INT NOT NULL,
   id_delegacion INT NOT NULL
 ) DEFAULT CHARSET=utf8mb4;
+
+-- asunto -> client and works (obra genérica): ComboBox23 of the shortcuts panel (asuntosvisiblesporusuario)
+CREATE TABLE IF NOT EXISTS gstpr_prod_contrato_cliente (
+  id_asunto INT NOT NULL,
+  id_cliente INT NULL,
+  obra_generica INT NULL
+) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS id_cliente INT NULL;
+ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS obra_generica INT NULL;
+
+-- Permission slugs of the shortcuts panel (Form_Accesos_Directos): one per module, held in each button's Tag
+INSERT INTO permissions (slug)
+SELECT s.slug FROM (SELECT 'acceso_produccion' AS slug UNION ALL SELECT 'acceso_isometrico'
+  UNION ALL SELECT 'acceso_welding_book' UNION ALL SELECT 'acceso_control_materiales'
+  UNION ALL SELECT 'acceso_homologacion_soldador' UNION ALL SELECT 'acceso_check_list'
+  UNION ALL SELECT 'acceso_norlalor_evolution' UNION ALL SELECT 'acceso_orden_fabricacion_isometrico') AS s
+WHERE NOT EXISTS (SELECT 1 FROM permissions AS p WHERE p.slug = s.slug);

@@ -31,7 +31,7 @@ Public Class autenticarLDAP
         Dim oRoot = New System.DirectoryServices.DirectoryEntry("LDAP://" & dominio, srng, contrasena, System.DirectoryServices.AuthenticationTypes.None)
 
         Try
-            Dim null1 = oRoot.NativeObject
+            Dim null1 = oRoot.Name
 
             validado = True
 
