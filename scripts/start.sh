@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Starts the program with the local servers: starts them (scripts/servers.sh), builds the program and runs it under
+# Mono in Spanish culture (under Xvfb when there is no display). The login window is the first screen.
+set -euo pipefail
+root=$(cd "$(dirname "$0")/.." && pwd)
+bash "$root/scripts/servers.sh"
+cd "$root/src" && dotnet build -v q -nologo | grep -E ' error ' || true
+cd bin/Debug/net48
+mkdir -p "C:/temporal"; [ -e "c:" ] || ln -s "C:" "c:"
+x=(); [ -n "${DISPLAY:-}" ] || x=(xvfb-run -a)
+LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all exec "${x[@]}" mono NorlaLor.exe

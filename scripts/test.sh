@@ -1,0 +1,22 @@
+#!/usr/bin/env bash
+# The test command: builds the program and the tests with the .NET SDK, then runs the tests with xunit.console under
+# Mono and Xvfb (Spanish culture). The local servers must be up (scripts/servers.sh). Extra arguments go to
+# xunit.console (e.g. -class NorlaLor.Tests.LoginTests). Prints "N passed, N failed"; exits non-zero when a test fails.
+set -uo pipefail
+root=$(cd "$(dirname "$0")/.." && pwd)
+cd "$root/tests/NorlaLor.Tests"
+if ! dotnet build -v q -nologo >"${TMPDIR:-/tmp}/norlalor-build.log" 2>&1; then
+  grep -E " error " "${TMPDIR:-/tmp}/norlalor-build.log" | sort -u; echo "0 passed, 1 failed"; exit 1
+fi
+pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
+runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+cd bin/Debug/net48
+# Windows folders the code writes to (C:\temporal\...): with MONO_IOMAP=all, file contents land under ./C:/temporal
+mkdir -p "C:/temporal"; [ -e "c:" ] || ln -s "C:" "c:"
+LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none "$@" 2>&1 | tee test.log
+summary=$(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' test.log | tail -1)
+if [ -z "$summary" ]; then echo "0 passed, 1 failed"; exit 1; fi
+read -r total errors failed skipped <<<"$(echo "$summary" | grep -oE '[0-9]+' | tr '\n' ' ')"
+failed=$((failed + errors))
+echo "$((total - failed - skipped)) passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$total" -gt 0 ]
