@@ -52,14 +52,14 @@ Public Class LoginTests
     <Fact>
     Public Sub L2_el_login_ldap_abre_la_sesion_y_el_panel_con_sus_accesos()
         Dim emp = Unico()
-        Ejecutar("INSERT INTO empleados (cod_empleado, email) VALUES (@p0, 'ana.garcia@empresa.example')", emp)
+        Ejecutar("INSERT INTO empleados (cod_empleado, email) VALUES (@p0, 'luis.perez@empresa.example')", emp)
         Permitir(emp, "acceso_produccion")
         Permitir(emp, "acceso_check_list")
         Try
             Dim login = Formularios.Formulario_Acceso
             login.Show()
-            login.email.Text = "ana.garcia@empresa.example"
-            login.password.Text = "Clave.Prueba1"
+            login.email.Text = "luis.perez@empresa.example"
+            login.password.Text = "Clave.Prueba2"
             login.btn_autenticar.PerformClick()
             Esperar()
             Assert.Empty(Mensajes)
