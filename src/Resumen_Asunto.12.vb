@@ -464,14 +464,14 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
                 ' filter expression.
                 Dim token As String = ComboBox1.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
-                    filterString = "nombre_completo like '%" & token & "%'"
+                    filterString = "nombre like '%" & token & "%'"
                 Else
-                    filterString = filterString & " and nombre_completo like '%" & token & "%'"
+                    filterString = filterString & " and nombre like '%" & token & "%'"
                 End If
             Next
 
             ComboBox1.DataSource = seleccionarDentroTabla(filterString, todosEmpleados)
-            ComboBox1.DisplayMember = "nombre_completo"
+            ComboBox1.DisplayMember = "nombre"
             ComboBox1.ValueMember = "codigo"
         End If
     End Sub

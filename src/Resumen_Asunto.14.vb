@@ -149,9 +149,6 @@ Partial Public Class Resumen_Asunto
                 cb_mot_jefe_equipo.ValueMember = "codigo"
 
                 AddHandler cb_mot_not_nueva.SelectedIndexChanged, AddressOf cb_mot_not_nueva_SelectedIndexChanged
-                AddHandler bt_mot_jefe_equipo.Click, AddressOf seleccionar_boton
-                AddHandler bt_mot_subasunto.Click, AddressOf seleccionar_boton
-                AddHandler bt_mot_supervisor.Click, AddressOf seleccionar_boton
         End Select
     End Sub
     ''' <summary>

@@ -118,7 +118,7 @@ Partial Public Class Resumen_Asunto
             For Each row As DataGridViewRow In DataGridView15.Rows
                 If row.Selected Then
                     idprod = row.Cells(0).Value
-                    idObservaciones = row.Cells(11).Value
+                    idObservaciones = If(IsDBNull(row.Cells(11).Value), "", row.Cells(11).Value)
                     Dim queryup As String = "UPDATE gstpr_prod_produccion SET observaciones_administracion = '" & Replace(Replace(idObservaciones, "\", "\\"), "'", "''") & "' WHERE id_produccion = " & idprod
                     cn.manipuladorDatos(queryup)
                 End If
@@ -146,10 +146,9 @@ Partial Public Class Resumen_Asunto
                     idprod = row.Cells(0).Value
                     Dim queryup As String = "UPDATE gstpr_prod_produccion SET id_jefeequipo = '" & idUsuario & "' WHERE id_produccion = " & idprod
                     cn.manipuladorDatos(queryup)
-                    cn.cerrarConexion()
                 End If
             Next
-            MsgBox("Se han añadido las observaciones indicadas")
+            MsgBox("Se ha modificado el jefe de equipo de las lineas indicadas")
             cn.cerrarConexion()
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation, Me.Text)
@@ -198,23 +197,28 @@ Partial Public Class Resumen_Asunto
                         Continue For
                     Else
                         MsgBox("Ha seleccionado lineas ya certificadas, no puede duplicar cantidades")
+                        cn.mytrans.Rollback()
+                        cn.cerrarConexion()
                         Exit Sub
                     End If
                 Else
                     MsgBox("Solo puede certificar lineas de la misma orden de trabajo")
+                    cn.mytrans.Rollback()
+                    cn.cerrarConexion()
                     Exit Sub
                 End If
             Next
             'Insertamos en gstpr_prod_ejecutado la cantidad produccion total de la OT
+            f_fact = "CURDATE()"
             query = $"INSERT INTO gstpr_prod_ejecutado (asunto, linea, cantidad, fecha, id_not, observaciones, 
-                    administracion) VALUES ({asunto_}, {linea}, {cantidadFactura}, {f_fact}, 
+                    administracion) VALUES ({id_asunto_}, {linea}, {cantidadFactura.ToString(Globalization.CultureInfo.InvariantCulture)}, {f_fact}, 
                     {idOT_}, '{observaciones}', 1)"
             cn.manipuladorDatos(query)
-            idfactTrabajo = cn.ultimo_id("gstpr_prod_ejecutado")
+            idfactTrabajo = New MySqlConnector.MySqlCommand("SELECT LAST_INSERT_ID()", cn.conexion, cn.mytrans).ExecuteScalar()
             For Each z As String In matriz_produccion
                 idprod = idfactTrabajo
                 i = Int32.Parse(z.ToString)
-                query = "UPDATE gstpr_prod_produccion SET cert_administracion = " & cantidadFactura & " WHERE id_ejecutado = " & idprod
+                query = "UPDATE gstpr_prod_produccion SET cert_administracion = " & idprod & " WHERE id_produccion = " & i
                 cn.manipuladorDatos(query)
             Next
             cn.mytrans.Commit()

@@ -175,12 +175,6 @@ Partial Public Class Resumen_Asunto
         ComboBox9.Text = filtro_TBN_Tags
         ComboBox9.Select(ComboBox9.Text.Length, 0)
     End Sub
-    Private Sub fitrar_n_ot_impr(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
-
-    End Sub
     ''' <summary>
     ''' Runs the unproductive-hour search. Each disabled filter goes as -1.
     ''' </summary>

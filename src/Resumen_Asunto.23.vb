@@ -259,8 +259,8 @@ Partial Public Class Resumen_Asunto
         'SAVEAs word
         documento_word.SaveAs2(ruta_docx)
 
-        '----borramos el html y la carpeta de archivos
-        System.IO.Directory.Delete(datos_not_pdf, True)
+        '----borramos el html y la carpeta de archivos (la carpeta solo la crea Word para Windows)
+        If System.IO.Directory.Exists(datos_not_pdf) Then System.IO.Directory.Delete(datos_not_pdf, True)
         ' After SaveAs2 the open document is bound to ruta_docx, so the source HTML can be deleted
         ' while Word still holds the document.
         System.IO.File.Delete(ruta_html)
@@ -367,7 +367,7 @@ Partial Public Class Resumen_Asunto
         dtg_lineas_modificar.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
     End Sub
 
-    Private Sub seleccionar_boton(sender As Button, e As MouseEventArgs)
+    Private Sub seleccionar_boton(sender As Button, e As MouseEventArgs) Handles bt_mot_jefe_equipo.MouseClick, bt_mot_subasunto.MouseClick, bt_mot_supervisor.MouseClick
         ' The colour is the state: PaleGreen means selected. Tag mirrors it as 1 or 0. Any button
         ' other than the left one only shows a message.
         If e.Button = MouseButtons.Left Then

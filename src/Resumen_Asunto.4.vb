@@ -35,6 +35,7 @@ Partial Public Class Resumen_Asunto
         Else
             Label2.Text = resumen_
             Label3.Text = "Días Sin Actividad"
+            Call consulta()
         End If
         RadioButton1.Checked = True
         RadioButton3.Checked = True

@@ -363,7 +363,7 @@ ORDER BY dias_sin_actividad DESC"
 
     End Sub
     ''' <summary>
-    ''' consulta filters by resumen_, not by the clicked caption. Label2 only shows that caption.
+    ''' consulta filters by resumen_, which is set here to the clicked caption first.
     ''' </summary>
     Private Sub Seleccionar_label(sender As Object, e As EventArgs) Handles Label3.DoubleClick, Label34.DoubleClick, Label35.DoubleClick, Label46.DoubleClick, Label47.DoubleClick, Label48.DoubleClick, Label49.DoubleClick, Label28.DoubleClick, Label29.DoubleClick, Label24.DoubleClick, Label25.DoubleClick, Label22.DoubleClick, Label21.DoubleClick
 
@@ -372,6 +372,7 @@ ORDER BY dias_sin_actividad DESC"
             Label2.Text = ""
         Else
             Label2.Text = sender.text
+            resumen_ = sender.text
             consulta()
         End If
 

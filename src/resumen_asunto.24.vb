@@ -52,6 +52,16 @@ Partial Public Class Resumen_Asunto
             End Using
             Conex.cerrarConexion()
         Next
+        ' The supervisor belongs to the OT (gstpr_prod_not.id_supervisor), not to its lines.
+        If asunto <> -1 Then
+            Dim Conex As New Conexion
+            Using cmd As New MySqlCommand("UPDATE gstpr_prod_not SET id_supervisor = @supervisor WHERE id_not = @id_not", Conex.conexion)
+                cmd.Parameters.AddWithValue("@supervisor", asunto)
+                cmd.Parameters.AddWithValue("@id_not", nota)
+                cmd.ExecuteNonQuery()
+            End Using
+            Conex.cerrarConexion()
+        End If
 
         cb_mot_not_nueva.SelectedValue = nota
 
