@@ -767,4 +767,172 @@ WHERE p.fecha_elimina is NULL and p.id_asunto = @id_asunto and " & vfiltro & per
 
     End Sub
 
+    ''' <summary>
+    ''' Hours per group of the SELECCIONA grouping (GetConsultaSeleccionada) over the OTs of the chosen valuation
+    ''' (consulta_economica), with each group's share of the valued amount of those OTs: an OT's amount is split among
+    ''' the groups by their hours in it (datos_ot_intervenidas). The result is tb_resultado, which the Excel export reads.
+    ''' </summary>
+    Private Function tabla_base() As DataTable
+        ot_cert_ejec()
+        tb_resultado = New DataTable
+        ' With no OT valued the OT list would be empty and the queries would end in "IN ()".
+        If resultadoAgruparConsultaEconomica.Rows.Count = 0 Then Return tb_resultado
+        tb_resultado = GetConsultaSeleccionada(1, 0).Copy()
+        tb_resultado.Columns.Add("importe", GetType(Decimal))
+        tb_resultado.Columns.Add("importe_hr", GetType(Decimal))
+        Dim horas_ot As DataTable = datos_ot_intervenidas(1, 0)
+        For Each fila As DataRow In tb_resultado.Rows
+            Dim importe As Decimal = 0
+            For Each ot As DataRow In resultadoAgruparConsultaEconomica.Rows
+                Dim total_ot As Object = horas_ot.Compute("SUM(horas)", "id_not = " & ot("id_not"))
+                Dim grupo_ot As Object = horas_ot.Compute("SUM(horas)", "id_not = " & ot("id_not") & " AND " & horas_ot.Columns(0).ColumnName & " = " & fila("codigo"))
+                If Not IsDBNull(total_ot) AndAlso Not IsDBNull(grupo_ot) AndAlso total_ot <> 0 Then importe += ot("total") * grupo_ot / total_ot
+            Next
+            fila("importe") = Math.Round(importe, 2)
+            If Not IsDBNull(fila("hr")) AndAlso fila("hr") <> 0 Then fila("importe_hr") = Math.Round(importe / fila("hr"), 2)
+        Next
+        Return tb_resultado
+    End Function
+
+    ''' <summary>
+    ''' Runs the valuation (consulta_economica) and sums its lines per OT into resultadoAgruparConsultaEconomica and
+    ''' tb_resultadoporot: id_not, not_nueva, total.
+    ''' </summary>
+    Private Sub ot_cert_ejec()
+        consulta_economica()
+        resultadoAgruparConsultaEconomica = New DataTable
+        resultadoAgruparConsultaEconomica.Columns.Add("id_not", GetType(Integer))
+        resultadoAgruparConsultaEconomica.Columns.Add("not_nueva", GetType(String))
+        resultadoAgruparConsultaEconomica.Columns.Add("total", GetType(Decimal))
+        For Each fila As DataRow In ConsultaEconomica.Rows
+            If IsDBNull(fila("id_not")) OrElse fila("id_not").ToString = "" OrElse IsDBNull(fila("total")) Then Continue For
+            Dim ot() As DataRow = resultadoAgruparConsultaEconomica.Select("id_not = " & fila("id_not"))
+            If ot.Length = 0 Then
+                resultadoAgruparConsultaEconomica.Rows.Add(fila("id_not"), fila("not_nueva"), fila("total"))
+            Else
+                ot(0)("total") += fila("total")
+            End If
+        Next
+        tb_resultadoporot = resultadoAgruparConsultaEconomica
+    End Sub
+
+    ''' <summary>
+    ''' Per group of the SELECCIONA grouping: OTs it worked on, OTs with a single day of work (one intervention), total
+    ''' interventions (days per OT) and interventions per OT. Same pattern as datos_ot_intervenidas: ver_sql 0 only
+    ''' keeps the SQL text in texto_sql_cuenta_ot, ver_sql 1 fills ResumenCuentaOT.
+    ''' </summary>
+    Private Function cuenta_ot(ver_sql As Integer, ot_consulta As Integer) As DataTable
+        Dim vfiltro As String
+        Dim v As String = Nothing
+        If rdto_btn_seleccionado = 1 Then
+            vfiltro = " p.id_empleado"
+        ElseIf rdto_btn_seleccionado = 2 Then
+            vfiltro = " p.id_jefeequipo"
+        ElseIf rdto_btn_seleccionado = 3 Then
+            vfiltro = " n.id_supervisor"
+        ElseIf rdto_btn_seleccionado = 4 Then
+            vfiltro = " p.id_subasunto"
+        End If
+        Dim periodo As String = ""
+        If rdto_btn_periodo = 1 Then periodo = " AND p.fecha >= @f_inicio AND p.fecha <= @f_fin"
+        If ot_consulta = 0 Then v = " AND p.id_not IN (" & listar_registros_unicos(ConsultaEconomica, 0) & ") "
+
+        Dim consDatos As String = "SELECT x.codigo,
+COUNT(*) AS ot_intervenidas,
+SUM(x.dias = 1) AS ot_una_intervencion,
+SUM(x.dias) AS total_intervenciones,
+SUM(x.dias) / COUNT(*) AS intervenciones_ot
+FROM (SELECT " & vfiltro & " AS codigo, p.id_not, COUNT(DISTINCT p.fecha) AS dias
+FROM gstpr_prod_produccion as p
+LEFT JOIN gstpr_prod_not as n on n.id_not=p.id_not
+WHERE p.fecha_elimina is null and p.id_asunto = " & id_asunto_ & periodo & v & " GROUP BY " & vfiltro & ", p.id_not) AS x
+GROUP BY x.codigo"
+
+        If ver_sql = 0 Then
+            texto_sql_cuenta_ot = consDatos
+            Return Nothing
+        End If
+        Dim conex As New Conexion
+        Dim consulta As New MySqlDataAdapter(consDatos, conex.conexion)
+        If rdto_btn_periodo = 1 Then
+            consulta.SelectCommand.Parameters.AddWithValue("@f_inicio", f_inicio)
+            consulta.SelectCommand.Parameters.AddWithValue("@f_fin", f_fin)
+        End If
+        ResumenCuentaOT = New DataTable
+        consulta.Fill(ResumenCuentaOT)
+        conex.cerrarConexion()
+        Return ResumenCuentaOT
+    End Function
+
+    ''' <summary>
+    ''' Joins the three stored texts on the group code: the hours per group (sql1), its unproductive hours summed from
+    ''' the per-OT rows (sql2, whose first column is the group code) and its OT counts (sql3), with the period
+    ''' parameters when the period is on.
+    ''' </summary>
+    Private Function formar_sql(sql1 As String, sql2 As String, sql3 As String) As DataTable
+        Dim codigo_sql2 As String = Trim(Split(Split(sql2, ",")(0), ".")(1))
+        Dim sql As String = "SELECT a.*, c.ot_intervenidas, c.ot_una_intervencion, c.total_intervenciones, c.intervenciones_ot, b.h_improd
+FROM (" & sql1 & ") AS a
+LEFT JOIN (SELECT y." & codigo_sql2 & " AS codigo, SUM(y.h_improd) AS h_improd FROM (" & sql2 & ") AS y GROUP BY y." & codigo_sql2 & ") AS b ON b.codigo = a.codigo
+LEFT JOIN (" & sql3 & ") AS c ON c.codigo = a.codigo"
+        Dim conex As New Conexion
+        Dim consulta As New MySqlDataAdapter(sql, conex.conexion)
+        If rdto_btn_periodo = 1 Then
+            consulta.SelectCommand.Parameters.AddWithValue("@f_inicio", f_inicio)
+            consulta.SelectCommand.Parameters.AddWithValue("@f_fin", f_fin)
+        End If
+        Dim dt As New DataTable
+        consulta.Fill(dt)
+        conex.cerrarConexion()
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Hours and amounts with two decimals in the three grids.
+    ''' </summary>
+    Private Sub dgv_CellFormatting_selecciona(sender As Object, e As DataGridViewCellFormattingEventArgs)
+        If TypeOf e.Value Is Decimal OrElse TypeOf e.Value Is Double Then
+            e.Value = Format(e.Value, "N2")
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' "Excel Selecciona": exports the SELECCIONA grid, through tb_resultado.
+    ''' </summary>
+    Private Sub Button44_Click(sender As Object, e As EventArgs) Handles Button44.Click
+        tb_resultado = CType(CType(DataGridView1.DataSource, BindingSource).DataSource, DataTable)
+        Dim exportador As New Exportar(id_asunto_, _auth_id, id_cliente_)
+        exportador.imprimir_Rendimientos()
+    End Sub
+
+    ''' <summary>
+    ''' Breakdown of the chosen row of SELECCIONA: days and hours by kind (TextBox1-8, TextBox9-16) and the OTs it
+    ''' worked on (DataGridView3).
+    ''' </summary>
+    Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        Dim id As Integer = DataGridView1.Rows(e.RowIndex).Cells(0).Value
+        titulo = DataGridView1.Rows(e.RowIndex).Cells(1).Value.ToString
+        TextBox24.Text = titulo
+        Dim dias As DataTable = GetDatosenDias(rdto_btn_seleccionado, id)
+        Dim horas As DataTable = GetDatosenHoras(rdto_btn_seleccionado, id)
+        Dim cajas_dias() As TextBox = {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, TextBox8}
+        Dim cajas_horas() As TextBox = {TextBox9, TextBox10, TextBox11, TextBox12, TextBox13, TextBox14, TextBox15, TextBox16}
+        For i = 0 To 7
+            cajas_dias(i).Text = dias.Rows(0)(i).ToString
+            cajas_horas(i).Text = If(IsDBNull(horas.Rows(0)(i)), "0", Format(horas.Rows(0)(i), "N2"))
+        Next
+        Dim ots As DataTable = datos_ot_intervenidas(1, 1)
+        GetLlenarDataGridView(DataGridView3, seleccionarDentroTabla(ots.Columns(0).ColumnName & " = " & id, ots))
+    End Sub
+
+    ''' <summary>
+    ''' The period that the queries read when "Periodo" is on.
+    ''' </summary>
+    Private Sub DateTimePicker_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged, DateTimePicker2.ValueChanged
+        f_inicio = DateTimePicker1.Value.ToString("yyyy-MM-dd")
+        f_fin = DateTimePicker2.Value.ToString("yyyy-MM-dd")
+    End Sub
+
 End Class
