@@ -215,13 +215,13 @@ GROUP BY y.id_not " & column_grup_by & ") as w " & group_by & order_sel
             DataGridView4.Columns("PERIODO").Width = 60
             DataGridView4.Columns("certificado").Width = 75
             DataGridView4.Columns("horas").Width = 70
-            DataGridView4.Columns("Precio_medio").Width = 70
+            DataGridView4.Columns("precio_medio").Width = 70
             DataGridView4.Columns("PERIODO").ReadOnly = True
             DataGridView4.Columns("certificado").ReadOnly = True
             DataGridView4.Columns("horas").ReadOnly = True
-            DataGridView4.Columns("Precio_medio").ReadOnly = True
+            DataGridView4.Columns("precio_medio").ReadOnly = True
             DataGridView4.Columns("certificado").DefaultCellStyle.Format = "C2"
-            DataGridView4.Columns("Precio_medio").DefaultCellStyle.Format = "C2"
+            DataGridView4.Columns("precio_medio").DefaultCellStyle.Format = "C2"
             ' Set before the loop so the empty new-row line is not added to the totals.
             DataGridView4.AllowUserToAddRows = False
             Dim tot1, tot2 As Double

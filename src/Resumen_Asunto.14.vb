@@ -239,7 +239,7 @@ Partial Public Class Resumen_Asunto
         DataGridView10.Columns("linea").Visible = True
         DataGridView10.Columns("descripcion").Visible = True
         DataGridView10.Columns("precio_unitario").Visible = True
-        DataGridView10.Columns("cantidad").Visible = True
+        DataGridView10.Columns("Cantidad").Visible = True
         DataGridView10.Columns("total").Visible = True
         DataGridView10.Columns("h_dir_contr").Visible = True
         DataGridView10.Columns("h_ind_contr").Visible = True
@@ -252,7 +252,7 @@ Partial Public Class Resumen_Asunto
         DataGridView10.Columns("linea").Width = 50
         DataGridView10.Columns("descripcion").Width = 300
         DataGridView10.Columns("precio_unitario").Width = 80
-        DataGridView10.Columns("cantidad").Width = 50
+        DataGridView10.Columns("Cantidad").Width = 50
         DataGridView10.Columns("total").Width = 90
         DataGridView10.Columns("h_dir_contr").Width = 90
         DataGridView10.Columns("h_ind_contr").Width = 90
@@ -261,7 +261,7 @@ Partial Public Class Resumen_Asunto
         DataGridView10.Columns("fecha").Width = 90
 
         DataGridView10.Columns("precio_unitario").DefaultCellStyle.Format = "C2"
-        DataGridView10.Columns("cantidad").DefaultCellStyle.Format = "N2"
+        DataGridView10.Columns("Cantidad").DefaultCellStyle.Format = "N2"
         DataGridView10.Columns("total").DefaultCellStyle.Format = "C2"
         DataGridView10.Columns("h_dir_contr").DefaultCellStyle.Format = "N2"
         DataGridView10.Columns("h_ind_contr").DefaultCellStyle.Format = "N2"
@@ -274,7 +274,7 @@ Partial Public Class Resumen_Asunto
         DataGridView10.Columns("linea").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DataGridView10.Columns("descripcion").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView10.Columns("precio_unitario").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        DataGridView10.Columns("cantidad").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        DataGridView10.Columns("Cantidad").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DataGridView10.Columns("total").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DataGridView10.Columns("h_dir_contr").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DataGridView10.Columns("h_ind_contr").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

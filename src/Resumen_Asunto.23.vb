@@ -356,6 +356,8 @@ Partial Public Class Resumen_Asunto
 
         Dim bs As New BindingSource
         bs.DataSource = dt_combo_cargo_trabajo
+        ' Mono's grid sizes the new columns against the old rows while rebinding when AllCells is on.
+        dtg_lineas_modificar.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         dtg_lineas_modificar.DataSource = bs
         ' The id_ columns stay in the bound table but are hidden from the grid.
         dtg_lineas_modificar.Columns.Item("id_asunto").Visible = False

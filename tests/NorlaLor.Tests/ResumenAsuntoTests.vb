@@ -32,6 +32,9 @@ Public Class ResumenAsuntoTests
         Ejecutar("INSERT INTO gstpr_prod_not (id_not, id_asunto, n_ot, not_nueva, id_subasunto, id_supervisor, contrato, fecha, fecha_fin, certificacion, estado_norravex, estado_ot, descripcion, tag, tipo_actividad) VALUES " &
                  "(@p1, @p0, '913001', '913001-1', 913001, 913001, 'CTR-1', '2026-11-01', NULL, NULL, NULL, 'TC', 'Primera', 'T01-A', 1), " &
                  "(@p2, @p0, '913002', '913002-1', 913002, 913001, 'CTR-1', '2026-11-02', '2026-11-20', 'C1', 'Terminado', 'TT', 'Segunda', 'T02-B', 2)", A, OT1, OT2)
+        Ejecutar("INSERT INTO gstpr_prod_tipo_mano_obra_solvirel (id_tipo_mo_solvirel, mod_moi) VALUES (913001, 'MOD')")
+        Ejecutar("INSERT INTO gstpr_prod_empleadosmeisa (id_empleados, tipo_mo_solvirel, obra_generica) VALUES (913001, 913001, 913001), (913002, 913001, 913001)")
+        Ejecutar("INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora, iniciales) VALUES (1, 'N', 'N'), (2, 'E', 'E')")
         Ejecutar("INSERT INTO gstpr_prod_ejecutado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 2, '2026-11-10')", A, OT1)
         Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 4, '2026-11-25')", A, OT2)
         Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, id_jefeequipo, administracion, Nocturno, festiva) VALUES " &
@@ -46,6 +49,8 @@ Public Class ResumenAsuntoTests
         Ejecutar("DELETE FROM gstpr_prod_certificado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_not WHERE id_asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_asunto = @p0", A)
+        Ejecutar("DELETE FROM gstpr_prod_empleadosmeisa WHERE id_empleados BETWEEN 913000 AND 913999")
+        Ejecutar("DELETE FROM gstpr_prod_tipo_mano_obra_solvirel WHERE id_tipo_mo_solvirel = 913001")
         Ejecutar("DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor BETWEEN 913000 AND 913999")
         Ejecutar("DELETE FROM subasuntos WHERE id_asunto = @p0", A)
@@ -81,5 +86,300 @@ Public Class ResumenAsuntoTests
         Assert.Equal("913001-1", r.DataGridView1.Rows(0).Cells("not_nueva").Value)
         Assert.Equal(100D, CDec(r.DataGridView1.Rows(0).Cells("ejecutado").Value))
         Assert.Empty(Mensajes)
+    End Sub
+    Friend Shared Sub Pestaña(r As Form, indice As Integer)
+        CType(r.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = indice
+        Esperar()
+    End Sub
+
+    Private Shared Sub Noviembre(inicio As DateTimePicker, Optional fin As DateTimePicker = Nothing)
+        inicio.Value = New Date(2026, 11, 1)
+        If fin IsNot Nothing Then fin.Value = New Date(2026, 11, 30)
+    End Sub
+
+    <Fact>
+    Public Sub F2_abre_Rendimientos_del_asunto()
+        Dim r = Abrir()
+        r.Button51.PerformClick()
+        Esperar()
+        Dim rd = Formularios.Rendimientos
+        Assert.True(rd.Visible)
+        Assert.Equal(A, rd.id_asunto_)
+        Assert.Equal(913001, rd.id_ObraGenerica)
+    End Sub
+
+    <Fact>
+    Public Sub F3_doble_clic_en_el_fondo_cierra()
+        Dim r = Abrir()
+        Invocar(r, "Resumen_Asunto_DoubleClick", r, EventArgs.Empty)
+        Esperar()
+        Assert.True(r.IsDisposed OrElse Not r.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub T0_lista_por_estado_sin_actividad_y_va_a_la_OT()
+        Dim r = Abrir()
+        Invocar(r, "Seleccionar_label", r.Label29, EventArgs.Empty)
+        Esperar()
+        Assert.Equal("Certificadas", r.resumen_)
+        Assert.Equal("913002-1", r.DataGridView1.Rows(0).Cells("not_nueva").Value)
+        Assert.Equal(200D, CDec(r.DataGridView1.Rows(0).Cells("certificado").Value))
+        Invocar(r, "Seleccionar_label", r.Label3, EventArgs.Empty)
+        Esperar()
+        Assert.Equal("1", r.TextBox1.Text)
+        Assert.Equal(OT1, CInt(r.DataGridView1.Rows(0).Cells("id_not").Value))
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T1_informe_de_produccion_del_periodo()
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(2, r.DataGridView2.Rows.Count)
+        Assert.True(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T2_tipos_de_actividad_facturados()
+        Dim r = Abrir()
+        Pestaña(r, 2)
+        r.Button2.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEmpty(r.Panel2.Controls)
+    End Sub
+
+    <Fact>
+    Public Sub T3_resumen_de_contrato_y_busqueda_de_empleado()
+        Dim r = Abrir()
+        Pestaña(r, 3)
+        r.Button9.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView4.Rows.Count)
+        ' B5: Ctrl+B narrows the employee list by the typed words
+        r.ComboBox1.Text = "Resumen Ana"
+        Invocar(r, "ComboBox1_KeyDown", r.ComboBox1, New KeyEventArgs(Keys.Control Or Keys.B))
+        Dim lista = CType(r.ComboBox1.DataSource, DataTable)
+        Assert.Equal(1, lista.Rows.Count)
+        Assert.Equal(913001, CInt(lista.Rows(0)("codigo")))
+    End Sub
+
+    <Fact>
+    Public Sub T4_horas_directas_e_indirectas()
+        Dim r = Abrir()
+        Pestaña(r, 4)
+        Noviembre(r.DateTimePicker3, r.DateTimePicker4)
+        r.Button6.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView3.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T5_avance_mensual()
+        Dim r = Abrir()
+        Pestaña(r, 5)
+        r.Button8.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView5.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T6_previsto_a_fin_de_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 6)
+        r.Button10.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView6.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T7_horas_normales_y_extra()
+        Dim r = Abrir()
+        Pestaña(r, 7)
+        r.TextBox39.Text = "8"
+        r.TextBox44.Text = "8,16"
+        r.Button13.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView9.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T8_lineas_de_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 8)
+        Noviembre(r.DateTimePicker8, r.DateTimePicker7)
+        r.Button16.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView10.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T9_evolucion_mensual()
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        Noviembre(r.DateTimePicker12, r.DateTimePicker11)
+        r.Button18.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView11.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T10_cumplimiento_de_carga_de_trabajo()
+        Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, unidad) VALUES (@p0, '2026-11-01', '2026-11-10', '2026-11-20', 'T01'), (@p1, '2026-11-01', '2026-11-10', '2026-11-20', 'T02')", OT1, OT2)
+        Try
+            Dim r = Abrir()
+            Pestaña(r, 10)
+            Noviembre(r.DateTimePicker14, r.DateTimePicker13)
+            r.Button20.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Assert.NotEqual(0, r.DataGridView13.Rows.Count)
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_programacion_n1_n2 WHERE id_not IN (@p0, @p1)", OT1, OT2)
+        End Try
+    End Sub
+
+    Private Shared Function HorasAdministracion() As Resumen_Asunto
+        Dim r = Abrir()
+        Pestaña(r, 11)
+        r.RadioButton55.Checked = True
+        r.RadioButton61.Checked = True
+        r.Button22.PerformClick()
+        Esperar()
+        Return r
+    End Function
+
+    <Fact>
+    Public Sub T11_horas_de_administracion_certificadas_como_ejecutado()
+        Dim r = HorasAdministracion()
+        Assert.Empty(Mensajes)
+        Assert.Equal(2, r.DataGridView15.Rows.Count)
+        ' B7, B8: the team leader of two rows, and observations left empty
+        r.DataGridView15.ClearSelection()
+        r.DataGridView15.Rows(0).Selected = True
+        r.DataGridView15.Rows(1).Selected = True
+        r.ComboBox5.SelectedValue = 913001
+        r.Button29.PerformClick()
+        Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_produccion IN (913002, 913003) AND id_jefeequipo = 913001")))
+        r.Button28.PerformClick()
+        Assert.DoesNotContain(Mensajes, Function(m) m.Contains("DBNull"))
+        ' B6: one OT's row certified as executed on a contract line
+        r.DataGridView15.ClearSelection()
+        Dim fila = r.DataGridView15.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells(0).Value) = 913002)
+        fila.Selected = True
+        r.ComboBox17.SelectedValue = 913001
+        r.TextBox78.Text = "admin"
+        Mensajes.Clear()
+        r.Button23.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Dim ej = Filas("SELECT id_ejecutado, id_not, linea, cantidad, administracion, observaciones FROM gstpr_prod_ejecutado WHERE asunto = @p0 AND administracion = 1", A)
+        Assert.Equal(1, ej.Rows.Count)
+        Assert.Equal(OT1, CInt(ej.Rows(0)("id_not")))
+        Assert.Equal(6D, CDec(ej.Rows(0)("cantidad")))
+        Assert.Equal(ej.Rows(0)("id_ejecutado"), Valor("SELECT cert_administracion FROM gstpr_prod_produccion WHERE id_produccion = 913002"))
+    End Sub
+
+    <Fact>
+    Public Sub T12_horas_fichadas_contra_grabadas()
+        Dim r = Abrir()
+        Pestaña(r, 12)
+        r.DateTimePicker17.Value = New Date(2026, 11, 10)
+        r.Button24.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView17.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T13_cuadrante_mensual_por_empleado()
+        Dim r = Abrir()
+        Pestaña(r, 13)
+        r.DateTimePicker18.Value = New Date(2026, 11, 10)
+        r.Button30.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView18.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T14_resumen_de_mantenimiento()
+        Dim r = Abrir()
+        Pestaña(r, 14)
+        r.DateTimePicker19.Value = New Date(2026, 11, 10)
+        r.Button35.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T15_horas_improductivas()
+        Ejecutar("UPDATE gstpr_prod_produccion SET id_codigo_improductivo = 1 WHERE id_produccion = 913003")
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 15
+        Esperar()
+        Noviembre(r.DateTimePicker21, r.DateTimePicker22)
+        r.Button40.PerformClick()
+        r.Button44.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView21.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T16_partes_de_presencia()
+        Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado, parte_presencia_norravex, estado_parte_norravex) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L1', 8, 0, 913001, 1, 'PP-913001', 'Aceptado')", OT1)
+        Try
+            Dim r = Abrir()
+            r.TabControl1.SelectedIndex = 16
+            Esperar()
+            Noviembre(r.DateTimePicker24, r.DateTimePicker23)
+            r.Button49.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Assert.NotEqual(0, r.DataGridView22.Rows.Count)
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T17_mueve_lineas_de_produccion_a_otro_subasunto_y_supervisor()
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 17
+        Esperar()
+        r.TabControl1.SelectedIndex = 0
+        r.TabControl1.SelectedIndex = 17
+        Esperar()
+        r.cb_mot_not_nueva.SelectedValue = OT2
+        r.cb_mot_not_nueva.SelectedValue = OT1
+        Esperar()
+        Assert.Equal(2, r.dtg_lineas_modificar.Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
+        ' B4: one click toggles once, however often the tab was visited
+        Invocar(r, "seleccionar_boton", r.bt_mot_subasunto, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Invocar(r, "seleccionar_boton", r.bt_mot_supervisor, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal(1, CInt(r.bt_mot_subasunto.Tag))
+        r.cb_mot_subasunto.SelectedValue = 913002
+        r.cb_mot_supervisor.SelectedValue = 913002
+        r.dtg_lineas_modificar.ClearSelection()
+        r.dtg_lineas_modificar.Rows(0).Selected = True
+        Dim movida = CInt(r.dtg_lineas_modificar.Rows(0).Cells("id_produccion").Value)
+        r.bt_mot_modificar.PerformClick()
+        Esperar()
+        Assert.NotNull(Valor("SELECT fecha_elimina FROM gstpr_prod_produccion WHERE id_produccion = @p0", movida))
+        Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_not = @p0 AND fecha_elimina IS NULL AND id_subasunto = 913002", OT1)))
+        ' B9: the supervisor goes to the OT
+        Assert.Equal(913002, CInt(Valor("SELECT id_supervisor FROM gstpr_prod_not WHERE id_not = @p0", OT1)))
     End Sub
 End Class
