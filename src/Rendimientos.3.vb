@@ -751,7 +751,6 @@ WHERE p.fecha_elimina is NULL and p.id_asunto = @id_asunto and " & vfiltro & per
             dgv2.Columns.Clear()
 
             dgv2.DataSource = Nothing
-            dgv2.DataSource = ""
 
             bs.DataSource = dt1
 
