@@ -56,10 +56,10 @@ CREATE TABLE IF NOT EXISTS relacion_empleado_delegacion (
 -- Resumen_Asunto (the matter summary, 18 tabs), Consultas_Resumen_Asunto, PartesPresenciaNorravex and Rendimientos.
 -- Their queries group by columns that are not aggregated (sql_mode without ONLY_FULL_GROUP_BY, set in the server's
 -- configuration), use CTEs, window functions and user variables (`Allow User Variables=True` in the connection string).
-ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre VARCHAR(100) NULL;
-ALTER TABLE empleados ADD COLUMN IF NOT EXISTS apellidos VARCHAR(150) NULL;
-ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre_completo VARCHAR(250) NULL;
-ALTER TABLE asuntos ADD COLUMN IF NOT EXISTS asunto VARCHAR(200) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre VARCHAR(255) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS apellidos VARCHAR(255) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre_completo VARCHAR(255) NULL;
+ALTER TABLE asuntos ADD COLUMN IF NOT EXISTS asunto VARCHAR(255) NULL;
 
 CREATE TABLE IF NOT EXISTS historico_contratos (
   id_historico_contrato INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -86,30 +86,30 @@ CREATE TABLE IF NOT EXISTS desglose_picaje (
 CREATE TABLE IF NOT EXISTS subasuntos (
   id_subasunto INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   id_asunto INT NULL,
-  subasunto VARCHAR(100) NULL,
-  nombre_subasunto VARCHAR(200) NULL
+  subasunto VARCHAR(255) NULL,
+  nombre_subasunto VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
-ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS subasunto VARCHAR(100) NULL;
-ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS nombre_subasunto VARCHAR(200) NULL;
+ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS subasunto VARCHAR(255) NULL;
+ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS nombre_subasunto VARCHAR(255) NULL;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_not (
   id_not INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   id_asunto INT NULL
 ) DEFAULT CHARSET=utf8mb4;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS n_ot VARCHAR(50) NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS not_nueva VARCHAR(60) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS n_ot VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS not_nueva VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS id_subasunto INT NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS id_supervisor INT NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS contrato VARCHAR(100) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS contrato VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS fecha DATE NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS fecha_fin DATE NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS certificacion VARCHAR(50) NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS acta VARCHAR(50) NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS estado_norravex VARCHAR(50) NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS estado_ot VARCHAR(20) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS certificacion VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS acta VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS estado_norravex VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS estado_ot VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS descripcion TEXT NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS descripcion_trabajos TEXT NULL;
-ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS tag VARCHAR(100) NULL;
+ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS tag VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS tipo_actividad INT NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS importe_previsto DECIMAL(12,2) NULL;
 ALTER TABLE gstpr_prod_not ADD COLUMN IF NOT EXISTS fecha_eliminacion DATETIME NULL;
@@ -152,12 +152,12 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_preciario (
   id_preciario INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   id_asunto INT NULL
 ) DEFAULT CHARSET=utf8mb4;
-ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS linea VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS linea VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS descripcion TEXT NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS precio_unitario DECIMAL(12,2) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS cantidad DECIMAL(12,2) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS clas_linea TINYINT NULL DEFAULT 0;
-ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS subcapitulo VARCHAR(100) NULL;
+ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS subcapitulo VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS tiempo_estimado_dorranix DECIMAL(10,2) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS cuenta_equipos_dorranix DECIMAL(10,2) NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS h_dir_contr DECIMAL(10,2) NULL;
@@ -197,15 +197,15 @@ ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS fecha_eliminacion
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_supervisores (
   id_supervisor INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  supervisor VARCHAR(150) NULL
+  supervisor VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
-ALTER TABLE gstpr_prod_supervisores ADD COLUMN IF NOT EXISTS supervisor VARCHAR(150) NULL;
-ALTER TABLE gstpr_prod_supervisores ADD COLUMN IF NOT EXISTS cod_supervisor VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_supervisores ADD COLUMN IF NOT EXISTS supervisor VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_supervisores ADD COLUMN IF NOT EXISTS cod_supervisor VARCHAR(255) NULL;
 ALTER TABLE gstpr_prod_supervisores ADD COLUMN IF NOT EXISTS id_cliente INT NULL;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_capitulos_tnp_zalreto (
   id_capitulo_tnp_zalreto INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  capitulo VARCHAR(150) NULL,
+  capitulo VARCHAR(255) NULL,
   id_asunto INT NULL
 ) DEFAULT CHARSET=utf8mb4;
 
@@ -218,7 +218,7 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_empleadosmeisa (
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_tipo_mano_obra_solvirel (
   id_tipo_mo_solvirel INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  mod_moi VARCHAR(20) NULL
+  mod_moi VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_reten (
@@ -234,19 +234,19 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_reten (
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_tipo_hora (
   id_tipo_hora INT NOT NULL PRIMARY KEY,
-  tipo_hora VARCHAR(20) NULL,
-  iniciales VARCHAR(10) NULL
+  tipo_hora VARCHAR(255) NULL,
+  iniciales VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_tipo_actividad_cliente (
   id_tipo_actividad_cliente INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  tipo_actividad_cliente VARCHAR(100) NULL
+  tipo_actividad_cliente VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_tag (
   id_tag INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  Ubicacion_TAG VARCHAR(20) NULL,
-  zona VARCHAR(100) NULL
+  Ubicacion_TAG VARCHAR(255) NULL,
+  zona VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_contrato_cliente (
@@ -255,12 +255,12 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_contrato_cliente (
   inicio_contrato DATE NULL,
   fin_contrato DATE NULL,
   obra_generica INT NULL,
-  titulo_informe VARCHAR(250) NULL
+  titulo_informe VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS inicio_contrato DATE NULL;
 ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS fin_contrato DATE NULL;
 ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS obra_generica INT NULL;
-ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS titulo_informe VARCHAR(250) NULL;
+ALTER TABLE gstpr_prod_contrato_cliente ADD COLUMN IF NOT EXISTS titulo_informe VARCHAR(255) NULL;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_programacion_n1_n2 (
   id_programacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -268,30 +268,30 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_programacion_n1_n2 (
   fecha_carga DATE NULL,
   fecha_n1 DATE NULL,
   fecha_n2 DATE NULL,
-  unidad VARCHAR(20) NULL
+  unidad VARCHAR(255) NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_codigo_improductivo (
   id_cod_improductivo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  codigo_improd VARCHAR(20) NULL,
-  definicion VARCHAR(200) NULL,
+  codigo_improd VARCHAR(255) NULL,
+  definicion VARCHAR(255) NULL,
   id_cliente INT NULL
 ) DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE IF NOT EXISTS gstpr_prod_partes_presencia_norravex (
   id_parte_presencia_norravex INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   id_not INT NULL,
-  nombre_excel VARCHAR(250) NULL,
+  nombre_excel VARCHAR(255) NULL,
   fecha DATE NULL,
-  linea VARCHAR(50) NULL,
+  linea VARCHAR(255) NULL,
   hcl_N DECIMAL(10,2) NULL,
   hcl_E DECIMAL(10,2) NULL,
   id_supervisor INT NULL,
-  empresa_o_subcontrata VARCHAR(150) NULL,
+  empresa_o_subcontrata VARCHAR(255) NULL,
   id_contrato_cliente INT NULL,
   asignado TINYINT NULL DEFAULT 0,
-  parte_presencia_norravex VARCHAR(100) NULL,
-  estado_parte_norravex VARCHAR(50) NULL,
+  parte_presencia_norravex VARCHAR(255) NULL,
+  estado_parte_norravex VARCHAR(255) NULL,
   empleado_crear INT NULL,
   fecha_crear DATETIME NULL,
   empleado_eliminar INT NULL,

@@ -34,7 +34,8 @@ Public Class ResumenAsuntoTests
                  "(@p2, @p0, '913002', '913002-1', 913002, 913001, 'CTR-1', '2026-11-02', '2026-11-20', 'C1', 'Terminado', 'TT', 'Segunda', 'T02-B', 2)", A, OT1, OT2)
         Ejecutar("INSERT INTO gstpr_prod_tipo_mano_obra_solvirel (id_tipo_mo_solvirel, mod_moi) VALUES (913001, 'MOD')")
         Ejecutar("INSERT INTO gstpr_prod_empleadosmeisa (id_empleados, tipo_mo_solvirel, obra_generica) VALUES (913001, 913001, 913001), (913002, 913001, 913001)")
-        Ejecutar("INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora, iniciales) VALUES (1, 'N', 'N'), (2, 'E', 'E')")
+        ' The hour types 1 (N) and 2 (E) are added only when missing, and then removed again.
+        tipos_puestos = Ejecutar("INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora, iniciales) VALUES (1, 'N', 'N'), (2, 'E', 'E')") > 0
         Ejecutar("INSERT INTO gstpr_prod_ejecutado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 2, '2026-11-10')", A, OT1)
         Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 4, '2026-11-25')", A, OT2)
         Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, id_jefeequipo, administracion, Nocturno, festiva) VALUES " &
@@ -43,7 +44,11 @@ Public Class ResumenAsuntoTests
                  "(913003, '2026-11-15', @p2, @p0, 913002, 913002, 2, 4, 4, 'S', 913001, 1, 0, 0)", A, OT1, OT2)
     End Sub
 
+    Private Shared tipos_puestos As Boolean
+
     Friend Shared Sub Borrar()
+        If tipos_puestos Then Ejecutar("DELETE FROM gstpr_prod_tipo_hora WHERE id_tipo_hora IN (1, 2) AND tipo_hora IN ('N', 'E')")
+        tipos_puestos = False
         Ejecutar("DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0 OR id_produccion BETWEEN 913000 AND 913999", A)
         Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_certificado WHERE asunto = @p0", A)
