@@ -51,3 +51,289 @@ CREATE TABLE IF NOT EXISTS relacion_empleado_delegacion (
   cod_empleado INT NOT NULL,
   id_delegacion INT NOT NULL
 ) DEFAULT CHARSET=utf8mb4;
+
+-- ==== norlalor_evolution (wm) ====
+-- Welding-management shell: ribbon, elements and characteristics (fixed rows the shell needs), the wm element,
+-- state and characteristic tables, fabrication orders, NDT requirements and documents.
+CREATE TABLE IF NOT EXISTS gstpr_wm_menu_principal_form (
+  id_menu INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  cod_menu VARCHAR(50) NOT NULL,
+  tag_visibles VARCHAR(100) NOT NULL DEFAULT '0'
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_menu_submenu_form (
+  id_submenu INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  id_menu INT NOT NULL,
+  cod_submenu VARCHAR(50) NOT NULL,
+  tag INT NOT NULL DEFAULT 0,
+  image_button VARCHAR(50) NOT NULL DEFAULT '',
+  ordinal INT NOT NULL DEFAULT 0
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_elementos_generales (
+  id_elemento_general INT NOT NULL PRIMARY KEY,
+  cod_elemento_general VARCHAR(60) NULL,
+  tag_texto VARCHAR(100) NOT NULL,
+  addhandler_metodo VARCHAR(100) NULL,
+  addhandler_clase VARCHAR(100) NULL,
+  formato_dtg_metodo INT NOT NULL DEFAULT 0,
+  formato_dtg_clase INT NOT NULL DEFAULT 0,
+  id_elemento_general_del_secundario INT NOT NULL DEFAULT 0,
+  tabla_caracteristicas VARCHAR(100) NULL,
+  campo_id VARCHAR(60) NULL,
+  tabla_estados VARCHAR(100) NULL,
+  elemento_general_del_secundario VARCHAR(60) NULL
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_caracteristicas (
+  id_caracteristica INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  id_elemento_general INT NOT NULL,
+  id_tipo_caracteristica INT NOT NULL DEFAULT 1,
+  orden INT NOT NULL DEFAULT 0,
+  cod_caracteristica VARCHAR(60) NOT NULL,
+  id_cuadro_herramienta INT NOT NULL DEFAULT 2,
+  tabla_caracteristica VARCHAR(100) NULL,
+  campoid VARCHAR(60) NULL,
+  campo_nombre VARCHAR(60) NULL,
+  filtro_asunto INT NOT NULL DEFAULT 0,
+  filtro_isometrico INT NOT NULL DEFAULT 0,
+  addhandler VARCHAR(100) NULL
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_button (
+  id_button INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  id_elemento_general INT NOT NULL,
+  name_button VARCHAR(60) NOT NULL,
+  cod_button VARCHAR(60) NOT NULL,
+  addhandler VARCHAR(100) NOT NULL,
+  fila INT NOT NULL DEFAULT 0,
+  columna INT NOT NULL DEFAULT 0
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_isometricos (
+  id_isometrico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_isometrico VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_circuitos (
+  id_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_circuito VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_tramos (
+  id_tramo INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_tramo VARCHAR(100) NOT NULL, id_isometrico INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_uniones (
+  id_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_union VARCHAR(100) NOT NULL, id_isometrico INT NULL,
+  id_circuito INT NULL, id_tramo INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_ordenes_fabricacion (
+  id_orden_fabricacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_orden_fabricacion VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_pintura (
+  id_pintura INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_pintura VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_tratamiento_termico (
+  id_tratamiento_termico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_tratamiento_termico VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+
+-- State rows of each element (the latest row not deleted is the current state)
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_isometrico (
+  id_estado_isometrico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_isometrico INT NOT NULL,
+  id_estado_activo INT NULL, id_estado_fabricacion INT NULL, id_estado_ensayo INT NULL,
+  f_estado_activo DATETIME NULL, f_estado_fabricacion DATETIME NULL, f_estado_ensayo DATETIME NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_circuito (
+  id_estado_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_circuito INT NOT NULL,
+  id_estado_activo INT NULL, id_estado_fabricacion INT NULL, id_estado_ensayo INT NULL,
+  f_estado_activo DATETIME NULL, f_estado_fabricacion DATETIME NULL, f_estado_ensayo DATETIME NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_tramo (
+  id_estado_tramo INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_tramo INT NOT NULL,
+  id_estado_activo INT NULL, id_estado_fabricacion INT NULL, id_estado_ensayo INT NULL,
+  f_estado_activo DATETIME NULL, f_estado_fabricacion DATETIME NULL, f_estado_ensayo DATETIME NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_union (
+  id_estado_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL,
+  id_estado_activo INT NULL, id_estado_fabricacion INT NULL, id_estado_ensayo INT NULL,
+  f_estado_activo DATETIME NULL, f_estado_fabricacion DATETIME NULL, f_estado_ensayo DATETIME NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_orden_fabricacion (
+  id_estado_orden_fabricacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_orden_fabricacion INT NOT NULL,
+  id_estado_activo INT NULL, id_estado_fabricacion INT NULL, id_estado_ensayo INT NULL,
+  f_estado_activo DATETIME NULL, f_estado_fabricacion DATETIME NULL, f_estado_ensayo DATETIME NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_pintura (
+  id_dato_estado_pintura INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_tramo INT NOT NULL, id_estado_pintura INT NULL,
+  f_estado_pintura DATETIME NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_tratamiento_termico (
+  id_dato_estado_tratamiento_termico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_tramo INT NOT NULL, id_estado_tratamiento_termico INT NULL,
+  f_estado_tratamiento_termico DATETIME NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_activos (
+  id_estado_activo INT NOT NULL PRIMARY KEY, cod_estado_activo VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_fabricacion (
+  id_estado_fabricacion INT NOT NULL PRIMARY KEY, cod_estado_fabricacion VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_ensayos (
+  id_estado_ensayo INT NOT NULL PRIMARY KEY, cod_estado_ensayo VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_pintura (
+  id_estado_pintura INT NOT NULL PRIMARY KEY, cod_estado_pintura VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_tratamiento_termico (
+  id_estado_tratamiento_termico INT NOT NULL PRIMARY KEY, cod_estado_tratamiento_termico VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+
+-- Characteristic values of each element (written by InsertNorlalorWeldingBook.wm_anadir_caracteristicas)
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_isometrico (
+  id_datos_caracteristicas_isometrico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_isometrico INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_circuito (
+  id_datos_caracteristicas_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_circuito INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_tramo (
+  id_datos_caracteristicas_tramo INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_tramo INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_union (
+  id_datos_caracteristicas_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_orden_fabricacion (
+  id_datos_caracteristicas_orden_fabricacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_orden_fabricacion INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_pintura (
+  id_datos_caracteristicas_pintura INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_pintura INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_tratamiento_termico (
+  id_datos_caracteristicas_tratamiento_termico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_tratamiento_termico INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+
+-- Fabrication data of the unions of an order, NDT requirements
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_produccion_union (
+  id_datos_produccion_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL, id_orden_fabricacion INT NULL,
+  soldador1 INT NULL, soldador2 INT NULL, tubero1 INT NULL, tubero2 INT NULL, wps INT NULL, material_aporte INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_end (
+  id_end INT NOT NULL PRIMARY KEY, cod_end VARCHAR(30) NOT NULL, f_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_end_requeridos (
+  id_end_requerido INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL, id_end INT NULL,
+  id_end_remesa INT NULL, id_end_informe INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_end_requerido (
+  id_dato_estado_end_requerido INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_end_requerido INT NOT NULL, id_estado_end_requerido INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+
+-- Staff of a day (fitters and welders), WPS and heats read by the fabrication queries; revision read when a section is added
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre VARCHAR(100) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS apellidos VARCHAR(150) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre_completo VARCHAR(250) NULL;
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS cod_soldador VARCHAR(20) NULL;
+CREATE TABLE IF NOT EXISTS historico_contratos (
+  id_historico_contrato INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_empleado INT NOT NULL, f_alta DATE NULL, f_baja DATE NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_calidad_wps (
+  id_wps INT NOT NULL AUTO_INCREMENT PRIMARY KEY, procedimiento VARCHAR(100) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_calidad_coladas (
+  id_colada INT NOT NULL AUTO_INCREMENT PRIMARY KEY, colada VARCHAR(100) NULL, tipo_colada TINYINT NULL, asunto INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_revision (
+  id_revision INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_isometrico INT NULL, revision INT NULL,
+  fecha_revision DATETIME NULL, observaciones VARCHAR(255) NULL
+) DEFAULT CHARSET=utf8mb4;
+
+-- Documents (upload to SFTP, register in the document manager)
+CREATE TABLE IF NOT EXISTS uploads (
+  id INT NOT NULL AUTO_INCREMENT PRIMARY KEY, nombre_fichero VARCHAR(255) NULL, extension VARCHAR(20) NULL, id_estado INT NULL,
+  id_empleado_upload INT NULL, id_tipo_fichero INT NULL, fh_upload DATETIME NULL, tam_bytes VARCHAR(30) NULL, hash CHAR(32) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_gestor_documental (
+  id_gestor_documentacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, tabla VARCHAR(100) NULL, id_tabla INT NULL,
+  id_upload INT NULL, hash_doc CHAR(32) NULL, empleado_crear INT NULL, fecha_crear DATETIME NULL,
+  fecha_historico DATETIME NULL, fecha_eliminar DATETIME NULL, empleado_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_gestor_documental ADD COLUMN IF NOT EXISTS id_elemento_general INT NULL;
+ALTER TABLE gstpr_gestor_documental ADD COLUMN IF NOT EXISTS id_documento INT NULL;
+
+-- Fixed rows: states, test types, elements, characteristics, panel buttons and the ribbon
+INSERT IGNORE INTO gstpr_wm_estados_activos VALUES (1,'activo'),(2,'anulado');
+INSERT IGNORE INTO gstpr_wm_estados_fabricacion VALUES (1,'prefabricacion'),(2,'montad@'),(3,'soldad@'),(4,'cortad@'),
+  (5,'trat_term'),(6,'pintad@'),(7,'sin planificar'),(8,'liberad@');
+INSERT IGNORE INTO gstpr_wm_estados_ensayos VALUES (1,'marcad@'),(2,'remes@'),(3,'ensayad@'),(4,'rechazad@'),(5,'liberad@');
+INSERT IGNORE INTO gstpr_wm_estados_pintura VALUES (1,'pendiente pintura'),(2,'enviado a pintura'),(3,'en pintura'),
+  (4,'recogido de pintura'),(5,'pintar en campo'),(6,'liberado');
+INSERT IGNORE INTO gstpr_wm_estados_tratamiento_termico VALUES (1,'pendiente tratamiento'),(2,'tratado'),(3,'liberado');
+INSERT IGNORE INTO gstpr_wm_end VALUES (1,'RX',NULL),(2,'PT',NULL);
+
+INSERT IGNORE INTO gstpr_wm_elementos_generales (id_elemento_general, cod_elemento_general, tag_texto, addhandler_metodo,
+  addhandler_clase, formato_dtg_metodo, formato_dtg_clase, id_elemento_general_del_secundario, tabla_caracteristicas, campo_id) VALUES
+  (1,'isometrico','Isométricos','wm_caracteristicas_de_isometricos','wm_caracteristicas_de_isometricos',1,1,0,'gstpr_wm_datos_caracteristicas_isometrico','id_isometrico'),
+  (2,'circuito','Circuitos','wm_caracteristicas_de_circuitos','wm_caracteristicas_de_circuitos',1,1,0,'gstpr_wm_datos_caracteristicas_circuito','id_circuito'),
+  (3,'union','Uniones',NULL,NULL,1,1,0,'gstpr_wm_datos_caracteristicas_union','id_union'),
+  (7,'orden_fabricacion','Órdenes','wm_caracteristicas_de_ordenes_fabricacion','wm_caracteristicas_de_ordenes_fabricacion',1,1,0,'gstpr_wm_datos_caracteristicas_orden_fabricacion','id_orden_fabricacion'),
+  (9,'tramo','Tramos',NULL,NULL,1,1,0,'gstpr_wm_datos_caracteristicas_tramo','id_tramo'),
+  (10,'orden','Orden',NULL,NULL,1,1,0,NULL,NULL),
+  (11,'pintura','Pintura',NULL,'wm_caracteristicas_de_pintura',3,3,9,'gstpr_wm_datos_caracteristicas_pintura','id_pintura'),
+  (12,'tratamiento_termico','Tratamiento Térmico',NULL,'wm_caracteristicas_de_tratamiento_termico',3,3,9,'gstpr_wm_datos_caracteristicas_tratamiento_termico','id_tratamiento_termico');
+
+INSERT IGNORE INTO gstpr_wm_caracteristicas (id_caracteristica, id_elemento_general, id_tipo_caracteristica, orden, cod_caracteristica,
+  id_cuadro_herramienta, tabla_caracteristica, campoid, campo_nombre, filtro_asunto, filtro_isometrico, addhandler) VALUES
+  (1,1,1,1,'Plano',2,NULL,NULL,NULL,0,0,NULL),
+  (2,1,1,2,'Linea',2,NULL,NULL,NULL,0,0,NULL),
+  (10,2,1,1,'Presion',2,NULL,NULL,NULL,0,0,NULL),
+  (11,2,1,2,'Tipo_prueba',2,NULL,NULL,NULL,0,0,NULL),
+  (20,3,1,1,'diametro',2,NULL,NULL,NULL,0,0,NULL),
+  (21,3,1,2,'tipo_union',2,NULL,NULL,NULL,0,0,NULL),
+  (22,3,1,3,'zona_trabajo',2,NULL,NULL,NULL,0,0,NULL),
+  (23,3,5,4,'Tramo',1,'gstpr_wm_tramos','id_tramo','cod_tramo',0,0,NULL),
+  (24,3,5,5,'Circuito',1,'gstpr_wm_circuitos','id_circuito','cod_circuito',1,0,NULL),
+  (25,3,1,6,'schedule',2,NULL,NULL,NULL,0,0,NULL),
+  (26,3,1,7,'rating',2,NULL,NULL,NULL,0,0,NULL),
+  (27,3,1,8,'material',2,NULL,NULL,NULL,0,0,NULL),
+  (43,7,1,1,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (44,7,1,2,'Responsable',1,'empleados','cod_empleado','nombre_completo',0,0,NULL),
+  (90,9,1,1,'Sub_pintura',1,'gstpr_wm_pintura','id_pintura','cod_pintura',1,0,NULL),
+  (91,9,1,2,'Sub_tratamiento_termico',1,'gstpr_wm_tratamiento_termico','id_tratamiento_termico','cod_tratamiento_termico',1,0,NULL),
+  (92,9,1,3,'Observaciones',2,NULL,NULL,NULL,0,0,NULL),
+  (110,11,1,1,'Nombre',1,'gstpr_wm_pintura','id_pintura','cod_pintura',1,0,NULL),
+  (111,11,1,2,'Sistema',2,NULL,NULL,NULL,0,0,NULL),
+  (112,11,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (120,12,1,1,'Nombre',1,'gstpr_wm_tratamiento_termico','id_tratamiento_termico','cod_tratamiento_termico',1,0,NULL),
+  (121,12,1,2,'Temperatura',2,NULL,NULL,NULL,0,0,NULL),
+  (122,12,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL);
+
+INSERT IGNORE INTO gstpr_wm_button (id_button, id_elemento_general, name_button, cod_button, addhandler, fila, columna) VALUES
+  (1,11,'bt_remesa_pintura','CREAR / AÑADIR','remesa_pintura',0,0),
+  (2,12,'bt_remesa_tratamiento_termico','CREAR / AÑADIR','remesa_tratamiento_termico',0,0);
+
+INSERT IGNORE INTO gstpr_wm_menu_principal_form (id_menu, cod_menu, tag_visibles) VALUES
+  (1,'Inicio','0'),(2,'Isometricos','1'),(3,'Tramos','9'),(4,'Fabricacion','1,3,7,9,10'),(5,'Calidad','3');
+INSERT IGNORE INTO gstpr_wm_menu_submenu_form (id_submenu, id_menu, cod_submenu, tag, image_button, ordinal) VALUES
+  (1,1,'Cerrar Asunto',0,'cerrar',0),(2,1,'Cerrar Hoja',0,'x_cerrar',1),(3,1,'Refresh',0,'actualizar',2),(4,1,'Editar',0,'',3),
+  (5,2,'Tramear',9,'',0),(6,2,'Duplicar',1,'',1),(7,2,'Subir Documento',0,'boton_up',2),(8,2,'Ver Documento',0,'carpeta',3),
+  (9,2,'Descargar Documento',0,'boton_down',4),(10,2,'Cerrar Visor',0,'x_cerrar',5),
+  (11,3,'Pintura',11,'',0),(12,3,'Tratamiento Termico',12,'',1),
+  (13,4,'Orden de Fabricacion',7,'mas',0),(14,4,'Fabricar',7,'checkverde',1),(15,4,'Gestion Ord. Fabric.',10,'',2),
+  (16,5,'Marcar Requerido',1,'',0);

@@ -12,9 +12,7 @@ Partial Public Class norlalor_evolution
     ''' button sits in the zero-based column given by its ordinal.
     ''' </summary>
     Private Sub cargar_menu()
-        For Each tp As TabPage In TCmenus.TabPages
-            TCmenus.TabPages.Remove(tp)
-        Next
+        TCmenus.TabPages.Clear()
 
         For Each row_tp In menu.Rows
             Dim tp As New TabPage
@@ -283,7 +281,7 @@ Partial Public Class norlalor_evolution
 
         Else
             For Each p As TabPage In TCInicio.TabPages
-                If p.Name = texto & " " & id_tag Then
+                If p.Name = tag Then
                     Dim TabIndex As String = p.TabIndex
                     TCInicio.SelectedIndex = TabIndex
                 End If
@@ -319,7 +317,7 @@ Partial Public Class norlalor_evolution
 
         Else
             For Each p As TabPage In TCInicio.TabPages
-                If p.Name = texto & " " & cod_orden_fabricacion Then
+                If p.Name = tag Then
                     Dim TabIndex As String = p.TabIndex
                     TCInicio.SelectedIndex = TabIndex
                 End If

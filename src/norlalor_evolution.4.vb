@@ -330,7 +330,7 @@ Partial Public Class norlalor_evolution
             ' The last flag is 1 when the type id appears in the text "1,5,6", and this is matched
             ' as text, not as a list.
             bt = crear_cuadro_herramienta(5, "bt" & dr("cod_caracteristica"), dr("cod_caracteristica"), 0, IIf("1,5,6".Contains(dr("id_tipo_caracteristica")), 1, 0))
-            AddHandler bt.Click, AddressOf seleccionar_boton
+            AddHandler bt.MouseClick, AddressOf seleccionar_boton
             ' Characteristics fill rows from 0. Row 5 holds AÑADIR and CERRAR, so a sixth
             ' characteristic reaches the same row.
             tlp.Controls.Add(bt, 0, i3)

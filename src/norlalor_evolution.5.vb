@@ -159,7 +159,7 @@ Partial Public Class norlalor_evolution
             ' This is a text test against "1,5,6", so type ids 1, 5 and 6 pass 1 as the last
             ' argument.
             button = crear_cuadro_herramienta(5, "bt" & row("cod_caracteristica"), row("cod_caracteristica"), 0, IIf("1,5,6".Contains(row("id_tipo_caracteristica")), 1, 0))
-            AddHandler button.Click, AddressOf seleccionar_boton
+            AddHandler button.MouseClick, AddressOf seleccionar_boton
             tlp_pestaña.Controls.Add(button, 0, f_2)
 
             Dim combobox2 = New Object
@@ -195,7 +195,7 @@ Partial Public Class norlalor_evolution
         Next
 
 
-        reset_parametros("editar")
+        reset_parametros("crear_panel")
 
         For Each row_button In botones.Rows
             Dim button As New Button

@@ -123,7 +123,7 @@ Partial Public Class norlalor_evolution
 
                 button_caracteristicas = crear_cuadro_herramienta(5, "bt" & fila_caracteristicas("cod_caracteristica"), fila_caracteristicas("cod_caracteristica"), 0, IIf("1,5,6".Contains(fila_caracteristicas("id_tipo_caracteristica")), 1, 0))
 
-                AddHandler button_caracteristicas.Click, AddressOf seleccionar_boton
+                AddHandler button_caracteristicas.MouseClick, AddressOf seleccionar_boton
 
                 tlp_componentes.Controls.Add(button_caracteristicas, 0, conta)
 
