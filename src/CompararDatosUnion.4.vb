@@ -12,48 +12,46 @@ Partial Public Class CompararDatosUnion
         val_soldador2 = IIf(Me.TextBox30.Text = "", -1, Me.TextBox30.Text)
         val_material1 = IIf(Me.TextBox28.Text = "", -1, Me.TextBox28.Text)
         val_material2 = IIf(Me.TextBox31.Text = "", -1, Me.TextBox31.Text)
-        val_wps = IIf(Me.TextBox11.Text = "", -1, Me.TextBox11.Text)
-        val_material_aporte = IIf(Me.TextBox9.Text = "", -1, Me.TextBox9.Text)
-        val_colada_mat_aporte = IIf(Me.TextBox10.Text = "", -1, Me.TextBox10.Text)
+        val_wps = IIf(Me.TextBox34.Text = "", -1, Me.TextBox34.Text)
+        val_material_aporte = IIf(Me.TextBox32.Text = "", -1, Me.TextBox32.Text)
+        val_colada_mat_aporte = IIf(Me.TextBox33.Text = "", -1, Me.TextBox33.Text)
 
         ' Not applies to the comparison, so this reads: entered value present and different from
         ' the stored one in TextBox12. Both sides of And are always evaluated.
         If Not val_tubero1 = -1 And val_tubero1 <> IIf(Me.TextBox12.Text = "", -1, Me.TextBox12.Text) Then
-            ' PerformClick raises Click only when the button is visible and enabled. A hidden or
-            ' disabled button leaves the flag unchanged.
-            Button15.PerformClick()
+            Button15_Click(Button15, EventArgs.Empty)
         End If
 
         If Not val_tubero2 = -1 And val_tubero2 <> IIf(Me.TextBox13.Text = "", -1, Me.TextBox13.Text) Then
-            Button16.PerformClick()
+            Button16_Click(Button16, EventArgs.Empty)
         End If
 
         If Not val_soldador1 = -1 And val_soldador1 <> IIf(Me.TextBox15.Text = "", -1, Me.TextBox15.Text) Then
-            Button17.PerformClick()
+            Button17_Click(Button17, EventArgs.Empty)
         End If
 
         If Not val_soldador2 = -1 And val_soldador2 <> IIf(Me.TextBox16.Text = "", -1, Me.TextBox16.Text) Then
-            Button18.PerformClick()
+            Button18_Click(Button18, EventArgs.Empty)
         End If
 
         If Not val_material1 = -1 And val_material1 <> IIf(Me.TextBox14.Text = "", -1, Me.TextBox14.Text) Then
-            Button19.PerformClick()
+            Button19_Click(Button19, EventArgs.Empty)
         End If
 
         If Not val_material2 = -1 And val_material2 <> IIf(Me.TextBox17.Text = "", -1, Me.TextBox17.Text) Then
-            Button20.PerformClick()
+            Button20_Click(Button20, EventArgs.Empty)
         End If
 
         If Not val_wps = -1 And val_wps <> IIf(Me.TextBox11.Text = "", -1, Me.TextBox11.Text) Then
-            Button23.PerformClick()
+            Button23_Click(Button23, EventArgs.Empty)
         End If
 
         If Not val_material_aporte = -1 And val_material_aporte <> IIf(Me.TextBox9.Text = "", -1, Me.TextBox9.Text) Then
-            Button21.PerformClick()
+            Button21_Click(Button21, EventArgs.Empty)
         End If
 
         If Not val_colada_mat_aporte = -1 And val_colada_mat_aporte <> IIf(Me.TextBox10.Text = "", -1, Me.TextBox10.Text) Then
-            Button22.PerformClick()
+            Button22_Click(Button22, EventArgs.Empty)
         End If
 
 
@@ -266,9 +264,8 @@ WHERE a.fecha_quitar_asignacion IS NULL AND a.id_union= " & id_union
         ' The parent's picker date is used for both fecha_armado and fecha_soldado when inserting.
         Dim fecha As String = OrdenFabricacionIsometrico.DateTimePicker1.Value.ToString("yyyy-MM-dd")
 
-        ' sel_colada_mat_aporte is not part of this sum and is never written in this method, so
-        ' selecting only that field counts as nothing to change.
-        If sel_tubero1 + sel_tubero2 + sel_soldador1 + sel_soldador2 + sel_material1 + sel_material2 + sel_material_aporte + sel_wps = 0 Then
+        ' The filler heat (colada de material de aporte) is stored in material_aporte.
+        If sel_tubero1 + sel_tubero2 + sel_soldador1 + sel_soldador2 + sel_material1 + sel_material2 + sel_material_aporte + sel_wps + sel_colada_mat_aporte = 0 Then
             MsgBox("No hay datos para modificar")
             Exit Sub
         End If
@@ -295,7 +292,7 @@ WHERE a.fecha_quitar_asignacion IS NULL AND a.id_union= " & id_union
                 ' is written as -1, unlike the material columns, which map -1 to Null.
                 query = "INSERT INTO gstpr_iso_produccion (id_union, armado1, armado2, fecha_armado, soldado1, soldado2, fecha_soldado, material_aporte, id_wps, empleado_crear, fecha_crear) VALUES 
 (" & id_union & ", " & IIf(sel_tubero1 = 1, val_tubero1, "Null") & ", " & IIf(sel_tubero2 = 1, val_tubero2, "Null") & ", " & "'" & fecha & "'" & ", " & IIf(sel_soldador1 = 1, val_soldador1, "Null") & ", " & IIf(sel_soldador2 = 1, val_soldador2, "Null") & ", 
-" & "'" & fecha & "'" & ", " & IIf(sel_material_aporte = 1, val_material_aporte, "Null") & ", " & IIf(sel_wps = 1, val_wps, "Null") & ", " & _auth_id & ", Now())"
+" & "'" & fecha & "'" & ", " & IIf(sel_material_aporte = 1, val_material_aporte, IIf(sel_colada_mat_aporte = 1, val_colada_mat_aporte, "Null")) & ", " & IIf(sel_wps = 1, val_wps, "Null") & ", " & _auth_id & ", Now())"
                 c_a.manipuladorDatos(query)
 
                 If sel_material1 = 1 Then
@@ -317,7 +314,7 @@ WHERE a.fecha_quitar_asignacion IS NULL AND a.id_union= " & id_union
                 ' always comes last, so the SET list never ends in a comma. Unselected columns
                 ' keep their stored values.
                 query = "UPDATE gstpr_iso_produccion SET empleado_modificar = " & _auth_id & "," & IIf(sel_tubero1 = 1, " armado1 = " & val_tubero1 & ",", "") & IIf(sel_tubero2 = 1, " armado2 = " & val_tubero2 & ",", "") & IIf(sel_soldador1 = 1, " soldado1 = " & val_soldador1 & ",", "") & IIf(sel_soldador2 = 1, " 
-soldado2 = " & val_soldador2 & ",", "") & IIf(sel_material_aporte = 1, " material_aporte = " & val_material_aporte & ",", "") & IIf(sel_wps = 1, " id_wps = " & val_wps & ",", "") & " fecha_modificar = Now() WHERE id_produccion_iso = " & id_produccion_iso
+soldado2 = " & val_soldador2 & ",", "") & IIf(sel_material_aporte = 1, " material_aporte = " & val_material_aporte & ",", "") & IIf(sel_wps = 1, " id_wps = " & val_wps & ",", "") & IIf(sel_colada_mat_aporte = 1, " material_aporte = " & val_colada_mat_aporte & ",", "") & " fecha_modificar = Now() WHERE id_produccion_iso = " & id_produccion_iso
                 c_a.manipuladorDatos(query)
                 If sel_material1 = 1 Then
                     query = "UPDATE gstpr_prod_list_asignacionmateriales SET id_union = " & id_union & ", id_material1 = " & IIf(val_material1 = -1, "Null", val_material1) & " WHERE id_union = " & asignacion_material_union_id_union & " AND fecha_quitar_asignacion IS NULL"
