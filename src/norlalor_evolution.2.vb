@@ -117,10 +117,10 @@ Partial Public Class norlalor_evolution
         conex.cerrarConexion()
         ' Binding happens after the connection is closed because the adapter has already copied
         ' the rows into the table.
-        sender.DataSource = asuntos_permiso
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
-        sender.ResetText()
+        sender.DataSource = asuntos_permiso
+        sender.SelectedIndex = -1
     End Sub
 
     Private Function crear_cuadro_herramienta(ByVal id_cuadro_herramienta As Integer, ByVal nombre As String, ByVal texto As String, ByVal tag As String, ByVal activo As Integer)
