@@ -337,3 +337,74 @@ INSERT IGNORE INTO gstpr_wm_menu_submenu_form (id_submenu, id_menu, cod_submenu,
   (11,3,'Pintura',11,'',0),(12,3,'Tratamiento Termico',12,'',1),
   (13,4,'Orden de Fabricacion',7,'mas',0),(14,4,'Fabricar',7,'checkverde',1),(15,4,'Gestion Ord. Fabric.',10,'',2),
   (16,5,'Marcar Requerido',1,'',0);
+
+-- ==== orden de fabricacion ====
+-- OrdenFabricacionIsometrico and CompararDatosUnion: isometric-area joints and their production, cutting plan, orders.
+CREATE TABLE IF NOT EXISTS gstpr_iso_isometricos (
+  id_isometrico INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_isometrico VARCHAR(100) NULL, plano VARCHAR(100) NULL,
+  id_diametro INT NULL, id_system INT NULL, id_unidad INT NULL, id_modulo INT NULL, id_linea INT NULL, id_hoja INT NULL,
+  id_categoria INT NULL, id_servicio INT NULL, id_especificacion INT NULL, id_material INT NULL, Observaciones TEXT NULL,
+  id_asunto INT NULL, id_obra_generica INT NULL, fecha_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_union (
+  id_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_union VARCHAR(50) NULL, id_isometrico INT NULL, id_diametro INT NULL,
+  id_tipo_union INT NULL, id_zona_trabajo INT NULL, id_schedule INT NULL, id_rating INT NULL, id_material INT NULL,
+  id_circuito INT NULL, spool INT NULL, Tie_in VARCHAR(50) NULL, pulgadas_equivalentes DECIMAL(10,2) NULL,
+  id_cod_repeticion INT NULL, fecha_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_produccion (
+  id_produccion_iso INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NULL, armado1 INT NULL, armado2 INT NULL,
+  fecha_armado DATE NULL, soldado1 INT NULL, soldado2 INT NULL, fecha_soldado DATE NULL, material_aporte INT NULL,
+  id_wps INT NULL, id_colada1 INT NULL, id_colada2 INT NULL, orden_fabricacion INT NULL, fabricado TINYINT NULL,
+  fecha_fabricado DATETIME NULL, id_cod_repeticion INT NULL, empleado_crear INT NULL, fecha_crear DATETIME NULL,
+  empleado_modificar INT NULL, fecha_modificar DATETIME NULL, empleado_eliminar INT NULL, fecha_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_spool (
+  id_spool INT NOT NULL AUTO_INCREMENT PRIMARY KEY, spool VARCHAR(100) NULL, id_isometrico INT NULL, fecha_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_diametros (
+  id_diametro INT NOT NULL AUTO_INCREMENT PRIMARY KEY, diametro_pulgadas VARCHAR(20) NULL, diametro_centesimal DECIMAL(10,2) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_system (id_system INT NOT NULL AUTO_INCREMENT PRIMARY KEY, system VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_unidad (id_unidad INT NOT NULL AUTO_INCREMENT PRIMARY KEY, unidad VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_modulo (id_modulo INT NOT NULL AUTO_INCREMENT PRIMARY KEY, modulo VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_linea (id_linea INT NOT NULL AUTO_INCREMENT PRIMARY KEY, linea VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_hoja (id_hoja INT NOT NULL AUTO_INCREMENT PRIMARY KEY, hoja VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_categoria (id_categoria INT NOT NULL AUTO_INCREMENT PRIMARY KEY, categoria VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_servicio (id_servicio INT NOT NULL AUTO_INCREMENT PRIMARY KEY, servicio VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_especificacion (id_especificacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, especificacion VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_material (id_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, material VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_tipo_union (id_tipo_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, tipo_union VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_zonas_trabajo (id_zona_trabajo INT NOT NULL AUTO_INCREMENT PRIMARY KEY, zona_trabajo VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_schedule (id_schedule INT NOT NULL AUTO_INCREMENT PRIMARY KEY, schedule VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_rating (id_rating INT NOT NULL AUTO_INCREMENT PRIMARY KEY, rating VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_iso_codigo_repeticion (id_cod_repeticion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_repeticion VARCHAR(20) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_calidad_circuitos (id_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY, numero_circuito VARCHAR(100) NULL) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_calidad_material_base (
+  id_material_base INT NOT NULL AUTO_INCREMENT PRIMARY KEY, material_base VARCHAR(100) NULL, materialbase_aporte VARCHAR(30) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_ordenfabricacion (
+  id_orden_fabricacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_asunto INT NULL, responsable INT NULL, u_crear INT NULL,
+  f_crear DATETIME NULL, f_fabricar DATE NULL, f_eliminar DATETIME NULL, u_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_listademateriales (
+  id_lista_mat INT NOT NULL AUTO_INCREMENT PRIMARY KEY, lista_materiales VARCHAR(150) NULL, id_asunto INT NULL, f_eliminar DATETIME NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_material_cliente (
+  id_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_material_cliente VARCHAR(100) NULL, descripcion VARCHAR(255) NULL, Estandar DECIMAL(10,2) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_elementosdelalista (
+  id_elementos_lista INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_lista INT NULL, id_material INT NULL, fecha_limite DATE NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_estadoselementos (
+  id_estado_elemento INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_elemento INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_despiece (
+  id_despiece INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_elementos_lista INT NULL, cantidad DECIMAL(10,2) NULL, largo DECIMAL(10,2) NULL,
+  pz_resto DECIMAL(10,2) NULL, pz_enteras DECIMAL(10,2) NULL, origen INT NULL, id_resto INT NULL, usuario INT NULL, fecha_alta DATETIME NULL,
+  reservado INT NULL, id_reserva VARCHAR(50) NULL, pasa_a_despiece TINYINT NULL, cantidad_asignada DECIMAL(10,2) NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_prod_list_asignacionmateriales (
+  id_asign_materiales INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NULL, id_material1 INT NULL, id_material2 INT NULL,
+  punto_conexion VARCHAR(50) NULL, id_usuario INT NULL, fecha DATETIME NULL, fecha_quitar_asignacion DATETIME NULL, id_orden_fabricacion INT NULL
+) DEFAULT CHARSET=utf8mb4;

@@ -1,0 +1,182 @@
+Imports NorlaLor
+
+''' <summary>The welding-management shell (norlalor_evolution), opened as the shortcuts panel opens it.</summary>
+Public Class EvolutionTests
+    Implements IDisposable
+
+    Private ReadOnly emp As Integer = 800000 + New Random().Next(99999)
+    Private ReadOnly asunto As Integer
+    Private ReadOnly iso As Integer
+
+    Public Sub New()
+        Preparar()
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo, cod_soldador) VALUES (@p0, 'Eva', 'Prueba', 'Eva Prueba', 'SP1')", emp)
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta) VALUES (@p0, '2020-01-01')", emp)
+        Ejecutar("INSERT INTO asuntos (asunto) VALUES (@p0)", "EVO" & emp)
+        asunto = CInt(Valor("SELECT MAX(id_asunto) FROM asuntos WHERE asunto = @p0", "EVO" & emp))
+        Ejecutar("INSERT INTO gstpr_permisos_asunto (usuario, asunto, delegacion) VALUES (@p0, @p1, 0)", emp, asunto)
+        iso = NuevoElemento("isometricos", "isometrico", "cod_isometrico", "ISO-" & emp, asunto)
+        Ejecutar("INSERT INTO gstpr_wm_datos_caracteristicas_isometrico (id_isometrico, id_caracteristica, valor) VALUES (@p0, 1, 'P-100')", iso)
+    End Sub
+
+    ''' <summary>A wm element of the test asunto with an active state row.</summary>
+    Private Function NuevoElemento(tabla As String, x As String, cod As String, codigo As String, padre As Integer, Optional campo_padre As String = "id_asunto") As Integer
+        Ejecutar("INSERT INTO gstpr_wm_" & tabla & " (" & cod & ", " & campo_padre & ", e_crear) VALUES (@p0, @p1, @p2)", codigo, padre, emp)
+        Dim id = CInt(Valor("SELECT MAX(id_" & x & ") FROM gstpr_wm_" & tabla & " WHERE " & cod & " = @p0", codigo))
+        Ejecutar("INSERT INTO gstpr_wm_datos_estados_" & x & " (id_" & x & ", id_estado_activo, id_estado_fabricacion, e_crear) VALUES (@p0, 1, 1, @p1)", id, emp)
+        Return id
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CerrarTodo()
+        For Each t In {"isometrico", "tramo", "union", "orden_fabricacion"}
+            Ejecutar("DELETE FROM gstpr_wm_datos_estados_" & t & " WHERE e_crear = @p0", emp)
+        Next
+        For Each t In {"isometrico", "tramo", "pintura", "tratamiento_termico", "orden_fabricacion"}
+            Ejecutar("DELETE FROM gstpr_wm_datos_caracteristicas_" & t & " WHERE id_" & t & " IN (SELECT id_" & t & " FROM gstpr_wm_" & If(t = "isometrico", "isometricos", If(t = "tramo", "tramos", If(t = "orden_fabricacion", "ordenes_fabricacion", t))) & " WHERE e_crear = @p0)", emp)
+        Next
+        Ejecutar("DELETE FROM gstpr_wm_datos_produccion_union WHERE e_crear = @p0", emp)
+        Ejecutar("DELETE FROM gstpr_wm_datos_estados_end_requerido WHERE e_crear = @p0", emp)
+        Ejecutar("DELETE FROM gstpr_wm_end_requeridos WHERE e_crear = @p0", emp)
+        For Each t In {"isometricos", "tramos", "uniones", "pintura", "tratamiento_termico", "ordenes_fabricacion"}
+            Ejecutar("DELETE FROM gstpr_wm_" & t & " WHERE e_crear = @p0", emp)
+        Next
+        Ejecutar("DELETE FROM gstpr_iso_revision WHERE observaciones = @p0", "EVO" & emp)
+        Ejecutar("DELETE FROM gstpr_permisos_asunto WHERE usuario = @p0", emp)
+        Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", asunto)
+        Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado = @p0", emp)
+        Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", emp)
+    End Sub
+
+    ''' <summary>Opens the shell's default instance with the fields the shortcuts panel sets.</summary>
+    Private Function Abrir() As norlalor_evolution
+        Dim f = Formularios.norlalor_evolution
+        f._auth_id = emp.ToString()
+        f.id_asunto_ = asunto
+        f.id_cliente_ = 0
+        f.id_ObraGenerica = 0
+        f.id_acceso = 0
+        f._permisos = New ArrayList
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    Private Function Ribbon(f As norlalor_evolution, texto As String) As Button
+        Return f.ObtenerControles(Of Button)(f.TCmenus).First(Function(b) b.Text = texto)
+    End Function
+
+    Private Function Rejilla(f As norlalor_evolution) As DataGridView
+        Dim sc = f.TCInicio.SelectedTab.Controls.OfType(Of SplitContainer)().First()
+        Return sc.Panel2.Controls.OfType(Of DataGridView)().First()
+    End Function
+
+    Private Sub SeleccionarFila(dgv As DataGridView, columna As String, valor As Object)
+        For Each r As DataGridViewRow In dgv.Rows
+            If CStr(r.Cells(columna).Value) = CStr(valor) Then dgv.CurrentCell = r.Cells(columna) : r.Selected = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub S1_S2_abre_el_shell_con_ribbon_y_asunto()
+        Dim f = Abrir()
+        Assert.Contains("Inicio", f.TCmenus.TabPages.Cast(Of TabPage).Select(Function(p) p.Text))
+        Assert.Contains("Tramear", f.ObtenerControles(Of Button)(f.TCmenus).Select(Function(b) b.Text))
+        Assert.Equal(asunto, CInt(f.ComboBox1.SelectedValue))
+        Assert.Equal("EVO" & emp, f.BT_asunto.Text)
+        Assert.Equal(asunto, CInt(f.BT_asunto.Tag))
+    End Sub
+
+    <Fact>
+    Public Sub S3_S4_S5_lista_de_isometricos_pestañas_y_cierre()
+        Dim f = Abrir()
+        f.Button2.PerformClick()
+        Esperar()
+        Assert.Equal(2, f.TCInicio.TabPages.Count)
+        Assert.Equal("EVO" & emp & " Isométricos", f.TCInicio.SelectedTab.Text)
+        Dim dgv = Rejilla(f)
+        Assert.Equal("ISO-" & emp, CStr(dgv.Rows(0).Cells("cod_isometrico").Value))
+        Assert.Equal("P-100", CStr(dgv.Rows(0).Cells("Plano").Value))
+        ' S4: back to the start page, then the same button reselects the open tab instead of adding one
+        f.TCInicio.SelectedIndex = 0
+        f.Button2.PerformClick()
+        Esperar()
+        Assert.Equal(1, f.TCInicio.SelectedIndex)
+        Assert.Equal(2, f.TCInicio.TabPages.Count)
+        ' ribbon "Isometricos" (tag_visibles 1) is enabled on this tab, "Tramos" (9) is not
+        f.TCmenus.SelectedIndex = 1
+        Invocar(f, "evento_click_tabcontrol_menu")
+        Assert.True(Ribbon(f, "Tramear").Enabled)
+        f.TCmenus.SelectedIndex = 2
+        Invocar(f, "evento_click_tabcontrol_menu")
+        Assert.False(Ribbon(f, "Pintura").Enabled)
+        ' S5: the close square of the tab removes it; the start page stays
+        Dim r = f.TCInicio.GetTabRect(1)
+        f.cerrar_tabpage(f.TCInicio, New MouseEventArgs(MouseButtons.Left, 1, r.Left + 5, r.Top + 5, 0))
+        Assert.Equal(1, f.TCInicio.TabPages.Count)
+    End Sub
+    <Fact>
+    Public Sub S6_tramear_añade_un_tramo_al_isometrico_seleccionado()
+        ' wm_anadir_elemento reads the isometric's revision before adding a section
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, observaciones) VALUES (@p0, 0, @p1)", iso, "EVO" & emp)
+        Dim f = Abrir()
+        f.Button2.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Invocar(f, "Tramear")
+        Dim obs = f.ObtenerControles(Of TextBox)(f.TCInicio.SelectedTab).First(Function(t) t.Name = "cbObservaciones")
+        obs.Text = "primer tramo"
+        Dim bt = f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "btObservaciones")
+        Invocar(f, "seleccionar_boton", bt, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Text = "AÑADIR").PerformClick()
+        Esperar()
+        Assert.Equal("ISO-" & emp & "_T1", CStr(Valor("SELECT cod_tramo FROM gstpr_wm_tramos WHERE id_isometrico = @p0", iso)))
+        Assert.Equal("primer tramo", CStr(Valor("SELECT c.valor FROM gstpr_wm_datos_caracteristicas_tramo c JOIN gstpr_wm_tramos t ON t.id_tramo = c.id_tramo WHERE t.id_isometrico = @p0 AND c.id_caracteristica = 92", iso)))
+        ' CERRAR folds the editor away
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Text = "CERRAR").PerformClick()
+        Assert.True(f.TCInicio.SelectedTab.Controls.OfType(Of SplitContainer)().First().Panel1Collapsed)
+    End Sub
+
+    <Fact>
+    Public Sub S7_S9_panel_de_pintura_crea_la_remesa()
+        Dim tramo = NuevoElemento("tramos", "tramo", "cod_tramo", "T-" & emp, iso, "id_isometrico")
+        Dim f = Abrir()
+        f.Button4.PerformClick()
+        Esperar()
+        Invocar(f, "asignar_evento_dinamico_submenu_sin_tabpage", Ribbon(f, "Pintura"), EventArgs.Empty)
+        Esperar()
+        Dim nombre = f.ObtenerControles(Of ComboBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbNombre")
+        nombre.Text = "PINT-" & emp
+        Dim sistema = f.ObtenerControles(Of TextBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbSistema")
+        sistema.Text = "epoxi"
+        Invocar(f, "seleccionar_boton", f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "btSistema"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "bt_remesa_pintura").PerformClick()
+        Esperar()
+        Dim id = Valor("SELECT id_pintura FROM gstpr_wm_pintura WHERE cod_pintura = @p0 AND id_asunto = @p1", "PINT-" & emp, asunto)
+        Assert.NotNull(id)
+        Assert.Equal("epoxi", CStr(Valor("SELECT valor FROM gstpr_wm_datos_caracteristicas_pintura WHERE id_pintura = @p0 AND id_caracteristica = 111", id)))
+        Ejecutar("UPDATE gstpr_wm_pintura SET e_crear = @p0 WHERE id_pintura = @p1", emp, id)
+    End Sub
+
+    <Fact>
+    Public Sub S11_S13_orden_de_fabricacion_de_las_uniones_del_isometrico()
+        Dim union = NuevoElemento("uniones", "union", "cod_union", "U1", iso, "id_isometrico")
+        Dim f = Abrir()
+        f.Button2.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Invocar(f, "Orden_Fabricacion", Ribbon(f, "Orden de Fabricacion"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Esperar()
+        Dim orden = CInt(Valor("SELECT id_orden_fabricacion FROM gstpr_wm_datos_produccion_union WHERE id_union = @p0", union))
+        Assert.Equal(asunto & " 10_" & orden, f.TCInicio.SelectedTab.Name)
+        Assert.Equal("U1", CStr(Rejilla(f).Rows(0).Cells("cod_union").Value))
+        ' Fabricar: the order and its union pass to soldad@
+        Invocar(f, "Asignar_Fabricacion", Ribbon(f, "Fabricar"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(3, CInt(Valor("SELECT id_estado_fabricacion FROM gstpr_wm_datos_estados_union WHERE id_union = @p0 AND f_eliminar IS NULL", union)))
+        ' Cerrar Hoja closes the order tab, Cerrar Asunto the asunto's other tabs
+        Invocar(f, "cerrar_hoja", Ribbon(f, "Cerrar Hoja"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(2, f.TCInicio.TabPages.Count)
+        Invocar(f, "cerrar_asunto", Ribbon(f, "Cerrar Asunto"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(1, f.TCInicio.TabPages.Count)
+    End Sub
+End Class
