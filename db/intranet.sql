@@ -235,6 +235,14 @@ CREATE TABLE IF NOT EXISTS gstpr_wm_datos_produccion_union (
 CREATE TABLE IF NOT EXISTS gstpr_wm_end (
   id_end INT NOT NULL PRIMARY KEY, cod_end VARCHAR(30) NOT NULL, f_eliminar DATETIME NULL
 ) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_end_remesas (
+  id_end_remesa INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_end_remesa VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_end_remesa (
+  id_datos_caracteristicas_end_remesa INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_end_remesa INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
 CREATE TABLE IF NOT EXISTS gstpr_wm_end_requeridos (
   id_end_requerido INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL, id_end INT NULL,
   id_end_remesa INT NULL, id_end_informe INT NULL,
@@ -332,7 +340,8 @@ INSERT IGNORE INTO gstpr_wm_elementos_generales (id_elemento_general, cod_elemen
   (9,'tramo','Tramos',NULL,NULL,1,1,0,'gstpr_wm_datos_caracteristicas_tramo','id_tramo'),
   (10,'orden','Orden',NULL,NULL,1,1,0,NULL,NULL),
   (11,'pintura','Pintura',NULL,'wm_caracteristicas_de_pintura',3,3,9,'gstpr_wm_datos_caracteristicas_pintura','id_pintura'),
-  (12,'tratamiento_termico','Tratamiento Térmico',NULL,'wm_caracteristicas_de_tratamiento_termico',3,3,9,'gstpr_wm_datos_caracteristicas_tratamiento_termico','id_tratamiento_termico');
+  (12,'tratamiento_termico','Tratamiento Térmico',NULL,'wm_caracteristicas_de_tratamiento_termico',3,3,9,'gstpr_wm_datos_caracteristicas_tratamiento_termico','id_tratamiento_termico'),
+  (16,'end_remesa','Remesas END','wm_datos_remesas_con_marcados','wm_caracteristicas_de_end_remesa',1,3,0,'gstpr_wm_datos_caracteristicas_end_remesa','id_end_remesa');
 
 INSERT IGNORE INTO gstpr_wm_caracteristicas (id_caracteristica, id_elemento_general, id_tipo_caracteristica, orden, cod_caracteristica,
   id_cuadro_herramienta, tabla_caracteristica, campoid, campo_nombre, filtro_asunto, filtro_isometrico, addhandler) VALUES
@@ -358,21 +367,24 @@ INSERT IGNORE INTO gstpr_wm_caracteristicas (id_caracteristica, id_elemento_gene
   (112,11,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
   (120,12,1,1,'Nombre',1,'gstpr_wm_tratamiento_termico','id_tratamiento_termico','cod_tratamiento_termico',1,0,NULL),
   (121,12,1,2,'Temperatura',2,NULL,NULL,NULL,0,0,NULL),
-  (122,12,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL);
+  (122,12,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (160,16,1,1,'Nombre',1,'gstpr_wm_end_remesas','id_end_remesa','cod_end_remesa',1,0,NULL),
+  (161,16,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (162,16,1,3,'Soldador',1,'empleados','cod_empleado','nombre_completo',0,0,NULL);
 
 INSERT IGNORE INTO gstpr_wm_button (id_button, id_elemento_general, name_button, cod_button, addhandler, fila, columna) VALUES
   (1,11,'bt_remesa_pintura','CREAR / AÑADIR','remesa_pintura',0,0),
   (2,12,'bt_remesa_tratamiento_termico','CREAR / AÑADIR','remesa_tratamiento_termico',0,0);
 
 INSERT IGNORE INTO gstpr_wm_menu_principal_form (id_menu, cod_menu, tag_visibles) VALUES
-  (1,'Inicio','0'),(2,'Isometricos','1'),(3,'Tramos','9'),(4,'Fabricacion','1,3,7,9,10'),(5,'Calidad','3');
+  (1,'Inicio','0'),(2,'Isometricos','1'),(3,'Tramos','9'),(4,'Fabricacion','1,3,7,9,10'),(5,'Calidad','0');
 INSERT IGNORE INTO gstpr_wm_menu_submenu_form (id_submenu, id_menu, cod_submenu, tag, image_button, ordinal) VALUES
   (1,1,'Cerrar Asunto',0,'cerrar',0),(2,1,'Cerrar Hoja',0,'x_cerrar',1),(3,1,'Refresh',0,'actualizar',2),(4,1,'Editar',0,'',3),
   (5,2,'Tramear',9,'',0),(6,2,'Duplicar',1,'',1),(7,2,'Subir Documento',0,'boton_up',2),(8,2,'Ver Documento',0,'carpeta',3),
   (9,2,'Descargar Documento',0,'boton_down',4),(10,2,'Cerrar Visor',0,'x_cerrar',5),
   (11,3,'Pintura',11,'',0),(12,3,'Tratamiento Termico',12,'',1),
   (13,4,'Orden de Fabricacion',7,'mas',0),(14,4,'Fabricar',7,'checkverde',1),(15,4,'Gestion Ord. Fabric.',10,'',2),
-  (16,5,'Marcar Requerido',1,'',0);
+  (16,5,'Marcar Requerido',1,'',0),(17,5,'Abrir Remesa',16,'',1);
 
 -- ==== orden de fabricacion ====
 -- OrdenFabricacionIsometrico and CompararDatosUnion: isometric-area joints and their production, cutting plan, orders.

@@ -100,7 +100,7 @@ Partial Public Class norlalor_evolution
     End Sub
 
     ''' <summary>
-    ''' Reruns the query of a data tab (tag = element id, nombre = "id_asunto ...") and rebinds its grid.
+    ''' Reruns the query of a data tab (tag = element id or 10 for an order, nombre = "id_asunto ...") and rebinds its grid.
     ''' </summary>
     Public Sub actualizar_grid_iso_circ_unio_tramo(tag As Integer, texto As String, nombre As String)
         Dim CW As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
@@ -113,10 +113,16 @@ Partial Public Class norlalor_evolution
             Case 7 : sql = CW.wm_caracteristicas_de_ordenes_fabricacion(asunto)
             Case 9 : sql = CW.wm_caracteristicas_de_tramos(9, asunto)
         End Select
+        Dim dt As DataTable
+        If tag = 10 Then
+            dt = New Consultas_OrdenFabricacion(asunto, _auth_id, id_cliente_, id_ObraGenerica).wm_GetDatosOrdenFabricacion(CInt(nombre.Split("_")(1)))
+        Else
+            dt = CW.consulta_datatable(sql)
+        End If
         For Each p As TabPage In TCInicio.TabPages
             If p.Name = nombre Then
                 For Each sc As SplitContainer In p.Controls.OfType(Of SplitContainer)()
-                    llenar_datagridview(CW.consulta_datatable(sql), sc, nombre, 1)
+                    llenar_datagridview(dt, sc, nombre, 1)
                 Next
             End If
         Next

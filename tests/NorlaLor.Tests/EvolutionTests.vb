@@ -173,10 +173,86 @@ Public Class EvolutionTests
         ' Fabricar: the order and its union pass to soldad@
         Invocar(f, "Asignar_Fabricacion", Ribbon(f, "Fabricar"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal(3, CInt(Valor("SELECT id_estado_fabricacion FROM gstpr_wm_datos_estados_union WHERE id_union = @p0 AND f_eliminar IS NULL", union)))
+        ' Marcar Requerido (Tag = test type 1) on the order's union; Gestion Ord. Fabric. finds the union's order tab
+        Dim fila = Rejilla(f).Rows(0)
+        Rejilla(f).CurrentCell = fila.Cells("cod_union")
+        Invocar(f, "Marcar_end", Ribbon(f, "Marcar Requerido"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM gstpr_wm_end_requeridos WHERE id_union = @p0 AND id_end = 1", union)))
+        Assert.Equal(1, CInt(Valor("SELECT id_estado_ensayo FROM gstpr_wm_datos_estados_union WHERE id_union = @p0 AND f_eliminar IS NULL", union)))
+        f.TCInicio.SelectedIndex = 1
+        Invocar(f, "Modificar_Fabricacion", Ribbon(f, "Gestion Ord. Fabric."), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(1, f.TCInicio.SelectedIndex)
+        f.TCInicio.SelectedIndex = 2
         ' Cerrar Hoja closes the order tab, Cerrar Asunto the asunto's other tabs
         Invocar(f, "cerrar_hoja", Ribbon(f, "Cerrar Hoja"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal(2, f.TCInicio.TabPages.Count)
         Invocar(f, "cerrar_asunto", Ribbon(f, "Cerrar Asunto"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal(1, f.TCInicio.TabPages.Count)
+    End Sub
+    <Fact>
+    Public Sub S8_panel_en_pestaña_propia_remesas_y_empleados_por_fecha()
+        Dim f = Abrir()
+        Invocar(f, "asignar_evento_dinamico_submenu_con_tabpage", Ribbon(f, "Abrir Remesa"), EventArgs.Empty)
+        Esperar()
+        Assert.Equal("EVO" & emp & " Remesas END", f.TCInicio.SelectedTab.Text)
+        Assert.Equal(asunto & " 16", f.TCInicio.SelectedTab.Name)
+        Assert.False(f.TCInicio.SelectedTab.Controls.OfType(Of SplitContainer)().First().Panel1Collapsed)
+        Dim fecha = f.ObtenerControles(Of DateTimePicker)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbFecha")
+        fecha.Value = New Date(2024, 3, 1)
+        Dim soldador = f.ObtenerControles(Of ComboBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbSoldador")
+        Assert.Contains("SP1_Prueba, Eva", CType(soldador.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))))
+    End Sub
+
+    <Fact>
+    Public Sub S10_panel_de_tratamiento_termico_crea_la_remesa()
+        NuevoElemento("tramos", "tramo", "cod_tramo", "T-" & emp, iso, "id_isometrico")
+        Dim f = Abrir()
+        f.Button4.PerformClick()
+        Esperar()
+        Invocar(f, "asignar_evento_dinamico_submenu_sin_tabpage", Ribbon(f, "Tratamiento Termico"), EventArgs.Empty)
+        Esperar()
+        f.ObtenerControles(Of ComboBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbNombre").Text = "TT-" & emp
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "bt_remesa_tratamiento_termico").PerformClick()
+        Esperar()
+        Dim id = Valor("SELECT id_tratamiento_termico FROM gstpr_wm_tratamiento_termico WHERE cod_tratamiento_termico = @p0 AND id_asunto = @p1", "TT-" & emp, asunto)
+        Assert.NotNull(id)
+        Ejecutar("UPDATE gstpr_wm_tratamiento_termico SET e_crear = @p0 WHERE id_tratamiento_termico = @p1", emp, id)
+    End Sub
+
+    <Fact>
+    Public Sub S11_editar_y_duplicar_el_isometrico()
+        NuevoElemento("uniones", "union", "cod_union", "U9", iso, "id_isometrico")
+        Dim f = Abrir()
+        f.Button2.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Invocar(f, "editar_isometr_circ_union", Ribbon(f, "Editar"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Dim plano = f.ObtenerControles(Of TextBox)(f.TCInicio.SelectedTab).First(Function(t) t.Name = "cbPlano")
+        Assert.Equal("P-100", plano.Text)
+        plano.Text = "P-200"
+        Invocar(f, "seleccionar_boton", f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "btPlano"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Text = "GUARDAR").PerformClick()
+        Esperar()
+        Assert.Equal("P-200", CStr(Valor("SELECT valor FROM gstpr_wm_datos_caracteristicas_isometrico WHERE id_isometrico = @p0 AND id_caracteristica = 1 AND f_eliminar IS NULL", iso)))
+        Assert.Equal("P-200", CStr(Rejilla(f).Rows(0).Cells("Plano").Value))
+        ' Duplicar asks for the new code (InputBox), answered here
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Dim respuesta As New Timer With {.Interval = 100}
+        AddHandler respuesta.Tick, Sub()
+                                       For Each dlg As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           Dim tb = dlg.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                           If dlg IsNot f AndAlso tb IsNot Nothing Then
+                                               tb.Text = "ISO-" & emp & "-B"
+                                               dlg.DialogResult = DialogResult.OK
+                                               respuesta.Stop()
+                                           End If
+                                       Next
+                                   End Sub
+        respuesta.Start()
+        Invocar(f, "Duplicar_isometrico", Ribbon(f, "Duplicar"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Dim copia = CInt(Valor("SELECT id_isometrico FROM gstpr_wm_isometricos WHERE cod_isometrico = @p0", "ISO-" & emp & "-B"))
+        Assert.Equal("P-200", CStr(Valor("SELECT valor FROM gstpr_wm_datos_caracteristicas_isometrico WHERE id_isometrico = @p0 AND f_eliminar IS NULL", copia)))
+        Assert.Equal("U9", CStr(Valor("SELECT cod_union FROM gstpr_wm_uniones WHERE id_isometrico = @p0", copia)))
+        Assert.Contains("El isométrico ISO-" & emp & "-B se ha generado correctamente", Mensajes)
     End Sub
 End Class
