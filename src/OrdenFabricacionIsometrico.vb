@@ -142,6 +142,7 @@ Public Class OrdenFabricacionIsometrico
         pasar_datos_fabricacion_por_union()
         SplitContainer9.Panel2.Controls.Add(compara)
         SplitContainer9.Panel2Collapsed = False
+        SplitContainer9.SplitterDistance = Math.Max(SplitContainer9.Panel1MinSize, SplitContainer9.Width - 640)
         compara.Show()
     End Sub
 

@@ -590,7 +590,7 @@ Partial Public Class norlalor_evolution
         End If
         Dim remoto As String = doc.Rows(0)("id_upload") & "." & doc.Rows(0)("extension")
         Dim local As String = Path.Combine("C:\temporal\", BT_asunto.Text.Replace("/", "_") & "_" & elemento & "_" & id & "." & doc.Rows(0)("extension"))
-        Directory.CreateDirectory("C:\temporal\")
+        Directory.CreateDirectory(Path.GetDirectoryName(local.Replace("\"c, Path.DirectorySeparatorChar)))
         Using client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
             client.Connect()
             Using fs As Stream = File.Create(local)

@@ -255,4 +255,30 @@ Public Class EvolutionTests
         Assert.Equal("U9", CStr(Valor("SELECT cod_union FROM gstpr_wm_uniones WHERE id_isometrico = @p0", copia)))
         Assert.Contains("El isométrico ISO-" & emp & "-B se ha generado correctamente", Mensajes)
     End Sub
+    <Fact>
+    Public Sub S11_documento_del_isometrico_se_descarga_y_se_ve()
+        ' a document already in the manager: the uploaded file on the SFTP server and its rows
+        Ejecutar("INSERT INTO uploads (nombre_fichero, extension, id_empleado_upload, fh_upload) VALUES ('plano', 'pdf', @p0, Now())", emp)
+        Dim id_upload = CInt(Valor("SELECT MAX(id) FROM uploads WHERE id_empleado_upload = @p0", emp))
+        Using client As New Renci.SshNet.SftpClient(NorlaLor.My.MySettings.Default.ServidorSftp, NorlaLor.My.MySettings.Default.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
+            client.Connect()
+            client.UploadFile(New IO.MemoryStream(Text.Encoding.ASCII.GetBytes("%PDF-1.4 plano")), "/var/www/html/portalSolvirel/uploads/darwing/" & id_upload & ".pdf")
+        End Using
+        Ejecutar("INSERT INTO gstpr_gestor_documental (tabla, id_tabla, id_elemento_general, id_upload, empleado_crear, fecha_crear) VALUES ('gstpr_wm_datos_caracteristicas_isometrico', @p0, 1, @p1, @p2, Now())", iso, id_upload, emp)
+        Dim f = Abrir()
+        f.Button2.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Invocar(f, "Button_Descargar_Documento", Ribbon(f, "Descargar Documento"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Dim local = IO.Path.Combine("C:\temporal\", "EVO" & emp & "_1_" & iso & ".pdf")
+        Assert.Contains("Documento descargado: " & local, Mensajes)
+        Assert.Equal("%PDF-1.4 plano", IO.File.ReadAllText(local))
+        IO.File.Delete(local)
+        Using client As New Renci.SshNet.SftpClient(NorlaLor.My.MySettings.Default.ServidorSftp, NorlaLor.My.MySettings.Default.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
+            client.Connect()
+            client.DeleteFile("/var/www/html/portalSolvirel/uploads/darwing/" & id_upload & ".pdf")
+        End Using
+        Ejecutar("DELETE FROM gstpr_gestor_documental WHERE empleado_crear = @p0", emp)
+        Ejecutar("DELETE FROM uploads WHERE id_empleado_upload = @p0", emp)
+    End Sub
 End Class
