@@ -115,12 +115,21 @@ Public Class OrdenFabricacionTests
     End Sub
 
     <Fact>
-    Public Sub OF5_despiece_y_reserva_de_material()
+    Public Sub OF5_despiece_reserva_y_asignacion_de_material()
         Dim f = Abrir()
         Dim fila = f.DataGridView2.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("id_despiece").Value) = despiece.ToString())
         Assert.Equal("DISPONIBLE", CStr(fila.Cells("estado").Value))
         f.ComboBox7.SelectedValue = despiece
         Invocar(f, "material_SelectionChangeCommitted", f.ComboBox7, EventArgs.Empty)
         Assert.Equal(despiece, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = 1 AND id_usuario = @p0 AND fecha_quitar_asignacion IS NULL", emp)))
+        ' saving the joint with the piece as its material 1 moves the reservation onto the joint
+        ElegirIsometrico(f)
+        f.Button2.PerformClick()
+        Esperar()
+        Dim c = f.SplitContainer9.Panel2.Controls.OfType(Of CompararDatosUnion)().First()
+        Assert.Equal(Color.Blue, c.Button19.BackColor)
+        c.Button13.PerformClick()
+        Esperar()
+        Assert.Equal(despiece, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0 AND id_usuario = @p1", union, emp)))
     End Sub
 End Class
