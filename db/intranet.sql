@@ -226,6 +226,55 @@ CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_tratamiento_termico (
   id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
 ) DEFAULT CHARSET=utf8mb4;
 
+-- Materials, material lists, DDCC and their lists, NDT reports (panels of the Materiales, DDCC and Calidad menus)
+CREATE TABLE IF NOT EXISTS gstpr_wm_materiales (
+  id_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_material VARCHAR(100) NOT NULL, cod_material_cliente VARCHAR(100) NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_material (
+  id_datos_caracteristicas_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_material INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_listas_materiales (
+  id_lista_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_lista_material VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_lista_material (
+  id_datos_caracteristicas_lista_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_lista_material INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_ddcc (
+  id_ddcc INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_ddcc VARCHAR(100) NOT NULL, id_lista_ddcc INT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_ddcc (
+  id_datos_caracteristicas_ddcc INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_ddcc INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_estados_ddcc (
+  id_dato_estado_ddcc INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_ddcc INT NOT NULL, id_estado_ddcc INT NULL,
+  f_estado_ddcc DATETIME NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_estados_ddcc (
+  id_estado_ddcc INT NOT NULL PRIMARY KEY, cod_estado_ddcc VARCHAR(60) NOT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_listas_ddcc (
+  id_lista_ddcc INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_lista_ddcc VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_lista_ddcc (
+  id_datos_caracteristicas_lista_ddcc INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_lista_ddcc INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_end_informes (
+  id_end_informe INT NOT NULL AUTO_INCREMENT PRIMARY KEY, cod_end_informe VARCHAR(100) NOT NULL, id_asunto INT NULL,
+  f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+CREATE TABLE IF NOT EXISTS gstpr_wm_datos_caracteristicas_end_informe (
+  id_datos_caracteristicas_end_informe INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_end_informe INT NOT NULL, id_caracteristica INT NULL,
+  id_valor INT NULL, valor VARCHAR(255) NULL, f_crear DATETIME NULL, e_crear INT NULL, f_eliminar DATETIME NULL, e_eliminar INT NULL
+) DEFAULT CHARSET=utf8mb4;
+
 -- Fabrication data of the unions of an order, NDT requirements
 CREATE TABLE IF NOT EXISTS gstpr_wm_datos_produccion_union (
   id_datos_produccion_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NOT NULL, id_orden_fabricacion INT NULL,
@@ -330,6 +379,8 @@ INSERT IGNORE INTO gstpr_wm_estados_pintura VALUES (1,'pendiente pintura'),(2,'e
   (4,'recogido de pintura'),(5,'pintar en campo'),(6,'liberado');
 INSERT IGNORE INTO gstpr_wm_estados_tratamiento_termico VALUES (1,'pendiente tratamiento'),(2,'tratado'),(3,'liberado');
 INSERT IGNORE INTO gstpr_wm_end VALUES (1,'RX',NULL),(2,'PT',NULL);
+INSERT IGNORE INTO gstpr_wm_estados_ddcc VALUES (1,'pendiente'),(2,'autorizado_colocar'),(3,'colocado'),(4,'autorizado_retirar'),
+  (5,'retirado'),(6,'liberado');
 
 INSERT IGNORE INTO gstpr_wm_elementos_generales (id_elemento_general, cod_elemento_general, tag_texto, addhandler_metodo,
   addhandler_clase, formato_dtg_metodo, formato_dtg_clase, id_elemento_general_del_secundario, tabla_caracteristicas, campo_id) VALUES
@@ -341,7 +392,13 @@ INSERT IGNORE INTO gstpr_wm_elementos_generales (id_elemento_general, cod_elemen
   (10,'orden','Orden',NULL,NULL,1,1,0,NULL,NULL),
   (11,'pintura','Pintura',NULL,'wm_caracteristicas_de_pintura',3,3,9,'gstpr_wm_datos_caracteristicas_pintura','id_pintura'),
   (12,'tratamiento_termico','Tratamiento Térmico',NULL,'wm_caracteristicas_de_tratamiento_termico',3,3,9,'gstpr_wm_datos_caracteristicas_tratamiento_termico','id_tratamiento_termico'),
-  (16,'end_remesa','Remesas END','wm_datos_remesas_con_marcados','wm_caracteristicas_de_end_remesa',1,3,0,'gstpr_wm_datos_caracteristicas_end_remesa','id_end_remesa');
+  (16,'end_remesa','Remesas END','wm_datos_remesas_con_marcados','wm_caracteristicas_de_end_remesa',1,3,0,'gstpr_wm_datos_caracteristicas_end_remesa','id_end_remesa'),
+  (4,'material','Materiales','wm_caracteristicas_de_materiales','wm_caracteristicas_de_materiales',3,3,0,'gstpr_wm_datos_caracteristicas_material','id_material'),
+  (5,'lista_material','Listas de material',NULL,'wm_caracteristicas_de_Listas_materiales',3,3,4,'gstpr_wm_datos_caracteristicas_lista_material','id_lista_material'),
+  (13,'ddcc','DDCC','wm_caracteristicas_de_ddcc','wm_caracteristicas_de_ddcc',2,2,0,'gstpr_wm_datos_caracteristicas_ddcc','id_ddcc'),
+  (14,'lista_ddcc','Listados DDCC',NULL,'wm_caracteristicas_de_Listas_ddcc',3,3,13,'gstpr_wm_datos_caracteristicas_lista_ddcc','id_lista_ddcc'),
+  (15,'mto','MTO',NULL,'wm_caracteristicas_de_MTO',2,2,13,'gstpr_wm_datos_caracteristicas_ddcc','id_ddcc'),
+  (17,'end_informe','Informes END','wm_datos_informes_con_remesas','wm_caracteristicas_de_end_informe',1,3,0,'gstpr_wm_datos_caracteristicas_end_informe','id_end_informe');
 
 INSERT IGNORE INTO gstpr_wm_caracteristicas (id_caracteristica, id_elemento_general, id_tipo_caracteristica, orden, cod_caracteristica,
   id_cuadro_herramienta, tabla_caracteristica, campoid, campo_nombre, filtro_asunto, filtro_isometrico, addhandler) VALUES
@@ -370,21 +427,33 @@ INSERT IGNORE INTO gstpr_wm_caracteristicas (id_caracteristica, id_elemento_gene
   (122,12,1,3,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
   (160,16,1,1,'Nombre',1,'gstpr_wm_end_remesas','id_end_remesa','cod_end_remesa',1,0,NULL),
   (161,16,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
-  (162,16,1,3,'Soldador',1,'empleados','cod_empleado','nombre_completo',0,0,NULL);
+  (162,16,1,3,'Soldador',1,'empleados','cod_empleado','nombre_completo',0,0,NULL),
+  (40,4,1,1,'Descripcion',2,NULL,NULL,NULL,0,0,NULL),
+  (41,4,1,2,'Cantidad',2,NULL,NULL,NULL,0,0,NULL),
+  (50,5,1,1,'Nombre',1,'gstpr_wm_listas_materiales','id_lista_material','cod_lista_material',1,0,NULL),
+  (51,5,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (130,13,1,1,'Tag',2,NULL,NULL,NULL,0,0,NULL),
+  (131,13,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (140,14,1,1,'Nombre',1,'gstpr_wm_listas_ddcc','id_lista_ddcc','cod_lista_ddcc',1,0,NULL),
+  (141,14,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (150,15,1,1,'Fecha',3,NULL,NULL,NULL,0,0,NULL),
+  (170,17,1,1,'Nombre',1,'gstpr_wm_end_informes','id_end_informe','cod_end_informe',1,0,NULL),
+  (171,17,1,2,'Fecha',3,NULL,NULL,NULL,0,0,NULL);
 
 INSERT IGNORE INTO gstpr_wm_button (id_button, id_elemento_general, name_button, cod_button, addhandler, fila, columna) VALUES
   (1,11,'bt_remesa_pintura','CREAR / AÑADIR','remesa_pintura',0,0),
   (2,12,'bt_remesa_tratamiento_termico','CREAR / AÑADIR','remesa_tratamiento_termico',0,0);
 
 INSERT IGNORE INTO gstpr_wm_menu_principal_form (id_menu, cod_menu, tag_visibles) VALUES
-  (1,'Inicio','0'),(2,'Isometricos','1'),(3,'Tramos','9'),(4,'Fabricacion','1,3,7,9,10'),(5,'Calidad','0');
+  (1,'Inicio','0'),(2,'Isometricos','1'),(3,'Tramos','9'),(4,'Fabricacion','1,3,7,9,10'),(5,'Calidad','0'),(6,'Materiales','0'),(7,'DDCC','0');
 INSERT IGNORE INTO gstpr_wm_menu_submenu_form (id_submenu, id_menu, cod_submenu, tag, image_button, ordinal) VALUES
   (1,1,'Cerrar Asunto',0,'cerrar',0),(2,1,'Cerrar Hoja',0,'x_cerrar',1),(3,1,'Refresh',0,'actualizar',2),(4,1,'Editar',0,'',3),
   (5,2,'Tramear',9,'',0),(6,2,'Duplicar',1,'',1),(7,2,'Subir Documento',0,'boton_up',2),(8,2,'Ver Documento',0,'carpeta',3),
   (9,2,'Descargar Documento',0,'boton_down',4),(10,2,'Cerrar Visor',0,'x_cerrar',5),
   (11,3,'Pintura',11,'',0),(12,3,'Tratamiento Termico',12,'',1),
   (13,4,'Orden de Fabricacion',7,'mas',0),(14,4,'Fabricar',7,'checkverde',1),(15,4,'Gestion Ord. Fabric.',10,'',2),
-  (16,5,'Marcar Requerido',1,'',0),(17,5,'Abrir Remesa',16,'',1);
+  (16,5,'Marcar Requerido',1,'',0),(17,5,'Abrir Remesa',16,'',1),(18,5,'Abrir Informe',17,'',2),
+  (19,6,'Materiales',4,'',0),(20,6,'Lista Material',5,'',1),(21,7,'DDCC',13,'',0),(22,7,'Listado_DDCC',14,'',1),(23,7,'MTO',15,'',2);
 
 -- ==== orden de fabricacion ====
 -- OrdenFabricacionIsometrico and CompararDatosUnion: isometric-area joints and their production, cutting plan, orders.

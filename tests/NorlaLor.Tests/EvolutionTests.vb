@@ -281,4 +281,21 @@ Public Class EvolutionTests
         Ejecutar("DELETE FROM gstpr_gestor_documental WHERE empleado_crear = @p0", emp)
         Ejecutar("DELETE FROM uploads WHERE id_empleado_upload = @p0", emp)
     End Sub
+    <Fact>
+    Public Sub S7_S8_paneles_de_materiales_ddcc_e_informes()
+        Dim f = Abrir()
+        For Each par In {({"Materiales", "Lista Material"}), ({"DDCC", "Listado_DDCC"}), ({"DDCC", "MTO"}), ({"Abrir Informe", ""})}
+            Invocar(f, "asignar_evento_dinamico_submenu_con_tabpage", Ribbon(f, par(0)), EventArgs.Empty)
+            Esperar()
+            Dim sc = f.TCInicio.SelectedTab.Controls.OfType(Of SplitContainer)().First()
+            Assert.False(sc.Panel1Collapsed)
+            Assert.NotNull(sc.Panel2.Controls.OfType(Of DataGridView)().FirstOrDefault())
+            If par(1) <> "" Then
+                Invocar(f, "asignar_evento_dinamico_submenu_sin_tabpage", Ribbon(f, par(1)), EventArgs.Empty)
+                Esperar()
+                Assert.Equal(1, f.ObtenerControles(Of SplitContainer)(sc.Panel1).Where(Function(c) c.Name.EndsWith("crear_panel")).Count())
+            End If
+        Next
+        Assert.Equal({"Inicio", "EVO" & emp & " Materiales", "EVO" & emp & " DDCC", "EVO" & emp & " Informes END"}, f.TCInicio.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray())
+    End Sub
 End Class
