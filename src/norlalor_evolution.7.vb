@@ -132,7 +132,9 @@ Partial Public Class norlalor_evolution
         Return TCInicio.TabPages(TCInicio.SelectedIndex)
     End Function
 
+    ''' <summary>The SplitContainer of the selected data tab (Nothing on the start page).</summary>
     Private Function sc_pestaña() As SplitContainer
+        If TCInicio.SelectedIndex <= 0 Then Return Nothing
         Return pestaña_actual().Controls.OfType(Of SplitContainer)().FirstOrDefault()
     End Function
 
