@@ -298,7 +298,7 @@ WHERE w.fecha_eliminar IS NULL AND id_wps = " & id_wps
             dr.Close()
         Else
             While dr.Read
-                id_proceso = dr.Item("id_proceso_homologacion") & "#" & dr.Item("fecha_realizacion")
+                id_proceso = dr.Item("id_proceso_homologacion")
             End While
             dr.Close()
         End If
@@ -315,8 +315,8 @@ WHERE w.fecha_eliminar IS NULL AND id_wps = " & id_wps
         Dim consultasql As String
         ' A value of -1 for laboratorio, id_wps or delegacion is stored as NULL. fecha_solicitud
         ' and fecha_crear both take the server time.
-        consultasql = "INSERT INTO gstpr_calidad_homol_procesos (nombre_proceso, fecha_solicitud, fecha_realizacion, laboratorio, id_wps, delegacion, empleado_crear, fecha_crear, id_periodo_revision) 
-VALUES (@nombre_proceso, Now(), @fecha_realizacion, " & IIf(laboratorio = -1, "Null", laboratorio) & ", " & IIf(id_wps = -1, "Null", id_wps) & ", 
+        consultasql = "INSERT INTO gstpr_calidad_homol_procesos (nombre_proceso, fecha_solicitud, fecha_realizacion, laboratorio, id_wps, id_pqr, delegacion, empleado_crear, fecha_crear, id_periodo_revision) 
+VALUES (@nombre_proceso, Now(), @fecha_realizacion, " & IIf(laboratorio = -1, "Null", laboratorio) & ", " & IIf(id_wps = -1, "Null", id_wps) & ", " & IIf(id_pqr <= 0, "Null", id_pqr) & ", 
 " & IIf(delegacion = -1, "Null", delegacion) & ", @auth_id, Now(), 4)"
         Dim cmd As New MySqlCommand(consultasql, c.conexion)
         cmd.Parameters.AddWithValue("@nombre_proceso", nombre_proceso)

@@ -34,7 +34,8 @@ Partial Public Class HomologacionSoldador
         AddHandler btndoc_5.Click, AddressOf Button_SubirDocumentacion
         AddHandler btnvisor_5.Click, AddressOf visor_de_documentos
         AddHandler btndown_5.Click, AddressOf Button_DescargarDocumentacion
-        btpqrinf_5.PerformClick()
+        ' Called directly: PerformClick does not raise Click while the form is not yet visible.
+        Seleccionar_informe_end_pqr(btpqrinf_5, EventArgs.Empty)
 
         DtgSoldadores()
     End Sub

@@ -71,7 +71,7 @@ Partial Public Class HomologacionSoldador
 
                     'copiar documentacion a uploads
                     If consultas.ExisteDocumentoEnGestor(ruta_fichero, proceso, "#", 0) <> -1 Then
-                        Dim ins_upds = "UPDATE gstpr_gestor_documental SET fecha_historico = Now() WHERE id_tabla = " & ruta_fichero & " AND id_documento = " & proceso
+                        Dim ins_upds = "UPDATE gstpr_gestor_documental SET fecha_historico = Now() WHERE id_tabla = " & ruta_fichero & " AND id_elemento_general = " & proceso
                         conex.manipuladorDatos(ins_upds)
                     End If
 
@@ -91,7 +91,7 @@ Partial Public Class HomologacionSoldador
                     fs.Close()
 
                     ' insertamos el fichero en el gestor doc
-                    insert_uploads = "INSERT gstpr_gestor_documental (tabla, id_tabla, id_documento, id_upload, hash_doc, empleado_crear, fecha_crear) VALUES ('" & bbd001 & "', " & ruta_fichero & ", " & proceso & ", " & vbCrLf & "                    " & ultimo_id & ", '" & hash_doc & "', " & _auth_id & ", Now())"
+                    insert_uploads = "INSERT gstpr_gestor_documental (tabla, id_tabla, id_elemento_general, id_upload, hash_doc, empleado_crear, fecha_crear) VALUES ('" & bbd001 & "', " & ruta_fichero & ", " & proceso & ", " & vbCrLf & "                    " & ultimo_id & ", '" & hash_doc & "', " & _auth_id & ", Now())"
                     conex.manipuladorDatos(insert_uploads)
 
                     conex.mytrans.Commit()
@@ -130,7 +130,7 @@ Partial Public Class HomologacionSoldador
         End If
     End Function
 
-    Private Function visor_de_documentos(sender As Button, e As EventArgs)
+    Private Sub visor_de_documentos(sender As Button, e As EventArgs)
         Dim bbd001, bbd002, bbd003 As String
         Dim conex As New Conexion
         If conex.isOpen = False Then
@@ -182,7 +182,7 @@ Partial Public Class HomologacionSoldador
         Else
             MsgBox("No hay documento para mostrar")
         End If
-    End Function
+    End Sub
 
     Private Sub Button_DescargarDocumentacion(sender As Button, e As EventArgs)
         Dim bbd001, bbd002, bbd003 As String
@@ -260,7 +260,7 @@ Partial Public Class HomologacionSoldador
                     Dim fecha_renov As String
                     If existeHomolog.Split("_")(0) = 0 Then
                         fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
-                        Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, existeHomolog.Split("_")(3), existeHomolog.Split("_")(4), 1, TextBox6.Text, fecha_renov, 0, id_relacion_soldador_ps_coord_sol, 0)
+                        Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, idwps, idprocesoshomolog, 1, TextBox6.Text, fecha_renov, 0, id_relacion_soldador_ps_coord_sol, 0)
                     Else
                         If MsgBox("La homologacion ya existe, desea modificar los datos", 3) = MsgBoxResult.Yes Then
 
@@ -295,7 +295,7 @@ Partial Public Class HomologacionSoldador
                     Dim fecha_renov As String
                     If existeHomolog.Split("_")(0) = 0 Then
                         fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
-                        Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, existeHomolog.Split("_")(3), existeHomolog.Split("_")(4), 0, TextBox6.Text, "#", 0, id_relacion_soldador_ps_coord_sol, 0)
+                        Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, idwps, idprocesoshomolog, 0, TextBox6.Text, "#", 0, id_relacion_soldador_ps_coord_sol, 0)
                     Else
                         If MsgBox("La homologacion ya existe, desea modificar los datos", 3) = MsgBoxResult.Yes Then
 
@@ -345,7 +345,7 @@ Partial Public Class HomologacionSoldador
         For Each Row_Fila In DTG.SelectedRows
             Dim ID_OBJT As Integer = DTG.Item(0, Row_Fila.Index).Value
 
-            If consultas.GetExisteHomologacionSoldadores(ID_OBJT, ComboBox4.SelectedValue) = 0 Then
+            If consultas.GetExisteHomologacionSoldadores(ID_OBJT, ComboBox5.SelectedValue) = "0" Then
                 Dim result As String = consultas.InsertHomologacionSoldador(1, ID_OBJT, ComboBox4.SelectedValue, ComboBox5.SelectedValue, 0, TextBox6.Text, "#", 0, -1, 0)
             Else
                 MsgBox("La homologacion del soldador " & DTG.Item(1, Row_Fila.Index).Value & " ya existe")

@@ -310,7 +310,6 @@ Partial Public Class HomologacionSoldador
             ' Saving through the sheet saves the whole workbook under the new name in My
             ' Documents. The chosen file is left as it was on disk.
             xlWs.SaveAs(destinof)  'libro con la informacion que se va a modificar que esta en la carpeta destino
-            xlApp.Quit()
             xlWb.Close()
             xlApp.Quit()
         End If

@@ -43,7 +43,7 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
                     resultado = "El isometrico " & cod_isometrico & " ha sido creado"
 
                 Catch ex As Exception
-                    myConexion.mytrans.Commit()
+                    myConexion.mytrans.Rollback()
                     myConexion.cerrarConexion()
                     MsgBox("Error numero: " & Err.Number & Err.Description)
                 End Try
@@ -73,7 +73,7 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
 
                     resultado = "El isometrico " & cod_isometrico & " ha sido modificado"
                 Catch ex As Exception
-                    myConexion.mytrans.Commit()
+                    myConexion.mytrans.Rollback()
                     myConexion.cerrarConexion()
                     MsgBox("Error numero: " & Err.Number & Err.Description)
                 End Try
@@ -87,7 +87,7 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
                     myConexion.cerrarConexion()
                     resultado = "El isometrico " & cod_isometrico & " ha sido anulado"
                 Catch ex As Exception
-                    myConexion.mytrans.Commit()
+                    myConexion.mytrans.Rollback()
                     myConexion.cerrarConexion()
                     MsgBox("Error numero: " & Err.Number & Err.Description)
                 End Try
@@ -95,13 +95,13 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
                 Try
                     myConexion.mytrans = myConexion.conexion.BeginTransaction
                     Dim sql As String = "UPDATE gstpr_iso_isometricos SET id_empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_isometrico = " & id_isometrico
-                    myConexion.mytrans.Commit()
                     myConexion.manipuladorDatos(sql)
+                    myConexion.mytrans.Commit()
 
                     myConexion.cerrarConexion()
                     resultado = "El isometrico " & cod_isometrico & " ha sido eliminado"
                 Catch ex As Exception
-                    myConexion.mytrans.Commit()
+                    myConexion.mytrans.Rollback()
                     myConexion.cerrarConexion()
                     MsgBox("Error numero: " & Err.Number & Err.Description)
                 End Try
@@ -131,7 +131,7 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
 
                     resultado = "El isometrico " & cod_isometrico & " ha sido desanulado"
                 Catch ex As Exception
-                    myConexion.mytrans.Commit()
+                    myConexion.mytrans.Rollback()
                     myConexion.cerrarConexion()
                     resultado = "Error numero: " & Err.Number & Err.Description
                 End Try
@@ -252,10 +252,10 @@ FROM gstpr_iso_union WHERE id_union = " & id_union
                 Try
                     Dim sql As String
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, fecha_crear, 
-id_asunto, id_obra_generica) VALUES ('" & numero_circuito & "', " & IIf(agrupacion_1 = "#", "Null", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "#", "Null", "'" & agrupacion_2 & "'") & ", 
+id_asunto, id_obra_generica, empleado_anular, fecha_anular) VALUES ('" & numero_circuito & "', " & IIf(agrupacion_1 = "#", "Null", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "#", "Null", "'" & agrupacion_2 & "'") & ", 
 " & IIf(presion = "#", "Null", "'" & presion & "'") & ", " & IIf(tipo_prueba = -1, "Null", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "Null", prueba_realizada) & ", 
 " & IIf(fecha_prueba = "#", "Null", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "", "Null", "'" & Observaciones & "'") & ", " & _auth_id & ", Now(), 
-" & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
+" & asunto & ", " & _obra_generica & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
                     myConexion.manipuladorDatos(sql)
                     Dim id_circuito_ultimo As Integer = myConexion.ultimo_id("gstpr_calidad_circuitos")
                     myConexion.cerrarConexion()
@@ -511,7 +511,7 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
 
             Return ultimo_id
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -539,7 +539,7 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
 
             Return ultimo_id
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -564,7 +564,7 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
 
             Return ultimo_id
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -853,7 +853,7 @@ VALUES (" & id_tipo_ensayo & ", " & id_informe & ", " & id_union & ", " & result
 
             Return resultado_sql
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -881,7 +881,7 @@ VALUES (" & id_tipo_ensayo & ", " & id_informe & ", " & id_union & ", " & result
 
             Return id_resultado_ensayo
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -916,7 +916,7 @@ WHERE id_union = " & id_union & " AND id_cod_repeticion IS NULL AND fecha_elimin
             myConexion.cerrarConexion()
 
         Catch ex As Exception
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try
@@ -1295,7 +1295,7 @@ Null, id_union_critica, id_tipo_conexion FROM gstpr_iso_union WHERE id_union = "
 
         Catch ex As Exception
             id_isometrico_resultado = -1
-            myConexion.mytrans.Commit()
+            myConexion.mytrans.Rollback()
             myConexion.cerrarConexion()
             MsgBox("Error numero: " & Err.Number & Err.Description)
         End Try

@@ -13,8 +13,9 @@ Partial Public Class NorlalorWeldingBook
         AddHandler btndown_1.Click, AddressOf Button_DescargarDocumentacion
 
         ' Opens the screen on the isometric view. This runs Seleccionar_Isometrico and loads its
-        ' grid before Button2's caption is set.
-        Button1.PerformClick()
+        ' grid before Button2's caption is set. The handler is called directly: PerformClick does
+        ' not raise Click while the form is not yet visible.
+        Seleccionar_Isometrico(Button1, EventArgs.Empty)
         Button2.Text = asunto_
     End Sub
 

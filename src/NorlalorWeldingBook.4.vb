@@ -431,7 +431,7 @@ Partial Public Class NorlalorWeldingBook
 
                 SplitContainer27.Visible = True
                 Dim Configurar_Uniones_bt1_0 = New Button With {
-                    .Name = "Configurar_Uniones_bt1_0",
+                    .Name = "Configurar_Uniones_Tie_in_0",
                     .Text = "Tie_in",
                     .Dock = DockStyle.Fill,
                     .Margin = New Padding(1)

@@ -513,7 +513,7 @@ Partial Class NorlalorWeldingBook
                 cofigurar_TipoConexionUnion = -1
             ElseIf sender.Name.Contains("UnionCritica") Then
                 cofigurar_UnionCritica = -1
-            ElseIf sender.Name.Contains("observaciones") Then
+            ElseIf sender.Name.Contains("Observaciones") Then
                 cofigurar_observaciones = -1
             End If
         End If

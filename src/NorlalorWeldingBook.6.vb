@@ -63,8 +63,9 @@ Partial Public Class NorlalorWeldingBook
         remesa_cb_laboratorio.ValueMember = "codigo"
         remesa_cb_laboratorio.SelectedValue = True
         ' Attached after the data source is bound, so the selection changes made by binding do not
-        ' call laboratorio.
+        ' call laboratorio; the lab preselected by binding is stored by calling it once.
         AddHandler remesa_cb_laboratorio.SelectedIndexChanged, AddressOf laboratorio
+        laboratorio(remesa_cb_laboratorio, EventArgs.Empty)
         Dim remesa_cb_remesas As New ComboBox
         remesa_cb_remesas.Name = "remesa_cb_remesas"
         remesa_cb_remesas.Dock = DockStyle.Fill
@@ -77,6 +78,7 @@ Partial Public Class NorlalorWeldingBook
         remesa_cb_remesas.ValueMember = "codigo"
         ' Attached after binding for the same reason as the lab combo.
         AddHandler remesa_cb_remesas.SelectedIndexChanged, AddressOf remesa_laboratorio
+        remesa_laboratorio(remesa_cb_remesas, EventArgs.Empty)
         Dim lab_lb2 As New Label
         ' All controls are created up front because the placement code below adds most of them in
         ' either mode.
@@ -456,8 +458,8 @@ Partial Public Class NorlalorWeldingBook
     End Sub
     Private Sub Bt_imprimir_informe(sender As Button, e As EventArgs)
         Dim exp As New Exportar(id_asunto_, _auth_id, id_cliente_)
-        ' Exports the currently selected batch under the same file name as the batch button uses.
-        exp.imprimir_remesa(Txt_Remesa_laboratorio, Id_Remesa_laboratorio)
-        MsgBox("La remesa ya está disponible en mis documentos con el nombre remesa_calidad_" + Txt_Remesa_laboratorio + ".xlsx")
+        ' The report is printed from its batch's joints, under the report's own name.
+        exp.imprimir_remesa(Txt_Informe_laboratorio, Id_Remesa_laboratorio)
+        MsgBox("El informe ya está disponible en mis documentos con el nombre remesa_calidad_" + Txt_Informe_laboratorio + ".xlsx")
     End Sub
 End Class

@@ -86,9 +86,8 @@ Partial Public Class NorlalorWeldingBook
             Case "soldador2"
                 pr_soldador2 = idselect
             Case "eliminarproduccion"
-                ' This is set to 1 on both switching on and switching off, and nothing here resets
-                ' it.
-                eliminarproduccion = 1
+                ' 1 while the button is on, -1 once it is switched off again.
+                eliminarproduccion = If(sender.Name.Contains("_1"), 1, -1)
 
         End Select
 
@@ -137,7 +136,7 @@ Partial Public Class NorlalorWeldingBook
                 pr_colada1 = idselect
             Case "Colada2"
                 pr_colada2 = idselect
-            Case "Coladamporte"
+            Case "Coladamaporte"
                 pr_coladamaporte = idselect
             Case "WPS"
                 pr_wps = idselect
