@@ -54,7 +54,8 @@ CREATE TABLE IF NOT EXISTS relacion_empleado_delegacion (
 
 -- ==== welding book and welder qualification ====
 -- NorlalorWeldingBook, HomologacionSoldador and their query/insert classes. Each table is also completed column by
--- column, since other areas create some of them.
+-- column, since other areas create some of them. The circuit list (GetDesgloseIsometricos) reads the drawing columns
+-- from gstpr_calidad_circuitos too, so that table carries them (empty).
 CREATE TABLE IF NOT EXISTS gstpr_iso_isometricos (
   id_isometrico INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   cod_isometrico VARCHAR(150) NULL,
@@ -409,10 +410,10 @@ ALTER TABLE gstpr_iso_material
   ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_iso_materiales_end (
   id_materiales_porcentaje_end INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  material_end VARCHAR(100) NULL
+  materiales_end VARCHAR(50) NULL
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_iso_materiales_end
-  ADD COLUMN IF NOT EXISTS material_end VARCHAR(100) NULL;
+  ADD COLUMN IF NOT EXISTS materiales_end VARCHAR(50) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_iso_diametros (
   id_diametro INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   diametro_pulgadas VARCHAR(20) NULL,
@@ -556,6 +557,19 @@ ALTER TABLE gstpr_calidad_coeficientes_equivalentes
 CREATE TABLE IF NOT EXISTS gstpr_calidad_circuitos (
   id_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   numero_circuito VARCHAR(100) NULL,
+  id_isometrico INT NULL,
+  cod_isometrico VARCHAR(150) NULL,
+  id_diametro INT NULL,
+  id_system INT NULL,
+  id_unidad INT NULL,
+  id_modulo INT NULL,
+  id_linea INT NULL,
+  id_hoja INT NULL,
+  id_categoria INT NULL,
+  id_servicio INT NULL,
+  id_especificacion INT NULL,
+  id_material INT NULL,
+  plano VARCHAR(200) NULL,
   agrupacion_01 VARCHAR(100) NULL,
   agrupacion_02 VARCHAR(100) NULL,
   presion VARCHAR(50) NULL,
@@ -577,6 +591,19 @@ CREATE TABLE IF NOT EXISTS gstpr_calidad_circuitos (
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_calidad_circuitos
   ADD COLUMN IF NOT EXISTS numero_circuito VARCHAR(100) NULL,
+  ADD COLUMN IF NOT EXISTS id_isometrico INT NULL,
+  ADD COLUMN IF NOT EXISTS cod_isometrico VARCHAR(150) NULL,
+  ADD COLUMN IF NOT EXISTS id_diametro INT NULL,
+  ADD COLUMN IF NOT EXISTS id_system INT NULL,
+  ADD COLUMN IF NOT EXISTS id_unidad INT NULL,
+  ADD COLUMN IF NOT EXISTS id_modulo INT NULL,
+  ADD COLUMN IF NOT EXISTS id_linea INT NULL,
+  ADD COLUMN IF NOT EXISTS id_hoja INT NULL,
+  ADD COLUMN IF NOT EXISTS id_categoria INT NULL,
+  ADD COLUMN IF NOT EXISTS id_servicio INT NULL,
+  ADD COLUMN IF NOT EXISTS id_especificacion INT NULL,
+  ADD COLUMN IF NOT EXISTS id_material INT NULL,
+  ADD COLUMN IF NOT EXISTS plano VARCHAR(200) NULL,
   ADD COLUMN IF NOT EXISTS agrupacion_01 VARCHAR(100) NULL,
   ADD COLUMN IF NOT EXISTS agrupacion_02 VARCHAR(100) NULL,
   ADD COLUMN IF NOT EXISTS presion VARCHAR(50) NULL,

@@ -1278,6 +1278,7 @@ FROM gstpr_iso_isometricos WHERE id_isometrico = " & id_isometrico
             sql = "SELECT u.id_union FROM gstpr_iso_union AS u WHERE u.fecha_eliminar IS NULL AND u.id_isometrico = " & id_isometrico
 
             Dim dad As New MySqlConnector.MySqlDataAdapter(sql, myConexion.conexion)
+            dad.SelectCommand.Transaction = myConexion.mytrans
             UnionesIsometricoDuplicado.Clear()
             dad.Fill(UnionesIsometricoDuplicado)
 

@@ -271,7 +271,6 @@ salir_sin_crear_colada:
 
         dtg_uniones.Name = "dtg_isometrico_calidad"
 
-        dtg_uniones.DataSource = oBindingSource_uniones
         Me.TableLayoutPanel9.Controls.Add(dtg_uniones, 0, 0)
         ' Spans both rows of the panel so the grid fills column 0 on its own.
         TableLayoutPanel9.SetRowSpan(dtg_uniones, 2)
@@ -313,6 +312,8 @@ salir_sin_crear_colada:
                 dtg_uniones.Columns.Add(col_oculta)
             End If
         Next
+        ' Bound once its columns exist: a grid bound before its columns are added keeps no rows.
+        dtg_uniones.DataSource = oBindingSource_uniones
         dtg_uniones.AllowUserToAddRows = False
     End Sub
     Private Sub dgv_CellFormatting_calidad(sender As Object, e As DataGridViewCellFormattingEventArgs)

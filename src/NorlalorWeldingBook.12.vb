@@ -55,8 +55,10 @@ Partial Public Class NorlalorWeldingBook
     ''' </summary>
     Private Sub desplegar_datos_zona2(sender As DataGridView, e As DataGridViewCellMouseEventArgs)
         If e.RowIndex < 0 Then Exit Sub
-        TextBox4.Text = sender.Rows(e.RowIndex).Cells(0).Value.ToString
-        TextBox1.Text = sender.Rows(e.RowIndex).Cells(1).Value.ToString
+        ' The circuit list also carries the (empty) drawing columns first, so circuits are read by name.
+        Dim fila As DataGridViewRow = sender.Rows(e.RowIndex)
+        TextBox4.Text = If(btn_seleccionado = 5, fila.Cells("id_circuito"), fila.Cells(0)).Value.ToString
+        TextBox1.Text = If(btn_seleccionado = 5, fila.Cells("numero_circuito"), fila.Cells(1)).Value.ToString
         quitar_objetos_de_uniones(0, 1, 0, 0, 1, 0, 0)
         Select Case btn_seleccionado
             Case 1

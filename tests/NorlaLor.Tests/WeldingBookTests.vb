@@ -1,0 +1,328 @@
+Imports NorlaLor
+
+''' <summary>
+''' The welding book (NorlalorWeldingBook), opened as the shortcuts panel opens it: its default instance with the fields
+''' of NorlalorWeldingBook.vb:31-42 set. Each test makes its own asunto and removes what it made.
+''' </summary>
+Public Class WeldingBookTests
+    Implements IDisposable
+
+    Private ReadOnly idAsunto As Integer
+    Private ReadOnly nombreAsunto As String = "WB-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private Const Usuario As String = "4711"
+
+    Public Sub New()
+        Preparar()
+        Ejecutar("INSERT INTO asuntos (asunto) VALUES (@p0)", nombreAsunto)
+        idAsunto = CInt(Valor("SELECT id_asunto FROM asuntos WHERE asunto = @p0", nombreAsunto))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CerrarTodo()
+        Dim isos = "SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = " & idAsunto
+        Ejecutar("DELETE FROM gstpr_calidad_resultados_ensayos WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN (" & isos & "))")
+        Ejecutar("DELETE FROM gstpr_calidad_datos_remesa WHERE id_isometrico IN (" & isos & ")")
+        Ejecutar("DELETE FROM gstpr_iso_produccion WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN (" & isos & "))")
+        Ejecutar("DELETE FROM gstpr_iso_union WHERE id_isometrico IN (" & isos & ")")
+        Ejecutar("DELETE FROM gstpr_iso_revision WHERE id_isometrico IN (" & isos & ")")
+        Ejecutar("DELETE FROM gstpr_iso_isometricos WHERE id_asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_calidad_remesas WHERE id_asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_iso_informe WHERE asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_calidad_coladas WHERE asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_iso_linea WHERE id_asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_iso_material WHERE id_asunto = @p0", idAsunto)
+        Ejecutar("DELETE FROM gstpr_iso_materiales_end WHERE materiales_end = @p0", nombreAsunto)
+        Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", idAsunto)
+    End Sub
+
+    Private Function Abrir() As NorlalorWeldingBook
+        Dim f = Formularios.NorlalorWeldingBook
+        f._auth_id = Usuario
+        f._permisos = New ArrayList
+        f.asunto_ = nombreAsunto
+        f.cliente_ = "Cliente"
+        f.contrato_ = "C-1"
+        f.id_asunto_ = idAsunto
+        f.id_cliente_ = 1
+        f.N_ot_ = 0
+        f.id_acceso = 0
+        f.id_ObraGenerica = 1
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    Private Function Isometrico(cod As String) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_asunto, id_obra_generica, plano, fecha_creacion) VALUES (@p0, @p1, 1, 'P-1', Now())", cod, idAsunto)
+        Dim id = CInt(Valor("SELECT MAX(id_isometrico) FROM gstpr_iso_isometricos WHERE cod_isometrico = @p0", cod))
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 0, Now())", id)
+        Return id
+    End Function
+
+    Private Function Union(idIso As Integer, cod As String) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_union (cod_union, id_isometrico, fecha_creacion) VALUES (@p0, @p1, Now())", cod, idIso)
+        Return CInt(Valor("SELECT MAX(id_union) FROM gstpr_iso_union WHERE id_isometrico = @p0", idIso))
+    End Function
+
+    ''' <summary>A joint with a material that has an NDT material (id_material_end), a joint type and a zone: the END and
+    ''' production grids list only such joints.</summary>
+    Private Function UnionCompleta(idIso As Integer, cod As String) As Integer
+        Dim u = Union(idIso, cod)
+        Ejecutar("INSERT IGNORE INTO gstpr_iso_materiales_end (id_materiales_porcentaje_end, materiales_end) VALUES (@p0, @p1)", idAsunto, nombreAsunto)
+        Dim matEnd = idAsunto
+        Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end, id_asunto) VALUES (@p0, @p1, @p2)", nombreAsunto, matEnd, idAsunto)
+        Dim mat = CInt(Valor("SELECT MAX(id_material) FROM gstpr_iso_material WHERE id_asunto = @p0", idAsunto))
+        Ejecutar("UPDATE gstpr_iso_union SET id_material = @p0, id_tipo_union = 1, id_zona_trabajo = 1 WHERE id_union = @p1", mat, u)
+        Return u
+    End Function
+
+    Private Shared Function Rejilla(panel As Control) As DataGridView
+        Return panel.Controls.OfType(Of DataGridView)().Last()
+    End Function
+
+    <Fact>
+    Public Sub WB1_abrir_el_libro_muestra_los_isometricos_del_asunto()
+        Isometrico("ISO-A")
+        Dim f = Abrir()
+        Dim lista = Rejilla(f.TableLayoutPanel7)
+        Assert.Equal({"ISO-A"}, lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("cod_isometrico").Value.ToString).ToArray())
+        Assert.Equal(nombreAsunto, f.Button2.Text)
+        Assert.Equal(Color.PaleGreen, f.Button1.BackColor)
+    End Sub
+
+    Private Shared Function Boton(raiz As Control, nombre As String) As Button
+        For Each c As Control In raiz.Controls
+            If TypeOf c Is Button AndAlso c.Name = nombre Then Return CType(c, Button)
+            Dim b = Boton(c, nombre)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function Control(Of T As Control)(raiz As Control, nombre As String) As T
+        For Each c As Control In raiz.Controls
+            If TypeOf c Is T AndAlso c.Name = nombre Then Return CType(c, T)
+            Dim b = Control(Of T)(c, nombre)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Sub DobleClic(f As NorlalorWeldingBook, metodo As String, dgv As DataGridView, fila As Integer)
+        Invocar(f, metodo, dgv, New DataGridViewCellMouseEventArgs(1, fila, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+        Esperar()
+    End Sub
+
+    <Fact>
+    Public Sub WB8_anadir_un_isometrico()
+        Dim f = Abrir()
+        f.TextBox5.Text = "ISO-NUEVO"
+        f.TextBox8.Text = "0"
+        f.TextBox9.Text = "PL-9"
+        f.Button15.PerformClick()
+        Esperar()
+        Assert.Equal({"El isometrico ISO-NUEVO ha sido creado"}, Mensajes.ToArray())
+        Assert.Equal("PL-9", Valor("SELECT plano FROM gstpr_iso_isometricos WHERE cod_isometrico = 'ISO-NUEVO' AND id_asunto = @p0", idAsunto))
+        Assert.Equal(1, Rejilla(f.TableLayoutPanel7).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub WB4_vista_circuito_y_nuevo_circuito_del_asunto()
+        Dim f = Abrir()
+        f.Button17.PerformClick()
+        Esperar()
+        f.TextBox5.Text = "CIR-01"
+        f.TextBox9.Text = "10 bar"
+        f.Button15.PerformClick()
+        Esperar()
+        Assert.Equal({"El circuito CIR-01 ha sido creado"}, Mensajes.ToArray())
+        Assert.Equal("10 bar", Valor("SELECT presion FROM gstpr_calidad_circuitos WHERE numero_circuito = 'CIR-01' AND id_asunto = @p0", idAsunto))
+        Assert.Equal({"CIR-01"}, Rejilla(f.TableLayoutPanel7).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("numero_circuito").Value.ToString).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WB3_vista_union_muestra_las_uniones_del_primer_isometrico()
+        Dim iso = Isometrico("ISO-U")
+        Union(iso, "2") : Union(iso, "1")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Assert.Equal(iso.ToString, f.TextBox4.Text)
+        Assert.Equal({"1", "2"}, Rejilla(f.TableLayoutPanel5).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("cod_union").Value.ToString).ToArray())
+        Assert.NotNull(Boton(f.SplitContainer13, "btn1_0_marcar_end"))
+    End Sub
+
+    <Fact>
+    Public Sub WB6_doble_clic_abre_el_isometrico_y_sus_uniones()
+        Dim iso = Isometrico("ISO-D")
+        Union(iso, "7")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        Assert.Equal("ISO-D", f.TextBox5.Text)
+        Assert.Equal("P-1", f.TextBox9.Text)
+        Assert.Equal(iso.ToString, f.TextBox6.Text)
+        Assert.Equal("7", Rejilla(f.TableLayoutPanel9).Rows(0).Cells("cod_union").Value.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub WB7_doble_clic_en_una_union_la_abre()
+        Dim iso = Isometrico("ISO-J")
+        Dim u = Union(iso, "5")
+        Ejecutar("UPDATE gstpr_iso_union SET Tie_in = 'T-5' WHERE id_union = @p0", u)
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        DobleClic(f, "datos_individuales_union", Rejilla(f.TableLayoutPanel9), 0)
+        Assert.Equal("5", f.TextBox5.Text)
+        Assert.Equal(u.ToString, f.TextBox6.Text)
+        Assert.Equal("T-5", f.TextBox9.Text)
+    End Sub
+
+    <Fact>
+    Public Sub WB9_anular_un_isometrico()
+        Dim iso = Isometrico("ISO-AN")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        f.Button19.PerformClick()
+        Esperar()
+        Assert.Equal({"El isometrico ISO-AN ha sido anulado"}, Mensajes.ToArray())
+        Assert.False(IsDBNull(Valor("SELECT fecha_anular FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
+    Public Sub WB10_eliminar_un_isometrico()
+        Dim iso = Isometrico("ISO-EL")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        f.Button18.PerformClick()
+        Esperar()
+        Assert.Equal({"El isometrico ISO-EL ha sido eliminado"}, Mensajes.ToArray())
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+        Assert.Equal(0, Rejilla(f.TableLayoutPanel7).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub WB12_anadir_una_linea_a_la_lista()
+        Dim f = Abrir()
+        f.ComboBox6.Text = "LIN-NUEVA"
+        f.Button31.PerformClick()
+        Esperar()
+        Dim id = Valor("SELECT id_linea FROM gstpr_iso_linea WHERE linea = 'LIN-NUEVA' AND id_asunto = @p0", idAsunto)
+        Assert.NotNull(id)
+        Assert.Equal(CInt(id), CInt(f.ComboBox6.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub WB13_duplicar_un_isometrico_con_sus_uniones()
+        Dim iso = Isometrico("ISO-OR")
+        Union(iso, "1") : Union(iso, "2")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        f.TextBox11.Text = "ISO-COPIA"
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal({"El isométrico ISO-COPIA se ha generado correctamente"}, Mensajes.ToArray())
+        Assert.Equal(2L, CLng(Valor("SELECT COUNT(*) FROM gstpr_iso_union u JOIN gstpr_iso_isometricos i ON i.id_isometrico = u.id_isometrico WHERE i.cod_isometrico = 'ISO-COPIA' AND i.id_asunto = @p0", idAsunto)))
+    End Sub
+
+    <Fact>
+    Public Sub WB14_crear_uniones_en_bloque()
+        Dim iso = Isometrico("ISO-M")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Dim cantidad = Control(Of TextBox)(f.TableLayoutPanel11, "uniones_a_crear")
+        Dim inicial = Control(Of TextBox)(f.TableLayoutPanel11, "num_inicial")
+        cantidad.Text = "3" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", cantidad, EventArgs.Empty)
+        inicial.Text = "10" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", inicial, EventArgs.Empty)
+        Boton(f.TableLayoutPanel11, "Crear_Uniones").PerformClick()
+        Esperar()
+        Assert.Equal({"Se han creado 3 uniones, desde la 10 hasta la 12"}, Mensajes.ToArray())
+        Assert.Equal({"10", "11", "12"}, Filas("SELECT cod_union FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY id_union", iso).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WB15_configurar_el_tie_in_de_las_uniones_seleccionadas()
+        Dim iso = Isometrico("ISO-C")
+        Dim u1 = Union(iso, "1"), u2 = Union(iso, "2")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Boton(f.TableLayoutPanel2, "Configurar_Uniones_Tie_in_0").PerformClick()
+        f.TextBox9.Text = "TIE-9"
+        Dim grid = Rejilla(f.TableLayoutPanel9)
+        grid.ClearSelection()
+        grid.Rows(0).Selected = True : grid.Rows(1).Selected = True
+        Boton(f.TableLayoutPanel2, "btn_cod_union").PerformClick()
+        Esperar()
+        Assert.Equal({"Se han configurado 2 uniones"}, Mensajes.ToArray())
+        Assert.Equal({"1|TIE-9", "2|TIE-9"}, Filas("SELECT CONCAT(cod_union, '|', IFNULL(Tie_in, '')) FROM gstpr_iso_union WHERE id_isometrico = @p0 AND fecha_eliminar IS NULL ORDER BY cod_union", iso).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+    End Sub
+
+    Private Function AbrirFabricacion(iso As Integer) As NorlalorWeldingBook
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Boton(f.SplitContainer13, "btn1_produccion").PerformClick()
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub WB17_crear_una_colada_de_material()
+        Dim iso = Isometrico("ISO-COL")
+        Union(iso, "1")
+        Dim f = AbrirFabricacion(iso)
+        Respuesta = DialogResult.Yes
+        Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Colada1").Text = "COLADA-77"
+        Boton(f.TableLayoutPanel5, "btn_crear_colada").PerformClick()
+        Esperar()
+        Assert.Equal({"Va a crear una remesa de materiales para soldar, continuar?", "la colada se ha añadido"}, Mensajes.ToArray())
+        Assert.Equal(0, CInt(Valor("SELECT tipo_colada FROM gstpr_calidad_coladas WHERE colada = 'COLADA-77' AND asunto = @p0", idAsunto)))
+    End Sub
+
+    <Fact>
+    Public Sub WB16_fabricacion_guarda_la_colada_de_la_union()
+        Dim iso = Isometrico("ISO-FAB")
+        Dim u = UnionCompleta(iso, "1")
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('COL-F', 0, @p0)", idAsunto)
+        Dim colada = CInt(Valor("SELECT id_colada FROM gstpr_calidad_coladas WHERE colada = 'COL-F' AND asunto = @p0", idAsunto))
+        Dim f = AbrirFabricacion(iso)
+        Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Colada1").SelectedValue = colada
+        Boton(f.TableLayoutPanel5, "btn_Colada1_0").PerformClick()
+        Invocar(f, "guardar_produccion_union", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(1, 0))
+        Esperar()
+        Assert.Equal(colada, CInt(Valor("SELECT id_colada1 FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u)))
+        Assert.Equal("COL-F", Rejilla(f.TableLayoutPanel9).Rows(0).Cells("colada1").Value.ToString)
+    End Sub
+
+    Private Function AbrirCalidad(iso As Integer, nombre As String) As NorlalorWeldingBook
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Boton(f.SplitContainer13, nombre).PerformClick()
+        Esperar()
+        Return f
+    End Function
+
+    Private Sub ClicEnd(f As NorlalorWeldingBook, columna As Integer)
+        Invocar(f, "añadir_evento_dgv_calidad", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(columna, 0))
+        Esperar()
+    End Sub
+
+    <Fact>
+    Public Sub WB18_marcar_un_end_requerido()
+        Dim iso = Isometrico("ISO-END")
+        Dim u = UnionCompleta(iso, "1")
+        Dim f = AbrirCalidad(iso, "btn1_0_marcar_end")
+        ClicEnd(f, 2)
+        Dim fila = Filas("SELECT d.requerida, d.id_tipo_ensayo, r.remesa FROM gstpr_calidad_datos_remesa d JOIN gstpr_calidad_remesas r ON r.id_remesa = d.remesa WHERE d.id_union = @p0 AND d.fecha_eliminacion IS NULL", u)
+        Assert.Equal(1, fila.Rows.Count)
+        Assert.Equal("1", fila.Rows(0)("requerida").ToString)
+        Assert.Equal(1, CInt(fila.Rows(0)("id_tipo_ensayo")))
+        Assert.Equal("requerido " & nombreAsunto, fila.Rows(0)("remesa").ToString)
+        Assert.Equal("Requerido", Rejilla(f.TableLayoutPanel9).Rows(0).Cells(2).Value.ToString)
+    End Sub
+
+End Class
