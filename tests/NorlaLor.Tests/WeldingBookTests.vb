@@ -33,6 +33,8 @@ Public Class WeldingBookTests
         Ejecutar("DELETE FROM gstpr_iso_linea WHERE id_asunto = @p0", idAsunto)
         Ejecutar("DELETE FROM gstpr_iso_material WHERE id_asunto = @p0", idAsunto)
         Ejecutar("DELETE FROM gstpr_iso_materiales_end WHERE materiales_end = @p0", nombreAsunto)
+        Ejecutar("DELETE FROM gstpr_calidad_laboratorios WHERE laboratorio = @p0", nombreAsunto)
+        Ejecutar("DELETE FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", nombreAsunto)
         Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", idAsunto)
     End Sub
 
@@ -323,6 +325,88 @@ Public Class WeldingBookTests
         Assert.Equal(1, CInt(fila.Rows(0)("id_tipo_ensayo")))
         Assert.Equal("requerido " & nombreAsunto, fila.Rows(0)("remesa").ToString)
         Assert.Equal("Requerido", Rejilla(f.TableLayoutPanel9).Rows(0).Cells(2).Value.ToString)
+    End Sub
+
+    Private Function Laboratorio() As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_laboratorios (laboratorio) VALUES (@p0)", nombreAsunto)
+        Return CInt(Valor("SELECT MAX(id_laboratorio) FROM gstpr_calidad_laboratorios WHERE laboratorio = @p0", nombreAsunto))
+    End Function
+
+    ''' <summary>A batch of the asunto with test 1 (RxATT) of the joint in it, as "Marcar END" and "Gestión Remesas" leave it.</summary>
+    Private Function RemesaConEnsayo(nombre As String, lab As Integer, iso As Integer, u As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_remesas (remesa, fecha_ensayo, id_asunto, id_obra_generica, id_laboratorio) VALUES (@p0, CURDATE(), @p1, 1, @p2)", nombre, idAsunto, If(lab = 0, CObj(DBNull.Value), lab))
+        Dim remesa = CInt(Valor("SELECT MAX(id_remesa) FROM gstpr_calidad_remesas WHERE id_asunto = @p0", idAsunto))
+        Ejecutar("INSERT INTO gstpr_calidad_datos_remesa (remesa, id_isometrico, id_union, id_tipo_ensayo, requerida, fecha_crear) VALUES (@p0, @p1, @p2, 1, '1', Now())", remesa, iso, u)
+        Return remesa
+    End Function
+
+    <Fact>
+    Public Sub WB19_crear_una_remesa_y_pasarle_un_end()
+        Dim iso = Isometrico("ISO-REM")
+        Dim u = UnionCompleta(iso, "1")
+        RemesaConEnsayo("requerido " & nombreAsunto, 0, iso, u)
+        Dim lab = Laboratorio()
+        Dim f = AbrirCalidad(iso, "btn1_1_remesa")
+        Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio").SelectedValue = lab
+        Boton(f.TableLayoutPanel5, "btn_vent_mañana").PerformClick()
+        Boton(f.TableLayoutPanel5, "btn_remesa_crear").PerformClick()
+        Esperar()
+        Dim nombre = nombreAsunto.Substring(0, 3) & Date.Today.ToString("yyMMdd") & "_Mañana"
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1 AND id_laboratorio = @p2", nombre, idAsunto, lab))
+        ClicEnd(f, 2)
+        Assert.Equal(remesa, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", u)))
+        Assert.Equal(nombre, Rejilla(f.TableLayoutPanel9).Rows(0).Cells(2).Value.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub WB20_crear_un_informe_y_anotar_el_resultado()
+        Dim iso = Isometrico("ISO-INF")
+        Dim u = UnionCompleta(iso, "1")
+        Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, placas) VALUES (@p0, 2)", nombreAsunto)
+        Ejecutar("UPDATE gstpr_iso_union SET id_diametro = (SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0) WHERE id_union = @p1", nombreAsunto, u)
+        Dim lab = Laboratorio()
+        Dim remesa = RemesaConEnsayo("LAB-R1", lab, iso, u)
+        Dim f = AbrirCalidad(iso, "btn1_2_informe")
+        Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio").SelectedValue = lab
+        Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_informes").Text = "INF-20"
+        Boton(f.TableLayoutPanel5, "btn_remesa_crear").PerformClick()
+        Esperar()
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE informe = 'INF-20' AND asunto = @p0 AND id_remesa = @p1 AND id_laboratorio = @p2", idAsunto, remesa, lab))
+        ClicEnd(f, 2)
+        Dim r = Filas("SELECT id_informe, Resultado, liberado, placas FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", u).Rows(0)
+        Assert.Equal({informe, 1, 1, 2}, {CInt(r(0)), CInt(r(1)), CInt(r(2)), CInt(r(3))})
+        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", u)))
+        Assert.Equal("Realizado", Rejilla(f.TableLayoutPanel9).Rows(0).Cells(2).Value.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub WB21_ver_las_uniones_de_una_remesa()
+        Dim iso = Isometrico("ISO-VER")
+        Dim u1 = UnionCompleta(iso, "1")
+        UnionCompleta(iso, "2")
+        RemesaConEnsayo("LAB-V1", 0, iso, u1)
+        Dim f = AbrirCalidad(iso, "btn1_1_remesa")
+        Assert.Equal(2, Rejilla(f.TableLayoutPanel9).Rows.Count)
+        Boton(f.TableLayoutPanel5, "btn_remesa_ver").PerformClick()
+        Esperar()
+        Dim grid = Rejilla(f.TableLayoutPanel9)
+        Assert.Equal({"1"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WB25_resultado_de_la_prueba_del_circuito()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica) VALUES ('CIR-P', @p0, 1)", idAsunto)
+        Dim f = Abrir()
+        f.Button17.PerformClick()
+        Esperar()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        Assert.Equal("CIR-P", f.TextBox5.Text)
+        Dim aceptada = Boton(f.TableLayoutPanel11, "btn_prueba_pasada")
+        aceptada.PerformClick()
+        Assert.Equal(Color.PaleGreen, aceptada.BackColor)
+        f.Button15.PerformClick()
+        Esperar()
+        Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE numero_circuito = 'CIR-P' AND id_asunto = @p0 ORDER BY id_circuito DESC LIMIT 1", idAsunto)))
     End Sub
 
 End Class
