@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class categoria_cliente
+Partial Class Tipo_mo_solvirel
     Inherits System.Windows.Forms.Form
 
     'Form reemplaza a Dispose para limpiar la lista de componentes.
@@ -176,7 +176,7 @@ Partial Class categoria_cliente
         Me.CheckBox3.Text = "Ultimo Día en Obra"
         Me.CheckBox3.UseVisualStyleBackColor = True
         '
-        'categoria_cliente
+        'Tipo_mo_solvirel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -198,7 +198,7 @@ Partial Class categoria_cliente
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.ComboBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
-        Me.Name = "categoria_cliente"
+        Me.Name = "Tipo_mo_solvirel"
         Me.Text = "categoria_cliente"
         Me.ResumeLayout(False)
         Me.PerformLayout()

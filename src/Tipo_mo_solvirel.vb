@@ -1,6 +1,6 @@
 Imports MySqlConnector
 
-Public Class categoria_cliente
+Public Class Tipo_mo_solvirel
     Dim cnx As Conexion = New Conexion
     Dim lect As MySqlDataReader
     Public _auth_id As String
@@ -8,14 +8,13 @@ Public Class categoria_cliente
 
     Public tabla_empleado As DataTable
     Public id_cliente_ As Integer
-    Public fecha As String
     Public obra_generica As Integer
 
     ''' <summary>
-    ''' The caller must set tabla_empleado, id_cliente_, fecha and obra_generica before the form
+    ''' The caller must set tabla_empleado, id_cliente_, DateTimePicker9 (entry date) and obra_generica before the form
     ''' loads. tabla_empleado must have "nombre" and "idnombre" columns.
     ''' </summary>
-    Private Sub categoria_cliente_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Tipo_mo_solvirel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargar_categorias_cliente(ComboBox1)
         cargar_tipo_indirecto(ComboBox3)
 
@@ -154,6 +153,7 @@ grabar_norravex= '" & grabar_norravex & "' WHERE id_empleados= " & ComboBox2.Sel
             entra_en_obra()
             CheckBox1.Checked = False
         End If
+        guardar_tipo_mo_indirecto_salida()
 
         tabla_empleado.Rows.Remove(elemento_borrar)
 
@@ -168,19 +168,8 @@ grabar_norravex= '" & grabar_norravex & "' WHERE id_empleados= " & ComboBox2.Sel
 
     Private Sub entra_en_obra()
         Dim id_empleado As Integer = ComboBox2.SelectedValue
-        Dim partes As String() = fecha.Split("/")
-        Dim mes As String
-        Dim dia As String
-        Dim ano As String
-        Dim fecha_obra As Date
+        Dim fecha_obra As Date = DateTimePicker9.Value
         Dim sSQL As String
-
-        mes = fecha.Split("/")(0)
-        dia = Format(fecha.Split("/")(1), "00")
-        ano = Format(fecha.Split("/")(2), "00")
-        ' The date is converted with the current culture, and the SQL reads it back as '%d/%m/%Y',
-        ' so the short date format must be day/month/year.
-        fecha_obra = fecha
 
         If cnx.isOpen = False Then
             cnx.abrirConexion()
@@ -199,6 +188,26 @@ grabar_norravex= '" & grabar_norravex & "' WHERE id_empleados= " & ComboBox2.Sel
             cnx.manipuladorDatos(sSQL)
         End If
 
+        cnx.cerrarConexion()
+    End Sub
+
+    ''' <summary>
+    ''' The Solvirel labour type (ComboBox3), the automatic clocking of indirect staff (CheckBox2) and, with CheckBox3,
+    ''' the last day in the obra (DateTimePicker10), which Form_Produccion reads back for the employee.
+    ''' </summary>
+    Private Sub guardar_tipo_mo_indirecto_salida()
+        If cnx.isOpen = False Then
+            cnx.abrirConexion()
+        End If
+        Dim cmd As New MySqlCommand("UPDATE gstpr_prod_empleadosmeisa SET tipo_mo_solvirel = COALESCE(@tipo, tipo_mo_solvirel), indirecto = @indirecto,
+sale_listado_zalreto = IF(@sale, @fecha_salida, sale_listado_zalreto) WHERE (id_empleados = @id OR id_empleado_no_solvirel = @id) AND obra_generica = @obra", cnx.conexion)
+        cmd.Parameters.AddWithValue("@tipo", If(ComboBox3.SelectedValue, DBNull.Value))
+        cmd.Parameters.AddWithValue("@indirecto", If(CheckBox2.Checked, 1, 0))
+        cmd.Parameters.AddWithValue("@sale", CheckBox3.Checked)
+        cmd.Parameters.AddWithValue("@fecha_salida", DateTimePicker10.Value.Date)
+        cmd.Parameters.AddWithValue("@id", ComboBox2.SelectedValue)
+        cmd.Parameters.AddWithValue("@obra", obra_generica)
+        cmd.ExecuteNonQuery()
         cnx.cerrarConexion()
     End Sub
 
