@@ -247,9 +247,8 @@ Partial Public Class Form_Produccion
             todosnotNueva = consultas.GetNot_nueva()
 
             Dim fecha As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
-            ' The first order's code sets the price date. GetNot must return at least one row
-            ' here, or Rows(0) throws.
-            Dim id_not = todosnot.Rows(0)("codigo")
+            ' The first order's code sets the price date; an asunto with no orders uses -1 (no order).
+            Dim id_not = If(todosnot.Rows.Count > 0, todosnot.Rows(0)("codigo"), -1)
             Dim fecha_valor As String = fecha_valor_preciario(id_not, fecha)
             todoslineaContrato = consultas.GetLineasContrato(ComboBox5.SelectedValue, fecha, fecha_valor)
 

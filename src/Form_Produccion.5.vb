@@ -202,9 +202,8 @@ Partial Public Class Form_Produccion
         ' metemos contador de lineas para tarragona
         Dim num_linea As Integer = 0
 
-        'Cargar horas hechas en el día:
-        Dim dia As Date = DateTimePicker1.Value
-        hora_firma_permisos(ComboBox5.SelectedValue, dia.ToString("yyyy-MM-dd"))
+        'Cargar horas hechas en el día (la OT y la fecha de la línea que se graba):
+        hora_firma_permisos(not_parte, fecha)
         'Validar si horas más horas del día superan las de la BD y consultar si desea introducirlas:
         ' Mejor sacarlo en una tabla para permitir iterar y presentar varios empleados en los que se supere las jornada laboral
 
@@ -283,7 +282,7 @@ Partial Public Class Form_Produccion
                 End If
 
                 Dim inserthoras As String = "INSERT INTO gstpr_prod_reten (id_not, fecha_reten, cuenta_empleados, hr, 
-hcl, id_tipohora, id_produccion) VALUES (" & n_ot & ", '" & escapar_sql(fecha) & "', " & empleados_reten & ", " & hr_n_total.ToString.Replace(",", ".") & ", 
+hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fecha) & "', " & empleados_reten & ", " & hr_n_total.ToString.Replace(",", ".") & ", 
 " & hcl_n_total.ToString.Replace(",", ".") & ", " & id_tipohora_novita & ", " & id_produc_introd & ")"
 
                 'Insert:
@@ -338,7 +337,7 @@ hcl, id_tipohora, id_produccion) VALUES (" & n_ot & ", '" & escapar_sql(fecha) &
                 End If
 
                 Dim inserthoras As String = "INSERT INTO gstpr_prod_reten (id_not, fecha_reten, cuenta_empleados, hr, 
-hcl, id_tipohora, id_produccion) VALUES (" & n_ot & ", '" & escapar_sql(fecha) & "', " & empleados_reten & ", " & hr_e_total.ToString.Replace(",", ".") & ", 
+hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fecha) & "', " & empleados_reten & ", " & hr_e_total.ToString.Replace(",", ".") & ", 
 " & hcl_e_total.ToString.Replace(",", ".") & ", " & id_tipohora_novita & ", " & id_produc_introd & ")"
 
                 'Insert:
@@ -346,7 +345,7 @@ hcl, id_tipohora, id_produccion) VALUES (" & n_ot & ", '" & escapar_sql(fecha) &
                 conexion_Base2.cerrarConexion()
             End If
         End If
-        TodosEmpleadosJefeEquipoDia = asuntos.GetEmpleados_JefeEquipo_dia_not(n_ot, id_jefeequipo, fecha)  ' para sacar el nombre del empleado de forma más eficiente
+        TodosEmpleadosJefeEquipoDia = asuntos.GetEmpleados_JefeEquipo_dia_not(not_parte, id_jefeequipo, fecha)  ' para sacar el nombre del empleado de forma más eficiente
         ' Answering Yes keeps standby mode on for the next entry. Answering No turns it off.
         If CheckBox7.Checked = True Then
             If MsgBox("Va a seguir añadiendo datos al RETEN", MsgBoxStyle.YesNo, "RETEN") = MsgBoxResult.Yes Then

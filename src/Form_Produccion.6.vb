@@ -454,7 +454,7 @@ WHERE n.fecha_eliminacion IS NULL AND p.fecha= '" & fecha & "' AND p.id_empleado
         NumericUpDown6.Text = NumericUpDown6.Text.Replace(".", ",")
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
 
         If CheckBox4.Checked = True Then
             Me.BackColor = Color.Aquamarine
@@ -463,7 +463,7 @@ WHERE n.fecha_eliminacion IS NULL AND p.fecha= '" & fecha & "' AND p.id_empleado
         End If
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox5_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox5.CheckedChanged
         If CheckBox5.Checked = True Then
             Panel1.BackColor = Color.Purple
             Panel2.BackColor = Color.Purple
