@@ -186,7 +186,7 @@ WHERE p.empleado_conforma = " & id_empleado & " ORDER BY p.fecha"
             c.abrirConexion()
         End If
         Dim query As String
-        query = "SELECT d.cod_empleado, d.id_subasunto, d.id_not, d.id_tipo_hora, d.normales, e.nombre_completo, CONCAT(a.asunto, '-', s.subasunto) as subasunto, n.not_nueva 
+        query = "SELECT d.cod_empleado, d.id_subasunto, d.id_not, d.id_tipo_hora, d.normales, e.nombre_completo, CONCAT(a.asunto, '-', s.nombre_subasunto) as subasunto, n.not_nueva 
 FROM gstpr_prod_datos_partes_horas as d 
 LEFT JOIN empleados as e on e.cod_empleado=d.cod_empleado
 LEFT JOIN subasuntos as s on s.id_subasunto = d.id_subasunto
@@ -328,7 +328,7 @@ WHERE d.id_prod_parte = " & id_parte & consulta
     Public Function añadir_columna_subasunto(ByVal tlp As TableLayoutPanel) As Integer
         Dim no_col As Integer = tlp.ColumnCount + 1
         tlp.Width = tlp.Width + 87.4
-        tlp.ColumnCount = tlp.RowCount + 1
+        tlp.ColumnCount = tlp.ColumnCount + 1
         tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, 87.4F))
         Return no_col
     End Function

@@ -253,7 +253,27 @@ Public Class Cybenor
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Panel3.Visible = False
+    End Sub
 
+    ''' <summary>
+    ''' Aceptar of Panel1: the new column's placeholder buttons take the chosen subasunto (row 0) and OT (row 1), named as
+    ''' Consultas_Cybenor names them; part 7 of the placeholder name is the column.
+    ''' </summary>
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Dim cn As New Consultas_Cybenor(asunto, _auth_id, id_cliente, id_obra_generica)
+        Dim id_subasunto As String = If(ComboBox4.SelectedValue Is Nothing, "#", CStr(ComboBox4.SelectedValue))
+        Dim id_not As String = If(ComboBox5.SelectedValue Is Nothing OrElse ComboBox5.Text = "", "#", CStr(ComboBox5.SelectedValue))
+        Dim col As Integer = CInt(btn_nuevo_subasunto.Name.Split("_")(7))
+        cn.cambiar_nombre_button(btn_nuevo_subasunto, "#", "#", id_subasunto, id_not, TLP_subasuntos, col, 0)
+        btn_nuevo_subasunto.Text = ComboBox3.Text & "-" & ComboBox4.Text
+        cn.cambiar_nombre_button(btn_nuevo_not, "#", "#", id_subasunto, id_not, TLP_subasuntos, col, 1)
+        btn_nuevo_not.Text = ComboBox5.Text
+        Panel1.Visible = False
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Panel1.Visible = False
     End Sub
 
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click

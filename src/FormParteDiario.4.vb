@@ -363,10 +363,6 @@ Partial Public Class FormParteDiario
         Me.Close()
     End Sub
 
-    Private Sub Button86_Click(sender As Object, e As EventArgs)
-
-    End Sub
-
     Private Sub Button84_Click(sender As Object, e As EventArgs) Handles Button84.Click
         Dim objetoParte As New NorlaLor.Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
         ' Exports the grid exactly as currently shown.

@@ -130,20 +130,6 @@ Partial Public Class Form_Produccion
         AddHandler ComboBox16.SelectedIndexChanged, AddressOf ComboBox16_SelectedIndexChanged
     End Sub
 
-    Private Sub Button90_Click(sender As Object, e As EventArgs)
-    End Sub
-
-    Private Sub Button77_Click(sender As Object, e As EventArgs)
-
-    End Sub
-
-    Private Sub Button89_Click(sender As Object, e As EventArgs)
-    End Sub
-
-    Private Sub Button86_Click(sender As Object, e As EventArgs)
-
-    End Sub
-
     Private Sub Label66_DoubleClick(sender As Object, e As EventArgs) Handles Label66.DoubleClick
 
         NumericUpDown1.Value = 0
