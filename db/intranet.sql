@@ -744,3 +744,7 @@ ALTER TABLE murano.murano_Proveedores
   ADD COLUMN IF NOT EXISTS CodigoEmpresa INT NULL,
   ADD COLUMN IF NOT EXISTS CodigoProveedor VARCHAR(255) NULL,
   ADD COLUMN IF NOT EXISTS RazonSocial VARCHAR(255) NULL;
+-- The hour types Form_Produccion.definir_tipohora books by fixed id (1/6 normal day/night, 2/5 extra day/night, 3 holiday;
+-- 4/17 extra and 16 holiday for maintenance asuntos).
+INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora) VALUES (1, 'Normal'), (2, 'Extra'), (3, 'Festiva'),
+  (4, 'Extra mantenimiento'), (5, 'Extra nocturna'), (6, 'Nocturna'), (16, 'Festiva mantenimiento'), (17, 'Extra nocturna mantenimiento');

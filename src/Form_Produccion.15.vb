@@ -27,7 +27,7 @@ Partial Public Class Form_Produccion
 	s.estado_norravex,
 	s.hr,
 	s.hcl,
-	SUM( s.Total_c) as Total_C 
+	SUM( s.Total_c) as Total_c 
 from(
 SELECT
 	n.id_not,
@@ -132,7 +132,7 @@ FROM
 	s.estado_norravex,
 	s.hr,
 	s.hcl,
-	SUM( s.Total_c) as Total_C,
+	SUM( s.Total_c) as Total_c,
     s.descripcion
 from(
 SELECT
@@ -234,7 +234,7 @@ FROM
 	s.estado_norravex,
 	s.hr,
 	s.hcl,
-	SUM( s.Total_c) as Total_C
+	SUM( s.Total_c) as Total_c
 from(
 SELECT
 	n.id_not,

@@ -1,0 +1,141 @@
+Imports NorlaLor
+
+''' <summary>Form_Produccion (the production and hours-booking screen) opened as the shortcuts panel opens it.</summary>
+Public Class ProduccionTests
+    Implements IDisposable
+
+    Public Sub New()
+        Preparar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CerrarTodo()
+    End Sub
+
+    <Fact>
+    Public Sub A1_abre_con_los_asuntos_de_la_obra()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Dim rb = fp.Panel1.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = d.NombreAsunto)
+            Assert.True(rb.Checked)
+            Assert.Contains(fp.Panel2.Controls.OfType(Of RadioButton)(), Function(r) r.Text.StartsWith("SUB" & d.Id))
+            Assert.Equal(d.Ot, CInt(CType(fp.ComboBox5.DataSource, DataTable).Rows(0)("codigo")))
+            Assert.Empty(Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>Choose subasunto, OT, employee and team leader, enter 8 normal hours and save (Button2).</summary>
+    Friend Shared Sub Grabar8Horas(d As ProduccionDatos, fp As NorlaLor.Form_Produccion)
+        fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+        fp.ComboBox5.SelectedValue = d.Ot
+        fp.ComboBox16.SelectedValue = d.Empleado
+        fp.ComboBox1.SelectedValue = d.Empleado
+        fp.NumericUpDown1.Value = 8
+        Esperar(100)
+        fp.Button2.PerformClick()
+        Esperar(300)
+    End Sub
+
+    <Fact>
+    Public Sub A4_graba_horas_de_un_empleado()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Grabar8Horas(d, fp)
+            Dim t = Filas("SELECT hr, hcl, id_not, id_subasunto, id_jefeequipo FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)
+            Assert.Equal(1, t.Rows.Count)
+            Assert.Equal(8D, CDec(t.Rows(0)("hr")))
+            Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
+            Assert.Equal(d.Subasunto, CInt(t.Rows(0)("id_subasunto")))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0", d.Ot)))
+        End Using
+    End Sub
+End Class
+
+''' <summary>
+''' The rows one production test needs, with ids of its own: an asunto of an obra with its contract, a subasunto, an OT,
+''' an employee with a contract and his category in the obra, and the user 5647's permission on the asunto.
+''' </summary>
+Public Class ProduccionDatos
+    Implements IDisposable
+    Private Shared ReadOnly azar As New Random
+    Public ReadOnly Id As Integer = 800000 + azar.Next(0, 99999)
+    Public Const Usuario As Integer = 5647
+    ''' <summary>The asunto, subasunto, OT, employee, obra and category all use Id.</summary>
+    Public ReadOnly Property Asunto As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Subasunto As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Ot As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Empleado As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Obra As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property NombreAsunto As String
+        Get
+            Return "PT" & Id
+        End Get
+    End Property
+
+    Public Sub New(Optional categoria As Boolean = True)
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto, estado_asunto_libro, mtto_cybenor) VALUES (@p0, @p1, 'Abierto', 0)", Id, NombreAsunto)
+        Ejecutar("INSERT INTO subasuntos (id_subasunto, id_asunto, subasunto, nombre_subasunto) VALUES (@p0, @p0, @p1, @p1)", Id, "SUB" & Id & "_montaje")
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica, contrato, cod_contratista) VALUES (@p0, 1, @p0, 'C1', 'K1')", Id)
+        Ejecutar("INSERT INTO gstpr_permisos_asunto (usuario, asunto, delegacion) VALUES (@p0, @p1, 0)", Usuario, Id)
+        Ejecutar("INSERT INTO gstpr_prod_not (id_not, id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, descripcion, id_supervisor) VALUES (@p0, @p0, @p0, @p1, 0, @p2, CURDATE(), 'Prueba', 0)", Id, CStr(Id), Id & "-0")
+        Ejecutar("INSERT INTO empleados (cod_empleado, apellidos, nombre, nombre_completo) VALUES (@p0, 'Prueba', 'Operario', 'Operario Prueba')", Id)
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta) VALUES (@p0, '2020-01-01')", Id)
+        Ejecutar("INSERT INTO gstpr_prod_categorias_clientes (id_categoria_cliente, categoria_cliente, tipo_m_obra, id_cliente) VALUES (@p0, 'Oficial', 'Directo', 1)", Id)
+        Ejecutar("INSERT INTO gstpr_prod_tipo_mano_obra_solvirel (id_tipo_mo_solvirel, tipo_mo_solvirel, mod_moi) VALUES (@p0, 'MOD', 'MOD')", Id)
+        If categoria Then
+            Ejecutar("INSERT INTO gstpr_prod_empleadosmeisa (id_empleados, obra_generica, Categoria_zalreto, tipo_mo_solvirel, grabar_norravex) VALUES (@p0, @p0, @p0, @p0, 'S')", Id)
+        End If
+    End Sub
+
+    ''' <summary>Form_Produccion's default instance with the fields the shortcuts panel sets, shown.</summary>
+    Public Function AbrirProduccion(Optional permisos As ArrayList = Nothing) As NorlaLor.Form_Produccion
+        Dim fp = Formularios.Form_Produccion
+        fp._auth_id = CStr(Usuario)
+        fp._permisos = If(permisos, New ArrayList)
+        fp.id_acceso = 0
+        fp.asunto = Asunto
+        fp.asunto_ = NombreAsunto
+        fp.id_cliente = 1
+        fp.id_obra_generica = Obra
+        fp.Show()
+        Esperar(800)
+        Return fp
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each sentencia In {"DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0", "DELETE FROM gstpr_prod_reten WHERE id_not = @p0",
+                         "DELETE FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0", "DELETE FROM gstpr_prod_ultimo_responsable WHERE cod_empleado = @p0",
+                         "DELETE FROM gstpr_prod_empleadosmeisa WHERE obra_generica = @p0", "DELETE FROM gstpr_prod_categorias_clientes WHERE id_categoria_cliente = @p0",
+                         "DELETE FROM gstpr_prod_tipo_mano_obra_solvirel WHERE id_tipo_mo_solvirel = @p0", "DELETE FROM historico_contratos WHERE cod_empleado = @p0",
+                         "DELETE FROM empleados WHERE cod_empleado = @p0", "DELETE FROM gstpr_prod_not WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_permisos_asunto WHERE asunto = @p0", "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
+                         "DELETE FROM subasuntos WHERE id_asunto = @p0", "DELETE FROM asuntos WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_datos_partes_horas WHERE id_subasunto = @p0",
+                         "DELETE FROM gstpr_prod_partes_horas_asuntos WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_partes_horas WHERE responsable = @p0",
+                         "DELETE FROM gstpr_prod_subc_mant WHERE id_not = @p0", "DELETE FROM gstpr_prod_subc_albaranes WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_subc_alias_art WHERE id_asunto = @p0"}
+            Ejecutar(sentencia, Id)
+        Next
+    End Sub
+End Class
