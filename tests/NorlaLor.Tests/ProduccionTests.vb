@@ -49,6 +49,36 @@ Public Class ProduccionTests
             Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0", d.Ot)))
         End Using
     End Sub
+    <Fact>
+    Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
+        Using d As New ProduccionDatos(categoria:=False)
+            Dim fp = d.AbrirProduccion()
+            fp.DateTimePicker1.Value = New Date(2026, 3, 2)
+            Dim veces As Integer = 0
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       Dim dlg = Formularios.Tipo_mo_solvirel
+                                       If Not dlg.Visible Then Exit Sub
+                                       veces += 1
+                                       dlg.ComboBox1.SelectedValue = d.Id
+                                       dlg.ComboBox3.SelectedValue = d.Id
+                                       dlg.CheckBox1.Checked = True
+                                       dlg.CheckBox2.Checked = True
+                                       dlg.Button1.PerformClick()
+                                   End Sub
+            reloj.Start()
+            fp.ComboBox16.SelectedValue = d.Empleado
+            If veces = 0 Then Invocar(fp, "ComboBox16_SelectedIndexChanged", fp.ComboBox16, EventArgs.Empty)
+            reloj.Stop()
+            Dim t = Filas("SELECT Categoria_zalreto, tipo_mo_solvirel, indirecto, entra_listado_zalreto FROM gstpr_prod_empleadosmeisa WHERE id_empleados = @p0 AND obra_generica = @p0", d.Id)
+            Assert.Equal(1, veces)
+            Assert.Equal(d.Id, CInt(t.Rows(0)("Categoria_zalreto")))
+            Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_mo_solvirel")))
+            Assert.Equal(1, CInt(t.Rows(0)("indirecto")))
+            Assert.Equal(New Date(2026, 3, 2), CDate(t.Rows(0)("entra_listado_zalreto")))
+            Assert.Equal("MOD", fp.TextBox35.Text)
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
