@@ -79,6 +79,39 @@ Public Class ProduccionTests
             Assert.Equal("MOD", fp.TextBox35.Text)
         End Using
     End Sub
+    <Fact>
+    Public Sub C1_albaran_de_subcontrata_con_su_linea()
+        Using d As New ProduccionDatos
+            Dim prov As String = "P" & d.Id
+            Ejecutar("INSERT INTO murano.murano_agrupaciones (id_agrupacion, nombre) VALUES (@p0, 'Andamios')", d.Id)
+            Ejecutar("INSERT INTO murano.murano_Proveedores (CodigoEmpresa, CodigoProveedor, RazonSocial) VALUES (1001, @p0, 'Andamios SA')", prov)
+            Ejecutar("INSERT INTO gstpr_prod_subc_alias_art (alias_articulo, id_subcontrata, id_asunto, posicion, ud, precio, descuento, precio_adicional, min_facturable, cargo_cliente) VALUES ('Montaje', @p0, @p1, @p1, 'm3', 10, 0, 0, 0, '0')", "1001_" & prov, d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.ComboBox5.SelectedValue = d.Ot
+                Invocar(fp, "Button25_Click", fp.Button25, EventArgs.Empty)
+                Esperar(300)
+                Dim sm = Formularios.Subcontratas_Mantenimiento
+                sm.ComboBox1.SelectedValue = d.Id
+                Invocar(sm, "ComboBox1_SelectionChangeCommitted", sm.ComboBox1, EventArgs.Empty)
+                sm.ComboBox2.SelectedValue = "1001_" & prov
+                Invocar(sm, "ComboBox2_SelectionChangeCommitted", sm.ComboBox2, EventArgs.Empty)
+                sm.ComboBox16.SelectedIndex = 0
+                sm.TextBox1.Text = "ALB" & d.Id
+                sm.TextBox12.Text = "3"
+                sm.Button2.PerformClick()
+                Dim t = Filas("SELECT m.id_not, m.cantidad, a.albaran FROM gstpr_prod_subc_mant AS m INNER JOIN gstpr_prod_subc_albaranes AS a ON a.id_albaran = m.id_albaran WHERE a.id_asunto = @p0", d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
+                Assert.Equal(3D, CDec(t.Rows(0)("cantidad")))
+                Assert.Equal(1, sm.DataGridView1.Rows.Count)
+                Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
+            Finally
+                Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
+                Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
