@@ -263,12 +263,12 @@ Public Class Cybenor
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim cn As New Consultas_Cybenor(asunto, _auth_id, id_cliente, id_obra_generica)
         Dim id_subasunto As String = If(ComboBox4.SelectedValue Is Nothing, "#", CStr(ComboBox4.SelectedValue))
-        Dim id_not As String = If(ComboBox5.SelectedValue Is Nothing OrElse ComboBox5.Text = "", "#", CStr(ComboBox5.SelectedValue))
+        Dim id_not As String = If(ComboBox5.SelectedValue Is Nothing, "#", CStr(ComboBox5.SelectedValue))
         Dim col As Integer = CInt(btn_nuevo_subasunto.Name.Split("_")(7))
         cn.cambiar_nombre_button(btn_nuevo_subasunto, "#", "#", id_subasunto, id_not, TLP_subasuntos, col, 0)
-        btn_nuevo_subasunto.Text = ComboBox3.Text & "-" & ComboBox4.Text
+        btn_nuevo_subasunto.Text = ComboBox3.Text & "-" & ComboBox4.GetItemText(ComboBox4.SelectedItem)
         cn.cambiar_nombre_button(btn_nuevo_not, "#", "#", id_subasunto, id_not, TLP_subasuntos, col, 1)
-        btn_nuevo_not.Text = ComboBox5.Text
+        btn_nuevo_not.Text = ComboBox5.GetItemText(ComboBox5.SelectedItem)
         Panel1.Visible = False
     End Sub
 

@@ -1,0 +1,68 @@
+Imports NorlaLor
+
+''' <summary>Cybenor (approval of the foremen's daily reports), opened from Form_Produccion.Button48.</summary>
+Public Class CybenorTests
+    Implements IDisposable
+
+    Public Sub New()
+        Preparar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CerrarTodo()
+    End Sub
+
+    ''' <summary>A pending report of the test's employee for user 5647 with one line, and Cybenor shown with Button48's fields.</summary>
+    Private Shared Function Abrir(d As ProduccionDatos) As NorlaLor.Cybenor
+        Ejecutar("INSERT INTO gstpr_prod_partes_horas (responsable, fecha, empleado_conforma, conformado) VALUES (@p0, CURDATE(), @p1, 0)", d.Empleado, ProduccionDatos.Usuario)
+        Dim id = CInt(Valor("SELECT id_prod_parte FROM gstpr_prod_partes_horas WHERE responsable = @p0", d.Empleado))
+        Ejecutar("INSERT INTO gstpr_prod_datos_partes_horas (id_prod_parte, cod_empleado, id_subasunto, id_not, id_tipo_hora, normales, dato_parte, conformado) VALUES (@p0, @p1, @p1, @p1, 1, 8, '8_1_0_0_0_0_0_0_0_-1_0_-1_0_-1', 0)", id, d.Id)
+        Dim c = Formularios.Cybenor
+        c._permisos = New ArrayList
+        c._auth_id = CStr(ProduccionDatos.Usuario)
+        c.asunto = d.Asunto
+        c.id_cliente = 1
+        c.id_obra_generica = d.Obra
+        c.Show()
+        Esperar(300)
+        Return c
+    End Function
+
+    Private Shared Function BotonParte(c As NorlaLor.Cybenor, d As ProduccionDatos) As Button
+        Dim id = CStr(Valor("SELECT id_prod_parte FROM gstpr_prod_partes_horas WHERE responsable = @p0", d.Empleado))
+        Return c.SplitContainer14.Panel1.Controls.Cast(Of Control)().Single(Function(p) p.Name = id).Controls.OfType(Of Button)().Single()
+    End Function
+
+    <Fact>
+    Public Sub Y1_lista_los_partes_pendientes_del_usuario()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            Assert.EndsWith("_Operario Prueba", BotonParte(c, d).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Y2_abre_un_parte_con_sus_empleados_y_subasuntos()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            BotonParte(c, d).PerformClick()
+            Assert.Contains(c.TLP_nombres.Controls.OfType(Of Button)(), Function(b) b.Text = "Operario Prueba")
+            Assert.Contains(c.TLP_subasuntos.Controls.OfType(Of Button)(), Function(b) b.Text = d.NombreAsunto & "-SUB" & d.Id & "_montaje")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Y5_anade_una_columna_de_subasunto_y_OT()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            c.Button13.PerformClick()
+            Assert.True(c.Panel1.Visible)
+            c.ComboBox4.SelectedValue = d.Subasunto
+            c.ComboBox5.SelectedValue = d.Ot
+            c.Button4.PerformClick()
+            Assert.False(c.Panel1.Visible)
+            Assert.Equal(CStr(d.Id), c.btn_nuevo_not.Text)
+            Assert.Contains("_" & d.Id & "_" & d.Id & "_TLP_subasuntos_BTT_", c.btn_nuevo_subasunto.Name)
+        End Using
+    End Sub
+End Class
