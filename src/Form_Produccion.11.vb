@@ -47,7 +47,7 @@ WHERE
 
             ' The reader value is formatted here, not the string copy, so the date comes out as
             ' dd/MM/yyyy.
-            TextBox21.Text = IIf(fecha_inicio = "0", "", Format(dato!fecha, "dd/MM/yyyy"))
+            TextBox21.Text = If(fecha_inicio = "0", "", Format(dato!fecha, "dd/MM/yyyy"))
 
 
             ' The description box takes the place of ComboBox7 when a summary is loaded.

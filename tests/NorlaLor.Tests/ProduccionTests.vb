@@ -24,12 +24,23 @@ Public Class ProduccionTests
         End Using
     End Sub
 
+    ''' <summary>Selects an item as a user does (a combo left blank by ResetText still has index 0 selected under Mono).</summary>
+    Friend Shared Sub Elegir(cb As ComboBox, valor As Object)
+        Dim form = cb.FindForm()
+        Dim metodo = form.GetType().GetMethod(cb.Name & "_SelectedIndexChanged", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        Dim h As EventHandler = If(metodo Is Nothing, Nothing, CType([Delegate].CreateDelegate(GetType(EventHandler), form, metodo, False), EventHandler))
+        If h IsNot Nothing Then RemoveHandler cb.SelectedIndexChanged, h
+        cb.SelectedIndex = -1
+        If h IsNot Nothing Then AddHandler cb.SelectedIndexChanged, h
+        cb.SelectedValue = valor
+    End Sub
+
     ''' <summary>Choose subasunto, OT, employee and team leader, enter 8 normal hours and save (Button2).</summary>
     Friend Shared Sub Grabar8Horas(d As ProduccionDatos, fp As NorlaLor.Form_Produccion)
         fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
-        fp.ComboBox5.SelectedValue = d.Ot
-        fp.ComboBox16.SelectedValue = d.Empleado
-        fp.ComboBox1.SelectedValue = d.Empleado
+        Elegir(fp.ComboBox5, d.Ot)
+        Elegir(fp.ComboBox16, d.Empleado)
+        Elegir(fp.ComboBox1, d.Empleado)
         fp.NumericUpDown1.Value = 8
         Esperar(100)
         fp.Button2.PerformClick()
@@ -60,15 +71,14 @@ Public Class ProduccionTests
                                        Dim dlg = Formularios.Tipo_mo_solvirel
                                        If Not dlg.Visible Then Exit Sub
                                        veces += 1
-                                       dlg.ComboBox1.SelectedValue = d.Id
+                                       Elegir(dlg.ComboBox1, d.Id)
                                        dlg.ComboBox3.SelectedValue = d.Id
                                        dlg.CheckBox1.Checked = True
                                        dlg.CheckBox2.Checked = True
                                        dlg.Button1.PerformClick()
                                    End Sub
             reloj.Start()
-            fp.ComboBox16.SelectedValue = d.Empleado
-            If veces = 0 Then Invocar(fp, "ComboBox16_SelectedIndexChanged", fp.ComboBox16, EventArgs.Empty)
+            Elegir(fp.ComboBox16, d.Empleado)
             reloj.Stop()
             Dim t = Filas("SELECT Categoria_zalreto, tipo_mo_solvirel, indirecto, entra_listado_zalreto FROM gstpr_prod_empleadosmeisa WHERE id_empleados = @p0 AND obra_generica = @p0", d.Id)
             Assert.Equal(1, veces)
@@ -88,11 +98,11 @@ Public Class ProduccionTests
             Ejecutar("INSERT INTO gstpr_prod_subc_alias_art (alias_articulo, id_subcontrata, id_asunto, posicion, ud, precio, descuento, precio_adicional, min_facturable, cargo_cliente) VALUES ('Montaje', @p0, @p1, @p1, 'm3', 10, 0, 0, 0, '0')", "1001_" & prov, d.Id)
             Try
                 Dim fp = d.AbrirProduccion()
-                fp.ComboBox5.SelectedValue = d.Ot
+                Elegir(fp.ComboBox5, d.Ot)
                 Invocar(fp, "Button25_Click", fp.Button25, EventArgs.Empty)
                 Esperar(300)
                 Dim sm = Formularios.Subcontratas_Mantenimiento
-                sm.ComboBox1.SelectedValue = d.Id
+                Elegir(sm.ComboBox1, d.Id)
                 Invocar(sm, "ComboBox1_SelectionChangeCommitted", sm.ComboBox1, EventArgs.Empty)
                 sm.ComboBox2.SelectedValue = "1001_" & prov
                 Invocar(sm, "ComboBox2_SelectionChangeCommitted", sm.ComboBox2, EventArgs.Empty)
@@ -110,6 +120,102 @@ Public Class ProduccionTests
                 Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
                 Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
             End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A2_elige_el_subasunto()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Assert.Equal(d.Subasunto, CInt(CampoPrivado(fp, "subasunto")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A3_elige_una_OT_y_ve_sus_reaperturas()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A8_elimina_las_horas_de_un_empleado_y_dia()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.DataGridView3.Rows(0).Selected = True
+            fp.Button13.PerformClick()
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A10_cambia_la_descripcion_de_la_OT()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.TextBox12.Text = "Cambio de válvula"
+            fp.Button37.PerformClick()
+            Assert.Equal("Cambio de válvula", Valor("SELECT descripcion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A11_anade_una_linea_de_contrato_ejecutada()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Elegir(fp.ComboBox12, d.Id)
+                fp.NumericUpDown7.Value = 3
+                ' Windows shows the short date for the picker's empty custom format, Mono shows nothing.
+                fp.DateTimePicker1.CustomFormat = "dd/MM/yyyy"
+                fp.Button6.PerformClick()
+                Assert.Equal(3D, CDec(Valor("SELECT cantidad FROM gstpr_prod_ejecutado WHERE id_not = @p0 AND linea = @p0", d.Ot)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A12_busca_OTs_por_tag()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET tag = @p1 WHERE id_not = @p0", d.Ot, "TAG" & d.Id)
+            Dim fp = d.AbrirProduccion()
+            fp.TextBox74.Text = "TAG" & d.Id
+            Invocar(fp, "Label54_DoubleClick", fp.Label54, EventArgs.Empty)
+            Assert.Equal(1, fp.DataGridView4.Rows.Count)
+            Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A14_anade_una_descripcion_predefinida()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.CheckBox16.Checked = True
+            fp.ComboBox7.Text = "Revisión de bomba"
+            fp.Button49.PerformClick()
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_descripciones_tipo WHERE asunto = @p0 AND concepto = 'Revisión de bomba'", d.Asunto)))
+            Ejecutar("DELETE FROM gstpr_prod_descripciones_tipo WHERE asunto = @p0", d.Asunto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A16_guarda_el_numero_de_certificacion()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.TextBox77.Text = "CERT-" & d.Id
+            fp.Button29.PerformClick()
+            Assert.Equal("CERT-" & d.Id, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
         End Using
     End Sub
 End Class
