@@ -218,6 +218,66 @@ Public Class ProduccionTests
             Assert.Equal("CERT-" & d.Id, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
         End Using
     End Sub
+    <Fact>
+    Public Sub A13_lista_las_OTs_sin_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Invocar(fp, "Label17_DoubleClick", fp.Label17, EventArgs.Empty)
+            Assert.True(fp.Panel5.Visible)
+            Assert.Contains(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = d.Ot)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A15_registra_la_hora_de_firma_del_permiso()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.RadioButton11.Checked = True
+            Invocar(fp, "Button26_Click", fp.Button26, EventArgs.Empty)
+            Dim t = Filas("SELECT hora, no_registrar FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0 AND fecha = CURDATE()", d.Ot)
+            Assert.Equal(1, t.Rows.Count)
+            Assert.Equal("1", t.Rows(0)("no_registrar").ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A22_abre_el_parte_diario_y_Cybenor()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Dim abiertos As New List(Of String)
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each f In {CType(Formularios.FormParteDiario, Form), Formularios.Cybenor}
+                                           If f.Visible Then abiertos.Add(f.Name) : f.Close()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            Invocar(fp, "Button42_Click", fp.Button42, EventArgs.Empty)
+            Invocar(fp, "Button48_Click", fp.Button48, EventArgs.Empty)
+            reloj.Stop()
+            Assert.Equal({"FormParteDiario", "Cybenor"}, abiertos.ToArray())
+            Assert.Equal(d.Obra, Formularios.FormParteDiario.id_obra_generica)
+            Assert.Equal(d.Asunto, Formularios.Cybenor.asunto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A24_al_cerrar_anota_la_salida()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
+            Dim acceso = CInt(Valor("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0", d.Id))
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.id_acceso = acceso
+                fp.Close()
+                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
