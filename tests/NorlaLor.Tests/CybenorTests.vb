@@ -65,4 +65,48 @@ Public Class CybenorTests
             Assert.Contains("_" & d.Id & "_" & d.Id & "_TLP_subasuntos_BTT_", c.btn_nuevo_subasunto.Name)
         End Using
     End Sub
+    <Fact>
+    Public Sub Y3_anade_un_empleado_al_parte()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            BotonParte(c, d).PerformClick()
+            c.Button12.PerformClick()
+            Assert.True(c.Panel3.Visible)
+            ProduccionTests.Elegir(c.ComboBox8, d.Empleado)
+            c.Button11.PerformClick()
+            Assert.False(c.Panel3.Visible)
+            Assert.Equal("Prueba, Operario", c.btn_nuevo_empleado.Text)
+            Assert.StartsWith(d.Empleado & "_Prueba, Operario_", c.btn_nuevo_empleado.Name)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Y4_elige_responsable_y_autorizante()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            c.Button9.PerformClick()
+            ProduccionTests.Elegir(c.ComboBox8, d.Empleado)
+            c.Button11.PerformClick()
+            c.Button10.PerformClick()
+            ProduccionTests.Elegir(c.ComboBox8, d.Empleado)
+            c.Button11.PerformClick()
+            Assert.Equal(CStr(d.Empleado), c.TextBox3.Text)
+            Assert.Equal("Prueba, Operario", c.TextBox4.Text)
+            Assert.Equal(CStr(d.Empleado), c.TextBox5.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Y6_marca_nocturnas_festivas_reten_e_incidencia()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            c.Button14.PerformClick()
+            c.Button22.PerformClick()
+            c.Button18.PerformClick()
+            c.Button19.PerformClick()
+            Assert.Equal({1, 1, 1, 1}, {c.h_nocturnas, c.h_festivas, c.h_reten, c.h_incidencia})
+            c.Button20.PerformClick()
+            Assert.Equal(0, c.h_nocturnas)
+        End Using
+    End Sub
 End Class
