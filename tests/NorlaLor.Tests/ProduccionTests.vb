@@ -278,6 +278,34 @@ Public Class ProduccionTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub A7_lista_los_empleados_del_jefe_aun_sin_horas_y_su_ultimo_dia()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET entra_listado_zalreto = '2020-01-01' WHERE obra_generica = @p0", d.Obra)
+            Ejecutar("INSERT INTO gstpr_prod_ultimo_responsable (cod_empleado, cod_ultimo_responsable, fecha) VALUES (@p0, @p0, CURDATE())", d.Empleado)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox1, d.Empleado)
+            Assert.Contains(CObj(d.Empleado), fp.ListBox1.Items.Cast(Of Object)().ToList())
+            Elegir(fp.ComboBox16, d.Empleado)
+            Invocar(fp, "Button3_Click", fp.Button3, EventArgs.Empty)
+            Assert.Equal(Date.Today, CDate(Valor("SELECT sale_listado_zalreto FROM gstpr_prod_empleadosmeisa WHERE id_empleados = @p0", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A9_mueve_las_horas_de_un_dia_a_otro()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.CheckBox9.Checked = True
+            fp.CheckBox10.Checked = True
+            fp.DateTimePicker2.Value = Date.Today.AddDays(-1)
+            fp.Button16.PerformClick()
+            Assert.Equal(Date.Today.AddDays(-1), CDate(Valor("SELECT fecha FROM gstpr_prod_produccion WHERE id_empleado = @p0", d.Empleado)))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
