@@ -306,6 +306,26 @@ Public Class ProduccionTests
             Assert.Equal(Date.Today.AddDays(-1), CDate(Valor("SELECT fecha FROM gstpr_prod_produccion WHERE id_empleado = @p0", d.Empleado)))
         End Using
     End Sub
+    <Fact>
+    Public Sub A20_pide_y_retira_un_documento_de_la_OT()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '0')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Dim ck = fp.Panel8.Controls.OfType(Of CheckBox)().Single(Function(c) c.Name = d.Id & "_ck")
+                ck.Checked = True
+                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
+                Assert.Equal("1", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
+                ck.Checked = False
+                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
+                Assert.Equal("0", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
