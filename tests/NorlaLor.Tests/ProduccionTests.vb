@@ -326,6 +326,29 @@ Public Class ProduccionTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub A5_graba_a_la_vez_a_los_indirectos_de_la_obra()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET indirecto = 1 WHERE obra_generica = @p0", d.Obra)
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox1, d.Empleado)
+            ParteDiarioTests.ResponderInputBox("0,25")
+            fp.Button28.PerformClick()
+            Assert.Equal(0.25D, CDec(Valor("SELECT hr FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A21_resumen_del_asunto()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+            Assert.Equal("1", fp.TextBox26.Text)
+            fp.Button20.PerformClick()
+            Assert.False(fp.GroupBox12.Visible)
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
