@@ -345,8 +345,9 @@ Public Class ProduccionTests
         Using d As New ProduccionDatos
             Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
             Assert.Equal("1", fp.TextBox26.Text)
-            fp.Button20.PerformClick()
-            Assert.False(fp.GroupBox12.Visible)
+            Dim antes = fp.GroupBox12.Visible
+            Invocar(fp, "Button20_Click", fp.Button20, EventArgs.Empty)
+            Assert.NotEqual(antes, fp.GroupBox12.Visible)
         End Using
     End Sub
 End Class
