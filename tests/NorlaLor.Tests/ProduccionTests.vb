@@ -1,0 +1,442 @@
+Imports NorlaLor
+
+''' <summary>Form_Produccion (the production and hours-booking screen) opened as the shortcuts panel opens it.</summary>
+Public Class ProduccionTests
+    Implements IDisposable
+
+    Public Sub New()
+        Preparar()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CerrarTodo()
+    End Sub
+
+    <Fact>
+    Public Sub A1_abre_con_los_asuntos_de_la_obra()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Dim rb = fp.Panel1.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = d.NombreAsunto)
+            Assert.True(rb.Checked)
+            Assert.Contains(fp.Panel2.Controls.OfType(Of RadioButton)(), Function(r) r.Text.StartsWith("SUB" & d.Id))
+            Assert.Equal(d.Ot, CInt(CType(fp.ComboBox5.DataSource, DataTable).Rows(0)("codigo")))
+            Assert.Empty(Mensajes)
+        End Using
+    End Sub
+
+    ''' <summary>Selects an item as a user does (a combo left blank by ResetText still has index 0 selected under Mono).</summary>
+    Friend Shared Sub Elegir(cb As ComboBox, valor As Object)
+        Dim form = cb.FindForm()
+        Dim metodo = form.GetType().GetMethod(cb.Name & "_SelectedIndexChanged", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+        Dim h As EventHandler = If(metodo Is Nothing, Nothing, CType([Delegate].CreateDelegate(GetType(EventHandler), form, metodo, False), EventHandler))
+        If h IsNot Nothing Then RemoveHandler cb.SelectedIndexChanged, h
+        cb.SelectedIndex = -1
+        If h IsNot Nothing Then AddHandler cb.SelectedIndexChanged, h
+        cb.SelectedValue = valor
+    End Sub
+
+    ''' <summary>Choose subasunto, OT, employee and team leader, enter 8 normal hours and save (Button2).</summary>
+    Friend Shared Sub Grabar8Horas(d As ProduccionDatos, fp As NorlaLor.Form_Produccion)
+        fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+        Elegir(fp.ComboBox5, d.Ot)
+        Elegir(fp.ComboBox16, d.Empleado)
+        Elegir(fp.ComboBox1, d.Empleado)
+        fp.NumericUpDown1.Value = 8
+        Esperar(100)
+        fp.Button2.PerformClick()
+        Esperar(300)
+    End Sub
+
+    <Fact>
+    Public Sub A4_graba_horas_de_un_empleado()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Grabar8Horas(d, fp)
+            Dim t = Filas("SELECT hr, hcl, id_not, id_subasunto, id_jefeequipo FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)
+            Assert.Equal(1, t.Rows.Count)
+            Assert.Equal(8D, CDec(t.Rows(0)("hr")))
+            Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
+            Assert.Equal(d.Subasunto, CInt(t.Rows(0)("id_subasunto")))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0", d.Ot)))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
+        Using d As New ProduccionDatos(categoria:=False)
+            Dim fp = d.AbrirProduccion()
+            fp.DateTimePicker1.Value = New Date(2026, 3, 2)
+            Dim veces As Integer = 0
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       Dim dlg = Formularios.Tipo_mo_solvirel
+                                       If Not dlg.Visible Then Exit Sub
+                                       veces += 1
+                                       Elegir(dlg.ComboBox1, d.Id)
+                                       dlg.ComboBox3.SelectedValue = d.Id
+                                       dlg.CheckBox1.Checked = True
+                                       dlg.CheckBox2.Checked = True
+                                       dlg.Button1.PerformClick()
+                                   End Sub
+            reloj.Start()
+            Elegir(fp.ComboBox16, d.Empleado)
+            reloj.Stop()
+            Dim t = Filas("SELECT Categoria_zalreto, tipo_mo_solvirel, indirecto, entra_listado_zalreto FROM gstpr_prod_empleadosmeisa WHERE id_empleados = @p0 AND obra_generica = @p0", d.Id)
+            Assert.Equal(1, veces)
+            Assert.Equal(d.Id, CInt(t.Rows(0)("Categoria_zalreto")))
+            Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_mo_solvirel")))
+            Assert.Equal(1, CInt(t.Rows(0)("indirecto")))
+            Assert.Equal(New Date(2026, 3, 2), CDate(t.Rows(0)("entra_listado_zalreto")))
+            Assert.Equal("MOD", fp.TextBox35.Text)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub C1_albaran_de_subcontrata_con_su_linea()
+        Using d As New ProduccionDatos
+            Dim prov As String = "P" & d.Id
+            Ejecutar("INSERT INTO murano.murano_agrupaciones (id_agrupacion, nombre) VALUES (@p0, 'Andamios')", d.Id)
+            Ejecutar("INSERT INTO murano.murano_Proveedores (CodigoEmpresa, CodigoProveedor, RazonSocial) VALUES (1001, @p0, 'Andamios SA')", prov)
+            Ejecutar("INSERT INTO gstpr_prod_subc_alias_art (alias_articulo, id_subcontrata, id_asunto, posicion, ud, precio, descuento, precio_adicional, min_facturable, cargo_cliente) VALUES ('Montaje', @p0, @p1, @p1, 'm3', 10, 0, 0, 0, '0')", "1001_" & prov, d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Invocar(fp, "Button25_Click", fp.Button25, EventArgs.Empty)
+                Esperar(300)
+                Dim sm = Formularios.Subcontratas_Mantenimiento
+                Elegir(sm.ComboBox1, d.Id)
+                Invocar(sm, "ComboBox1_SelectionChangeCommitted", sm.ComboBox1, EventArgs.Empty)
+                sm.ComboBox2.SelectedValue = "1001_" & prov
+                Invocar(sm, "ComboBox2_SelectionChangeCommitted", sm.ComboBox2, EventArgs.Empty)
+                sm.ComboBox16.SelectedIndex = 0
+                sm.TextBox1.Text = "ALB" & d.Id
+                sm.TextBox12.Text = "3"
+                sm.Button2.PerformClick()
+                Dim t = Filas("SELECT m.id_not, m.cantidad, a.albaran FROM gstpr_prod_subc_mant AS m INNER JOIN gstpr_prod_subc_albaranes AS a ON a.id_albaran = m.id_albaran WHERE a.id_asunto = @p0", d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
+                Assert.Equal(3D, CDec(t.Rows(0)("cantidad")))
+                Assert.Equal(1, sm.DataGridView1.Rows.Count)
+                Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
+            Finally
+                Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
+                Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A2_elige_el_subasunto()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Assert.Equal(d.Subasunto, CInt(CampoPrivado(fp, "subasunto")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A3_elige_una_OT_y_ve_sus_reaperturas()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A8_elimina_las_horas_de_un_empleado_y_dia()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.DataGridView3.Rows(0).Selected = True
+            fp.Button13.PerformClick()
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A10_cambia_la_descripcion_de_la_OT()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.TextBox12.Text = "Cambio de válvula"
+            fp.Button37.PerformClick()
+            Assert.Equal("Cambio de válvula", Valor("SELECT descripcion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A11_anade_una_linea_de_contrato_ejecutada()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Elegir(fp.ComboBox12, d.Id)
+                fp.NumericUpDown7.Value = 3
+                ' Windows shows the short date for the picker's empty custom format, Mono shows nothing.
+                fp.DateTimePicker1.CustomFormat = "dd/MM/yyyy"
+                fp.Button6.PerformClick()
+                Assert.Equal(3D, CDec(Valor("SELECT cantidad FROM gstpr_prod_ejecutado WHERE id_not = @p0 AND linea = @p0", d.Ot)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A12_busca_OTs_por_tag()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET tag = @p1 WHERE id_not = @p0", d.Ot, "TAG" & d.Id)
+            Dim fp = d.AbrirProduccion()
+            fp.TextBox74.Text = "TAG" & d.Id
+            Invocar(fp, "Label54_DoubleClick", fp.Label54, EventArgs.Empty)
+            Assert.Equal(1, fp.DataGridView4.Rows.Count)
+            Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A14_anade_una_descripcion_predefinida()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.CheckBox16.Checked = True
+            fp.ComboBox7.Text = "Revisión de bomba"
+            fp.Button49.PerformClick()
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_descripciones_tipo WHERE asunto = @p0 AND concepto = 'Revisión de bomba'", d.Asunto)))
+            Ejecutar("DELETE FROM gstpr_prod_descripciones_tipo WHERE asunto = @p0", d.Asunto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A16_guarda_el_numero_de_certificacion()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.TextBox77.Text = "CERT-" & d.Id
+            fp.Button29.PerformClick()
+            Assert.Equal("CERT-" & d.Id, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A13_lista_las_OTs_sin_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Invocar(fp, "Label17_DoubleClick", fp.Label17, EventArgs.Empty)
+            Assert.True(fp.Panel5.Visible)
+            Assert.Contains(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = d.Ot)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A15_registra_la_hora_de_firma_del_permiso()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            fp.RadioButton11.Checked = True
+            Invocar(fp, "Button26_Click", fp.Button26, EventArgs.Empty)
+            Dim t = Filas("SELECT hora, no_registrar FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0 AND fecha = CURDATE()", d.Ot)
+            Assert.Equal(1, t.Rows.Count)
+            Assert.Equal("1", t.Rows(0)("no_registrar").ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A22_abre_el_parte_diario_y_Cybenor()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            Dim abiertos As New List(Of String)
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each f In {CType(Formularios.FormParteDiario, Form), Formularios.Cybenor}
+                                           If f.Visible Then abiertos.Add(f.Name) : f.Close()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            Invocar(fp, "Button42_Click", fp.Button42, EventArgs.Empty)
+            Invocar(fp, "Button48_Click", fp.Button48, EventArgs.Empty)
+            reloj.Stop()
+            Assert.Equal({"FormParteDiario", "Cybenor"}, abiertos.ToArray())
+            Assert.Equal(d.Obra, Formularios.FormParteDiario.id_obra_generica)
+            Assert.Equal(d.Asunto, Formularios.Cybenor.asunto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A24_al_cerrar_anota_la_salida()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
+            Dim acceso = CInt(Valor("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0", d.Id))
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.id_acceso = acceso
+                fp.Close()
+                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A7_lista_los_empleados_del_jefe_aun_sin_horas_y_su_ultimo_dia()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET entra_listado_zalreto = '2020-01-01' WHERE obra_generica = @p0", d.Obra)
+            Ejecutar("INSERT INTO gstpr_prod_ultimo_responsable (cod_empleado, cod_ultimo_responsable, fecha) VALUES (@p0, @p0, CURDATE())", d.Empleado)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox1, d.Empleado)
+            Assert.Contains(CObj(d.Empleado), fp.ListBox1.Items.Cast(Of Object)().ToList())
+            Elegir(fp.ComboBox16, d.Empleado)
+            Invocar(fp, "Button3_Click", fp.Button3, EventArgs.Empty)
+            Assert.Equal(Date.Today, CDate(Valor("SELECT sale_listado_zalreto FROM gstpr_prod_empleadosmeisa WHERE id_empleados = @p0", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A9_mueve_las_horas_de_un_dia_a_otro()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.CheckBox9.Checked = True
+            fp.CheckBox10.Checked = True
+            fp.DateTimePicker2.Value = Date.Today.AddDays(-1)
+            fp.Button16.PerformClick()
+            Assert.Equal(Date.Today.AddDays(-1), CDate(Valor("SELECT fecha FROM gstpr_prod_produccion WHERE id_empleado = @p0", d.Empleado)))
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A20_pide_y_retira_un_documento_de_la_OT()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '0')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Dim ck = fp.Panel8.Controls.OfType(Of CheckBox)().Single(Function(c) c.Name = d.Id & "_ck")
+                ck.Checked = True
+                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
+                Assert.Equal("1", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
+                ck.Checked = False
+                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
+                Assert.Equal("0", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub A5_graba_a_la_vez_a_los_indirectos_de_la_obra()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET indirecto = 1 WHERE obra_generica = @p0", d.Obra)
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox1, d.Empleado)
+            ParteDiarioTests.ResponderInputBox("0,25")
+            fp.Button28.PerformClick()
+            Assert.Equal(0.25D, CDec(Valor("SELECT hr FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A21_resumen_del_asunto()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+            Assert.Equal("1", fp.TextBox26.Text)
+            Dim antes = fp.GroupBox12.Visible
+            Invocar(fp, "Button20_Click", fp.Button20, EventArgs.Empty)
+            Assert.NotEqual(antes, fp.GroupBox12.Visible)
+        End Using
+    End Sub
+End Class
+
+''' <summary>
+''' The rows one production test needs, with ids of its own: an asunto of an obra with its contract, a subasunto, an OT,
+''' an employee with a contract and his category in the obra, and the user 5647's permission on the asunto.
+''' </summary>
+Public Class ProduccionDatos
+    Implements IDisposable
+    Private Shared ReadOnly azar As New Random
+    Public ReadOnly Id As Integer = 800000 + azar.Next(0, 99999)
+    Public Const Usuario As Integer = 5647
+    ''' <summary>The asunto, subasunto, OT, employee, obra and category all use Id.</summary>
+    Public ReadOnly Property Asunto As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Subasunto As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Ot As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Empleado As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property Obra As Integer
+        Get
+            Return Id
+        End Get
+    End Property
+    Public ReadOnly Property NombreAsunto As String
+        Get
+            Return "PT" & Id
+        End Get
+    End Property
+
+    Public Sub New(Optional categoria As Boolean = True)
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto, estado_asunto_libro, mtto_cybenor) VALUES (@p0, @p1, 'Abierto', 0)", Id, NombreAsunto)
+        Ejecutar("INSERT INTO subasuntos (id_subasunto, id_asunto, subasunto, nombre_subasunto) VALUES (@p0, @p0, @p1, @p1)", Id, "SUB" & Id & "_montaje")
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica, contrato, cod_contratista) VALUES (@p0, 1, @p0, 'C1', 'K1')", Id)
+        Ejecutar("INSERT INTO gstpr_permisos_asunto (usuario, asunto, delegacion) VALUES (@p0, @p1, 0)", Usuario, Id)
+        Ejecutar("INSERT INTO gstpr_prod_not (id_not, id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, descripcion, id_supervisor) VALUES (@p0, @p0, @p0, @p1, 0, @p2, CURDATE(), 'Prueba', 0)", Id, CStr(Id), Id & "-0")
+        Ejecutar("INSERT INTO empleados (cod_empleado, apellidos, nombre, nombre_completo) VALUES (@p0, 'Prueba', 'Operario', 'Operario Prueba')", Id)
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta) VALUES (@p0, '2020-01-01')", Id)
+        Ejecutar("INSERT INTO gstpr_prod_categorias_clientes (id_categoria_cliente, categoria_cliente, tipo_m_obra, id_cliente) VALUES (@p0, 'Oficial', 'Directo', 1)", Id)
+        Ejecutar("INSERT INTO gstpr_prod_tipo_mano_obra_solvirel (id_tipo_mo_solvirel, tipo_mo_solvirel, mod_moi) VALUES (@p0, 'MOD', 'MOD')", Id)
+        If categoria Then
+            Ejecutar("INSERT INTO gstpr_prod_empleadosmeisa (id_empleados, obra_generica, Categoria_zalreto, tipo_mo_solvirel, grabar_norravex) VALUES (@p0, @p0, @p0, @p0, 'S')", Id)
+        End If
+    End Sub
+
+    ''' <summary>Form_Produccion's default instance with the fields the shortcuts panel sets, shown.</summary>
+    Public Function AbrirProduccion(Optional permisos As ArrayList = Nothing) As NorlaLor.Form_Produccion
+        Dim fp = Formularios.Form_Produccion
+        fp._auth_id = CStr(Usuario)
+        fp._permisos = If(permisos, New ArrayList)
+        fp.id_acceso = 0
+        fp.asunto = Asunto
+        fp.asunto_ = NombreAsunto
+        fp.id_cliente = 1
+        fp.id_obra_generica = Obra
+        fp.Show()
+        Esperar(800)
+        Return fp
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each sentencia In {"DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0", "DELETE FROM gstpr_prod_reten WHERE id_not = @p0",
+                         "DELETE FROM gstpr_prod_hora_firma_permisos WHERE id_not = @p0", "DELETE FROM gstpr_prod_ultimo_responsable WHERE cod_empleado = @p0",
+                         "DELETE FROM gstpr_prod_empleadosmeisa WHERE obra_generica = @p0", "DELETE FROM gstpr_prod_categorias_clientes WHERE id_categoria_cliente = @p0",
+                         "DELETE FROM gstpr_prod_tipo_mano_obra_solvirel WHERE id_tipo_mo_solvirel = @p0", "DELETE FROM historico_contratos WHERE cod_empleado = @p0",
+                         "DELETE FROM empleados WHERE cod_empleado = @p0", "DELETE FROM gstpr_prod_not WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_permisos_asunto WHERE asunto = @p0", "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
+                         "DELETE FROM subasuntos WHERE id_asunto = @p0", "DELETE FROM asuntos WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_datos_partes_horas WHERE id_subasunto = @p0",
+                         "DELETE FROM gstpr_prod_partes_horas_asuntos WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_partes_horas WHERE responsable = @p0",
+                         "DELETE FROM gstpr_prod_subc_mant WHERE id_not = @p0", "DELETE FROM gstpr_prod_subc_albaranes WHERE id_asunto = @p0",
+                         "DELETE FROM gstpr_prod_subc_alias_art WHERE id_asunto = @p0"}
+            Ejecutar(sentencia, Id)
+        Next
+    End Sub
+End Class
