@@ -219,6 +219,7 @@ WHERE system = '" & MySqlHelper.EscapeString(_system) & "' AND cliente = " & cli
         lect = cnx.consulta(_sql)
 
         If Not lect.HasRows Then
+            lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
             End If
@@ -327,8 +328,9 @@ WHERE modulo = '" & MySqlHelper.EscapeString(_modulo) & "' AND cliente = " & cli
         Dim _sql = "SELECT id_linea FROM gstpr_iso_linea
 WHERE linea = '" & MySqlHelper.EscapeString(_linea) & "' AND cliente = " & cliente & " AND id_asunto = " & _asunto & " AND centro = " & _obra_generica
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -356,9 +358,10 @@ WHERE linea = '" & MySqlHelper.EscapeString(_linea) & "' AND cliente = " & clien
         Dim _sql = "SELECT id_hoja FROM gstpr_iso_hoja
 WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asunto
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
 
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -385,8 +388,9 @@ WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asun
         Dim _sql As String = "SELECT id_categoria FROM gstpr_iso_categoria
     WHERE categoria = '" & MySqlHelper.EscapeString(_categoria) & "'"
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -408,8 +412,9 @@ WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asun
         Dim _sql As String = "SELECT id_servicio FROM gstpr_iso_servicio
     WHERE servicio = '" & MySqlHelper.EscapeString(_servicio) & "'"
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -430,8 +435,9 @@ WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asun
         Dim _sql As String = "SELECT id_material FROM gstpr_iso_material
     WHERE material = '" & MySqlHelper.EscapeString(_material) & "'"
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -453,8 +459,9 @@ WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asun
         Dim _sql As String = "SELECT id_especificacion FROM gstpr_iso_especificacion
     WHERE especificacion = '" & MySqlHelper.EscapeString(_especificacion) & "'"
         lect = cnx.consulta(_sql)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen Then
                 cnx.abrirConexion()
@@ -469,14 +476,13 @@ WHERE hoja = '" & MySqlHelper.EscapeString(_hoja) & "' AND id_asunto = " & _asun
 
     Private Sub Label46_DoubleClick(sender As Object, e As EventArgs) Handles Label46.DoubleClick, Label41.DoubleClick, Label45.DoubleClick
         Dim _colada As String
-        ' One handler serves three labels. The label whose text contains 41, 45 or 46 picks its
-        ' own heat combo. Any other text leaves _colada as Nothing, which VB compares equal to "",
-        ' so nothing is inserted.
-        If sender.text Like "*41*" Then
+        ' One handler serves three labels. The label whose name contains 41, 45 or 46 picks its
+        ' own heat combo.
+        If sender.Name Like "*41*" Then
             _colada = ComboBox31.Text
-        ElseIf sender.text Like "*45*" Then
+        ElseIf sender.Name Like "*45*" Then
             _colada = ComboBox32.Text
-        ElseIf sender.text Like "*46*" Then
+        ElseIf sender.Name Like "*46*" Then
             _colada = ComboBox33.Text
         End If
         If _colada <> "" Then

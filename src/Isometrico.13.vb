@@ -144,8 +144,9 @@ Partial Public Class Isometrico
                                                     ' never inserted twice for the same test.
                                                     Dim cadena_ver As String = "SELECT id_union FROM gstpr_calidad_datos_remesa WHERE id_union= " & id_union & " AND id_tipo_ensayo= " & id_tipo_ensayo
                                                     lect = cnx.consulta(cadena_ver)
+                                                    Dim hay_filas As Boolean = lect.HasRows
                                                     cnx.cerrarConexion()
-                                                    If Not lect.HasRows() Then
+                                                    If Not hay_filas Then
                                                         lect.Close()
                                                         Dim cnx2 As New Conexion()
                                                         'hacemos el insert
@@ -200,8 +201,9 @@ Partial Public Class Isometrico
                                                     End If
                                                     Dim cadena_ver As String = "SELECT id_union FROM gstpr_calidad_datos_remesa WHERE id_union= " & id_union & " AND id_tipo_ensayo= " & id_tipo_ensayo
                                                     lect = cnx.consulta(cadena_ver)
-                                                    If Not lect.HasRows() Then
-                                                        lect.Close()
+                                                    Dim hay_filas As Boolean = lect.HasRows
+                                                    lect.Close()
+                                                    If Not hay_filas Then
                                                         cnx.cerrarConexion()
                                                         'hacemos el insert
                                                         Dim cnx2 As New Conexion()
@@ -251,8 +253,9 @@ Partial Public Class Isometrico
                                                     End If
                                                     Dim cadena_ver As String = "SELECT id_union FROM gstpr_calidad_datos_remesa WHERE id_union= " & id_union & " AND id_tipo_ensayo= " & id_tipo_ensayo
                                                     lect = cnx.consulta(cadena_ver)
+                                                    Dim hay_filas As Boolean = lect.HasRows
                                                     cnx.cerrarConexion()
-                                                    If Not lect.HasRows() Then
+                                                    If Not hay_filas Then
                                                         lect.Close()
                                                         'hacemos el insert
                                                         Dim cnx2 As New Conexion()

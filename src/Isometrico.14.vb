@@ -311,7 +311,4 @@ FROM
         Next
     End Sub
 
-    Private Sub Button12_Click(sender As Object, e As EventArgs)
-        desglose_linea()
-    End Sub
 End Class

@@ -120,7 +120,7 @@ Partial Public Class Isometrico
                     txt_inicio.Visible = True
                     grupo.Controls.Add(txt_inicio)
                     Dim txt_inicio_2 As New TextBox()
-                    txt_inicio_2.Name = "inicio_" & i
+                    txt_inicio_2.Name = "fin_" & i
                     txt_inicio_2.Height = 18
                     txt_inicio_2.Width = 50
                     txt_inicio_2.Location = New Point(240, 12)
@@ -206,7 +206,7 @@ Partial Public Class Isometrico
                 txt_inicio.Visible = True
                 grupo.Controls.Add(txt_inicio)
                 Dim txt_inicio_2 As New TextBox()
-                txt_inicio_2.Name = "inicio_" & tabla41.Rows.IndexOf(fila)
+                txt_inicio_2.Name = "fin_" & tabla41.Rows.IndexOf(fila)
                 txt_inicio_2.Height = 18
                 txt_inicio_2.Width = 50
                 txt_inicio_2.Location = New Point(240, 12)

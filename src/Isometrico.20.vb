@@ -246,7 +246,7 @@ Partial Public Class Isometrico
             lect.Close()
 
             '--- obtenemos el codigo de la remesa
-            str_rx = "SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = 'requerido_" & MySqlHelper.EscapeString(ComboBox23.Text) & "'"
+            str_rx = "SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = 'requerido " & MySqlHelper.EscapeString(ComboBox23.Text) & "'"
             lect = cnx.consulta(str_rx)
             Dim remesa As Integer
             While lect.Read

@@ -65,15 +65,15 @@ Partial Public Class Isometrico
         Dim fecha_ensayo As Date
         Dim laboratorio As Integer
         While lect.Read
-            fecha_aviso = lect("fecha_aviso")
-            fecha_ensayo = lect("fecha_ensayo")
+            If Not IsDBNull(lect("fecha_aviso")) Then fecha_aviso = lect("fecha_aviso")
+            If Not IsDBNull(lect("fecha_ensayo")) Then fecha_ensayo = lect("fecha_ensayo")
             ' A shipment without a laboratory falls back to id 1. Reports fall back to -1 instead.
             laboratorio = IIf(IsDBNull(lect("id_laboratorio")), 1, lect("id_laboratorio"))
         End While
         lect.Close()
         cnx.cerrarConexion()
-        DateTimePicker9.Value = fecha_aviso
-        DateTimePicker7.Value = fecha_ensayo
+        If fecha_aviso <> Date.MinValue Then DateTimePicker9.Value = fecha_aviso
+        If fecha_ensayo <> Date.MinValue Then DateTimePicker7.Value = fecha_ensayo
         ComboBox21.SelectedValue = laboratorio
     End Sub
 
@@ -111,7 +111,7 @@ Partial Public Class Isometrico
             End If
         End If
 
-        ' The message only builds the expected file name. Nothing in this handler writes the file.
+        correo.imprimir(IIf(r.Text = "Normal", 0, 1), _id_imprimir, _id_imprimir_nombre_archivo, ComboBox1.Text)
         If r.Text = "Normal" Then
             MsgBox("El WeldingBook ya está disponible en mis documentos con el nombre Welding Book- Bilingue_" & _id_imprimir_nombre_archivo & ".xlsx")
         Else
@@ -129,12 +129,12 @@ Partial Public Class Isometrico
         Dim _fecha As Date
         Dim laboratorio As Integer
         While lect.Read
-            _fecha = lect("fecha")
+            If Not IsDBNull(lect("fecha")) Then _fecha = lect("fecha")
             laboratorio = IIf(IsDBNull(lect("id_laboratorio")), -1, lect("id_laboratorio"))
         End While
         lect.Close()
         cnx.cerrarConexion()
-        DateTimePicker6.Value = _fecha
+        If _fecha <> Date.MinValue Then DateTimePicker6.Value = _fecha
         ComboBox29.SelectedValue = laboratorio
     End Sub
 

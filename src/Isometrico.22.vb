@@ -82,8 +82,7 @@ Partial Public Class Isometrico
                 cnx.abrirConexion()
             End If
 
-            ' The same grouping value is written to both agrupacion_01 and agrupacion_02.
-            consulta = "UPDATE gstpr_iso_union SET id_circuito = " & circuito & ", agrupacion_01 = " & agrupacion & ", agrupacion_02 = " & agrupacion & " WHERE id_union = " & id_revisar
+            consulta = "UPDATE gstpr_iso_union SET id_circuito = " & circuito & ", agrupacion_01 = " & agrupacion & ", agrupacion_02 = " & pos_tramo & " WHERE id_union = " & id_revisar
             cnx.manipuladorDatos(consulta)
             cnx.cerrarConexion()
         Next

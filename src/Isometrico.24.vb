@@ -97,9 +97,10 @@ WHERE dr.id_union= " & union & codigo_rep & tipo & " GROUP BY dr.id_tipo_ensayo"
         consulta = "SELECT id_subcircuito FROM gstpr_calidad_subcircuitos
 WHERE subcircuito = '" & MySqlHelper.EscapeString(subcircuito) & "' AND id_circuito = " & circuito
         lect = cnx.consulta(consulta)
+        Dim hay_filas As Boolean = lect.HasRows
         cnx.cerrarConexion()
 
-        If Not lect.HasRows Then
+        If Not hay_filas Then
             lect.Close()
             If Not cnx.isOpen() Then cnx.abrirConexion()
 

@@ -354,11 +354,4 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
         proveedores.Get_Listbox(Me.TextBox66, Me.todosproveedores)
     End Sub
 
-    Private Sub Button108_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-
-    Private Sub Rbt_Origen_ListaMaterial_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
 End Class

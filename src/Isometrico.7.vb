@@ -34,7 +34,6 @@ Partial Public Class Isometrico
                 End If
                 Dim consulta2b As String = "SELECT id_union FROM gstpr_iso_union WHERE id_isometrico = " & ComboBox1.SelectedValue & " AND cod_union = '" & ch_id_zona.Replace("\", "\\").Replace("'", "''") & "'"
                 Dim dr2b As MySqlConnector.MySqlDataReader = cnx.consulta(consulta2b)
-                cnx.cerrarConexion
                 Dim cnx_coef As New Conexion
                 Dim coef As Decimal = 0
                 Dim diam_cnt As Decimal = 0

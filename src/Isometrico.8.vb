@@ -418,6 +418,7 @@ WHERE s.id_isometrico= " & ComboBox1.SelectedValue & " GROUP BY s.id_spool"
             txt = "SELECT r.remesa FROM gstpr_calidad_remesas as r WHERE r.remesa = '" & remesa & "'"
 
             lect = cnx.consulta(txt)
+            Dim existe As Boolean = lect.HasRows
 
             'cerramos la conexion
             cnx.cerrarConexion()
@@ -425,7 +426,7 @@ WHERE s.id_isometrico= " & ComboBox1.SelectedValue & " GROUP BY s.id_spool"
             Dim resp_remesa As MsgBoxResult
 
             ' A batch with the same name stops the insert, and the user is only told about it.
-            If lect.HasRows = False Then
+            If existe = False Then
                 resp_remesa = MsgBox("Se va a generar la remesa de fecha " & fecha_ensayo &
                                      " en la ventana de " & seleccionado.Text &
                                      " y creada por codigo de empleado " & user_mod, MsgBoxStyle.YesNo, "Nueva Remesa")

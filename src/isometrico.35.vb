@@ -285,10 +285,10 @@ WHERE u.id_union= " & id_union
         ' If no joint matches, the ids stay 0. If several rows match, the last row read wins.
         While lect.Read
             id_isometrico = lect("id_isometrico")
-            id_circuito = lect("id_circuito")
+            id_circuito = IIf(IsDBNull(lect("id_circuito")), 0, lect("id_circuito"))
             cod_union = lect("cod_union")
             cod_isometrico = lect("cod_isometrico")
-            numero_circuito = lect("numero_circuito")
+            numero_circuito = IIf(IsDBNull(lect("numero_circuito")), "", lect("numero_circuito"))
         End While
         lect.Close()
 
