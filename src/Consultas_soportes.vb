@@ -856,7 +856,7 @@ WHERE f.fecha_cancelacion_fabricacion IS NULL"
         If Not con.isOpen Then
             con.abrirConexion()
         End If
-        foto = "SELECT id_soporte_ingenieria FROM gstpr_iso_sop_soportes_standart WHERE nombre_soporte = '" & EscaparSql(nombre_soporte) & "' AND id_clase = " & clase & " AND 
+        foto = "SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = '" & EscaparSql(nombre_soporte) & "' AND id_clase = " & clase & " AND 
         id_revision = " & revision
 
         Dim dataAdaptadorbusqueda2 As New MySqlConnector.MySqlDataAdapter(foto, con.conexion)

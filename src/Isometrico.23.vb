@@ -130,6 +130,8 @@ Partial Public Class Isometrico
                 RemoveHandler ComboBox46.SelectedIndexChanged, AddressOf ComboBox46_SelectedIndexChanged
                 cargar_materiales_lista_sin_descripcion(ComboBox46, tabla52)
                 AddHandler ComboBox46.SelectedIndexChanged, AddressOf ComboBox46_SelectedIndexChanged
+                cargar_coladas(ComboBox50, New DataTable)
+                cargar_material(ComboBox51, New DataTable)
 
                 ComboBox52.ResetText()
                 ComboBox53.ResetText()
@@ -170,6 +172,9 @@ Partial Public Class Isometrico
                     RemoveHandler ComboBox83.SelectedIndexChanged, AddressOf ComboBox83_SelectedIndexChanged
                     cargar_diametro(ComboBox83, tabla77)
                     AddHandler ComboBox83.SelectedIndexChanged, AddressOf ComboBox83_SelectedIndexChanged
+                    cargar_uniones(ComboBox88)
+                    cargar_informe(ComboBox93, New DataTable)
+                    cargar_informe(ComboBox95, New DataTable)
                     ' Both workers start only once, because s11 blocks a second RunWorkerAsync
                     ' call while they may still be busy.
                     BackgroundWorker_soportes.RunWorkerAsync()

@@ -84,7 +84,7 @@ Partial Public Class Isometrico
         Dim nombre_tipo_soporte As String = ComboBox78.Text
         ' CInt throws on non-numeric text before the transaction starts, so nothing is written.
         Dim codigo_tipo_soporte As Integer = CInt(ComboBox80.Text)
-        Dim id_clase As Integer = CInt(ComboBox88.SelectedValue)
+        Dim id_clase As Integer = CInt(ComboBox81.SelectedValue)
         Dim id_material_iso As Integer = CInt(ComboBox81.SelectedValue)
         Dim plantilla As String = ComboBox84.Text
         If cnx.isOpen = False Then
@@ -112,7 +112,7 @@ Partial Public Class Isometrico
               " & _auth_id & ", Now())"
 
                 cnx.manipuladorDatos(comandstr)
-                id_soporte_ingenieria = cnx.ultimo_id("gstpr_iso_sop_soportes_proyecto")
+                id_soporte_ingenieria = cnx.ultimo_id("gstpr_iso_ing_soportes_standar")
                 comandstr = "INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre, id_revision, usuario_creacion, fecha_creacion) VALUES
                 (" & id_soporte_ingenieria & ", '" & EscaparSql(plantilla) & "', " & revision_standart_ingenieria & ", " & _auth_id & ", Now())"
                 cnx.manipuladorDatos(comandstr)

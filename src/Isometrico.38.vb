@@ -18,11 +18,11 @@ Partial Public Class Isometrico
         Dim C As New Conexion
         Dim nombre_soporte As String = ComboBox92.Text, id_isometrico As Integer = ComboBox1.SelectedValue
         ' An empty delegation becomes -1 here, and -1 is written as NULL in both inserts.
-        Dim id_delegacion As Integer = IIf(ComboBox88.Text = "", -1, ComboBox88.SelectedValue), id_soporte_standart As Integer = ComboBox83.SelectedValue
-        Dim id_variante As Integer = ComboBox85.SelectedValue, peso As Decimal = TextBox59.Text
+        Dim id_delegacion As Integer = IIf(ComboBox85.Text = "", -1, ComboBox85.SelectedValue), id_soporte_standart As Integer = ComboBox78.SelectedValue
+        Dim id_variante As Integer = ComboBox84.SelectedValue, peso As Decimal = TextBox59.Text
         Dim revision As Integer, id_tipo_elemento As Integer, codigo As Integer, id_prontuario As Integer, id_elemento As String
         Dim valor_variable As Decimal, unidades As Decimal, pesos As Decimal
-        Dim id_codigo_union As Integer = ComboBox78.SelectedValue, id_diametro_ppal As Integer = ComboBox84.SelectedValue
+        Dim id_codigo_union As Integer = ComboBox88.SelectedValue, id_diametro_ppal As Integer = ComboBox83.SelectedValue
         'COMPROBAR SI EXISTE
         If C.isOpen = False Then C.abrirConexion()
         'INICIAMOS TRANSACCION
@@ -171,7 +171,7 @@ Partial Public Class Isometrico
                 anular_orden_fabricacion(id_soporte_cheq)
                 ' The order data is read again so that the new order keeps the programmed
                 ' manufacturing date.
-                DatosOrdenFabricacion = Soportes.GetExisteOrdenFabricacion(id_soporte_cheq)
+                DatosOrdenFabricacion = Soportes.GetDatosOrdenFabricacion(OrdenFabricacion)
                 Dim fecha_carga As String
                 ' If several rows come back, the date of the last one is used.
                 For Each f In DatosOrdenFabricacion.Rows
@@ -187,9 +187,9 @@ Partial Public Class Isometrico
             MsgBox("El soporte se ha guardado", MsgBoxStyle.OkOnly)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
-            ' The rollback only runs after the message box is closed, so the transaction stays
-            ' open while the message is shown.
-            C.mytrans.Rollback()
+            ' The rollback only runs after the message box is closed, and only if the commit has not
+            ' run yet (a committed transaction has no connection).
+            If C.mytrans.Connection IsNot Nothing Then C.mytrans.Rollback()
             C.cerrarConexion()
         End Try
     End Sub

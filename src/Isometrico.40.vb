@@ -294,8 +294,8 @@ Partial Public Class Isometrico
     Public Function crear_orden_fabricacion(
        ByVal id_soporte_proyecto As Integer,
        ByVal fecha_a_fabricar As String,
-       ByVal tubero As Integer,
        ByVal soldador As Integer,
+       ByVal tubero As Integer,
        ByVal fecha_fabricacion As String,
         informe_visual As String,
        informe_liquidos As String,

@@ -364,7 +364,7 @@ Partial Public Class Isometrico
                     Exit Sub
                 End If
                 Dim Value As Integer = ComboBox26.SelectedValue
-                filtro = " Left Join gstpr_iso_union as u on u.id_union=i.id_union
+                filtro = " Left Join gstpr_iso_union as u on u.id_isometrico=i.id_isometrico
                                 Left Join gstpr_calidad_circuitos as c on c.id_circuito=u.id_circuito WHERE c.id_circuito = " & Value
                 Consulta_Soportes(filtro, end_pendientes, orden_cancelada, orden_en_fabricacion, orden_fabricada)
             ElseIf sender.Name = "RadioButton67" Then 'por spool
@@ -373,7 +373,7 @@ Partial Public Class Isometrico
                     Exit Sub
                 End If
                 Dim Value As Integer = ComboBox49.SelectedValue
-                filtro = " Left Join gstpr_iso_union as u on u.id_union=i.id_union
+                filtro = " Left Join gstpr_iso_union as u on u.id_isometrico=i.id_isometrico
                                 Left Join gstpr_iso_spool as p on p.id_spool=u.spool WHERE p.id_spool = " & Value
                 Consulta_Soportes(filtro, end_pendientes, orden_cancelada, orden_en_fabricacion, orden_fabricada)
             End If

@@ -304,8 +304,8 @@ Partial Public Class Isometrico
                     ' One INSERT runs per combo box in the panel. An id of -1 is written as SQL
                     ' Null rather than as the number.
                     sql = "INSERT INTO gstpr_iso_ing_dimensiones_elementos_soportes (id_soporte, id_variante, id_elemento, id_diametro_ppal, id_elemento_soporte, id_prontuario, id_revision_soporte, inicio_revision, 
-                        empleado_crear, fecha_crear" & cadena_columnas & ") VALUES (" & id_soporte & ", " & id_variante & ", " & IIf(id_elemento_soporte = -1, "Null", id_elemento_soporte) & ", " & IIf(diametro_ppal = -1, "Null", diametro_ppal) & ", 
-                        " & IIf(id_elemento_controles = -1, "Null", id_elemento_controles) & ", " & IIf(id_elemento = -1, "Null", id_elemento) & ", " & IIf(id_revision_soporte = -1, "Null", id_revision_soporte) & ", 
+                        empleado_crear, fecha_crear" & cadena_columnas & ") VALUES (" & id_soporte & ", " & id_variante & ", " & IIf(id_elemento_controles = -1, "Null", id_elemento_controles) & ", " & IIf(diametro_ppal = -1, "Null", diametro_ppal) & ", 
+                        " & IIf(id_elemento_soporte = -1, "Null", id_elemento_soporte) & ", " & IIf(id_elemento = -1, "Null", id_elemento) & ", " & IIf(id_revision_soporte = -1, "Null", id_revision_soporte) & ", 
                         '" & inicio_revision & "', " & _auth_id & ", Now()" & cadena_value & ")"
                     cnx.manipuladorDatos(sql)
                 End If

@@ -3,8 +3,8 @@ Partial Public Class Isometrico
     Inherits System.Windows.Forms.Form
 
     Private Sub DataGridView22_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView22.CellClick
-        ' Columns 13 to 15 are the action buttons. The index is passed on as the action, and cells
-        ' 0 to 12 of the row are read as its data.
+        ' Columns 13 to 15 are the action buttons (actions 14 to 16: add, modify, delete), and
+        ' cells 0 to 12 of the row are read as its data.
         If (e.ColumnIndex >= 13 And e.ColumnIndex <= 15) Then
             Dim _columna As Integer = e.ColumnIndex
             Dim _id As String = DataGridView22.Rows(e.RowIndex).Cells(0).Value.ToString
@@ -33,7 +33,7 @@ Partial Public Class Isometrico
             Dim observaciones As String = DataGridView22.Rows(e.RowIndex).Cells(11).Value.ToString
             Dim estado As String = DataGridView22.Rows(e.RowIndex).Cells(12).Value.ToString
 
-            materiales.acciones_materiales(_columna, _id, _denominacion, _descripcion, cliente_id, proveedor, numPedido, fechaPedido, fecha_solicitud, fecha_solicitud, fecha_recepcion, entrada_almacen, ubicacion_entrega, observaciones, estado)
+            materiales.acciones_materiales(_columna + 1, _id, _denominacion, _descripcion, cliente_id, proveedor, numPedido, fechaPedido, fecha_solicitud, fecha_solicitud, fecha_recepcion, entrada_almacen, ubicacion_entrega, observaciones, estado)
 
         End If
     End Sub
@@ -47,10 +47,10 @@ Partial Public Class Isometrico
                 Dim Filas As String() = System.Windows.Forms.Clipboard.GetText().Split(ControlChars.Cr)
                 For Each Linea As String In Filas
                     Dim Celdas As String() = Linea.Trim.Split(ControlChars.Tab)
-                    ' Lines whose cell count differs from DataGridView1's column count are skipped
-                    ' without notice. Pasted rows go into DataGridView1.
-                    If Celdas.Length = DataGridView1.ColumnCount Then
-                        DataGridView1.Rows.Add(Celdas)
+                    ' Lines whose cell count differs from the grid's column count are skipped
+                    ' without notice.
+                    If Celdas.Length = DataGridView22.ColumnCount Then
+                        DataGridView22.Rows.Add(Celdas)
                     End If
                 Next
             Catch ex As Exception
@@ -265,8 +265,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     End Sub
 
     Private Sub DataGridView24_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView24.CellClick
-        ' Indexes 2, 3 and 4 are the add, modify and delete buttons, in that order. The index is
-        ' passed as the action.
+        ' Indexes 2, 3 and 4 are the add, modify and delete buttons, in that order (actions 3 to 5).
         If (e.ColumnIndex >= 2 And e.ColumnIndex <= 4) Then
             Dim _columna As Integer = e.ColumnIndex
             Dim _id As String = DataGridView24.Rows(e.RowIndex).Cells(0).Value.ToString
@@ -284,7 +283,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
             Dim _column_proyecto As Integer = -1
             ' First-level lists pass -1 as the last argument. Second-level lists pass their parent
             ' id there.
-            materiales.acciones_listas_materiales(1, _columna, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, _column_proyecto)
+            materiales.acciones_listas_materiales(1, _columna + 1, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, _column_proyecto)
             Me.Button117.PerformClick()
         End If
     End Sub
@@ -318,7 +317,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
             materiales.establecer_cliente()
             Dim _column_numero_asunto As Integer = -1
             Dim _column_cliente_listademateriales As String = Me.TextBox67.Text
-            materiales.acciones_listas_materiales(1, _columna, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, id_lista_padre)
+            materiales.acciones_listas_materiales(2, _columna, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, id_lista_padre)
             Me.Button119.PerformClick()
         End If
     End Sub
