@@ -267,11 +267,11 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
             da.Fill(tabla30)
             ' The selection handler stays attached here, so binding the results can load the
             ' joints of the first match.
-            ComboBox1.DataSource = tabla30
             cnx.cerrarConexion()
 
             ComboBox1.DisplayMember = "cod_isometrico"
             ComboBox1.ValueMember = "id_isometrico"
+            ComboBox1.DataSource = tabla30
 
         ElseIf vacio = 1 Then
             Try

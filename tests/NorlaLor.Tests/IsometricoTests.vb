@@ -1,0 +1,369 @@
+Imports NorlaLor
+
+''' <summary>
+''' The isometric-drawing form (Isometrico), opened as the shortcuts panel opens it: its default instance with _asunto,
+''' _obra_generica, _auth_id, id_cliente, id_acceso and _permisos set. Each test makes its own asunto, works, client
+''' contract, employee and catalogue rows, and removes every row of that asunto afterwards.
+''' </summary>
+Public Class IsometricoTests
+    Implements IDisposable
+
+    Private Shared ReadOnly azar As New Random()
+    Protected ReadOnly asunto As Integer
+    Protected ReadOnly obra As Integer
+    Protected ReadOnly cliente As Integer
+    Protected ReadOnly empleado As Integer
+    Protected ReadOnly acceso As Integer
+    Protected ReadOnly diametro As Integer
+    Protected ReadOnly marca As String
+
+    Public Sub New()
+        Preparar()
+        marca = "T" & azar.Next(100000, 999999)
+        asunto = 800000 + azar.Next(0, 99999)
+        cliente = asunto
+        empleado = asunto
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto, "ASUNTO " & marca)
+        Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA " & marca)
+        obra = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA " & marca))
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", asunto, cliente, obra)
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo, email) VALUES (@p0, 'Ana', 'García', @p1, 'ana.garcia@empresa.example')", empleado, "Ana García " & marca)
+        Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", empleado)
+        acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", empleado))
+        Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, diametro_centesimal, placas) VALUES (@p0, 4.5, 2)", "4" & marca)
+        diametro = CInt(Valor("SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", "4" & marca))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.AppendAllText("/tmp/isot/msgs.txt", marca & ": " & String.Join(" | ", Mensajes) & vbLf)
+        If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
+        CerrarTodo()
+        Dim isos = "(SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)"
+        For Each sentencia In {
+            "DELETE FROM gstpr_calidad_resultados_ensayos WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_calidad_datos_remesa WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_produccion WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_iso_repeticion_ensayos WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_config_asignar_isometrico WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_union WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_spool WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_revision WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_isometricos WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_subcircuitos WHERE id_circuito IN (SELECT id_circuito FROM gstpr_calidad_circuitos WHERE id_asunto = @p0)",
+            "DELETE FROM gstpr_calidad_circuitos WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_remesas WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_informe WHERE asunto = @p0",
+            "DELETE FROM gstpr_ubicacion_carpetas WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_system WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_unidad WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_modulo WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_linea WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_hoja WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_coladas WHERE id_colada IN (SELECT id_colada FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0)",
+            "DELETE FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_config_organigrama WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_acceso WHERE usuario = @p0",
+            "DELETE FROM empleados WHERE cod_empleado = @p0",
+            "DELETE FROM asuntos WHERE id_asunto = @p0"}
+            Ejecutar(sentencia, asunto)
+        Next
+        Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
+        Ejecutar("DELETE FROM gstpr_iso_diametros WHERE id_diametro = @p0", diametro)
+        For Each t In {"gstpr_iso_categoria|categoria", "gstpr_iso_servicio|servicio", "gstpr_iso_material|material",
+                       "gstpr_iso_especificacion|especificacion", "gstpr_calidad_wps|procedimiento",
+                       "gstpr_calidad_laboratorios|laboratorio"}
+            Ejecutar("DELETE FROM " & t.Split("|"c)(0) & " WHERE " & t.Split("|"c)(1) & " LIKE @p0", "%" & marca & "%")
+        Next
+    End Sub
+
+    Private WithEvents aceptador As Timer
+
+    ''' <summary>
+    ''' Answers OK to the next OK/Cancel message boxes. TestKit's watcher answers them with Yes under Mono (it finds no
+    ''' OK button among the box's controls), which an OK/Cancel MsgBox reads as "not OK"; this faster timer answers first
+    ''' and records the text the same way; the kit's watcher pauses meanwhile.
+    ''' </summary>
+    Protected Sub AceptarConOK()
+        VigilanteDelKit().Stop()
+        aceptador = New Timer With {.Interval = 50}
+        aceptador.Start()
+    End Sub
+
+    Private Shared Function VigilanteDelKit() As Timer
+        Return CType(GetType(IsometricoTests).Assembly.GetType("NorlaLor.Tests.TestKit").
+            GetField("_vigilante", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Timer)
+    End Function
+
+    Private Sub aceptador_Tick(sender As Object, e As EventArgs) Handles aceptador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Mensajes.Add(If(TryCast(CampoPrivado(f, "msgbox_text"), String), f.Text))
+                f.DialogResult = DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show).</summary>
+    Protected Function Abrir() As Isometrico
+        Dim f = Formularios.Isometrico
+        f._asunto = asunto
+        f._obra_generica = obra
+        f._auth_id = empleado
+        f.id_cliente = cliente
+        f.id_acceso = acceso
+        f._permisos = New ArrayList
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    ''' <summary>Makes an isometric of this asunto (with revision 0) and returns its id.</summary>
+    Protected Function NuevoIsometrico(Optional cod As String = Nothing) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_asunto, id_obra_generica, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, CURDATE())",
+                 If(cod, "ISO-" & marca), diametro, asunto, obra)
+        Dim id = CInt(Valor("SELECT MAX(id_isometrico) FROM gstpr_iso_isometricos WHERE id_asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 0, CURDATE())", id)
+        Return id
+    End Function
+
+    ''' <summary>Makes a joint of an isometric and returns its id.</summary>
+    Protected Function NuevaUnion(iso As Integer, cod As String, Optional tipo As Integer = 1) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, id_tipo_union, id_material, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, NULL, CURDATE())",
+                 cod, iso, diametro, tipo)
+        Return CInt(Valor("SELECT MAX(id_union) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso))
+    End Function
+
+    <Fact>
+    Public Sub H1_abrir_el_formulario_con_el_asunto_y_la_obra()
+        Dim f = Abrir()
+        Assert.True(f.Visible)
+        Assert.Equal(asunto, CInt(f.ComboBox23.SelectedValue))
+        Assert.Equal(obra, CInt(f.ComboBox30.SelectedValue))
+        Assert.Contains(diametro, CType(f.ComboBox2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo"))))
+    End Sub
+
+    <Fact>
+    Public Sub H3_buscar_isometricos_por_palabras()
+        Dim iso = NuevoIsometrico("AB-100-" & marca)
+        NuevoIsometrico("CD-200-" & marca)
+        Dim f = Abrir()
+        f.ComboBox1.Text = "AB " & marca
+        f.Button52.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Dim filas = CType(f.ComboBox1.DataSource, DataTable).Rows
+        Assert.Equal(1, filas.Count)
+        Assert.Equal(iso, CInt(filas(0)("id_isometrico")))
+    End Sub
+    <Fact>
+    Public Sub H2_cambiar_de_asunto_lleva_su_obra()
+        Dim otro = asunto + 100000
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", otro, "OTRO " & marca)
+        Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA2 " & marca)
+        Dim obra2 = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA2 " & marca))
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", otro, cliente, obra2)
+        Try
+            Dim f = Abrir()
+            f.ComboBox23.SelectedValue = otro
+            Esperar()
+            Assert.Equal(obra2, CInt(f.ComboBox30.SelectedValue))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0", otro)
+            Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra2)
+            Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", otro)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub H5_elegir_un_isometrico_llena_sus_uniones_y_revision()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Dim f = Seleccionar(Abrir(), iso)
+        Assert.Equal(2, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("0", f.TextBox1.Text)
+        Assert.Equal("1", f.TextBox4.Text)
+    End Sub
+
+    <Fact>
+    Public Sub H6_doble_clic_en_PID_anade_el_sistema()
+        Dim f = Abrir()
+        f.ComboBox3.Text = "SYS" & marca
+        Invocar(f, "Label3_DoubleClick", f.Label3, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_system WHERE system = @p0 AND id_asunto = @p1 AND cliente = @p2 AND centro = @p3", "SYS" & marca, asunto, cliente, obra)))
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub H6_doble_clic_en_Linea_anade_la_linea()
+        Dim f = Abrir()
+        f.ComboBox7.Text = "LIN" & marca
+        Invocar(f, "Label6_DoubleClick", f.Label6, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_linea WHERE linea = @p0 AND id_asunto = @p1", "LIN" & marca, asunto)))
+    End Sub
+
+    ''' <summary>Lists the asunto's isometrics with "Todos" (empty search) and selects one, as the user does.</summary>
+    Private Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
+        f.ComboBox1.Text = ""
+        f.Button52.PerformClick()
+        Dim antes = f.ComboBox1.SelectedIndex
+        f.ComboBox1.SelectedValue = iso
+        ' picking the entry already shown raises no SelectedIndexChanged: the handler runs as the pick does
+        If f.ComboBox1.SelectedIndex = antes Then Invocar(f, "ComboBox1_SelectedIndexChanged", f.ComboBox1, EventArgs.Empty)
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub T1a_crear_un_isometrico()
+        Dim f = Abrir()
+        f.ComboBox2.SelectedValue = diametro
+        f.TextBox1.Text = "0"
+        f.TextBox19.Text = marca
+        f.TextBox51.Text = "primera"
+        f.Button1.PerformClick()
+        Esperar()
+        Assert.Contains("El isometrico ha sido creado", Mensajes)
+        Dim fila = Filas("SELECT id_isometrico, cod_isometrico, id_diametro, id_empleado, id_obra_generica, fecha_creacion FROM gstpr_iso_isometricos WHERE id_asunto = @p0", asunto).Rows(0)
+        Assert.Contains("-" & marca, CStr(fila("cod_isometrico")))
+        Assert.Equal(diametro, CInt(fila("id_diametro")))
+        Assert.Equal(empleado, CInt(fila("id_empleado")))
+        Assert.Equal(obra, CInt(fila("id_obra_generica")))
+        Assert.Equal(Date.Today, CDate(fila("fecha_creacion")))
+        Assert.Equal("primera", CStr(Valor("SELECT observaciones FROM gstpr_iso_revision WHERE id_isometrico = @p0", fila("id_isometrico"))))
+        Assert.Equal(CInt(fila("id_isometrico")), CInt(f.ComboBox1.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub T1b_modificar_el_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.ComboBox2.SelectedValue = diametro
+        f.TextBox19.Text = "MOD" & marca
+        f.Button54.PerformClick()
+        Esperar()
+        Assert.Contains("MOD" & marca, CStr(Valor("SELECT cod_isometrico FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
+    Public Sub T1c_doble_clic_en_Categoria_la_anade()
+        Dim f = Abrir()
+        f.ComboBox58.Text = "CAT" & marca
+        Invocar(f, "Label106_DoubleClick", f.Label106, EventArgs.Empty)
+        Invocar(f, "Label106_DoubleClick", f.Label106, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_categoria WHERE categoria = @p0", "CAT" & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T1d_anadir_una_revision()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TextBox4.Text = "1"
+        f.DateTimePicker2.Value = New Date(2026, 3, 2)
+        f.Button5.PerformClick()
+        Esperar()
+        Assert.Equal(New Date(2026, 3, 2), CDate(Valor("SELECT fecha_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)))
+        Assert.Equal("1", f.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub T1e_eliminar_el_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        AceptarConOK()
+        f.Button3.PerformClick()
+        Esperar()
+        Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    Private Sub GenerarFilas(f As Isometrico, inicio As String, cuantas As String)
+        f.ComboBox19.SelectedValue = diametro
+        f.ComboBox18.SelectedValue = 2
+        f.TextBox16.Text = inicio
+        f.TextBox5.Text = cuantas
+        Esperar()
+    End Sub
+
+    <Fact>
+    Public Sub T1f_generar_filas_de_uniones()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "10", "3")
+        Assert.Equal({"10", "11", "12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
+        Assert.Equal("INJ45", CStr(f.DataGridView1.Rows(0).Cells("tipo_union").Value))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_uniones_avisa_por_correo()
+        Dim iso = NuevoIsometrico()
+        Formularios.Formulario_Acceso.usuario = "ana.garcia"
+        Formularios.Formulario_Acceso.contraseña = "Clave.Prueba1"
+        Dim buzon = "/var/lib/norlalor/correo/new"
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "2")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Contains("Las uniones se han guardado según los datos indicados", Mensajes)
+        Dim uniones = Filas("SELECT cod_union, id_diametro, id_tipo_union, pulgadas_equivalentes FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY cod_union", iso)
+        Assert.Equal({"1", "2"}, uniones.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cod_union"))).ToArray())
+        Assert.Equal(4.5D, CDec(uniones.Rows(0)("pulgadas_equivalentes")))
+        Assert.Equal(2, IO.Directory.GetFiles(buzon).Count(Function(m) IO.File.ReadAllText(m).Contains("Subject: nueva union ASUNTO " & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_otra_vez_actualiza_sin_duplicar()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1", 7)
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "1")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+        Assert.Equal(2, CInt(Valor("SELECT id_tipo_union FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1i_eliminar_uniones_seleccionadas()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(0).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
+        Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1k_crear_un_spool()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.ComboBox47.Text = "SP" & marca
+        f.Button47.PerformClick()
+        Esperar()
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_spool WHERE id_isometrico = @p0 AND spool = @p1 AND id_usuario_crear = @p2", iso, "SP" & marca, empleado)))
+    End Sub
+
+    <Fact>
+    Public Sub T2e_doble_clic_en_Colada_1_la_anade()
+        Dim f = Abrir()
+        f.ComboBox32.Text = "COL" & marca
+        Invocar(f, "Label46_DoubleClick", f.Label45, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_coladas c JOIN gstpr_calidad_coladas_asunto a ON a.id_colada = c.id_colada WHERE c.colada = @p0 AND a.id_asunto = @p1", "COL" & marca, asunto)))
+    End Sub
+
+    <Fact>
+    Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
+        Dim f = Abrir()
+        Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
+        Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+    End Sub
+End Class
