@@ -93,11 +93,10 @@ Partial Public Class Isometrico
                                 If tbx_.Text <> "" Then
                                     'Ahora nos estamos quedando producto por producto
                                     If tbx_.Name.Contains("AC") Then   'BUSCAMOS EL ACERO AL CARBONO
-                                        ' The box text must look like "x / y", and y is the number
-                                        ' of joints to go through. For example, "2 / 5" gives 5.
-                                        ' Text without " / " throws here, and a quota of 0 skips
-                                        ' the material.
-                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(1))
+                                        ' The box text must look like "x / y" (required / total),
+                                        ' and x is the number of joints to mark. For example,
+                                        ' "2 / 5" gives 2. A quota of 0 skips the material.
+                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(0))
                                         Dim contador As Integer
                                         contador = 0
                                         If porcentaje_requerido <> 0 Then
@@ -170,7 +169,7 @@ Partial Public Class Isometrico
                                         End If
                                     ElseIf tbx_.Name.Contains("Inox") Then   'BUSCAMOS LA INOX
                                         ' The same quota rule applies as for carbon steel.
-                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(1))
+                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(0))
                                         Dim contador As Integer
                                         contador = 0
                                         If porcentaje_requerido <> 0 Then
@@ -222,7 +221,7 @@ Partial Public Class Isometrico
                                         End If
                                     ElseIf tbx_.Name.Contains("Aleado") Then   'BUSCAMOS LA ALEADO
                                         ' The same quota rule applies as for carbon steel.
-                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(1))
+                                        Dim porcentaje_requerido As Integer = Val(Split(con2.Text(), " / ")(0))
                                         Dim contador As Integer
                                         contador = 0
                                         If porcentaje_requerido <> 0 Then

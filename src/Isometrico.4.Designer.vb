@@ -470,7 +470,7 @@ Partial Class Isometrico
         'DataGridView3
         '
         Me.DataGridView3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column16})
+        Me.DataGridView3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13, Me.Column16, Me.Column17})
         Me.DataGridView3.Location = New System.Drawing.Point(6, 115)
         Me.DataGridView3.Name = "DataGridView3"
         Me.DataGridView3.Size = New System.Drawing.Size(586, 279)
@@ -512,6 +512,12 @@ Partial Class Isometrico
         Me.Column16.HeaderText = "id_union"
         Me.Column16.Name = "Column16"
         Me.Column16.Visible = False
+        '
+        'Column17
+        '
+        Me.Column17.HeaderText = "id_isometrico"
+        Me.Column17.Name = "Column17"
+        Me.Column17.Visible = False
         '
         'GroupBox15
         '

@@ -243,6 +243,7 @@ Partial Class Isometrico
         Column12 = New DataGridViewTextBoxColumn()
         Column13 = New DataGridViewTextBoxColumn()
         Column16 = New DataGridViewTextBoxColumn()
+        Column17 = New DataGridViewTextBoxColumn()
         GroupBox15 = New GroupBox()
         Label66 = New Label()
         ComboBox24 = New ComboBox()

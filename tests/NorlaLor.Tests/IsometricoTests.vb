@@ -24,6 +24,9 @@ Public Class IsometricoTests
         cliente = asunto
         empleado = asunto
         Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto, "ASUNTO " & marca)
+        ' another asunto listed before this one: under Mono a combo whose text was reset keeps it empty when the
+        ' selected index does not change, as it would not if this asunto came first
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto - 400000, "PREVIO " & marca)
         Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA " & marca)
         obra = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA " & marca))
         Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", asunto, cliente, obra)
@@ -68,7 +71,8 @@ Public Class IsometricoTests
             "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
             "DELETE FROM gstpr_acceso WHERE usuario = @p0",
             "DELETE FROM empleados WHERE cod_empleado = @p0",
-            "DELETE FROM asuntos WHERE id_asunto = @p0"}
+            "DELETE FROM asuntos WHERE id_asunto = @p0",
+            "DELETE FROM asuntos WHERE id_asunto = @p0 - 400000"}
             Ejecutar(sentencia, asunto)
         Next
         Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
@@ -144,6 +148,7 @@ Public Class IsometricoTests
         Assert.True(f.Visible)
         Assert.Equal(asunto, CInt(f.ComboBox23.SelectedValue))
         Assert.Equal(obra, CInt(f.ComboBox30.SelectedValue))
+        Assert.Equal("ASUNTO " & marca, f.ComboBox23.Text)
         Assert.Contains(diametro, CType(f.ComboBox2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo"))))
     End Sub
 
@@ -207,15 +212,22 @@ Public Class IsometricoTests
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_linea WHERE linea = @p0 AND id_asunto = @p1", "LIN" & marca, asunto)))
     End Sub
 
+    ''' <summary>
+    ''' Picks a value in a combo as the user does. Picking the entry already shown raises no SelectedIndexChanged, so the
+    ''' form's handler then runs as the pick does.
+    ''' </summary>
+    Protected Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
+        Dim antes = combo.SelectedIndex
+        combo.SelectedValue = valor
+        If combo.SelectedIndex = antes Then Invocar(f, manejador, combo, EventArgs.Empty)
+        Esperar()
+    End Sub
+
     ''' <summary>Lists the asunto's isometrics with "Todos" (empty search) and selects one, as the user does.</summary>
     Private Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
         f.ComboBox1.Text = ""
         f.Button52.PerformClick()
-        Dim antes = f.ComboBox1.SelectedIndex
-        f.ComboBox1.SelectedValue = iso
-        ' picking the entry already shown raises no SelectedIndexChanged: the handler runs as the pick does
-        If f.ComboBox1.SelectedIndex = antes Then Invocar(f, "ComboBox1_SelectedIndexChanged", f.ComboBox1, EventArgs.Empty)
-        Esperar()
+        Elegir(f, f.ComboBox1, iso, "ComboBox1_SelectedIndexChanged")
         Return f
     End Function
 
@@ -358,6 +370,200 @@ Public Class IsometricoTests
         f.ComboBox32.Text = "COL" & marca
         Invocar(f, "Label46_DoubleClick", f.Label45, EventArgs.Empty)
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_coladas c JOIN gstpr_calidad_coladas_asunto a ON a.id_colada = c.id_colada WHERE c.colada = @p0 AND a.id_asunto = @p1", "COL" & marca, asunto)))
+    End Sub
+
+    Private Function NuevoLaboratorio() As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_laboratorios (laboratorio) VALUES (@p0)", "LAB" & marca)
+        Return CInt(Valor("SELECT MAX(id_laboratorio) FROM gstpr_calidad_laboratorios WHERE laboratorio = @p0", "LAB" & marca))
+    End Function
+
+    <Fact>
+    Public Sub T3a_crear_una_remesa_de_laboratorio()
+        Dim lab = NuevoLaboratorio()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        Dim ensayo = New Date(2031, 1, 1).AddDays(azar.Next(0, 3000))
+        f.ComboBox21.SelectedValue = lab
+        f.DateTimePicker7.Value = ensayo
+        f.Button49.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT remesa, id_laboratorio, fecha_ensayo, id_usuario_modif FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto).Rows(0)
+        Assert.Equal(ensayo.ToString("yyyyMMdd") & "_Mañana", CStr(fila("remesa")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        Assert.Equal(ensayo, CDate(fila("fecha_ensayo")))
+        Assert.Equal(empleado, CInt(fila("id_usuario_modif")))
+    End Sub
+
+    <Fact>
+    Public Sub T3h_crear_carpeta_y_T3f_informe_numerado_en_ella()
+        Dim lab = NuevoLaboratorio()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        f.ComboBox14.Text = "CARP" & marca
+        f.Button59.PerformClick()
+        Esperar()
+        Dim carpeta = CInt(Valor("SELECT id_carpeta FROM gstpr_ubicacion_carpetas WHERE carpeta = @p0 AND id_asunto = @p1 AND completa = 0", "CARP" & marca, asunto))
+        Assert.Equal(carpeta, CInt(f.ComboBox14.SelectedValue))
+        f.ComboBox54.Text = "INF" & marca
+        f.ComboBox29.SelectedValue = lab
+        f.Button53.PerformClick()
+        Esperar()
+        Assert.Equal("1", f.TextBox20.Text)
+        Dim fila = Filas("SELECT documento, id_carpeta, id_laboratorio, obra_generica FROM gstpr_iso_informe WHERE informe = @p0 AND asunto = @p1", "INF" & marca, asunto).Rows(0)
+        Assert.Equal(carpeta, CInt(fila("id_carpeta")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        ' a closed folder takes no more reports
+        f.Button6.PerformClick()
+        f.ComboBox14.SelectedValue = carpeta
+        f.ComboBox54.Text = "INF2" & marca
+        f.Button53.PerformClick()
+        Esperar()
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_informe WHERE informe = @p0", "INF2" & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T3i_informe_provisional_del_asunto()
+        Dim lab = NuevoLaboratorio()
+        Ejecutar("INSERT INTO gstpr_calidad_remesas (remesa, id_laboratorio, id_asunto, id_obra_generica) VALUES (@p0, @p1, @p2, @p3)", "R" & marca, lab, asunto, obra)
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto))
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox29.SelectedValue = lab
+        f.CheckBox4.Checked = True
+        Esperar()
+        Dim fila = Filas("SELECT id_remesa, id_laboratorio, obra_generica FROM gstpr_iso_informe WHERE informe = @p0 AND asunto = @p1", "Provisional ASUNTO " & marca, asunto).Rows(0)
+        Assert.Equal(remesa, CInt(fila("id_remesa")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        Assert.Equal(obra, CInt(fila("obra_generica")))
+    End Sub
+
+    <Fact>
+    Public Sub T5a_crear_un_circuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.Text = "C-" & marca
+        f.TextBox42.Text = "16 bar"
+        f.RadioButton30_1.Checked = True
+        f.DateTimePicker14.Value = New Date(2027, 5, 4)
+        f.Button18.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT presion, tipo_prueba, fecha_limite, usuario, id_obra_generica FROM gstpr_calidad_circuitos WHERE numero_circuito = @p0 AND id_asunto = @p1", "C-" & marca, asunto).Rows(0)
+        Assert.Equal("16 bar", CStr(fila("presion")))
+        Assert.Equal(1, CInt(fila("tipo_prueba")))
+        Assert.Equal(New Date(2027, 5, 4), CDate(fila("fecha_limite")))
+        Assert.Equal(obra, CInt(fila("id_obra_generica")))
+    End Sub
+
+    ' Each list gets an entry before the test's own one: under Mono a combo whose text was reset keeps it empty when
+    ' the first entry is picked again (the index does not change), and the handlers read the combo's text.
+    Private Function NuevoCircuito() As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C0-" & marca, asunto, obra)
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C-" & marca, asunto, obra)
+        Return CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", asunto))
+    End Function
+
+    Private Function NuevaLinea() As Integer
+        Ejecutar("INSERT INTO gstpr_iso_linea (linea, id_asunto) VALUES (@p0, @p1), (@p2, @p1)", "L0-" & marca, asunto, "L-" & marca)
+        Return CInt(Valor("SELECT MAX(id_linea) FROM gstpr_iso_linea WHERE id_asunto = @p0", asunto))
+    End Function
+
+    <Fact>
+    Public Sub J2_2_crear_un_subcircuito()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        f.ComboBox40.Text = "G1-" & marca
+        Invocar(f, "Label146_Click", f.Label146, EventArgs.Empty)
+        Dim sub1 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = @p0 AND id_circuito = @p1", "G1-" & marca, circ))
+        Assert.Equal(sub1, CInt(f.ComboBox40.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub T5d_anadir_uniones_al_circuito_con_sus_dos_grupos()
+        Dim circ = NuevoCircuito()
+        Ejecutar("INSERT INTO gstpr_calidad_subcircuitos (subcircuito, id_circuito) VALUES ('G1', @p0), ('G2', @p0)", circ)
+        Dim g1 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = 'G1' AND id_circuito = @p0", circ))
+        Dim g2 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = 'G2' AND id_circuito = @p0", circ))
+        Dim linea = NuevaLinea()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        Elegir(f, f.ComboBox37, linea, "ComboBox37_SelectedIndexChanged")
+        Elegir(f, f.ComboBox36, iso, "ComboBox36_SelectedIndexChanged")
+        f.ComboBox40.SelectedValue = g1
+        f.ComboBox41.SelectedValue = g2
+        f.Button17.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT id_circuito, agrupacion_01, agrupacion_02 FROM gstpr_iso_union WHERE id_union = @p0", u1).Rows(0)
+        Assert.Equal(circ, CInt(fila("id_circuito")))
+        Assert.Equal(g1, CInt(fila("agrupacion_01")))
+        Assert.Equal(g2, CInt(fila("agrupacion_02")))
+    End Sub
+
+    <Fact>
+    Public Sub T5f_resultado_de_la_prueba_hidraulica()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        f.RadioButton5.Checked = True
+        Esperar()
+        Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE id_circuito = @p0", circ)))
+    End Sub
+
+    <Fact>
+    Public Sub T6b_guardar_porcentajes_de_END()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton33_1.Checked = True
+        Esperar()
+        f.AC_1.Value = 10
+        Mensajes.Clear()
+        f.Button19.PerformClick()
+        Esperar()
+        Assert.Contains("Se han guardado los porcentajes indicados", Mensajes)
+        Assert.Equal(10, CInt(Valor("SELECT porcentaje FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
+    End Sub
+
+    <Fact>
+    Public Sub T6c_automarcado_de_uniones_por_linea()
+        Dim linea = NuevaLinea()
+        Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end) VALUES (@p0, 1)", "MAT" & marca)
+        Dim mat = CInt(Valor("SELECT id_material FROM gstpr_iso_material WHERE material = @p0", "MAT" & marca))
+        Dim iso = NuevoIsometrico()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET id_material = @p0 WHERE id_isometrico = @p1", mat, iso)
+        Ejecutar("INSERT INTO gstpr_calidad_porcentajes_end (id_tipo_union, id_material_porcentaje_end, porcentaje, id_asunto, id_obra_generica, id_tipoensayo) VALUES (1, 1, 50, @p0, @p1, 1)", asunto, obra)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton55.Checked = True
+        Elegir(f, f.ComboBox39, linea, "ComboBox39_SelectedIndexChanged")
+        f.RadioButton33_1.Checked = True
+        Esperar()
+        Mensajes.Clear()
+        f.Button22.PerformClick()
+        Esperar()
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1", "requerido ASUNTO " & marca, asunto))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 1 AND requerida = '1' AND id_union IN (@p1, @p2)", remesa, u1, u2)))
     End Sub
 
     <Fact>
