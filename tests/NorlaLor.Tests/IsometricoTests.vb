@@ -566,6 +566,122 @@ Public Class IsometricoTests
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 1 AND requerida = '1' AND id_union IN (@p1, @p2)", remesa, u1, u2)))
     End Sub
 
+    ''' <summary>A laboratory batch of this asunto (test date given) and its id.</summary>
+    Private Function NuevaRemesa(nombre As String, ensayo As Object, Optional lab As Object = Nothing) As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_remesas (remesa, id_laboratorio, fecha_aviso, fecha_ensayo, id_asunto, id_obra_generica) VALUES (@p0, @p1, @p2, @p2, @p3, @p4)",
+                 nombre, If(lab, DBNull.Value), If(ensayo, DBNull.Value), asunto, obra)
+        Return CInt(Valor("SELECT MAX(id_remesa) FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto))
+    End Function
+
+    ''' <summary>A batch line: test type tipo on a joint, required, not done.</summary>
+    Private Function NuevaLinea(remesa As Integer, iso As Integer, union As Integer, tipo As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_datos_remesa (remesa, id_isometrico, id_union, id_tipo_ensayo, requerida) VALUES (@p0, @p1, @p2, @p3, '1')", remesa, iso, union, tipo)
+        Return CInt(Valor("SELECT MAX(id_ensayo_union) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", union))
+    End Function
+
+    Private Function AbrirEnsayos() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub T3c_ver_los_datos_de_una_remesa_sin_fecha()
+        Dim lab = NuevoLaboratorio()
+        NuevaRemesa("R0" & marca, New Date(2030, 1, 1))
+        Dim remesa = NuevaRemesa("R" & marca, Nothing, lab)
+        Dim f = AbrirEnsayos()
+        Dim dia = f.DateTimePicker7.Value
+        f.ComboBox22.SelectedValue = remesa
+        Esperar()
+        Assert.Equal(lab, CInt(f.ComboBox21.SelectedValue))
+        Assert.Equal(dia, f.DateTimePicker7.Value)
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T3k_pasar_uniones_requeridas_a_una_remesa_de_laboratorio()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim requerido = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
+        Dim linea = NuevaLinea(requerido, iso, union, 1)
+        Dim lab = NuevaRemesa("LAB-R" & marca, New Date(2030, 2, 3))
+        Dim f = AbrirEnsayos()
+        Seleccionar(f, iso)
+        ' the pending (cyan) RX ATT box of the joint, ticked by hand (under Mono the form's font scaling moves the column
+        ' labels away from the drawn boxes, so the label double-click finds no box in its column)
+        f.Panel3.Controls.OfType(Of CheckBox)().Single(Function(c) c.BackColor = Color.Cyan).Checked = True
+        f.ComboBox22.SelectedValue = lab
+        f.Button24.PerformClick()
+        Esperar()
+        Assert.Contains("las uniones seleccionadas se han agregado a la remesa", Mensajes)
+        Assert.Equal(lab, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+        Assert.Equal(New Date(2030, 2, 3), CDate(Valor("SELECT fecha_modificacion FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
+    Private Function CasillaDe(panel As Panel, empieza As String) As CheckBox
+        Return panel.Controls.OfType(Of CheckBox)().First(Function(c) c.Name.StartsWith(empieza))
+    End Function
+
+    <Fact>
+    Public Sub T3l_aceptar_el_ensayo_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "aceptado_16_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, liberado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(16, CInt(fila("id_ensayo")))
+        Assert.Equal(informe, CInt(fila("id_informe")))
+        Assert.Equal(1, CInt(fila("Resultado")))
+        Assert.Equal(linea, CInt(fila("id_linea_remesa")))
+        Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
+        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_1_consultar_las_uniones_de_una_remesa()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
+        NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button34.PerformClick()
+        Esperar()
+        Dim uniones = f.Panel4.Controls.OfType(Of CheckBox)().Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToList()
+        Assert.Equal({u1, u2}, uniones.OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub T3p_mover_lineas_a_otra_remesa()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim otra = NuevaRemesa("R2" & marca, New Date(2030, 2, 4))
+        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & union & "_union_").Checked = True
+        f.ComboBox64.SelectedValue = otra
+        f.Button26.PerformClick()
+        Esperar()
+        Assert.Equal(otra, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
     <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
