@@ -682,6 +682,101 @@ Public Class IsometricoTests
         Assert.Equal(otra, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
     End Sub
 
+    Private Function AbrirProduccion(iso As Integer) As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage2
+        Esperar()
+        Mensajes.Clear()
+        Return Seleccionar(f, iso)
+    End Function
+
+    <Fact>
+    Public Sub T2a_panel_de_produccion_del_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado) VALUES (@p0, @p1, '2026-01-10', @p1, '2026-01-11')", u1, empleado)
+        Dim f = AbrirProduccion(iso)
+        Dim soldada = CasillaDe(f.Panel5, "remesauni_" & u1 & "_union_")
+        Dim pendiente = CasillaDe(f.Panel5, "remesauni_" & u2 & "_union_")
+        Assert.Equal(Color.Red, soldada.ForeColor)
+        Assert.Equal(Color.Black, pendiente.ForeColor)
+        Assert.Equal(empleado, CInt(CType(f.ComboBox61.DataSource, DataTable).Rows.Cast(Of DataRow).First(Function(r) CInt(r("cod_empleado")) = empleado)("cod_empleado")))
+    End Sub
+
+    <Fact>
+    Public Sub T2b_T2c_anotar_y_guardar_el_armado()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = AbrirProduccion(iso)
+        CasillaDe(f.Panel5, "remesauni_" & union & "_union_").Checked = True
+        f.ComboBox61.SelectedValue = empleado
+        f.DateTimePicker24.Value = New Date(2026, 4, 7)
+        f.Button30.PerformClick()
+        Esperar()
+        Assert.Equal(1, f.DataGridView17.Rows.Count)
+        f.Button31.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT armado1, fecha_armado, soldado1, fecha_soldado FROM gstpr_iso_produccion WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(empleado, CInt(fila("armado1")))
+        Assert.Equal(New Date(2026, 4, 7), CDate(fila("fecha_armado")))
+        Assert.True(IsDBNull(fila("fecha_soldado")))
+    End Sub
+
+    <Fact>
+    Public Sub T2d_coladas_y_WPS_de_las_uniones()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1) VALUES (@p0, @p1)", union, empleado)
+        ' a heat and a WPS listed before the test's own ones (see NuevoCircuito)
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0), (@p1)", "COL0" & marca, "COL" & marca)
+        Dim colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0 - 1, @p1), (@p0, @p1)", colada, asunto)
+        Ejecutar("INSERT INTO gstpr_calidad_wps (procedimiento) VALUES (@p0), (@p1)", "WPS0" & marca, "WPS" & marca)
+        Dim wps = CInt(Valor("SELECT MAX(id_wps) FROM gstpr_calidad_wps WHERE procedimiento = @p0", "WPS" & marca))
+        Dim f = AbrirProduccion(iso)
+        CasillaDe(f.Panel5, "remesauni_" & union & "_union_").Checked = True
+        f.ComboBox32.SelectedValue = colada
+        f.ComboBox33.SelectedValue = colada
+        f.ComboBox34.SelectedValue = wps
+        f.Button16.PerformClick()
+        Esperar()
+        Assert.Equal(colada, CInt(Valor("SELECT colada1 FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Dim fila = Filas("SELECT material_aporte, id_wps FROM gstpr_iso_produccion WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(colada, CInt(fila("material_aporte")))
+        Assert.Equal(wps, CInt(fila("id_wps")))
+    End Sub
+
+    <Fact>
+    Public Sub T5b_modificar_un_circuito()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        f.TextBox42.Text = "25 bar"
+        f.RadioButton29_0.Checked = True
+        f.Button13.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT presion, tipo_prueba, usuario FROM gstpr_calidad_circuitos WHERE id_circuito = @p0", circ).Rows(0)
+        Assert.Equal("25 bar", CStr(fila("presion")))
+        Assert.Equal(0, CInt(fila("tipo_prueba")))
+        Assert.Equal(empleado, CInt(fila("usuario")))
+    End Sub
+
+    <Fact>
+    Public Sub T5c_ver_un_circuito_con_sus_uniones()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, union)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        Assert.Contains(f.Panel2.Controls.OfType(Of CheckBox)(), Function(c) c.Name.Contains(CStr(union)))
+    End Sub
+
     <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
