@@ -778,6 +778,34 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub J1_4_subir_pdfs_de_un_informe_por_SFTP()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
+        Dim f = AbrirEnsayos()
+        f.ComboBox54.SelectedValue = informe
+        f.TabControl2.SelectedTab = f.TabPage11
+        Esperar()
+        ' the file as "Añadir" (Button15) queues it from its open-file dialog
+        f.ListBox1.Items.Add(pdf)
+        f.Button32.PerformClick()
+        Esperar()
+        Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
+        Try
+            Dim fila = Filas("SELECT extension, id_estado, id_empleado_upload, id_tipo_fichero FROM uploads WHERE id = @p0", subida).Rows(0)
+            Assert.Equal("pdf", CStr(fila("extension")))
+            Assert.Equal(empleado, CInt(fila("id_empleado_upload")))
+            Assert.Equal(45, CInt(fila("id_tipo_fichero")))
+            Assert.Equal("%PDF-1.4 " & marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf"))
+            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete(pdf)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
         Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
