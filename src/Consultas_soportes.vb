@@ -617,7 +617,7 @@ WHERE s.nombre = '" & EscaparSql(nombre) & "' " & where
         If Not con.isOpen Then
             con.abrirConexion()
         End If
-        foto = "SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE revision_del_soporte =(SELECT MAX(ss.revision_del_soporte) FROM gstpr_iso_sop_soportes_proyecto as ss WHERE ss.nombre = '" & EscaparSql(nombre_soporte) & "')"
+        foto = "SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = '" & EscaparSql(nombre_soporte) & "' AND revision_del_soporte =(SELECT MAX(ss.revision_del_soporte) FROM gstpr_iso_sop_soportes_proyecto as ss WHERE ss.nombre = '" & EscaparSql(nombre_soporte) & "')"
 
         Dim dataAdaptadorbusqueda2 As New MySqlConnector.MySqlDataAdapter(foto, con.conexion)
 

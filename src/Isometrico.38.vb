@@ -177,7 +177,7 @@ Partial Public Class Isometrico
                 For Each f In DatosOrdenFabricacion.Rows
                     ' The date text is split on "-", and the year is formatted to four digits and
                     ' the month and day to two.
-                    fecha_carga = Format(f("fecha_fabricacion_programada").ToString.Split("-")(0), "0000") & "-" & Format(f("fecha_fabricacion_programada").ToString.Split("-")(1), "00") & "-" & Format(f("fecha_fabricacion_programada").ToString.Split("-")(2), "00")
+                    fecha_carga = Format(Val(f("fecha_fabricacion_programada").ToString.Split("-")(0)), "0000") & "-" & Format(Val(f("fecha_fabricacion_programada").ToString.Split("-")(1)), "00") & "-" & Format(Val(f("fecha_fabricacion_programada").ToString.Split("-")(2)), "00")
                 Next
                 ' The order is created for the id just saved, with the date carried over from the
                 ' old order.

@@ -223,6 +223,15 @@ Public Class IsometricoTests
         Esperar()
     End Sub
 
+    ''' <summary>
+    ''' Picks a value in a combo with no handler, from an empty pick: the combos are loaded and then have their text
+    ''' reset, and choosing the entry that is still selected would leave the text empty.
+    ''' </summary>
+    Protected Sub Poner(combo As ComboBox, valor As Object)
+        combo.SelectedIndex = -1
+        combo.SelectedValue = valor
+    End Sub
+
     ''' <summary>Lists the asunto's isometrics with "Todos" (empty search) and selects one, as the user does.</summary>
     Private Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
         f.ComboBox1.Text = ""
@@ -802,6 +811,155 @@ Public Class IsometricoTests
         Finally
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
             IO.File.Delete(pdf)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A support picture where the program reads it: C:\temporal\ of the build folder. Under Mono the file streams read
+    ''' it as C:/temporal/ (MONO_IOMAP) while Image.FromFile asks File.Exists for the literal name.
+    ''' </summary>
+    Private Sub ImagenTemporal(nombre As String)
+        Dim png As New Bitmap(4, 4)
+        IO.Directory.CreateDirectory("C:/temporal")
+        png.Save("C:/temporal/" & nombre, Imaging.ImageFormat.Png)
+        png.Save("C:\temporal\" & nombre, Imaging.ImageFormat.Png)
+    End Sub
+
+    ''' <summary>The catalogue a support picks from: engineering, standard, class, standard support, variant, delegation.</summary>
+    Private Function CatalogoSoportes() As Dictionary(Of String, Integer)
+        Dim ids As New Dictionary(Of String, Integer)
+        Ejecutar("INSERT INTO gstpr_iso_ing_ingenierias (ingenieria) VALUES (@p0)", "ING" & marca)
+        ids("ing") = CInt(Valor("SELECT MAX(id_ingenieria) FROM gstpr_iso_ing_ingenierias"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_standar_ingenieria (nombre, id_ingenieria) VALUES (@p0, @p1)", "STD" & marca, ids("ing"))
+        ids("std") = CInt(Valor("SELECT MAX(id_standar_ingenieria) FROM gstpr_iso_ing_standar_ingenieria"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_clases_standar_ing (clase, id_standar) VALUES (@p0, @p1)", "CLA" & marca, ids("std"))
+        ids("clase") = CInt(Valor("SELECT MAX(id_clases_standar_soportes) FROM gstpr_iso_ing_clases_standar_ing"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_soportes_standar (nombre_soporte, indice_soporte, id_clase) VALUES (@p0, @p1, @p2), (@p3, @p4, @p2)", "ZA" & marca, "1" & marca, ids("clase"), "ZB" & marca, "2" & marca)
+        ids("soporte") = CInt(Valor("SELECT MAX(id_soporte_ingenieria) FROM gstpr_iso_ing_soportes_standar"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre) VALUES (@p0, @p1), (@p0, @p2)", ids("soporte"), "V0" & marca, "V" & marca)
+        ids("variante") = CInt(Valor("SELECT MAX(id_variante_soporte) FROM gstpr_iso_ing_variante_soportes"))
+        Ejecutar("INSERT INTO delegaciones (delegacion, cod_tipo, id_empresa) VALUES (@p0, 'Delegacion', 1), (@p1, 'Delegacion', 1)", "ZD0" & marca, "ZD" & marca)
+        ids("delegacion") = CInt(Valor("SELECT MAX(id_delegacion) FROM delegaciones"))
+        ImagenTemporal("solvirel.png")
+        Return ids
+    End Function
+
+    Private Sub BorrarCatalogoSoportes(ids As Dictionary(Of String, Integer))
+        Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", ids("soporte"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_soportes_standar WHERE id_clase = @p0", ids("clase"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_clases_standar_ing WHERE id_clases_standar_soportes = @p0", ids("clase"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_standar_ingenieria WHERE id_standar_ingenieria = @p0", ids("std"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_ingenierias WHERE id_ingenieria = @p0", ids("ing"))
+        Ejecutar("DELETE FROM delegaciones WHERE delegacion LIKE @p0", "ZD%" & marca)
+    End Sub
+
+    Private Function AbrirSoportes(iso As Integer) As Isometrico
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage15
+        Esperar(1500)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J5_7_guardar_un_soporte_de_proyecto_y_su_revision()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim union = NuevaUnion(iso, "2")
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.ComboBox83.SelectedValue = diametro
+            f.ComboBox85.SelectedValue = ids("delegacion")
+            f.ComboBox88.SelectedValue = union
+            f.ComboBox92.Text = "SOP" & marca
+            f.TextBox59.Text = "12,5"
+            f.Button76.PerformClick()
+            Esperar()
+            Assert.Contains("El soporte se ha guardado", Mensajes)
+            Dim fila = Filas("SELECT id_soporte, id_soporte_standart, id_variante, id_diametro_ppal, id_delegacion, id_codigo_union, peso, revision_del_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca).Rows(0)
+            Assert.Equal(ids("soporte"), CInt(fila("id_soporte_standart")))
+            Assert.Equal(ids("variante"), CInt(fila("id_variante")))
+            Assert.Equal(diametro, CInt(fila("id_diametro_ppal")))
+            Assert.Equal(ids("delegacion"), CInt(fila("id_delegacion")))
+            Assert.Equal(union, CInt(fila("id_codigo_union")))
+            Assert.Equal(12.5D, CDec(fila("peso")))
+            Assert.Equal(0, CInt(fila("revision_del_soporte")))
+            ' saved again under the same name: a revision that takes the old row's place
+            f.Button76.PerformClick()
+            Esperar()
+            Dim revisiones = Filas("SELECT id_soporte, revision_del_soporte, id_origen, fecha_elimina FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 ORDER BY id_soporte", "SOP" & marca)
+            Assert.Equal(2, revisiones.Rows.Count)
+            Assert.False(IsDBNull(revisiones.Rows(0)("fecha_elimina")))
+            Assert.Equal(1, CInt(revisiones.Rows(1)("revision_del_soporte")))
+            Assert.Equal(CInt(fila("id_soporte")), CInt(revisiones.Rows(1)("id_origen")))
+        Finally
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_13_J5_14_orden_de_fabricacion_con_soldador_y_tubero()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Dim tubero = empleado + 1
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', 'Pérez', @p1)", tubero, "Luis Pérez " & marca)
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
+                 "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
+        Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = soporte
+            Esperar()
+            Poner(f.ComboBox86, empleado)
+            Poner(f.ComboBox87, tubero)
+            f.DateTimePicker17.Value = New Date(2027, 3, 4)
+            f.Button78.PerformClick()
+            Esperar()
+            Dim fila = Filas("SELECT id_orden_fabricacion_soportes, id_soldador, id_tubero, fecha_fabricacion_programada, facturable FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte).Rows(0)
+            Assert.Equal(empleado, CInt(fila("id_soldador")))
+            Assert.Equal(tubero, CInt(fila("id_tubero")))
+            Assert.Equal("2027-03-04", CStr(fila("fecha_fabricacion_programada")))
+            Assert.Equal("SI en fabricación", CStr(fila("facturable")))
+            ' the order shown again puts each person back in the combo it came from
+            f.ComboBox86.SelectedValue = tubero
+            f.ComboBox87.SelectedValue = empleado
+            Elegir(f, f.ComboBox94, CInt(fila("id_orden_fabricacion_soportes")), "ComboBox94_SelectedIndexChanged")
+            Assert.Equal(empleado, CInt(f.ComboBox86.SelectedValue))
+            Assert.Equal(tubero, CInt(f.ComboBox87.SelectedValue))
+            Assert.Equal(New Date(2027, 3, 4), f.DateTimePicker17.Value.Date)
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_7_una_revision_rehace_la_orden_de_fabricacion()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
+                 "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
+        Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        Ejecutar("INSERT INTO gstpr_iso_sop_orden_fabricacion (id_soporte, fecha_fabricacion_programada, facturable) VALUES (@p0, '2027-05-06', 'SI en fabricación')", soporte)
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = soporte
+            Esperar()
+            f.ComboBox94.SelectedValue = CInt(Valor("SELECT id_orden_fabricacion_soportes FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte))
+            Esperar()
+            f.Button76.PerformClick()
+            Esperar()
+            Assert.Contains("El soporte se ha guardado", Mensajes)
+            Dim nuevo = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 AND revision_del_soporte = 1", "SOP" & marca))
+            Assert.False(IsDBNull(Valor("SELECT fecha_cancelacion_fabricacion FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte)))
+            Assert.Equal("2027-05-06", CStr(Valor("SELECT fecha_fabricacion_programada FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", nuevo)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            BorrarCatalogoSoportes(ids)
         End Try
     End Sub
 
