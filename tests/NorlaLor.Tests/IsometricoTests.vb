@@ -1,0 +1,972 @@
+Imports NorlaLor
+
+''' <summary>
+''' The isometric-drawing form (Isometrico), opened as the shortcuts panel opens it: its default instance with _asunto,
+''' _obra_generica, _auth_id, id_cliente, id_acceso and _permisos set. Each test makes its own asunto, works, client
+''' contract, employee and catalogue rows, and removes every row of that asunto afterwards.
+''' </summary>
+Public Class IsometricoTests
+    Implements IDisposable
+
+    Private Shared ReadOnly azar As New Random()
+    Protected ReadOnly asunto As Integer
+    Protected ReadOnly obra As Integer
+    Protected ReadOnly cliente As Integer
+    Protected ReadOnly empleado As Integer
+    Protected ReadOnly acceso As Integer
+    Protected ReadOnly diametro As Integer
+    Protected ReadOnly marca As String
+
+    Public Sub New()
+        Preparar()
+        marca = "T" & azar.Next(100000, 999999)
+        asunto = 800000 + azar.Next(0, 99999)
+        cliente = asunto
+        empleado = asunto
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto, "ASUNTO " & marca)
+        ' another asunto listed before this one: under Mono a combo whose text was reset keeps it empty when the
+        ' selected index does not change, as it would not if this asunto came first
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto - 400000, "PREVIO " & marca)
+        Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA " & marca)
+        obra = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA " & marca))
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", asunto, cliente, obra)
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo, email) VALUES (@p0, 'Ana', 'García', @p1, 'ana.garcia@empresa.example')", empleado, "Ana García " & marca)
+        Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", empleado)
+        acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", empleado))
+        Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, diametro_centesimal, placas) VALUES (@p0, 4.5, 2)", "4" & marca)
+        diametro = CInt(Valor("SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", "4" & marca))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.AppendAllText("/tmp/isot/msgs.txt", marca & ": " & String.Join(" | ", Mensajes) & vbLf)
+        If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
+        CerrarTodo()
+        Dim isos = "(SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)"
+        For Each sentencia In {
+            "DELETE FROM gstpr_calidad_resultados_ensayos WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_calidad_datos_remesa WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_produccion WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_iso_repeticion_ensayos WHERE id_union IN (SELECT id_union FROM gstpr_iso_union WHERE id_isometrico IN " & isos & ")",
+            "DELETE FROM gstpr_config_asignar_isometrico WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_union WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_spool WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_revision WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico IN " & isos,
+            "DELETE FROM gstpr_iso_isometricos WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_subcircuitos WHERE id_circuito IN (SELECT id_circuito FROM gstpr_calidad_circuitos WHERE id_asunto = @p0)",
+            "DELETE FROM gstpr_calidad_circuitos WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_remesas WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_informe WHERE asunto = @p0",
+            "DELETE FROM gstpr_ubicacion_carpetas WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_system WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_unidad WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_modulo WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_linea WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_iso_hoja WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_calidad_coladas WHERE id_colada IN (SELECT id_colada FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0)",
+            "DELETE FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_config_organigrama WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_acceso WHERE usuario = @p0",
+            "DELETE FROM empleados WHERE cod_empleado = @p0",
+            "DELETE FROM asuntos WHERE id_asunto = @p0",
+            "DELETE FROM asuntos WHERE id_asunto = @p0 - 400000"}
+            Ejecutar(sentencia, asunto)
+        Next
+        Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
+        Ejecutar("DELETE FROM gstpr_iso_diametros WHERE id_diametro = @p0", diametro)
+        For Each t In {"gstpr_iso_categoria|categoria", "gstpr_iso_servicio|servicio", "gstpr_iso_material|material",
+                       "gstpr_iso_especificacion|especificacion", "gstpr_calidad_wps|procedimiento",
+                       "gstpr_calidad_laboratorios|laboratorio"}
+            Ejecutar("DELETE FROM " & t.Split("|"c)(0) & " WHERE " & t.Split("|"c)(1) & " LIKE @p0", "%" & marca & "%")
+        Next
+    End Sub
+
+    Private WithEvents aceptador As Timer
+
+    ''' <summary>
+    ''' Answers OK to the next OK/Cancel message boxes. TestKit's watcher answers them with Yes under Mono (it finds no
+    ''' OK button among the box's controls), which an OK/Cancel MsgBox reads as "not OK"; this faster timer answers first
+    ''' and records the text the same way; the kit's watcher pauses meanwhile.
+    ''' </summary>
+    Protected Sub AceptarConOK()
+        VigilanteDelKit().Stop()
+        aceptador = New Timer With {.Interval = 50}
+        aceptador.Start()
+    End Sub
+
+    Private Shared Function VigilanteDelKit() As Timer
+        Return CType(GetType(IsometricoTests).Assembly.GetType("NorlaLor.Tests.TestKit").
+            GetField("_vigilante", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Timer)
+    End Function
+
+    Private Sub aceptador_Tick(sender As Object, e As EventArgs) Handles aceptador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Mensajes.Add(If(TryCast(CampoPrivado(f, "msgbox_text"), String), f.Text))
+                f.DialogResult = DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show).</summary>
+    Protected Function Abrir() As Isometrico
+        Dim f = Formularios.Isometrico
+        f._asunto = asunto
+        f._obra_generica = obra
+        f._auth_id = empleado
+        f.id_cliente = cliente
+        f.id_acceso = acceso
+        f._permisos = New ArrayList
+        f.Show()
+        Esperar()
+        Return f
+    End Function
+
+    ''' <summary>Makes an isometric of this asunto (with revision 0) and returns its id.</summary>
+    Protected Function NuevoIsometrico(Optional cod As String = Nothing) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_asunto, id_obra_generica, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, CURDATE())",
+                 If(cod, "ISO-" & marca), diametro, asunto, obra)
+        Dim id = CInt(Valor("SELECT MAX(id_isometrico) FROM gstpr_iso_isometricos WHERE id_asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 0, CURDATE())", id)
+        Return id
+    End Function
+
+    ''' <summary>Makes a joint of an isometric and returns its id.</summary>
+    Protected Function NuevaUnion(iso As Integer, cod As String, Optional tipo As Integer = 1) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, id_tipo_union, id_material, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, NULL, CURDATE())",
+                 cod, iso, diametro, tipo)
+        Return CInt(Valor("SELECT MAX(id_union) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso))
+    End Function
+
+    <Fact>
+    Public Sub H1_abrir_el_formulario_con_el_asunto_y_la_obra()
+        Dim f = Abrir()
+        Assert.True(f.Visible)
+        Assert.Equal(asunto, CInt(f.ComboBox23.SelectedValue))
+        Assert.Equal(obra, CInt(f.ComboBox30.SelectedValue))
+        Assert.Equal("ASUNTO " & marca, f.ComboBox23.Text)
+        Assert.Contains(diametro, CType(f.ComboBox2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo"))))
+    End Sub
+
+    <Fact>
+    Public Sub H3_buscar_isometricos_por_palabras()
+        Dim iso = NuevoIsometrico("AB-100-" & marca)
+        NuevoIsometrico("CD-200-" & marca)
+        Dim f = Abrir()
+        f.ComboBox1.Text = "AB " & marca
+        f.Button52.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Dim filas = CType(f.ComboBox1.DataSource, DataTable).Rows
+        Assert.Equal(1, filas.Count)
+        Assert.Equal(iso, CInt(filas(0)("id_isometrico")))
+    End Sub
+    <Fact>
+    Public Sub H2_cambiar_de_asunto_lleva_su_obra()
+        Dim otro = asunto + 100000
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", otro, "OTRO " & marca)
+        Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA2 " & marca)
+        Dim obra2 = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA2 " & marca))
+        Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", otro, cliente, obra2)
+        Try
+            Dim f = Abrir()
+            f.ComboBox23.SelectedValue = otro
+            Esperar()
+            Assert.Equal(obra2, CInt(f.ComboBox30.SelectedValue))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0", otro)
+            Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra2)
+            Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", otro)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub H5_elegir_un_isometrico_llena_sus_uniones_y_revision()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Dim f = Seleccionar(Abrir(), iso)
+        Assert.Equal(2, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("0", f.TextBox1.Text)
+        Assert.Equal("1", f.TextBox4.Text)
+    End Sub
+
+    <Fact>
+    Public Sub H6_doble_clic_en_PID_anade_el_sistema()
+        Dim f = Abrir()
+        f.ComboBox3.Text = "SYS" & marca
+        Invocar(f, "Label3_DoubleClick", f.Label3, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_system WHERE system = @p0 AND id_asunto = @p1 AND cliente = @p2 AND centro = @p3", "SYS" & marca, asunto, cliente, obra)))
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub H6_doble_clic_en_Linea_anade_la_linea()
+        Dim f = Abrir()
+        f.ComboBox7.Text = "LIN" & marca
+        Invocar(f, "Label6_DoubleClick", f.Label6, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_linea WHERE linea = @p0 AND id_asunto = @p1", "LIN" & marca, asunto)))
+    End Sub
+
+    ''' <summary>
+    ''' Picks a value in a combo as the user does. Picking the entry already shown raises no SelectedIndexChanged, so the
+    ''' form's handler then runs as the pick does.
+    ''' </summary>
+    Protected Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
+        Dim antes = combo.SelectedIndex
+        combo.SelectedValue = valor
+        If combo.SelectedIndex = antes Then Invocar(f, manejador, combo, EventArgs.Empty)
+        Esperar()
+    End Sub
+
+    ''' <summary>
+    ''' Picks a value in a combo with no handler, from an empty pick: the combos are loaded and then have their text
+    ''' reset, and choosing the entry that is still selected would leave the text empty.
+    ''' </summary>
+    Protected Sub Poner(combo As ComboBox, valor As Object)
+        combo.SelectedIndex = -1
+        combo.SelectedValue = valor
+    End Sub
+
+    ''' <summary>Lists the asunto's isometrics with "Todos" (empty search) and selects one, as the user does.</summary>
+    Private Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
+        f.ComboBox1.Text = ""
+        f.Button52.PerformClick()
+        Elegir(f, f.ComboBox1, iso, "ComboBox1_SelectedIndexChanged")
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub T1a_crear_un_isometrico()
+        Dim f = Abrir()
+        f.ComboBox2.SelectedValue = diametro
+        f.TextBox1.Text = "0"
+        f.TextBox19.Text = marca
+        f.TextBox51.Text = "primera"
+        f.Button1.PerformClick()
+        Esperar()
+        Assert.Contains("El isometrico ha sido creado", Mensajes)
+        Dim fila = Filas("SELECT id_isometrico, cod_isometrico, id_diametro, id_empleado, id_obra_generica, fecha_creacion FROM gstpr_iso_isometricos WHERE id_asunto = @p0", asunto).Rows(0)
+        Assert.Contains("-" & marca, CStr(fila("cod_isometrico")))
+        Assert.Equal(diametro, CInt(fila("id_diametro")))
+        Assert.Equal(empleado, CInt(fila("id_empleado")))
+        Assert.Equal(obra, CInt(fila("id_obra_generica")))
+        Assert.Equal(Date.Today, CDate(fila("fecha_creacion")))
+        Assert.Equal("primera", CStr(Valor("SELECT observaciones FROM gstpr_iso_revision WHERE id_isometrico = @p0", fila("id_isometrico"))))
+        Assert.Equal(CInt(fila("id_isometrico")), CInt(f.ComboBox1.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub T1b_modificar_el_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.ComboBox2.SelectedValue = diametro
+        f.TextBox19.Text = "MOD" & marca
+        f.Button54.PerformClick()
+        Esperar()
+        Assert.Contains("MOD" & marca, CStr(Valor("SELECT cod_isometrico FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
+    Public Sub T1c_doble_clic_en_Categoria_la_anade()
+        Dim f = Abrir()
+        f.ComboBox58.Text = "CAT" & marca
+        Invocar(f, "Label106_DoubleClick", f.Label106, EventArgs.Empty)
+        Invocar(f, "Label106_DoubleClick", f.Label106, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_categoria WHERE categoria = @p0", "CAT" & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T1d_anadir_una_revision()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TextBox4.Text = "1"
+        f.DateTimePicker2.Value = New Date(2026, 3, 2)
+        f.Button5.PerformClick()
+        Esperar()
+        Assert.Equal(New Date(2026, 3, 2), CDate(Valor("SELECT fecha_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)))
+        Assert.Equal("1", f.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub T1e_eliminar_el_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        AceptarConOK()
+        f.Button3.PerformClick()
+        Esperar()
+        Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_isometricos WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    Private Sub GenerarFilas(f As Isometrico, inicio As String, cuantas As String)
+        f.ComboBox19.SelectedValue = diametro
+        f.ComboBox18.SelectedValue = 2
+        f.TextBox16.Text = inicio
+        f.TextBox5.Text = cuantas
+        Esperar()
+    End Sub
+
+    <Fact>
+    Public Sub T1f_generar_filas_de_uniones()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "10", "3")
+        Assert.Equal({"10", "11", "12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
+        Assert.Equal("INJ45", CStr(f.DataGridView1.Rows(0).Cells("tipo_union").Value))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_uniones_avisa_por_correo()
+        Dim iso = NuevoIsometrico()
+        Formularios.Formulario_Acceso.usuario = "ana.garcia"
+        Formularios.Formulario_Acceso.contraseña = "Clave.Prueba1"
+        Dim buzon = "/var/lib/norlalor/correo/new"
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "2")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Contains("Las uniones se han guardado según los datos indicados", Mensajes)
+        Dim uniones = Filas("SELECT cod_union, id_diametro, id_tipo_union, pulgadas_equivalentes FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY cod_union", iso)
+        Assert.Equal({"1", "2"}, uniones.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cod_union"))).ToArray())
+        Assert.Equal(4.5D, CDec(uniones.Rows(0)("pulgadas_equivalentes")))
+        Assert.Equal(2, IO.Directory.GetFiles(buzon).Count(Function(m) IO.File.ReadAllText(m).Contains("Subject: nueva union ASUNTO " & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_otra_vez_actualiza_sin_duplicar()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1", 7)
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "1")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+        Assert.Equal(2, CInt(Valor("SELECT id_tipo_union FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1i_eliminar_uniones_seleccionadas()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(0).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
+        Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1k_crear_un_spool()
+        Dim iso = NuevoIsometrico()
+        Dim f = Seleccionar(Abrir(), iso)
+        f.ComboBox47.Text = "SP" & marca
+        f.Button47.PerformClick()
+        Esperar()
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_spool WHERE id_isometrico = @p0 AND spool = @p1 AND id_usuario_crear = @p2", iso, "SP" & marca, empleado)))
+    End Sub
+
+    <Fact>
+    Public Sub T2e_doble_clic_en_Colada_1_la_anade()
+        Dim f = Abrir()
+        f.ComboBox32.Text = "COL" & marca
+        Invocar(f, "Label46_DoubleClick", f.Label45, EventArgs.Empty)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_coladas c JOIN gstpr_calidad_coladas_asunto a ON a.id_colada = c.id_colada WHERE c.colada = @p0 AND a.id_asunto = @p1", "COL" & marca, asunto)))
+    End Sub
+
+    Private Function NuevoLaboratorio() As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_laboratorios (laboratorio) VALUES (@p0)", "LAB" & marca)
+        Return CInt(Valor("SELECT MAX(id_laboratorio) FROM gstpr_calidad_laboratorios WHERE laboratorio = @p0", "LAB" & marca))
+    End Function
+
+    <Fact>
+    Public Sub T3a_crear_una_remesa_de_laboratorio()
+        Dim lab = NuevoLaboratorio()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        Dim ensayo = New Date(2031, 1, 1).AddDays(azar.Next(0, 3000))
+        f.ComboBox21.SelectedValue = lab
+        f.DateTimePicker7.Value = ensayo
+        f.Button49.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT remesa, id_laboratorio, fecha_ensayo, id_usuario_modif FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto).Rows(0)
+        Assert.Equal(ensayo.ToString("yyyyMMdd") & "_Mañana", CStr(fila("remesa")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        Assert.Equal(ensayo, CDate(fila("fecha_ensayo")))
+        Assert.Equal(empleado, CInt(fila("id_usuario_modif")))
+    End Sub
+
+    <Fact>
+    Public Sub T3h_crear_carpeta_y_T3f_informe_numerado_en_ella()
+        Dim lab = NuevoLaboratorio()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        f.ComboBox14.Text = "CARP" & marca
+        f.Button59.PerformClick()
+        Esperar()
+        Dim carpeta = CInt(Valor("SELECT id_carpeta FROM gstpr_ubicacion_carpetas WHERE carpeta = @p0 AND id_asunto = @p1 AND completa = 0", "CARP" & marca, asunto))
+        Assert.Equal(carpeta, CInt(f.ComboBox14.SelectedValue))
+        f.ComboBox54.Text = "INF" & marca
+        f.ComboBox29.SelectedValue = lab
+        f.Button53.PerformClick()
+        Esperar()
+        Assert.Equal("1", f.TextBox20.Text)
+        Dim fila = Filas("SELECT documento, id_carpeta, id_laboratorio, obra_generica FROM gstpr_iso_informe WHERE informe = @p0 AND asunto = @p1", "INF" & marca, asunto).Rows(0)
+        Assert.Equal(carpeta, CInt(fila("id_carpeta")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        ' a closed folder takes no more reports
+        f.Button6.PerformClick()
+        f.ComboBox14.SelectedValue = carpeta
+        f.ComboBox54.Text = "INF2" & marca
+        f.Button53.PerformClick()
+        Esperar()
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_informe WHERE informe = @p0", "INF2" & marca)))
+    End Sub
+
+    <Fact>
+    Public Sub T3i_informe_provisional_del_asunto()
+        Dim lab = NuevoLaboratorio()
+        Ejecutar("INSERT INTO gstpr_calidad_remesas (remesa, id_laboratorio, id_asunto, id_obra_generica) VALUES (@p0, @p1, @p2, @p3)", "R" & marca, lab, asunto, obra)
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto))
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox29.SelectedValue = lab
+        f.CheckBox4.Checked = True
+        Esperar()
+        Dim fila = Filas("SELECT id_remesa, id_laboratorio, obra_generica FROM gstpr_iso_informe WHERE informe = @p0 AND asunto = @p1", "Provisional ASUNTO " & marca, asunto).Rows(0)
+        Assert.Equal(remesa, CInt(fila("id_remesa")))
+        Assert.Equal(lab, CInt(fila("id_laboratorio")))
+        Assert.Equal(obra, CInt(fila("obra_generica")))
+    End Sub
+
+    <Fact>
+    Public Sub T5a_crear_un_circuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.Text = "C-" & marca
+        f.TextBox42.Text = "16 bar"
+        f.RadioButton30_1.Checked = True
+        f.DateTimePicker14.Value = New Date(2027, 5, 4)
+        f.Button18.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT presion, tipo_prueba, fecha_limite, usuario, id_obra_generica FROM gstpr_calidad_circuitos WHERE numero_circuito = @p0 AND id_asunto = @p1", "C-" & marca, asunto).Rows(0)
+        Assert.Equal("16 bar", CStr(fila("presion")))
+        Assert.Equal(1, CInt(fila("tipo_prueba")))
+        Assert.Equal(New Date(2027, 5, 4), CDate(fila("fecha_limite")))
+        Assert.Equal(obra, CInt(fila("id_obra_generica")))
+    End Sub
+
+    ' Each list gets an entry before the test's own one: under Mono a combo whose text was reset keeps it empty when
+    ' the first entry is picked again (the index does not change), and the handlers read the combo's text.
+    Private Function NuevoCircuito() As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C0-" & marca, asunto, obra)
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C-" & marca, asunto, obra)
+        Return CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", asunto))
+    End Function
+
+    Private Function NuevaLinea() As Integer
+        Ejecutar("INSERT INTO gstpr_iso_linea (linea, id_asunto) VALUES (@p0, @p1), (@p2, @p1)", "L0-" & marca, asunto, "L-" & marca)
+        Return CInt(Valor("SELECT MAX(id_linea) FROM gstpr_iso_linea WHERE id_asunto = @p0", asunto))
+    End Function
+
+    <Fact>
+    Public Sub J2_2_crear_un_subcircuito()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        f.ComboBox40.Text = "G1-" & marca
+        Invocar(f, "Label146_Click", f.Label146, EventArgs.Empty)
+        Dim sub1 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = @p0 AND id_circuito = @p1", "G1-" & marca, circ))
+        Assert.Equal(sub1, CInt(f.ComboBox40.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub T5d_anadir_uniones_al_circuito_con_sus_dos_grupos()
+        Dim circ = NuevoCircuito()
+        Ejecutar("INSERT INTO gstpr_calidad_subcircuitos (subcircuito, id_circuito) VALUES ('G1', @p0), ('G2', @p0)", circ)
+        Dim g1 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = 'G1' AND id_circuito = @p0", circ))
+        Dim g2 = CInt(Valor("SELECT id_subcircuito FROM gstpr_calidad_subcircuitos WHERE subcircuito = 'G2' AND id_circuito = @p0", circ))
+        Dim linea = NuevaLinea()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        Elegir(f, f.ComboBox37, linea, "ComboBox37_SelectedIndexChanged")
+        Elegir(f, f.ComboBox36, iso, "ComboBox36_SelectedIndexChanged")
+        f.ComboBox40.SelectedValue = g1
+        f.ComboBox41.SelectedValue = g2
+        f.Button17.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT id_circuito, agrupacion_01, agrupacion_02 FROM gstpr_iso_union WHERE id_union = @p0", u1).Rows(0)
+        Assert.Equal(circ, CInt(fila("id_circuito")))
+        Assert.Equal(g1, CInt(fila("agrupacion_01")))
+        Assert.Equal(g2, CInt(fila("agrupacion_02")))
+    End Sub
+
+    <Fact>
+    Public Sub T5f_resultado_de_la_prueba_hidraulica()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        f.ComboBox35.SelectedValue = circ
+        Esperar()
+        f.RadioButton5.Checked = True
+        Esperar()
+        Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE id_circuito = @p0", circ)))
+    End Sub
+
+    <Fact>
+    Public Sub T6b_guardar_porcentajes_de_END()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton33_1.Checked = True
+        Esperar()
+        f.AC_1.Value = 10
+        Mensajes.Clear()
+        f.Button19.PerformClick()
+        Esperar()
+        Assert.Contains("Se han guardado los porcentajes indicados", Mensajes)
+        Assert.Equal(10, CInt(Valor("SELECT porcentaje FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
+    End Sub
+
+    <Fact>
+    Public Sub T6c_automarcado_de_uniones_por_linea()
+        Dim linea = NuevaLinea()
+        Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end) VALUES (@p0, 1)", "MAT" & marca)
+        Dim mat = CInt(Valor("SELECT id_material FROM gstpr_iso_material WHERE material = @p0", "MAT" & marca))
+        Dim iso = NuevoIsometrico()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET id_material = @p0 WHERE id_isometrico = @p1", mat, iso)
+        Ejecutar("INSERT INTO gstpr_calidad_porcentajes_end (id_tipo_union, id_material_porcentaje_end, porcentaje, id_asunto, id_obra_generica, id_tipoensayo) VALUES (1, 1, 50, @p0, @p1, 1)", asunto, obra)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton55.Checked = True
+        Elegir(f, f.ComboBox39, linea, "ComboBox39_SelectedIndexChanged")
+        f.RadioButton33_1.Checked = True
+        Esperar()
+        Mensajes.Clear()
+        f.Button22.PerformClick()
+        Esperar()
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1", "requerido ASUNTO " & marca, asunto))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 1 AND requerida = '1' AND id_union IN (@p1, @p2)", remesa, u1, u2)))
+    End Sub
+
+    ''' <summary>A laboratory batch of this asunto (test date given) and its id.</summary>
+    Private Function NuevaRemesa(nombre As String, ensayo As Object, Optional lab As Object = Nothing) As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_remesas (remesa, id_laboratorio, fecha_aviso, fecha_ensayo, id_asunto, id_obra_generica) VALUES (@p0, @p1, @p2, @p2, @p3, @p4)",
+                 nombre, If(lab, DBNull.Value), If(ensayo, DBNull.Value), asunto, obra)
+        Return CInt(Valor("SELECT MAX(id_remesa) FROM gstpr_calidad_remesas WHERE id_asunto = @p0", asunto))
+    End Function
+
+    ''' <summary>A batch line: test type tipo on a joint, required, not done.</summary>
+    Private Function NuevaLinea(remesa As Integer, iso As Integer, union As Integer, tipo As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_calidad_datos_remesa (remesa, id_isometrico, id_union, id_tipo_ensayo, requerida) VALUES (@p0, @p1, @p2, @p3, '1')", remesa, iso, union, tipo)
+        Return CInt(Valor("SELECT MAX(id_ensayo_union) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", union))
+    End Function
+
+    Private Function AbrirEnsayos() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage3
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub T3c_ver_los_datos_de_una_remesa_sin_fecha()
+        Dim lab = NuevoLaboratorio()
+        NuevaRemesa("R0" & marca, New Date(2030, 1, 1))
+        Dim remesa = NuevaRemesa("R" & marca, Nothing, lab)
+        Dim f = AbrirEnsayos()
+        Dim dia = f.DateTimePicker7.Value
+        f.ComboBox22.SelectedValue = remesa
+        Esperar()
+        Assert.Equal(lab, CInt(f.ComboBox21.SelectedValue))
+        Assert.Equal(dia, f.DateTimePicker7.Value)
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T3k_pasar_uniones_requeridas_a_una_remesa_de_laboratorio()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim requerido = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
+        Dim linea = NuevaLinea(requerido, iso, union, 1)
+        Dim lab = NuevaRemesa("LAB-R" & marca, New Date(2030, 2, 3))
+        Dim f = AbrirEnsayos()
+        Seleccionar(f, iso)
+        ' the pending (cyan) RX ATT box of the joint, ticked by hand (under Mono the form's font scaling moves the column
+        ' labels away from the drawn boxes, so the label double-click finds no box in its column)
+        f.Panel3.Controls.OfType(Of CheckBox)().Single(Function(c) c.BackColor = Color.Cyan).Checked = True
+        f.ComboBox22.SelectedValue = lab
+        f.Button24.PerformClick()
+        Esperar()
+        Assert.Contains("las uniones seleccionadas se han agregado a la remesa", Mensajes)
+        Assert.Equal(lab, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+        Assert.Equal(New Date(2030, 2, 3), CDate(Valor("SELECT fecha_modificacion FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
+    Private Function CasillaDe(panel As Panel, empieza As String) As CheckBox
+        Return panel.Controls.OfType(Of CheckBox)().First(Function(c) c.Name.StartsWith(empieza))
+    End Function
+
+    <Fact>
+    Public Sub T3l_aceptar_el_ensayo_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "aceptado_16_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, liberado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(16, CInt(fila("id_ensayo")))
+        Assert.Equal(informe, CInt(fila("id_informe")))
+        Assert.Equal(1, CInt(fila("Resultado")))
+        Assert.Equal(linea, CInt(fila("id_linea_remesa")))
+        Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
+        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_1_consultar_las_uniones_de_una_remesa()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
+        NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button34.PerformClick()
+        Esperar()
+        Dim uniones = f.Panel4.Controls.OfType(Of CheckBox)().Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToList()
+        Assert.Equal({u1, u2}, uniones.OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub T3p_mover_lineas_a_otra_remesa()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim otra = NuevaRemesa("R2" & marca, New Date(2030, 2, 4))
+        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & union & "_union_").Checked = True
+        f.ComboBox64.SelectedValue = otra
+        f.Button26.PerformClick()
+        Esperar()
+        Assert.Equal(otra, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+    End Sub
+
+    Private Function AbrirProduccion(iso As Integer) As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage2
+        Esperar()
+        Mensajes.Clear()
+        Return Seleccionar(f, iso)
+    End Function
+
+    <Fact>
+    Public Sub T2a_panel_de_produccion_del_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado) VALUES (@p0, @p1, '2026-01-10', @p1, '2026-01-11')", u1, empleado)
+        Dim f = AbrirProduccion(iso)
+        Dim soldada = CasillaDe(f.Panel5, "remesauni_" & u1 & "_union_")
+        Dim pendiente = CasillaDe(f.Panel5, "remesauni_" & u2 & "_union_")
+        Assert.Equal(Color.Red, soldada.ForeColor)
+        Assert.Equal(Color.Black, pendiente.ForeColor)
+        Assert.Equal(empleado, CInt(CType(f.ComboBox61.DataSource, DataTable).Rows.Cast(Of DataRow).First(Function(r) CInt(r("cod_empleado")) = empleado)("cod_empleado")))
+    End Sub
+
+    <Fact>
+    Public Sub T2b_T2c_anotar_y_guardar_el_armado()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = AbrirProduccion(iso)
+        CasillaDe(f.Panel5, "remesauni_" & union & "_union_").Checked = True
+        f.ComboBox61.SelectedValue = empleado
+        f.DateTimePicker24.Value = New Date(2026, 4, 7)
+        f.Button30.PerformClick()
+        Esperar()
+        Assert.Equal(1, f.DataGridView17.Rows.Count)
+        f.Button31.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT armado1, fecha_armado, soldado1, fecha_soldado FROM gstpr_iso_produccion WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(empleado, CInt(fila("armado1")))
+        Assert.Equal(New Date(2026, 4, 7), CDate(fila("fecha_armado")))
+        Assert.True(IsDBNull(fila("fecha_soldado")))
+    End Sub
+
+    <Fact>
+    Public Sub T2d_coladas_y_WPS_de_las_uniones()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1) VALUES (@p0, @p1)", union, empleado)
+        ' a heat and a WPS listed before the test's own ones (see NuevoCircuito)
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0), (@p1)", "COL0" & marca, "COL" & marca)
+        Dim colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0 - 1, @p1), (@p0, @p1)", colada, asunto)
+        Ejecutar("INSERT INTO gstpr_calidad_wps (procedimiento) VALUES (@p0), (@p1)", "WPS0" & marca, "WPS" & marca)
+        Dim wps = CInt(Valor("SELECT MAX(id_wps) FROM gstpr_calidad_wps WHERE procedimiento = @p0", "WPS" & marca))
+        Dim f = AbrirProduccion(iso)
+        CasillaDe(f.Panel5, "remesauni_" & union & "_union_").Checked = True
+        f.ComboBox32.SelectedValue = colada
+        f.ComboBox33.SelectedValue = colada
+        f.ComboBox34.SelectedValue = wps
+        f.Button16.PerformClick()
+        Esperar()
+        Assert.Equal(colada, CInt(Valor("SELECT colada1 FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Dim fila = Filas("SELECT material_aporte, id_wps FROM gstpr_iso_produccion WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(colada, CInt(fila("material_aporte")))
+        Assert.Equal(wps, CInt(fila("id_wps")))
+    End Sub
+
+    <Fact>
+    Public Sub T5b_modificar_un_circuito()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        f.TextBox42.Text = "25 bar"
+        f.RadioButton29_0.Checked = True
+        f.Button13.PerformClick()
+        Esperar()
+        Dim fila = Filas("SELECT presion, tipo_prueba, usuario FROM gstpr_calidad_circuitos WHERE id_circuito = @p0", circ).Rows(0)
+        Assert.Equal("25 bar", CStr(fila("presion")))
+        Assert.Equal(0, CInt(fila("tipo_prueba")))
+        Assert.Equal(empleado, CInt(fila("usuario")))
+    End Sub
+
+    <Fact>
+    Public Sub T5c_ver_un_circuito_con_sus_uniones()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, union)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        Assert.Contains(f.Panel2.Controls.OfType(Of CheckBox)(), Function(c) c.Name.Contains(CStr(union)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_4_subir_pdfs_de_un_informe_por_SFTP()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
+        Dim f = AbrirEnsayos()
+        f.ComboBox54.SelectedValue = informe
+        f.TabControl2.SelectedTab = f.TabPage11
+        Esperar()
+        ' the file as "Añadir" (Button15) queues it from its open-file dialog
+        f.ListBox1.Items.Add(pdf)
+        f.Button32.PerformClick()
+        Esperar()
+        Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
+        Try
+            Dim fila = Filas("SELECT extension, id_estado, id_empleado_upload, id_tipo_fichero FROM uploads WHERE id = @p0", subida).Rows(0)
+            Assert.Equal("pdf", CStr(fila("extension")))
+            Assert.Equal(empleado, CInt(fila("id_empleado_upload")))
+            Assert.Equal(45, CInt(fila("id_tipo_fichero")))
+            Assert.Equal("%PDF-1.4 " & marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf"))
+            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete(pdf)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A support picture where the program reads it: C:\temporal\ of the build folder. Under Mono the file streams read
+    ''' it as C:/temporal/ (MONO_IOMAP) while Image.FromFile asks File.Exists for the literal name.
+    ''' </summary>
+    Private Sub ImagenTemporal(nombre As String)
+        Dim png As New Bitmap(4, 4)
+        IO.Directory.CreateDirectory("C:/temporal")
+        png.Save("C:/temporal/" & nombre, Imaging.ImageFormat.Png)
+        png.Save("C:\temporal\" & nombre, Imaging.ImageFormat.Png)
+    End Sub
+
+    ''' <summary>The catalogue a support picks from: engineering, standard, class, standard support, variant, delegation.</summary>
+    Private Function CatalogoSoportes() As Dictionary(Of String, Integer)
+        Dim ids As New Dictionary(Of String, Integer)
+        Ejecutar("INSERT INTO gstpr_iso_ing_ingenierias (ingenieria) VALUES (@p0)", "ING" & marca)
+        ids("ing") = CInt(Valor("SELECT MAX(id_ingenieria) FROM gstpr_iso_ing_ingenierias"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_standar_ingenieria (nombre, id_ingenieria) VALUES (@p0, @p1)", "STD" & marca, ids("ing"))
+        ids("std") = CInt(Valor("SELECT MAX(id_standar_ingenieria) FROM gstpr_iso_ing_standar_ingenieria"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_clases_standar_ing (clase, id_standar) VALUES (@p0, @p1)", "CLA" & marca, ids("std"))
+        ids("clase") = CInt(Valor("SELECT MAX(id_clases_standar_soportes) FROM gstpr_iso_ing_clases_standar_ing"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_soportes_standar (nombre_soporte, indice_soporte, id_clase) VALUES (@p0, @p1, @p2), (@p3, @p4, @p2)", "ZA" & marca, "1" & marca, ids("clase"), "ZB" & marca, "2" & marca)
+        ids("soporte") = CInt(Valor("SELECT MAX(id_soporte_ingenieria) FROM gstpr_iso_ing_soportes_standar"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre) VALUES (@p0, @p1), (@p0, @p2)", ids("soporte"), "V0" & marca, "V" & marca)
+        ids("variante") = CInt(Valor("SELECT MAX(id_variante_soporte) FROM gstpr_iso_ing_variante_soportes"))
+        Ejecutar("INSERT INTO delegaciones (delegacion, cod_tipo, id_empresa) VALUES (@p0, 'Delegacion', 1), (@p1, 'Delegacion', 1)", "ZD0" & marca, "ZD" & marca)
+        ids("delegacion") = CInt(Valor("SELECT MAX(id_delegacion) FROM delegaciones"))
+        ImagenTemporal("solvirel.png")
+        Return ids
+    End Function
+
+    Private Sub BorrarCatalogoSoportes(ids As Dictionary(Of String, Integer))
+        Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", ids("soporte"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_soportes_standar WHERE id_clase = @p0", ids("clase"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_clases_standar_ing WHERE id_clases_standar_soportes = @p0", ids("clase"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_standar_ingenieria WHERE id_standar_ingenieria = @p0", ids("std"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_ingenierias WHERE id_ingenieria = @p0", ids("ing"))
+        Ejecutar("DELETE FROM delegaciones WHERE delegacion LIKE @p0", "ZD%" & marca)
+    End Sub
+
+    Private Function AbrirSoportes(iso As Integer) As Isometrico
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage15
+        Esperar(1500)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J5_7_guardar_un_soporte_de_proyecto_y_su_revision()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim union = NuevaUnion(iso, "2")
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.ComboBox83.SelectedValue = diametro
+            f.ComboBox85.SelectedValue = ids("delegacion")
+            f.ComboBox88.SelectedValue = union
+            f.ComboBox92.Text = "SOP" & marca
+            f.TextBox59.Text = "12,5"
+            f.Button76.PerformClick()
+            Esperar()
+            Assert.Contains("El soporte se ha guardado", Mensajes)
+            Dim fila = Filas("SELECT id_soporte, id_soporte_standart, id_variante, id_diametro_ppal, id_delegacion, id_codigo_union, peso, revision_del_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca).Rows(0)
+            Assert.Equal(ids("soporte"), CInt(fila("id_soporte_standart")))
+            Assert.Equal(ids("variante"), CInt(fila("id_variante")))
+            Assert.Equal(diametro, CInt(fila("id_diametro_ppal")))
+            Assert.Equal(ids("delegacion"), CInt(fila("id_delegacion")))
+            Assert.Equal(union, CInt(fila("id_codigo_union")))
+            Assert.Equal(12.5D, CDec(fila("peso")))
+            Assert.Equal(0, CInt(fila("revision_del_soporte")))
+            ' saved again under the same name: a revision that takes the old row's place
+            f.Button76.PerformClick()
+            Esperar()
+            Dim revisiones = Filas("SELECT id_soporte, revision_del_soporte, id_origen, fecha_elimina FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 ORDER BY id_soporte", "SOP" & marca)
+            Assert.Equal(2, revisiones.Rows.Count)
+            Assert.False(IsDBNull(revisiones.Rows(0)("fecha_elimina")))
+            Assert.Equal(1, CInt(revisiones.Rows(1)("revision_del_soporte")))
+            Assert.Equal(CInt(fila("id_soporte")), CInt(revisiones.Rows(1)("id_origen")))
+        Finally
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_13_J5_14_orden_de_fabricacion_con_soldador_y_tubero()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Dim tubero = empleado + 1
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', 'Pérez', @p1)", tubero, "Luis Pérez " & marca)
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
+                 "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
+        Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = soporte
+            Esperar()
+            Poner(f.ComboBox86, empleado)
+            Poner(f.ComboBox87, tubero)
+            f.DateTimePicker17.Value = New Date(2027, 3, 4)
+            f.Button78.PerformClick()
+            Esperar()
+            Dim fila = Filas("SELECT id_orden_fabricacion_soportes, id_soldador, id_tubero, fecha_fabricacion_programada, facturable FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte).Rows(0)
+            Assert.Equal(empleado, CInt(fila("id_soldador")))
+            Assert.Equal(tubero, CInt(fila("id_tubero")))
+            Assert.Equal("2027-03-04", CStr(fila("fecha_fabricacion_programada")))
+            Assert.Equal("SI en fabricación", CStr(fila("facturable")))
+            ' the order shown again puts each person back in the combo it came from
+            f.ComboBox86.SelectedValue = tubero
+            f.ComboBox87.SelectedValue = empleado
+            Elegir(f, f.ComboBox94, CInt(fila("id_orden_fabricacion_soportes")), "ComboBox94_SelectedIndexChanged")
+            Assert.Equal(empleado, CInt(f.ComboBox86.SelectedValue))
+            Assert.Equal(tubero, CInt(f.ComboBox87.SelectedValue))
+            Assert.Equal(New Date(2027, 3, 4), f.DateTimePicker17.Value.Date)
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_7_una_revision_rehace_la_orden_de_fabricacion()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
+                 "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
+        Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        Ejecutar("INSERT INTO gstpr_iso_sop_orden_fabricacion (id_soporte, fecha_fabricacion_programada, facturable) VALUES (@p0, '2027-05-06', 'SI en fabricación')", soporte)
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = soporte
+            Esperar()
+            f.ComboBox94.SelectedValue = CInt(Valor("SELECT id_orden_fabricacion_soportes FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte))
+            Esperar()
+            f.Button76.PerformClick()
+            Esperar()
+            Assert.Contains("El soporte se ha guardado", Mensajes)
+            Dim nuevo = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 AND revision_del_soporte = 1", "SOP" & marca))
+            Assert.False(IsDBNull(Valor("SELECT fecha_cancelacion_fabricacion FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", soporte)))
+            Assert.Equal("2027-05-06", CStr(Valor("SELECT fecha_fabricacion_programada FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte = @p0", nuevo)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
+        Dim f = Abrir()
+        Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
+        Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+    End Sub
+End Class
