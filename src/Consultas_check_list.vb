@@ -372,9 +372,10 @@ GROUP BY o." & campo_definicion_original
 (" & id_check_list & ", '" & EscaparTexto(capitulo) & "', " & _auth_id & ", Now())"
                     conexion.manipuladorDatos(Sqlcommand)
                     ultimo_id = conexion.ultimo_id("gstpr_chkl_capitulos")
-                    Sqlcommand = "UPDATE gstpr_chkl_lineas SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_capitulos_chkl = " & ultimo_id & " WHERE fecha_eliminar = Now() AND id_capitulos_chkl = " & id_capitulo
+                    Sqlcommand = "UPDATE gstpr_chkl_lineas SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_capitulos_chkl = " & ultimo_id & " WHERE fecha_eliminar IS NULL AND id_capitulos_chkl = " & id_capitulo
                     conexion.manipuladorDatos(Sqlcommand)
                     mensaje = "El capitulo " & capitulo & " ha sido modificado"
+                    Insert_Capitulo = ultimo_id
                     conexion.cerrarConexion()
                 Catch ex As Exception
                     conexion.cerrarConexion()
@@ -426,10 +427,11 @@ GROUP BY o." & campo_definicion_original
                     Sqlcommand = "INSERT INTO gstpr_chkl_lineas (id_capitulos_chkl, descripcion, tipo_respuesta, empleado_crear, fecha_crear) VALUES 
 (" & id_capitulo & ", '" & EscaparTexto(descripcion) & "', '" & tipo_respuesta & "', " & _auth_id & ", Now())"
                     conexion.manipuladorDatos(Sqlcommand)
-                    ultimo_id = conexion.ultimo_id("gstpr_chkl_capitulos")
-                    Sqlcommand = "UPDATE gstpr_chkl_respuestas_por_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_lineas_chkl = " & ultimo_id & " WHERE fecha_eliminar = Now() AND id_lineas_chkl = " & id_linea
+                    ultimo_id = conexion.ultimo_id("gstpr_chkl_lineas")
+                    Sqlcommand = "UPDATE gstpr_chkl_respuestas_por_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_lineas_chkl = " & ultimo_id & " WHERE fecha_eliminar IS NULL AND id_lineas_chkl = " & id_linea
                     conexion.manipuladorDatos(Sqlcommand)
                     mensaje = "La línea " & descripcion & " ha sido modificada"
+                    Insert_Linea = ultimo_id
                     conexion.cerrarConexion()
                 Catch ex As Exception
                     conexion.cerrarConexion()

@@ -461,7 +461,7 @@ Partial Public Class ControlMateriales
                 Dim _Id_area As String = TextBox67.Text
                 ' The parent id goes in the last argument, where the first-level calls send
                 ' _Id_paquete.
-                ConsultasListaMateriales.acciones_listas_materiales(1, _accion, _id_lista_material_nivel2, _nombre_lista, _idisometrico, id_asunto, _fechaentrega, origenlistamateriales, _Id_lista_material_nivel1, _Id_area, lista_seleccionada_nivel_1)
+                ConsultasListaMateriales.acciones_listas_materiales(2, _accion, _id_lista_material_nivel2, _nombre_lista, _idisometrico, id_asunto, _fechaentrega, origenlistamateriales, _Id_lista_material_nivel1, _Id_area, lista_seleccionada_nivel_1)
                 Button119.PerformClick()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, My.Application.Info.Title,

@@ -274,12 +274,8 @@ Partial Public Class ControlMateriales
         fabricacion.Get_Listbox(TextBox66, todosproveedores)
 
     End Sub
-    Private Sub Button108_Click(sender As Object, e As EventArgs)
-    End Sub
 
 #Region " RADIOBUTTON DESCRIPCION LISTAS "
-    Private Sub Rbt_Origen_ListaMaterial_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
-    End Sub
 #End Region
 #Region "RADIOBUTTON Piping classes standart"
     Private Sub Button118_Click(sender As Object, e As EventArgs)

@@ -182,6 +182,4 @@ Partial Public Class ControlMateriales
 
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-    End Sub
 End Class
