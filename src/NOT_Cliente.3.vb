@@ -72,6 +72,8 @@ Partial Public Class NOT_Cliente
 
         TextBox2.Text = contrato_
 
+        cargar_lineas_contrato(ComboBox17, tabla11)
+
         'reactivar OT tras fijar valores
         AddHandler ComboBox5_1.LostFocus, AddressOf ComboBox5_1_LostFocus
 
@@ -263,7 +265,7 @@ Partial Public Class NOT_Cliente
     ''' Builds the price-line list in ComboBox6 from whichever service and department radio buttons
     ''' are checked at the time of the call.
     ''' </summary>
-    Public Sub clickrbuttonServicios(sender As Object, e As EventArgs)
+    Public Sub clickrbuttonServicios(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton16.CheckedChanged, RadioButton17.CheckedChanged
         Dim conn As New Conexion
 
         If conn.isOpen = False Then

@@ -3,7 +3,7 @@ Imports MySqlConnector
 Partial Public Class NOT_Cliente
     Inherits System.Windows.Forms.Form
 
-  Public Sub clickrbuttonDepartamentos(sender As Object, e As EventArgs)
+  Public Sub clickrbuttonDepartamentos(sender As Object, e As EventArgs) Handles RadioButton6.CheckedChanged, RadioButton7.CheckedChanged, RadioButton12.CheckedChanged, RadioButton13.CheckedChanged
     Dim c As New Conexion
     If Not c.isOpen() Then
       c.abrirConexion()

@@ -135,7 +135,7 @@ Partial Public Class NOT_Cliente
 
             Dim id_valoracion As Integer = ComboBox9.SelectedValue
 
-            Dim consulta As String = "UPDATE gstpr_valoracion SET fecha_eliminacion = Now(), id_empleado_elimina = " & _auth_id & " WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion
+            Dim consulta As String = "UPDATE gstpr_prod_valoraciones SET fecha_eliminacion = Now(), id_empleado_elimina = " & _auth_id & " WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion
 
             c.manipuladorDatos(consulta)
 

@@ -66,12 +66,12 @@ Partial Public Class NOT_Cliente
         End If
 
         If sender.Checked = True Then
-            Dim query As String = "UPDATE gstpr_prod_valoraciones SET aceptada_supervisor = Now() WHERE id_valoracion = " & ComboBox9.SelectedValue
+            Dim query As String = "UPDATE gstpr_prod_valoraciones SET aceptada_cliente = Now() WHERE id_valoracion = " & ComboBox9.SelectedValue
             conexion.manipuladorDatos(query)
             conexion.cerrarConexion()
 
         ElseIf sender.Checked = False Then
-            Dim query As String = "UPDATE gstpr_prod_valoraciones SET aceptada_supervisor = Null WHERE id_valoracion = " & ComboBox9.SelectedValue
+            Dim query As String = "UPDATE gstpr_prod_valoraciones SET aceptada_cliente = Null WHERE id_valoracion = " & ComboBox9.SelectedValue
             conexion.manipuladorDatos(query)
             conexion.cerrarConexion()
         End If
