@@ -779,7 +779,6 @@ Partial Class ControlMateriales
         Me.SplitContainer19.Size = New System.Drawing.Size(417, 224)
         Me.SplitContainer19.SplitterDistance = 49
         Me.SplitContainer19.TabIndex = 1
-        Me.SplitContainer19.Visible = False
         '
         'SplitContainer20
         '
