@@ -316,6 +316,7 @@ GROUP BY o." & campo_definicion_original
         cb.DisplayMember = "nombre"
         cb.ValueMember = "codigo"
 
+        ultimo_valor_tb = 0
         For Each inumDTrow In tb.Rows
             ultimo_valor_tb = inumDTrow.item("codigo")
         Next
@@ -375,7 +376,6 @@ GROUP BY o." & campo_definicion_original
                     Sqlcommand = "UPDATE gstpr_chkl_lineas SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_capitulos_chkl = " & ultimo_id & " WHERE fecha_eliminar IS NULL AND id_capitulos_chkl = " & id_capitulo
                     conexion.manipuladorDatos(Sqlcommand)
                     mensaje = "El capitulo " & capitulo & " ha sido modificado"
-                    Insert_Capitulo = ultimo_id
                     conexion.cerrarConexion()
                 Catch ex As Exception
                     conexion.cerrarConexion()
@@ -528,6 +528,7 @@ GROUP BY o." & campo_definicion_original
             Sqlcommand = "SELECT c.id_capitulos_chkl FROM gstpr_chkl_capitulos AS c WHERE c.fecha_eliminar IS NULL AND c.id_check_list = " & id_check_list_antiguo
             Dim da_cap As MySqlConnector.MySqlDataAdapter
             da_cap = New MySqlConnector.MySqlDataAdapter(Sqlcommand, conexion.conexion)
+            da_cap.SelectCommand.Transaction = conexion.mytrans
             lista_capitulos_antiguos.Clear()
             da_cap.Fill(lista_capitulos_antiguos)
             'bucle para insertar los capitulos del check list antiguo en en check list nuevo
@@ -540,6 +541,7 @@ capitulo, Null, " & _auth_id & ", Now() FROM gstpr_chkl_capitulos WHERE id_capit
                 Sqlcommand = "SELECT l.id_lineas_chkl FROM gstpr_chkl_lineas AS l WHERE l.fecha_eliminar IS NULL AND l.id_capitulos_chkl = " & inumDTrow.item("id_capitulos_chkl")
                 Dim da_lin As MySqlConnector.MySqlDataAdapter
                 da_lin = New MySqlConnector.MySqlDataAdapter(Sqlcommand, conexion.conexion)
+                da_lin.SelectCommand.Transaction = conexion.mytrans
                 lista_lineas_antiguas.Clear()
                 da_lin.Fill(lista_lineas_antiguas)
                 'bucle para insertar las lineas del capitulo antiguo en el capitulo nuevo
@@ -555,6 +557,7 @@ descripcion, tipo_respuesta, " & _auth_id & ", Now() FROM gstpr_chkl_lineas WHER
                     Sqlcommand = "SELECT r.id_respuestas_posibles_chkl FROM gstpr_chkl_respuestas_por_linea AS r WHERE r.fecha_eliminar IS NULL AND r.id_lineas_chkl = " & inumDTrow1.item("id_lineas_chkl")
                     Dim da_res As MySqlConnector.MySqlDataAdapter
                     da_res = New MySqlConnector.MySqlDataAdapter(Sqlcommand, conexion.conexion)
+                    da_res.SelectCommand.Transaction = conexion.mytrans
                     lista_respuestas_antiguas.Clear()
                     da_res.Fill(lista_respuestas_antiguas)
                     For Each inumDTrow2 In lista_respuestas_antiguas.Rows
