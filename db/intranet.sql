@@ -131,6 +131,7 @@ ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS precio_unitario DECIMA
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS servicio_dorranix INT NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS departamento_dorranix INT NULL;
 ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS fecha_fin_preciario DATE NULL;
+ALTER TABLE gstpr_prod_preciario ADD COLUMN IF NOT EXISTS unidad VARCHAR(20) NULL;
 
 -- One live forecast per OT and contract line: a second insert raises 1062 and Button9 adds the quantity.
 CREATE TABLE IF NOT EXISTS gstpr_prod_previsto_a_fin (
