@@ -209,7 +209,7 @@ ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS fecha DATE NULL;
 ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS texto TEXT NULL;
 ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS aceptada_supervisor DATETIME NULL;
 ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS aceptada_cliente DATETIME NULL;
-ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS nombre VARCHAR(20) NULL;
+ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS nombre INT NULL;
 ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS fecha_eliminacion DATETIME NULL;
 ALTER TABLE gstpr_prod_valoraciones ADD COLUMN IF NOT EXISTS id_empleado_elimina INT NULL;
 
