@@ -208,13 +208,24 @@ Public Class NOTClienteTests
         Assert.Equal(2, f.ComboBox8.Items.Count)
         Dim v = Filas("SELECT id_valoracion, nombre, texto FROM gstpr_prod_valoraciones WHERE id_asunto = @p0", A)
         Assert.Equal(1, v.Rows.Count)
-        Assert.Equal("1", v.Rows(0)("nombre"))
+        Assert.Equal(1, CInt(v.Rows(0)("nombre")))
         Dim idv = CInt(v.Rows(0)("id_valoracion"))
         Assert.Equal(0, CInt(Valor("SELECT revision FROM gstpr_prod_revision_valoraciones WHERE id_valoracion = @p0", idv)))
         Assert.Equal(idv, CInt(f.ComboBox9.SelectedValue))
         f.Button15.PerformClick()
         Assert.False(IsDBNull(Valor("SELECT fecha_eliminacion FROM gstpr_prod_valoraciones WHERE id_valoracion = @p0", idv)))
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub N11_la_valoracion_que_sigue_a_la_10_es_la_11()
+        Dim id = NuevaOT()
+        For n = 1 To 10
+            Ejecutar("INSERT INTO gstpr_prod_valoraciones (id_asunto, id_not, nombre) VALUES (@p0, @p1, @p2)", A, id, n)
+        Next
+        Valoracion(id)
+        Assert.Equal(11, CInt(Valor("SELECT MAX(nombre) FROM gstpr_prod_valoraciones WHERE id_asunto = @p0", A)))
+        Assert.Equal(11L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_valoraciones WHERE id_asunto = @p0", A)))
     End Sub
 
     <Fact>
