@@ -259,42 +259,43 @@ Public Class NOTClienteTests
         Assert.False(IsDBNull(Valor("SELECT aceptada_supervisor FROM gstpr_prod_valoraciones WHERE id_valoracion = @p0", idv)))
     End Sub
 
-    ''' <summary>Puts a template of templates/ where the code reads it (its own C:\ path, as this platform resolves it).</summary>
+    ''' <summary>Puts a template of templates/ where the code opens it: under Mono a file opened as C:\GESTION…\x is
+    ''' ./C:/GESTION…/x of the build folder (README, "Local folders under Mono").</summary>
     Private Sub Plantilla(relativa As String)
         Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         While d IsNot Nothing AndAlso Not IO.Directory.Exists(IO.Path.Combine(d.FullName, "templates"))
             d = d.Parent
         End While
-        Dim destino = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\" & relativa
+        Dim destino = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/" & relativa
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(destino))
-        IO.File.Copy(IO.Path.Combine(d.FullName, "templates", "GESTION_DE_PPRODUCCION_SOLVIREL", relativa.Replace("\", IO.Path.DirectorySeparatorChar)), destino, True)
+        IO.File.Copy(IO.Path.Combine(d.FullName, "templates", "GESTION_DE_PPRODUCCION_SOLVIREL", relativa), destino, True)
     End Sub
 
     <Fact(Skip:="needs the Excel stand-in (stubs/); ZZSkel does nothing meanwhile")>
     Public Sub N15_hoja_TNP_de_la_valoracion()
-        Plantilla("TNP\TNP.xlsx")
+        Plantilla("TNP/TNP.xlsx")
         Dim id = NuevaOT()
         Dim f = Valoracion(id)
         Elige(f.ComboBox8, A)
         f.TextBox19.Text = "2"
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
-        Dim salida = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\TNP\CT-OT\" & A & "_1_REV_0.xlsx"
+        Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/TNP/CT-OT/" & A & "_1_REV_0.xlsx"
         IO.File.Delete(salida)
         f.Button18.PerformClick()
         Assert.True(IO.File.Exists(salida))
     End Sub
 
-    <Fact(Skip:="needs the Excel stand-in (stubs/) and the VALORACIONES.xls template")>
+    <Fact(Skip:="needs the Excel stand-in (stubs/); ZZSkel does nothing meanwhile")>
     Public Sub N14_valoracion_en_excel()
-        Plantilla("VALORACIONES\VALORACIONES.xls")
+        Plantilla("VALORACIONES/VALORACIONES.xls")
         Dim id = NuevaOT()
         Dim f = Valoracion(id)
         Elige(f.ComboBox8, A)
         f.TextBox19.Text = "2"
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
-        Dim salida = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\VALORACIONES\CT-OT\CT-OT.xls"
+        Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/VALORACIONES/CT-OT/CT-OT.xls"
         IO.File.Delete(salida)
         f.Button16.PerformClick()
         Assert.True(IO.File.Exists(salida))
