@@ -146,6 +146,13 @@ CREATE TABLE IF NOT EXISTS gstpr_prod_previsto_a_fin (
   vivo TINYINT AS (IF(fecha_eliminacion IS NULL, 1, NULL)) PERSISTENT,
   UNIQUE KEY previsto_vivo (id_not, linea, vivo)
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS asunto INT NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS linea INT NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS cantidad DECIMAL(14,3) NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS fecha DATE NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS id_not INT NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS fecha_eliminacion DATETIME NULL;
+ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS empleado_eliminacion INT NULL;
 ALTER TABLE gstpr_prod_previsto_a_fin ADD COLUMN IF NOT EXISTS vivo TINYINT AS (IF(fecha_eliminacion IS NULL, 1, NULL)) PERSISTENT;
 ALTER TABLE gstpr_prod_previsto_a_fin ADD UNIQUE INDEX IF NOT EXISTS previsto_vivo (id_not, linea, vivo);
 
@@ -242,17 +249,17 @@ ALTER TABLE gstpr_lineas_valoracion ADD COLUMN IF NOT EXISTS id_empleado_elimina
 -- The Dorranix tab's radio captions (NOT_Cliente.3.Designer.vb) are looked up by text in these tables; the
 -- "Clase de orden" and "Clase de actividad" captions are also the 'Servicio' and 'Departamento' elements.
 CREATE TABLE IF NOT EXISTS gstpr_dorranix_cl_orden (
-  id_cl_orden INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  cl_orden VARCHAR(100) NULL
+  id_cl_orden INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_dorranix_cl_orden ADD COLUMN IF NOT EXISTS cl_orden VARCHAR(100) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_dorranix_cl_actividad (
-  id_cl_actividad INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  cl_actividad VARCHAR(100) NULL
+  id_cl_actividad INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_dorranix_cl_actividad ADD COLUMN IF NOT EXISTS cl_actividad VARCHAR(100) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_dorranix_gr_planificacion (
-  id_gr_planificacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  gr_planificacion VARCHAR(100) NULL
+  id_gr_planificacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_dorranix_gr_planificacion ADD COLUMN IF NOT EXISTS gr_planificacion VARCHAR(100) NULL;
 INSERT IGNORE INTO gstpr_dorranix_cl_orden (id_cl_orden, cl_orden) VALUES
   (1, 'Correctivo'), (2, 'Preventivo'), (3, 'Predictivo'), (4, 'Mejora'), (5, 'Parada'), (6, 'Inspección'), (7, 'Otros');
 INSERT IGNORE INTO gstpr_dorranix_cl_actividad (id_cl_actividad, cl_actividad) VALUES
@@ -337,94 +344,94 @@ ALTER TABLE gstpr_iso_produccion ADD COLUMN IF NOT EXISTS fecha_eliminar DATETIM
 
 -- ControlMateriales: catalogue, lists and supply states (written through Materiales_Produccion)
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_material_cliente (
-  id_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  cod_material_cliente VARCHAR(100) NULL,
-  descripcion VARCHAR(500) NULL,
-  cliente INT NULL,
-  id_material_solvirel INT NULL,
-  tipo_pieza VARCHAR(50) NULL,
-  id_tipo_union INT NULL,
-  id_diametro INT NULL,
-  id_diametro_menor INT NULL,
-  id_schedule INT NULL,
-  id_rating INT NULL,
-  id_tipo_material INT NULL,
-  Estandar DECIMAL(14,3) NULL,
-  id_unidad_medida VARCHAR(10) NULL,
-  id_usuario INT NULL,
-  fecha DATETIME NULL,
-  f_modificar DATETIME NULL,
-  e_modificar INT NULL,
-  f_eliminar DATETIME NULL,
-  e_eliminar INT NULL
+  id_material INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS cod_material_cliente VARCHAR(100) NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS descripcion VARCHAR(500) NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS cliente INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_material_solvirel INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS tipo_pieza VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_tipo_union INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_diametro INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_diametro_menor INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_schedule INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_rating INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_tipo_material INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS Estandar DECIMAL(14,3) NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_unidad_medida VARCHAR(10) NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS id_usuario INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS fecha DATETIME NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS f_modificar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS e_modificar INT NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS f_eliminar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_material_cliente ADD COLUMN IF NOT EXISTS e_eliminar INT NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_listademateriales (
-  id_lista_mat INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  lista_materiales VARCHAR(200) NULL,
-  id_asunto INT NULL,
-  id_usuario INT NULL,
-  fecha_limite DATE NULL,
-  id_isometrico INT NULL,
-  fecha_creacion DATETIME NULL,
-  f_modificar DATETIME NULL,
-  e_modificar INT NULL,
-  f_eliminar DATETIME NULL,
-  e_eliminar INT NULL
+  id_lista_mat INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS lista_materiales VARCHAR(200) NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS id_asunto INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS id_usuario INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS fecha_limite DATE NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS id_isometrico INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS fecha_creacion DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS f_modificar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS e_modificar INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS f_eliminar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales ADD COLUMN IF NOT EXISTS e_eliminar INT NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_listademateriales_2_nivel (
-  id_lista_materiales2 INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  lista_materiales2 VARCHAR(200) NULL,
-  solvirel_cliente VARCHAR(20) NULL,
-  id_lista_original INT NULL,
-  id_proveeor VARCHAR(50) NULL,
-  albaran VARCHAR(50) NULL,
-  e_crear INT NULL,
-  f_crear DATETIME NULL,
-  f_modificar DATETIME NULL,
-  e_modificar INT NULL,
-  f_eliminar DATETIME NULL,
-  e_eliminar INT NULL
+  id_lista_materiales2 INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS lista_materiales2 VARCHAR(200) NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS solvirel_cliente VARCHAR(20) NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS id_lista_original INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS id_proveeor VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS albaran VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS e_crear INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS f_crear DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS f_modificar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS e_modificar INT NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS f_eliminar DATETIME NULL;
+ALTER TABLE gstpr_prod_list_listademateriales_2_nivel ADD COLUMN IF NOT EXISTS e_eliminar INT NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_elementosdelalista (
-  id_elementos_lista INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_lista INT NULL,
-  id_material INT NULL,
-  cantidad DECIMAL(14,2) NULL,
-  cantidad_recibida DECIMAL(14,2) NULL,
-  fecha_limite DATE NULL,
-  colada INT NULL,
-  usuario INT NULL,
-  fecha_creacion DATETIME NULL,
-  usuario_modifica INT NULL,
-  fecha_modifica DATETIME NULL
+  id_elementos_lista INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS id_lista INT NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS id_material INT NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS cantidad DECIMAL(14,2) NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS cantidad_recibida DECIMAL(14,2) NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS fecha_limite DATE NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS colada INT NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS usuario INT NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS fecha_creacion DATETIME NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS usuario_modifica INT NULL;
+ALTER TABLE gstpr_prod_list_elementosdelalista ADD COLUMN IF NOT EXISTS fecha_modifica DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_estadoselementos (
-  id_estado_elemento INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_elemento INT NULL,
-  id_estado INT NULL,
-  fecha DATETIME NULL,
-  usuario INT NULL,
-  fecha_fin_estado DATETIME NULL,
-  usuario_fin_estado INT NULL,
-  cantidad DECIMAL(14,2) NULL,
-  ubicacion_delegacion INT NULL,
-  ubicacion_lugar VARCHAR(50) NULL,
-  ubicacion_eje_x VARCHAR(50) NULL,
-  ubicacion_eje_y VARCHAR(50) NULL,
-  ubicacion_eje_z VARCHAR(50) NULL
+  id_estado_elemento INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS id_elemento INT NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS id_estado INT NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS fecha DATETIME NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS usuario INT NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS fecha_fin_estado DATETIME NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS usuario_fin_estado INT NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS cantidad DECIMAL(14,2) NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS ubicacion_delegacion INT NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS ubicacion_lugar VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS ubicacion_eje_x VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS ubicacion_eje_y VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_list_estadoselementos ADD COLUMN IF NOT EXISTS ubicacion_eje_z VARCHAR(50) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_despiece (
-  id_despiece INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_elementos_lista INT NULL,
-  cantidad DECIMAL(14,2) NULL,
-  largo DECIMAL(14,3) NULL,
-  pz_resto INT NULL,
-  pz_enteras INT NULL,
-  origen INT NULL,
-  id_resto INT NULL,
-  usuario INT NULL,
-  fecha_alta DATETIME NULL
+  id_despiece INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS id_elementos_lista INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS cantidad DECIMAL(14,2) NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS largo DECIMAL(14,3) NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS pz_resto INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS pz_enteras INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS origen INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS id_resto INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS usuario INT NULL;
+ALTER TABLE gstpr_prod_list_despiece ADD COLUMN IF NOT EXISTS fecha_alta DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_asignacionmateriales (id_asignacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_prod_list_asignacionmateriales ADD COLUMN IF NOT EXISTS id_union INT NULL;
 ALTER TABLE gstpr_prod_list_asignacionmateriales ADD COLUMN IF NOT EXISTS id_material1 INT NULL;
@@ -442,68 +449,68 @@ CREATE TABLE IF NOT EXISTS murano.murano_Proveedores (
 
 -- Check_List
 CREATE TABLE IF NOT EXISTS gstpr_chkl_check_list (
-  id_check_list INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  check_list VARCHAR(200) NULL,
-  id_asunto INT NULL,
-  id_tablas_referencia_chkl INT NULL,
-  empleado_crear INT NULL,
-  fecha_crear DATETIME NULL
+  id_check_list INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_check_list ADD COLUMN IF NOT EXISTS check_list VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_check_list ADD COLUMN IF NOT EXISTS id_asunto INT NULL;
+ALTER TABLE gstpr_chkl_check_list ADD COLUMN IF NOT EXISTS id_tablas_referencia_chkl INT NULL;
+ALTER TABLE gstpr_chkl_check_list ADD COLUMN IF NOT EXISTS empleado_crear INT NULL;
+ALTER TABLE gstpr_chkl_check_list ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_tablas_referencia (
-  id_tablas_referencia_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  concepto VARCHAR(200) NULL,
-  tabla_referencia VARCHAR(100) NULL,
-  campo_id_tabla VARCHAR(100) NULL,
-  campo_nombre_tabla VARCHAR(100) NULL
+  id_tablas_referencia_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_tablas_referencia ADD COLUMN IF NOT EXISTS concepto VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_tablas_referencia ADD COLUMN IF NOT EXISTS tabla_referencia VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_tablas_referencia ADD COLUMN IF NOT EXISTS campo_id_tabla VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_tablas_referencia ADD COLUMN IF NOT EXISTS campo_nombre_tabla VARCHAR(100) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_capitulos (
-  id_capitulos_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_check_list INT NULL,
-  capitulo VARCHAR(200) NULL,
-  cod_capitulo VARCHAR(50) NULL,
-  empleado_crear INT NULL,
-  fecha_crear DATETIME NULL,
-  empleado_modificar INT NULL,
-  fecha_modificar DATETIME NULL,
-  empleado_eliminar INT NULL,
-  fecha_eliminar DATETIME NULL
+  id_capitulos_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS id_check_list INT NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS capitulo VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS cod_capitulo VARCHAR(50) NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS empleado_crear INT NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS empleado_modificar INT NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS fecha_modificar DATETIME NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS empleado_eliminar INT NULL;
+ALTER TABLE gstpr_chkl_capitulos ADD COLUMN IF NOT EXISTS fecha_eliminar DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_lineas (
-  id_lineas_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_capitulos_chkl INT NULL,
-  descripcion VARCHAR(500) NULL,
-  tipo_respuesta TINYINT NULL,
-  empleado_crear INT NULL,
-  fecha_crear DATETIME NULL,
-  empleado_modificar INT NULL,
-  fecha_modificar DATETIME NULL,
-  empleado_eliminar INT NULL,
-  fecha_eliminar DATETIME NULL
+  id_lineas_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS id_capitulos_chkl INT NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS descripcion VARCHAR(500) NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS tipo_respuesta TINYINT NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS empleado_crear INT NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS empleado_modificar INT NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS fecha_modificar DATETIME NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS empleado_eliminar INT NULL;
+ALTER TABLE gstpr_chkl_lineas ADD COLUMN IF NOT EXISTS fecha_eliminar DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_respuestas_por_linea (
-  id_respuestas_posibles_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  id_lineas_chkl INT NULL,
-  respuesta VARCHAR(200) NULL,
-  empleado_crear INT NULL,
-  fecha_crear DATETIME NULL,
-  empleado_modificar INT NULL,
-  fecha_modificar DATETIME NULL,
-  empleado_eliminar INT NULL,
-  fecha_eliminar DATETIME NULL
+  id_respuestas_posibles_chkl INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS id_lineas_chkl INT NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS respuesta VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS empleado_crear INT NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS empleado_modificar INT NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS fecha_modificar DATETIME NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS empleado_eliminar INT NULL;
+ALTER TABLE gstpr_chkl_respuestas_por_linea ADD COLUMN IF NOT EXISTS fecha_eliminar DATETIME NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_filtro_superior (
-  id_filtro_superior INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  concepto VARCHAR(200) NULL,
-  id_tablas_referencia_chkl INT NULL,
-  tabla_referencia VARCHAR(100) NULL,
-  campo_id_tabla VARCHAR(100) NULL,
-  campo_nombre_id VARCHAR(100) NULL
+  id_filtro_superior INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_filtro_superior ADD COLUMN IF NOT EXISTS concepto VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_filtro_superior ADD COLUMN IF NOT EXISTS id_tablas_referencia_chkl INT NULL;
+ALTER TABLE gstpr_chkl_filtro_superior ADD COLUMN IF NOT EXISTS tabla_referencia VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_filtro_superior ADD COLUMN IF NOT EXISTS campo_id_tabla VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_filtro_superior ADD COLUMN IF NOT EXISTS campo_nombre_id VARCHAR(100) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_chkl_filtro_inferior (
-  id_filtro_inferior INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  concepto VARCHAR(200) NULL,
-  id_tablas_referencia_chkl INT NULL,
-  campo_seleccionar VARCHAR(100) NULL,
-  tabla_campo_original VARCHAR(100) NULL,
-  campo_definicion_original VARCHAR(100) NULL
+  id_filtro_inferior INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS concepto VARCHAR(200) NULL;
+ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS id_tablas_referencia_chkl INT NULL;
+ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS campo_seleccionar VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS tabla_campo_original VARCHAR(100) NULL;
+ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS campo_definicion_original VARCHAR(100) NULL;
