@@ -45,7 +45,7 @@ Partial Public Class Form_Produccion
         conexion_Base.cerrarConexion()
 
         'En lugar de leer un excel, instroducimos horas directamente y luego registramos el último responsable y jefe de equipo
-        ultimo_responsable()
+        ultimo_responsable(id_empleado, id_jefeequipo, fecha)
         ' The ArrayList holds each employee only once, so TextBox6 shows how many distinct
         ' employees were inserted, not how many rows.
         If Not cuenta_empleados.Contains(id_empleado) Then

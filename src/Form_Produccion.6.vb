@@ -130,17 +130,16 @@ Partial Public Class Form_Produccion
         End If
 
     End Sub
-    Private Sub ultimo_responsable()
+    ''' <summary>The employee, team leader and date (yyyy-MM-dd) of the line just booked.</summary>
+    Private Sub ultimo_responsable(id_empleado As Integer, id_responsable As Integer, fecha As String)
         Dim conexion = New Conexion
         ' A second connection is needed because the reader on the first one stays open while the
         ' insert or update runs, and a MySQL connection accepts no other command while a reader is
         ' open on it.
         Dim conexion_in = New Conexion
         Dim consulta As MySqlDataReader
-        Dim id_empleado As Integer = ComboBox16.SelectedValue
-        Dim id_responsable As Integer = ComboBox1.SelectedValue
         Dim hoy As Date
-        hoy = DateTimePicker1.Value
+        hoy = Date.ParseExact(fecha, "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
         Dim id_responsable_bd As Integer
 
         If conexion.isOpen = False Then conexion.abrirConexion()

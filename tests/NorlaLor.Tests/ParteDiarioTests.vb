@@ -191,6 +191,7 @@ Public Class ParteDiarioTests
             Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
             Assert.Equal(8D, CDec(t.Rows(0)("hr")))
             Assert.Equal(1L, CLng(Valor("SELECT conformado FROM gstpr_prod_partes_horas WHERE responsable = @p0", d.Empleado)))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_ultimo_responsable WHERE cod_empleado = @p0", d.Empleado)))
         End Using
     End Sub
 
@@ -225,7 +226,8 @@ Public Class ParteDiarioTests
         Using d As New ProduccionDatos
             Dim f = AbrirParte(d)
             f.Button50.PerformClick()
-            Assert.False(f.Visible)
+            Esperar()
+            Assert.True(f.IsDisposed)
         End Using
     End Sub
 

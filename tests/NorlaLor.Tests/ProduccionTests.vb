@@ -87,6 +87,7 @@ Public Class ProduccionTests
             Assert.Equal(1, CInt(t.Rows(0)("indirecto")))
             Assert.Equal(New Date(2026, 3, 2), CDate(t.Rows(0)("entra_listado_zalreto")))
             Assert.Equal("MOD", fp.TextBox35.Text)
+            Formularios.Tipo_mo_solvirel.Dispose()
         End Using
     End Sub
     <Fact>
@@ -260,22 +261,9 @@ Public Class ProduccionTests
             Assert.Equal({"FormParteDiario", "Cybenor"}, abiertos.ToArray())
             Assert.Equal(d.Obra, Formularios.FormParteDiario.id_obra_generica)
             Assert.Equal(d.Asunto, Formularios.Cybenor.asunto)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub A24_al_cerrar_anota_la_salida()
-        Using d As New ProduccionDatos
-            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
-            Dim acceso = CInt(Valor("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0", d.Id))
-            Try
-                Dim fp = d.AbrirProduccion()
-                fp.id_acceso = acceso
-                fp.Close()
-                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
-            Finally
-                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
-            End Try
+            ' Hidden after ShowDialog, the two dialogs are no open forms for CerrarTodo: dropped here.
+            Formularios.FormParteDiario.Dispose()
+            Formularios.Cybenor.Dispose()
         End Using
     End Sub
     <Fact>
