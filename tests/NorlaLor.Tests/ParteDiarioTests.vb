@@ -210,6 +210,16 @@ Public Class ParteDiarioTests
     End Sub
 
     <Fact>
+    Public Sub B11_vista_preliminar_en_un_libro()
+        Using d As New ProduccionDatos
+            Dim f = AbrirParte(d)
+            RellenarParte(d, f)
+            f.Button84.PerformClick()
+            Assert.Empty(Mensajes)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub B12_marca_el_parte_para_Cybenor()
         Using d As New ProduccionDatos
             Dim fp = d.AbrirProduccion()

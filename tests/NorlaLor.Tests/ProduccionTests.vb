@@ -117,6 +117,8 @@ Public Class ProduccionTests
                 Assert.Equal(3D, CDec(t.Rows(0)("cantidad")))
                 Assert.Equal(1, sm.DataGridView1.Rows.Count)
                 Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
+                sm.Button4.PerformClick()
+                Assert.Empty(Mensajes)
             Finally
                 Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
                 Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
