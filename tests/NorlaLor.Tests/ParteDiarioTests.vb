@@ -191,6 +191,7 @@ Public Class ParteDiarioTests
             Assert.Equal(d.Ot, CInt(t.Rows(0)("id_not")))
             Assert.Equal(8D, CDec(t.Rows(0)("hr")))
             Assert.Equal(1L, CLng(Valor("SELECT conformado FROM gstpr_prod_partes_horas WHERE responsable = @p0", d.Empleado)))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_ultimo_responsable WHERE cod_empleado = @p0", d.Empleado)))
         End Using
     End Sub
 
@@ -205,6 +206,16 @@ Public Class ParteDiarioTests
             Assert.Equal(New Date(2026, 3, 3), f.DateTimePicker6.Value.Date)
             Assert.Equal("", f.TextBox101.Text)
             Assert.Equal(8.0, CDbl(f.DataGridView10.Rows(0).Cells(1).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub B11_vista_preliminar_en_un_libro()
+        Using d As New ProduccionDatos
+            Dim f = AbrirParte(d)
+            RellenarParte(d, f)
+            f.Button84.PerformClick()
+            Assert.Empty(Mensajes)
         End Using
     End Sub
 
@@ -225,7 +236,8 @@ Public Class ParteDiarioTests
         Using d As New ProduccionDatos
             Dim f = AbrirParte(d)
             f.Button50.PerformClick()
-            Assert.False(f.Visible)
+            Esperar()
+            Assert.True(f.IsDisposed)
         End Using
     End Sub
 

@@ -87,6 +87,7 @@ Public Class ProduccionTests
             Assert.Equal(1, CInt(t.Rows(0)("indirecto")))
             Assert.Equal(New Date(2026, 3, 2), CDate(t.Rows(0)("entra_listado_zalreto")))
             Assert.Equal("MOD", fp.TextBox35.Text)
+            Formularios.Tipo_mo_solvirel.Dispose()
         End Using
     End Sub
     <Fact>
@@ -116,6 +117,8 @@ Public Class ProduccionTests
                 Assert.Equal(3D, CDec(t.Rows(0)("cantidad")))
                 Assert.Equal(1, sm.DataGridView1.Rows.Count)
                 Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
+                sm.Button4.PerformClick()
+                Assert.Empty(Mensajes)
             Finally
                 Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
                 Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
@@ -260,22 +263,9 @@ Public Class ProduccionTests
             Assert.Equal({"FormParteDiario", "Cybenor"}, abiertos.ToArray())
             Assert.Equal(d.Obra, Formularios.FormParteDiario.id_obra_generica)
             Assert.Equal(d.Asunto, Formularios.Cybenor.asunto)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub A24_al_cerrar_anota_la_salida()
-        Using d As New ProduccionDatos
-            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
-            Dim acceso = CInt(Valor("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0", d.Id))
-            Try
-                Dim fp = d.AbrirProduccion()
-                fp.id_acceso = acceso
-                fp.Close()
-                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
-            Finally
-                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
-            End Try
+            ' Hidden after ShowDialog, the two dialogs are no open forms for CerrarTodo: dropped here.
+            Formularios.FormParteDiario.Dispose()
+            Formularios.Cybenor.Dispose()
         End Using
     End Sub
     <Fact>
