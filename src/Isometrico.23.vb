@@ -436,7 +436,7 @@ Out:
                 ' The remote file is named by the uploads id plus the extension. For example, id
                 ' 812 with "pdf" becomes 812.pdf. The original file name is kept only in the
                 ' uploads row.
-                SftpClient.UploadFile(fileStream, id_fichero & "." & extension_fichero, Nothing)
+                SftpClient.UploadFile(fileStream, id_fichero & "." & extension_fichero)
                 fileStream.Close()
                 SftpClient.Disconnect()
 
@@ -505,7 +505,7 @@ Out:
 
             Dim fileStream As FileStream = New FileStream(nombre_completo, System.IO.FileMode.Open)
             SftpClient.BufferSize = 4096
-            SftpClient.UploadFile(fileStream, id_fichero & "." & extension_fichero, Nothing)
+            SftpClient.UploadFile(fileStream, id_fichero & "." & extension_fichero)
             fileStream.Close()
             SftpClient.Disconnect()
 

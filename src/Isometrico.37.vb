@@ -68,7 +68,7 @@ Partial Public Class Isometrico
                 'Pick file from local folder(images or what you want) path here 
                 Dim ImageSource As New FileStream(ImageFileSourcePath, FileMode.Open)
                 client.BufferSize = 4 * 1024
-                client.UploadFile(ImageSource, id_upload_imagen & "." & extension_imagen, Nothing)
+                client.UploadFile(ImageSource, id_upload_imagen & "." & extension_imagen)
                 Dim InsertandoImagen As String = "UPDATE gstpr_iso_ing_soportes_standar SET imagen = " & (id_upload_imagen) & " WHERE id_soporte_ingenieria = " & (id_soporte_ingenieria)
                 cnx.manipuladorDatos(InsertandoImagen)
             Next
@@ -151,7 +151,7 @@ Partial Public Class Isometrico
             'Pick file from local folder(images or what you want) path here 
             Dim ImageSource As New FileStream(ImageFileSourcePath, FileMode.Open)
             client.BufferSize = 4 * 1024
-            client.UploadFile(ImageSource, (id_upload_imagen) & "." & extensionPDF, Nothing)
+            client.UploadFile(ImageSource, (id_upload_imagen) & "." & extensionPDF)
             Dim InsertandoImagen As String = "UPDATE gstpr_iso_ing_soportes_standar SET imagen = " & (id_upload_imagen) & " WHERE id_soporte_ingenieria = " & (id_soporte_ingenieria)
             cnx.manipuladorDatos(InsertandoImagen)
             cnx.mytrans.Commit()
