@@ -271,7 +271,7 @@ Public Class NOTClienteTests
         IO.File.Copy(IO.Path.Combine(d.FullName, "templates", "GESTION_DE_PPRODUCCION_SOLVIREL", relativa), destino, True)
     End Sub
 
-    <Fact(Skip:="needs the Excel stand-in (stubs/); ZZSkel does nothing meanwhile")>
+    <Fact>
     Public Sub N15_hoja_TNP_de_la_valoracion()
         Plantilla("TNP/TNP.xlsx")
         Dim id = NuevaOT()
@@ -281,12 +281,15 @@ Public Class NOTClienteTests
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
         Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/TNP/CT-OT/" & A & "_1_REV_0.xlsx"
+        ' The code makes the contract folder with Directory.CreateDirectory, which Mono takes literally (README): make it
+        ' where the saved file lands.
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(salida))
         IO.File.Delete(salida)
         f.Button18.PerformClick()
         Assert.True(IO.File.Exists(salida))
     End Sub
 
-    <Fact(Skip:="needs the Excel stand-in (stubs/); ZZSkel does nothing meanwhile")>
+    <Fact>
     Public Sub N14_valoracion_en_excel()
         Plantilla("VALORACIONES/VALORACIONES.xls")
         Dim id = NuevaOT()
@@ -296,6 +299,9 @@ Public Class NOTClienteTests
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
         Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/VALORACIONES/CT-OT/CT-OT.xls"
+        ' The code makes the contract folder with Directory.CreateDirectory, which Mono takes literally (README): make it
+        ' where the saved file lands.
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(salida))
         IO.File.Delete(salida)
         f.Button16.PerformClick()
         Assert.True(IO.File.Exists(salida))
