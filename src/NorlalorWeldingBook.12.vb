@@ -672,7 +672,6 @@ Partial Public Class NorlalorWeldingBook
         If id_upload = -1 Then Return Nothing
         Dim descripcion As String = consultas.IdentificarRegistroporHash(consultas.ExisteDocumentoEnGestor(ruta_fichero, proceso, "#", 0))
         Dim destino As String = Path.Combine("C:\temporal\", asunto_.Replace("/", "_") & "_" & descripcion & ".pdf")
-        Directory.CreateDirectory("C:\temporal\")
         Using client As SftpClient = cliente_sftp()
             For Each fichero As Renci.SshNet.Sftp.ISftpFile In client.ListDirectory("/var/www/html/portalSolvirel/uploads/darwing/")
                 If Not fichero.IsDirectory AndAlso fichero.Name.Split("."c)(0) = id_upload.ToString Then

@@ -409,4 +409,50 @@ Public Class WeldingBookTests
         Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE numero_circuito = 'CIR-P' AND id_asunto = @p0 ORDER BY id_circuito DESC LIMIT 1", idAsunto)))
     End Sub
 
+    ''' <summary>Answers the next open-file dialog with the given file (Mono's dialog: its first combo is the file name).</summary>
+    Friend Shared Sub ElegirFichero(ruta As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       For Each cb In d.Controls.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                           cb.Text = ruta
+                                       Next
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub WB24_subir_y_descargar_el_plano_del_isometrico()
+        Dim iso = Isometrico("ISO-DOC")
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), nombreAsunto & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & nombreAsunto)
+        IO.Directory.CreateDirectory("C:/temporal")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        ElegirFichero(pdf)
+        f.btndoc_1.PerformClick()
+        Esperar()
+        Dim upload = Valor("SELECT id_upload FROM gstpr_gestor_documental WHERE tabla = 'gstpr_iso_isometricos' AND id_tabla = @p0 AND id_elemento_general = 1 AND fecha_eliminar IS NULL", iso)
+        Try
+            Assert.Equal({"Documento subido"}, Mensajes.ToArray())
+            Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf"
+            Assert.Equal("%PDF-1.4 " & nombreAsunto, IO.File.ReadAllText(remoto))
+            f.btndown_1.PerformClick()
+            Esperar()
+            Assert.Equal("Documento descargado: " & nombreAsunto & "_ISO-DOC.pdf", Mensajes.Last())
+            Assert.Equal("%PDF-1.4 " & nombreAsunto, IO.File.ReadAllText("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf"))
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", upload)
+            Ejecutar("DELETE FROM gstpr_gestor_documental WHERE id_tabla = @p0 AND id_elemento_general = 1", iso)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf")
+            IO.File.Delete(pdf)
+            IO.File.Delete("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf")
+        End Try
+    End Sub
+
 End Class
