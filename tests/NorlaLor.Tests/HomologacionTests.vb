@@ -232,4 +232,39 @@ Public Class HomologacionTests
         Assert.Equal("Buena raíz", h("observaciones").ToString)
     End Sub
 
+    <Fact>
+    Public Sub HS10_documento_de_la_wps_subir_ver_y_descargar()
+        Dim w = Wps("-DOC", 1)
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
+        IO.Directory.CreateDirectory("C:/temporal")
+        Dim local = "C:/temporal/" & marca & "_" & marca & "-DOC.pdf"
+        Dim f = Abrir()
+        f.ComboBox4.SelectedIndex = -1
+        f.ComboBox4.SelectedValue = w
+        Esperar()
+        WeldingBookTests.ElegirFichero(pdf)
+        f.btndoc_3.PerformClick()
+        Esperar()
+        Dim upload = Valor("SELECT id_upload FROM gstpr_gestor_documental WHERE tabla = 'gstpr_calidad_wps' AND id_tabla = @p0 AND id_elemento_general = 3 AND fecha_eliminar IS NULL", w)
+        Try
+            Assert.Equal({"Documento subido"}, Mensajes.ToArray())
+            f.btnvisor_3.PerformClick()
+            Esperar()
+            Assert.Contains(marca & "-DOC.pdf", f.PanelVisorPdf.Controls.OfType(Of Label)().Single().Text)
+            ' Under Mono the code's existence check on C:\temporal\ does not see the file it wrote, so the copy is removed first.
+            IO.File.Delete(local)
+            f.btndown_3.PerformClick()
+            Esperar()
+            Assert.Equal("Documento descargado: " & marca & "_" & marca & "-DOC.pdf", Mensajes.Last())
+            Assert.Equal("%PDF-1.4 " & marca, IO.File.ReadAllText(local))
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", upload)
+            Ejecutar("DELETE FROM gstpr_gestor_documental WHERE id_tabla = @p0 AND id_elemento_general = 3", w)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf")
+            IO.File.Delete(pdf)
+            IO.File.Delete(local)
+        End Try
+    End Sub
+
 End Class
