@@ -91,6 +91,8 @@ Public Class WeldingBookTests
         Assert.Equal({"ISO-A"}, lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("cod_isometrico").Value.ToString).ToArray())
         Assert.Equal(nombreAsunto, f.Button2.Text)
         Assert.Equal(Color.PaleGreen, f.Button1.BackColor)
+        Assert.Same(f.SplitContainer13.Panel1, f.TableLayoutPanel10.Parent)
+        Assert.True(f.ComboBox2.Visible And f.TextBox5.Visible)
     End Sub
 
     Private Shared Function Boton(raiz As Control, nombre As String) As Button
@@ -367,7 +369,10 @@ Public Class WeldingBookTests
         Dim lab = Laboratorio()
         Dim remesa = RemesaConEnsayo("LAB-R1", lab, iso, u)
         Dim f = AbrirCalidad(iso, "btn1_2_informe")
-        Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio").SelectedValue = lab
+        Dim labs = Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio")
+        Assert.Equal(CInt(labs.SelectedValue), CInt(CampoPrivado(f, "Id_laboratorio")))
+        Assert.Equal(remesa, CInt(CampoPrivado(f, "Id_Remesa_laboratorio")))
+        labs.SelectedValue = lab
         Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_informes").Text = "INF-20"
         Boton(f.TableLayoutPanel5, "btn_remesa_crear").PerformClick()
         Esperar()
@@ -453,6 +458,18 @@ Public Class WeldingBookTests
             IO.File.Delete(pdf)
             IO.File.Delete("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf")
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB16b_la_colada_de_material_de_aporte_se_recoge()
+        Dim iso = Isometrico("ISO-APO")
+        UnionCompleta(iso, "1")
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('APORTE-1', 1, @p0), ('APORTE-2', 1, @p0)", idAsunto)
+        Dim f = AbrirFabricacion(iso)
+        Boton(f.TableLayoutPanel5, "btn_Coladamaporte_0").PerformClick()
+        Dim cb = Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Coladamaporte")
+        cb.SelectedIndex = 1
+        Assert.Equal(CInt(cb.SelectedValue), f.pr_coladamaporte)
     End Sub
 
 End Class
