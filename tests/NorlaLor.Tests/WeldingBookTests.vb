@@ -472,4 +472,39 @@ Public Class WeldingBookTests
         Assert.Equal(CInt(cb.SelectedValue), f.pr_coladamaporte)
     End Sub
 
+    <Fact>
+    Public Sub WB22_imprimir_una_remesa_en_un_libro_excel()
+        Dim iso = Isometrico("ISO-IMP")
+        Dim u = UnionCompleta(iso, "1")
+        RemesaConEnsayo("LAB-IMP", 0, iso, u)
+        Dim f = AbrirCalidad(iso, "btn1_1_remesa")
+        Boton(f.TableLayoutPanel5, "btn_remesa_imprimir").PerformClick()
+        Esperar()
+        Dim libro = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "remesa_calidad_LAB-IMP_" & idAsunto & ".xlsx")
+        Try
+            Assert.Equal({"La remesa ya está disponible en mis documentos con el nombre remesa_calidad_LAB-IMP.xlsx"}, Mensajes.ToArray())
+            Assert.True(IO.File.Exists(libro), libro)
+        Finally
+            IO.File.Delete(libro)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB23_imprimir_el_welding_book_del_asunto()
+        Dim iso = Isometrico("ISO-WB")
+        UnionCompleta(iso, "1")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        f.Button11.PerformClick()
+        Boton(f.SplitContainer13.Panel1, "btn3_imprimir").PerformClick()
+        Esperar()
+        Dim libro = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Welding Book- Bilingue_asunto_" & nombreAsunto & ".xlsx")
+        Try
+            Assert.Equal({"El WeldingBook ya está disponible en mis documentos con el nombre Welding Book- Bilingue_asunto_" & nombreAsunto & ".xlsx"}, Mensajes.ToArray())
+            Assert.True(IO.File.Exists(libro), libro)
+        Finally
+            IO.File.Delete(libro)
+        End Try
+    End Sub
+
 End Class
