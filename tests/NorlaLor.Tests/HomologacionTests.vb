@@ -267,4 +267,33 @@ Public Class HomologacionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HS11_copiar_las_hojas_wps_al_resumen()
+        Dim origen = IO.Path.Combine(IO.Path.GetTempPath(), marca & "_wps.xlsx")
+        Dim resumen = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "resultados_wps.xlsx")
+        Dim app = CreateObject("Excel.Application")
+        Dim libro = app.Workbooks.Add
+        libro.Worksheets(1).Name = "Datos_wps"
+        Dim hoja = libro.Worksheets.Add()
+        hoja.Name = "WPS15"
+        hoja.Cells(1, 1).Value = "WPS Nº 15"
+        libro.SaveAs(origen)
+        libro.Close()
+        app.Quit()
+        Try
+            Dim f = Abrir()
+            WeldingBookTests.ElegirFichero(origen)
+            f.Button18.PerformClick()
+            Esperar()
+            app = CreateObject("Excel.Application")
+            libro = app.Workbooks.Open(resumen)
+            Assert.Equal("15", CStr(libro.Worksheets("Datos_wps").Cells(2, "AA").Value))
+            libro.Close()
+            app.Quit()
+        Finally
+            IO.File.Delete(origen)
+            IO.File.Delete(resumen)
+        End Try
+    End Sub
+
 End Class
