@@ -116,12 +116,14 @@ CREATE TABLE IF NOT EXISTS gstpr_iso_revision (
   id_revision INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   id_isometrico INT NULL,
   revision INT NULL,
+  revision_texto VARCHAR(50) NULL,
   fecha_revision DATETIME NULL,
   observaciones TEXT NULL
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_iso_revision
   ADD COLUMN IF NOT EXISTS id_isometrico INT NULL,
   ADD COLUMN IF NOT EXISTS revision INT NULL,
+  ADD COLUMN IF NOT EXISTS revision_texto VARCHAR(50) NULL,
   ADD COLUMN IF NOT EXISTS fecha_revision DATETIME NULL,
   ADD COLUMN IF NOT EXISTS observaciones TEXT NULL;
 CREATE TABLE IF NOT EXISTS gstpr_iso_union (
@@ -432,10 +434,12 @@ ALTER TABLE gstpr_iso_schedule
   ADD COLUMN IF NOT EXISTS `schedule` VARCHAR(50) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_iso_rating (
   id_rating INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  rating VARCHAR(50) NULL
+  rating VARCHAR(50) NULL,
+  rating_formato VARCHAR(50) NULL
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE gstpr_iso_rating
-  ADD COLUMN IF NOT EXISTS rating VARCHAR(50) NULL;
+  ADD COLUMN IF NOT EXISTS rating VARCHAR(50) NULL,
+  ADD COLUMN IF NOT EXISTS rating_formato VARCHAR(50) NULL;
 CREATE TABLE IF NOT EXISTS gstpr_iso_tipo_union (
   id_tipo_union INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   tipo_union VARCHAR(100) NULL

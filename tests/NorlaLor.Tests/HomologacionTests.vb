@@ -269,24 +269,41 @@ Public Class HomologacionTests
 
     <Fact>
     Public Sub HS11_copiar_las_hojas_wps_al_resumen()
+        ' A workbook with a WPS sheet ("WPS Nº 15" in A1) before the sheet Datos_wps.
+        Const libroWps As String =
+            "UEsDBBQAAAAIAJkyj13xqbA++QAAAKQCAAATAAAAW0NvbnRlbnRfVHlwZXNdLnhtbLWSzU7DMBCEX8XytYo37QEhlKSHAkfgUB5gcTaJFf/Jdk" &
+            "t4e5y04oAKCAlOK3tm9htZrraT0exIISpna74WJWdkpWuV7Wv+vL8vrvm2qfZvniLLVhtrPqTkbwCiHMhgFM6TzUrngsGUj6EHj3LEnmBTllcg" &
+            "nU1kU5HmHbypbqnDg07sbsrXJ2wgHTnbnYwzq+bovVYSU9bhaNtPlOJMEDm5eOKgfFxlA4eLhFn5GnDOPeZ3CKol9oQhPaDJLpg0vLowvjg3iu" &
+            "+XXGjpuk5Jap08mBwR0QfCNg5EyWixTGFQ2dXP/MUcYRnrPy7ysf+XPTb/3QOWb9e8A1BLAwQUAAAACACZMo9dHEn3vqQAAAAWAQAACwAAAF9y" &
+            "ZWxzLy5yZWxzjc/BDsIgDAbgVyG9O6YHY8zYLsZkVzMfAFnHyAYlgDrfXo7OePDY9P+/plWz2Jk9MERDTsC2KIGhU9QbpwVcu/PmAE1dXXCWKS" &
+            "fiaHxkueKigDElf+Q8qhGtjAV5dHkzULAy5TFo7qWapEa+K8s9D58GrE3W9gJC22+BdS+P/9g0DEbhidTdoks/TnwlsiyDxiRgmfmTwnQjmoqM" &
+            "Aq8rvnqwfgNQSwMEFAAAAAgAmTKPXfR+VvLDAAAAOgEAAA8AAAB4bC93b3JrYm9vay54bWyNUEtrwzAM/itG99VJYKOEPC5l0FuhHTsWN1ES09" &
+            "gKktfu59drGrrddtLre0gq6m83qguyWPIlpKsEFPqGWuv7Ej4O7y9rqKviSnw+EZ1VRHspYQhhyrWWZkBnZEUT+jjpiJ0JseRey8RoWhkQgxt1" &
+            "liRv2hnrYVbI+T8a1HW2wQ01Xw59mEUYRxPirjLYSaAq7g7yiMobhyV87vbpK6h7a9vGq0BxbmPC2zYF/Re8MYHkeI1iT0L2i5D9EPRio5dPVD" &
+            "dQSwMEFAAAAAgAmTKPXYprOxqvAAAApAEAABoAAAB4bC9fcmVscy93b3JrYm9vay54bWwucmVsc72QyQrCMBBAfyXM3U7bg4g07UWEXqV+QEin" &
+            "C20Wkrj9vUFQLPTgydMw25vHFNVdzexKzo9Gc8iSFBhpadpR9xzOzXGzg6osTjSLECf8MFrP4or2HIYQ7B7Ry4GU8ImxpGOnM06JEFPXoxVyEj" &
+            "1hnqZbdN8MWDJZ3XJwdZsBax6WfmGbrhslHYy8KNJh5QTejJv8QBQiVLieAodPyeMrZEmkAq7L5H+Wyd8yuHh3+QRQSwMEFAAAAAgAmTKPXcYf" &
+            "KTe5AAAAGwEAABgAAAB4bC93b3Jrc2hlZXRzL3NoZWV0MS54bWx1j8EKwjAMhl+l9O6yDRSRtkMQjyJM0WvZ6lZc29EG57N59Mnsdhge9BBI/u" &
+            "T/krDiaTryUD5oZznNkpQSZStXa9twej7tF2taCDY4fw+tUkjiuA2ctoj9BiBUrTIyJK5XNnZuzhuJsfQNhN4rWU8m00GepiswUlsq2KTtJErB" &
+            "vBuIj2ujWo3JNqMEOdW201aV6KOug2AoLseSHN4vki0ZoGAwqlDFiIQZk8+Y/A/m+ssNXwfB/Kn4AFBLAwQUAAAACACZMo9dgGVD1qIAAADWAA" &
+            "AAGAAAAHhsL3dvcmtzaGVldHMvc2hlZXQyLnhtbE2OwQrCMAyGX6X07rJ5EJG2IohnYYrn0tWtuLYjDc7HN9tBPCTk/5I/iTp+4ijeHkvIScum" &
+            "qqXwyeUupF7L++2y2cujUXPGVxm8J8HjqWg5EE0HgOIGH22p8uQTd54ZoyWW2EOZ0NtuNcURtnW9g2hDkkat7GzJGoV5FshnmbqlODVSkJYhjS" &
+            "H5lpB5KEaReVxbBWQULBIcB1s5/+2C35PmC1BLAQIUAxQAAAAIAJkyj13xqbA++QAAAKQCAAATAAAAAAAAAAAAAACAAQAAAABbQ29udGVudF9U" &
+            "eXBlc10ueG1sUEsBAhQDFAAAAAgAmTKPXRxJ976kAAAAFgEAAAsAAAAAAAAAAAAAAIABKgEAAF9yZWxzLy5yZWxzUEsBAhQDFAAAAAgAmTKPXf" &
+            "R+VvLDAAAAOgEAAA8AAAAAAAAAAAAAAIAB9wEAAHhsL3dvcmtib29rLnhtbFBLAQIUAxQAAAAIAJkyj12KazsarwAAAKQBAAAaAAAAAAAAAAAA" &
+            "AACAAecCAAB4bC9fcmVscy93b3JrYm9vay54bWwucmVsc1BLAQIUAxQAAAAIAJkyj13GHyk3uQAAABsBAAAYAAAAAAAAAAAAAACAAc4DAAB4bC" &
+            "93b3Jrc2hlZXRzL3NoZWV0MS54bWxQSwECFAMUAAAACACZMo9dgGVD1qIAAADWAAAAGAAAAAAAAAAAAAAAgAG9BAAAeGwvd29ya3NoZWV0cy9z" &
+            "aGVldDIueG1sUEsFBgAAAAAGAAYAiwEAAJUFAAAAAA=="
         Dim origen = IO.Path.Combine(IO.Path.GetTempPath(), marca & "_wps.xlsx")
         Dim resumen = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "resultados_wps.xlsx")
-        Dim app = CreateObject("Excel.Application")
-        Dim libro = app.Workbooks.Add
-        libro.Worksheets(1).Name = "Datos_wps"
-        Dim hoja = libro.Worksheets.Add()
-        hoja.Name = "WPS15"
-        hoja.Cells(1, 1).Value = "WPS Nº 15"
-        libro.SaveAs(origen)
-        libro.Close()
-        app.Quit()
+        IO.File.WriteAllBytes(origen, Convert.FromBase64String(libroWps))
         Try
             Dim f = Abrir()
             WeldingBookTests.ElegirFichero(origen)
             f.Button18.PerformClick()
             Esperar()
-            app = CreateObject("Excel.Application")
-            libro = app.Workbooks.Open(resumen)
+            Dim app = CreateObject("Excel.Application")
+            Dim libro = app.Workbooks.Open(resumen)
             Assert.Equal("15", CStr(libro.Worksheets("Datos_wps").Cells(2, "AA").Value))
             libro.Close()
             app.Quit()
