@@ -553,4 +553,30 @@ Public Class WeldingBookTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub WB16c_fabricacion_guarda_el_tubero_y_la_fecha()
+        Dim iso = Isometrico("ISO-TUB")
+        Dim u = UnionCompleta(iso, "1")
+        Dim tubero = 870000 + (idAsunto Mod 9000)
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', @p1, @p1)", tubero, nombreAsunto)
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta) VALUES (@p0, '2020-01-01')", tubero)
+        Try
+            Dim f = AbrirFabricacion(iso)
+            Dim fecha = Control(Of DateTimePicker)(f.TableLayoutPanel5, "dtp_fecha_tubero")
+            fecha.Value = New Date(2026, 2, 3)
+            Invocar(f, "empleados1_tubero")
+            Esperar(1500)
+            Boton(f.TableLayoutPanel5, "btn_tubero_0").PerformClick()
+            Control(Of ComboBox)(f.TableLayoutPanel5, "cb1_produccion_tubero").SelectedValue = tubero
+            Invocar(f, "guardar_produccion_union", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(1, 0))
+            Esperar()
+            Dim p = Filas("SELECT armado1, fecha_armado FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u).Rows(0)
+            Assert.Equal(tubero, CInt(p("armado1")))
+            Assert.Equal(New Date(2026, 2, 3), CDate(p("fecha_armado")))
+        Finally
+            Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado = @p0", tubero)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
+        End Try
+    End Sub
+
 End Class
