@@ -91,6 +91,8 @@ Public Class WeldingBookTests
         Assert.Equal({"ISO-A"}, lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("cod_isometrico").Value.ToString).ToArray())
         Assert.Equal(nombreAsunto, f.Button2.Text)
         Assert.Equal(Color.PaleGreen, f.Button1.BackColor)
+        Assert.Same(f.SplitContainer13.Panel1, f.TableLayoutPanel10.Parent)
+        Assert.True(f.ComboBox2.Visible And f.TextBox5.Visible)
     End Sub
 
     Private Shared Function Boton(raiz As Control, nombre As String) As Button
@@ -367,7 +369,10 @@ Public Class WeldingBookTests
         Dim lab = Laboratorio()
         Dim remesa = RemesaConEnsayo("LAB-R1", lab, iso, u)
         Dim f = AbrirCalidad(iso, "btn1_2_informe")
-        Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio").SelectedValue = lab
+        Dim labs = Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_laboratorio")
+        Assert.Equal(CInt(labs.SelectedValue), CInt(CampoPrivado(f, "Id_laboratorio")))
+        Assert.Equal(remesa, CInt(CampoPrivado(f, "Id_Remesa_laboratorio")))
+        labs.SelectedValue = lab
         Control(Of ComboBox)(f.TableLayoutPanel5, "remesa_cb_informes").Text = "INF-20"
         Boton(f.TableLayoutPanel5, "btn_remesa_crear").PerformClick()
         Esperar()
@@ -407,6 +412,171 @@ Public Class WeldingBookTests
         f.Button15.PerformClick()
         Esperar()
         Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE numero_circuito = 'CIR-P' AND id_asunto = @p0 ORDER BY id_circuito DESC LIMIT 1", idAsunto)))
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with the given file (Mono's dialog: its first combo is the file name).</summary>
+    Friend Shared Sub ElegirFichero(ruta As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       For Each cb In d.Controls.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                           cb.Text = ruta
+                                       Next
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub WB24_subir_y_descargar_el_plano_del_isometrico()
+        Dim iso = Isometrico("ISO-DOC")
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), nombreAsunto & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & nombreAsunto)
+        IO.Directory.CreateDirectory("C:/temporal")
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        ElegirFichero(pdf)
+        f.btndoc_1.PerformClick()
+        Esperar()
+        Dim upload = Valor("SELECT id_upload FROM gstpr_gestor_documental WHERE tabla = 'gstpr_iso_isometricos' AND id_tabla = @p0 AND id_elemento_general = 1 AND fecha_eliminar IS NULL", iso)
+        Try
+            Assert.Equal({"Documento subido"}, Mensajes.ToArray())
+            Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf"
+            Assert.Equal("%PDF-1.4 " & nombreAsunto, IO.File.ReadAllText(remoto))
+            f.btndown_1.PerformClick()
+            Esperar()
+            Assert.Equal("Documento descargado: " & nombreAsunto & "_ISO-DOC.pdf", Mensajes.Last())
+            Assert.Equal("%PDF-1.4 " & nombreAsunto, IO.File.ReadAllText("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf"))
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", upload)
+            Ejecutar("DELETE FROM gstpr_gestor_documental WHERE id_tabla = @p0 AND id_elemento_general = 1", iso)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf")
+            IO.File.Delete(pdf)
+            IO.File.Delete("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB16b_la_colada_de_material_de_aporte_se_recoge()
+        Dim iso = Isometrico("ISO-APO")
+        UnionCompleta(iso, "1")
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('APORTE-1', 1, @p0), ('APORTE-2', 1, @p0)", idAsunto)
+        Dim f = AbrirFabricacion(iso)
+        Boton(f.TableLayoutPanel5, "btn_Coladamaporte_0").PerformClick()
+        Dim cb = Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Coladamaporte")
+        cb.SelectedIndex = 1
+        Assert.Equal(CInt(cb.SelectedValue), f.pr_coladamaporte)
+    End Sub
+
+    <Fact>
+    Public Sub WB22_imprimir_una_remesa_en_un_libro_excel()
+        ' The user's template remesa_calidad.xlsx in My Documents, with its sheet "Remesa".
+        Const plantilla As String =
+            "UEsDBBQAAAAIADozj129XP2Q8gAAABwCAAATAAAAW0NvbnRlbnRfVHlwZXNdLnhtbK2RvU7DMBDHX8XyWsVOOyCEknQodASG8gCHc0ms+Es+t4" &
+            "S3x0kLAyqwMJ3s/8fvZFfbyRp2wkjau5qvRckZOuVb7fqavxz2xS3fNtXhPSCxbHVU8yGlcCclqQEtkPABXVY6Hy2kfIy9DKBG6FFuyvJGKu8S" &
+            "ulSkuYM31T12cDSJPUz5+oyNaIiz3dk4s2oOIRitIGVdnlz7jVJcCCInFw8NOtAqG7i8SpiVnwGX3FN+h6hbZM8Q0yPY7JKTkW8+jq/ej+L3ki" &
+            "tb+q7TCluvjjZHBIWI0NKAmKwRyxQWtFv9zV/MJJex/udFvvo/95DLdzcfUEsDBBQAAAAIADozj10cSfe+pAAAABYBAAALAAAAX3JlbHMvLnJl" &
+            "bHONz8EOwiAMBuBXIb07pgdjzNguxmRXMx8AWcfIBiWAOt9ejs548Nj0/7+mVbPYmT0wRENOwLYogaFT1BunBVy78+YATV1dcJYpJ+JofGS54q" &
+            "KAMSV/5DyqEa2MBXl0eTNQsDLlMWjupZqkRr4ryz0PnwasTdb2AkLbb4F1L4//2DQMRuGJ1N2iSz9OfCWyLIPGJGCZ+ZPCdCOaiowCryu+erB+" &
+            "A1BLAwQUAAAACAA6M49d4+qCp68AAAAKAQAADwAAAHhsL3dvcmtib29rLnhtbI2Pyw6CQAxFf2XSvQy6MIbw2BgTtkY/YIQCE5gpacfH5zsB2b" &
+            "tqe9ue9ubVx03qhSyWfAH7JAWFvqHW+r6A++2yO0FV5m/i8UE0qjjtpYAhhDnTWpoBnZGEZvSx0xE7E2LJvZaZ0bQyIAY36UOaHrUz1sNKyPgf" &
+            "BnWdbfBMzdOhDyuEcTIh/iqDnQXKfLkgv6i8cVjAFR2KAbVodRttgeLMxoTrdg+6zPW2pjdn5RdQSwMEFAAAAAgAOjOPXfCmYoGmAAAAFwEAAB" &
+            "oAAAB4bC9fcmVscy93b3JrYm9vay54bWwucmVsc43PSwrCMBAA0KuE2dtpXYhI025E6FbqAUI6TUqbD0n83d7gQiy4cDXM7w1Ttw+zsBuFODnL" &
+            "oSpKYGSlGyarOFz602YPbVOfaREpT0Q9+cjyio0cdEr+gBilJiNi4TzZ3BldMCLlNCj0Qs5CEW7Lcofh24C1ybqBQ+iGClj/9PSP7cZxknR08m" &
+            "rIph8n8O7CHDVRyqgIihKHTyniO1RFVgGbGlcfNi9QSwMEFAAAAAgAOjOPXfI5uc94AAAAiwAAABgAAAB4bC93b3Jrc2hlZXRzL3NoZWV0MS54" &
+            "bWw9jEsOwjAMRK8SeU8dWCCEknRTcQI4gNWaJqL5KI6A4xN1wXLmzRszfuOm3lwl5GThOGhQnOa8hLRaeNxvhwuMznxyfYlnbqrPk1jwrZUros" &
+            "yeI8mQC6dOnrlGaj3WFaVUpmWX4oYnrc8YKSRwZu8maoTO4P/Z/QBQSwECFAMUAAAACAA6M49dvVz9kPIAAAAcAgAAEwAAAAAAAAAAAAAAgAEA" &
+            "AAAAW0NvbnRlbnRfVHlwZXNdLnhtbFBLAQIUAxQAAAAIADozj10cSfe+pAAAABYBAAALAAAAAAAAAAAAAACAASMBAABfcmVscy8ucmVsc1BLAQ" &
+            "IUAxQAAAAIADozj13j6oKnrwAAAAoBAAAPAAAAAAAAAAAAAACAAfABAAB4bC93b3JrYm9vay54bWxQSwECFAMUAAAACAA6M49d8KZigaYAAAAX" &
+            "AQAAGgAAAAAAAAAAAAAAgAHMAgAAeGwvX3JlbHMvd29ya2Jvb2sueG1sLnJlbHNQSwECFAMUAAAACAA6M49d8jm5z3gAAACLAAAAGAAAAAAAAA" &
+            "AAAAAAgAGqAwAAeGwvd29ya3NoZWV0cy9zaGVldDEueG1sUEsFBgAAAAAFAAUARQEAAFgEAAAAAA=="
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Dim molde = IO.Path.Combine(docs, "remesa_calidad.xlsx")
+        Dim propio = Not IO.File.Exists(molde)
+        If propio Then IO.File.WriteAllBytes(molde, Convert.FromBase64String(plantilla))
+        Dim iso = Isometrico("ISO-IMP")
+        Dim u = UnionCompleta(iso, "1")
+        RemesaConEnsayo("LAB-IMP", 0, iso, u)
+        Dim f = AbrirCalidad(iso, "btn1_1_remesa")
+        Boton(f.TableLayoutPanel5, "btn_remesa_imprimir").PerformClick()
+        Esperar()
+        Dim libro = IO.Path.Combine(docs, "remesa_calidad_LAB-IMP_" & idAsunto & ".xlsx")
+        Try
+            Assert.Equal({"La remesa ya está disponible en mis documentos con el nombre remesa_calidad_LAB-IMP.xlsx"}, Mensajes.ToArray())
+            Assert.True(IO.File.Exists(libro), libro)
+        Finally
+            IO.File.Delete(libro)
+            If propio Then IO.File.Delete(molde)
+        End Try
+    End Sub
+
+
+    ''' <summary>Answers the next folder dialog with the given folder (set on the dialog behind Mono's form, then OK).</summary>
+    Private Shared Sub ElegirCarpeta(ruta As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       Dim tipo = d.GetType()
+                                       For Each campo In tipo.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public)
+                                           Dim dialogo = TryCast(campo.GetValue(d), FolderBrowserDialog)
+                                           If dialogo IsNot Nothing Then dialogo.SelectedPath = ruta
+                                       Next
+                                       d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub WB23_imprimir_el_welding_book_del_asunto()
+        Dim iso = Isometrico("ISO-WB")
+        UnionCompleta(iso, "1")
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), nombreAsunto)).FullName
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        f.Button11.PerformClick()
+        ElegirCarpeta(carpeta)
+        Boton(f.SplitContainer13.Panel1, "btn3_imprimir").PerformClick()
+        Esperar()
+        Try
+            Assert.Equal({"El WeldingBook ya está disponible en mis documentos con el nombre Welding Book- Bilingue_asunto_" & nombreAsunto & ".xlsx"}, Mensajes.ToArray())
+            Assert.Equal({"Welding Book- Bilingue_asunto_" & nombreAsunto & ".xlsx"}, IO.Directory.GetFiles(carpeta).Select(Function(x) IO.Path.GetFileName(x)).ToArray())
+        Finally
+            IO.Directory.Delete(carpeta, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB16c_fabricacion_guarda_el_tubero_y_la_fecha()
+        Dim iso = Isometrico("ISO-TUB")
+        Dim u = UnionCompleta(iso, "1")
+        Dim tubero = 870000 + (idAsunto Mod 9000)
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', @p1, @p1)", tubero, nombreAsunto)
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta) VALUES (@p0, '2020-01-01')", tubero)
+        Try
+            Dim f = AbrirFabricacion(iso)
+            Dim fecha = Control(Of DateTimePicker)(f.TableLayoutPanel5, "dtp_fecha_tubero")
+            fecha.Value = New Date(2026, 2, 3)
+            Invocar(f, "empleados1_tubero")
+            Esperar(1500)
+            Boton(f.TableLayoutPanel5, "btn_tubero_0").PerformClick()
+            Control(Of ComboBox)(f.TableLayoutPanel5, "cb1_produccion_tubero").SelectedValue = tubero
+            Invocar(f, "guardar_produccion_union", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(1, 0))
+            Esperar()
+            Dim p = Filas("SELECT armado1, fecha_armado FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u).Rows(0)
+            Assert.Equal(tubero, CInt(p("armado1")))
+            Assert.Equal(New Date(2026, 2, 3), CDate(p("fecha_armado")))
+        Finally
+            Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado = @p0", tubero)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
+        End Try
     End Sub
 
 End Class
