@@ -73,18 +73,16 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Friend Property Active As Workbook
 
         ''' <summary>
-        ''' A new workbook. With no template its one sheet is "Hoja1" (a Spanish Excel); a Byte()
-        ''' or a path gives an unsaved copy of that workbook.
+        ''' A new workbook. With no template its one sheet is "Hoja1" (a Spanish Excel); the
+        ''' bytes of a workbook file give an unsaved copy of that workbook.
         ''' </summary>
         Public Function Add(Optional Template As Object = Nothing) As Workbook
             Dim book As IWorkbook
-            If Template Is Nothing OrElse TypeOf Template Is System.Reflection.Missing Then
-                book = New NPOI.XSSF.UserModel.XSSFWorkbook()
-                book.CreateSheet("Hoja1")
-            ElseIf TypeOf Template Is Byte() Then
+            If TypeOf Template Is Byte() Then
                 book = WorkbookFactory.Create(New MemoryStream(DirectCast(Template, Byte())))
             Else
-                book = Workbook.Read(CStr(Template))
+                book = New NPOI.XSSF.UserModel.XSSFWorkbook()
+                book.CreateSheet("Hoja1")
             End If
             Return Track(New Workbook(_app, book, Nothing))
         End Function

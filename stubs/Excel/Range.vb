@@ -234,7 +234,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Private Sub Write(v As Object)
             Owner.Dirty = True
             Dim a = TryCast(v, Array)
-            If a IsNot Nothing AndAlso a.Rank = 2 AndAlso Not TypeOf v Is Byte() Then
+            If a IsNot Nothing AndAlso a.Rank = 2 Then
                 Dim lr = a.GetLowerBound(0), lc = a.GetLowerBound(1)
                 For r = R1 To Math.Min(R2, R1 + a.GetLength(0) - 1)
                     For c = C1 To Math.Min(C2, C1 + a.GetLength(1) - 1)

@@ -170,10 +170,11 @@ Namespace Global.Microsoft.Office.Interop.Excel
             Dim cell = row.GetCell(c - 1)
             If cell Is Nothing AndAlso create Then
                 cell = row.CreateCell(c - 1)
+                ' Style 0 is the workbook's plain style: no format was given there.
                 Dim st As ICellStyle = Nothing
                 If row.IsFormatted Then st = row.RowStyle
-                If st Is Nothing Then st = Sheet.GetColumnStyle(c - 1)
-                If st Is Nothing Then st = SheetStyle
+                If st Is Nothing OrElse st.Index = 0 Then st = Sheet.GetColumnStyle(c - 1)
+                If st Is Nothing OrElse st.Index = 0 Then st = SheetStyle
                 If st IsNot Nothing Then cell.CellStyle = st
             End If
             Return cell

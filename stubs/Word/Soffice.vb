@@ -16,6 +16,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         Private ReadOnly NsSvg As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:svg-compatible:1.0"
         Private ReadOnly NsXlink As XNamespace = "http://www.w3.org/1999/xlink"
         Private ReadOnly NsManifest As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:manifest:1.0"
+        Private ReadOnly ProfileLock As New Object()
 
         ''' <summary>Writes doc at target through the soffice export filter (e.g. "pdf:writer_pdf_Export").</summary>
         Friend Sub Render(doc As _Document, filter As String, target As String)
@@ -48,15 +49,18 @@ Namespace Global.Microsoft.Office.Interop.Word
             Dim psi As New ProcessStartInfo("soffice", args) With {
                 .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True}
             Dim said As String
-            Using p = Process.Start(psi)
-                Dim err = p.StandardError.ReadToEndAsync()
-                said = p.StandardOutput.ReadToEnd()
-                If Not p.WaitForExit(180000) Then
-                    p.Kill()
-                    Throw New IOException("soffice no terminó: " & input)
-                End If
-                said &= err.Result
-            End Using
+            ' One soffice at a time on the shared profile.
+            SyncLock ProfileLock
+                Using p = Process.Start(psi)
+                    Dim err = p.StandardError.ReadToEndAsync()
+                    said = p.StandardOutput.ReadToEnd()
+                    If Not p.WaitForExit(180000) Then
+                        p.Kill()
+                        Throw New IOException("soffice no terminó: " & input)
+                    End If
+                    said &= err.Result
+                End Using
+            End SyncLock
             Dim produced = Path.Combine(outDir, Path.GetFileNameWithoutExtension(input) & "." & filter.Split(":"c)(0))
             If Not File.Exists(produced) Then Throw New IOException("soffice no escribió " & produced & ": " & said)
             Return produced
