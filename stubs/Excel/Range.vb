@@ -180,7 +180,6 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Private Function ReadCell(cell As ICell, datesAsNumbers As Boolean) As Object
             If cell Is Nothing Then Return Nothing
             Dim type = cell.CellType
-            Dim number As Double, text As String = Nothing, flag As Boolean, errorCode As Byte
             If type = CellType.Formula Then
                 Dim cv As CellValue = Nothing
                 Try
@@ -189,39 +188,31 @@ Namespace Global.Microsoft.Office.Interop.Excel
                     ' NPOI cannot work this formula out: the result stored in the file stands.
                 End Try
                 If cv IsNot Nothing Then
-                    type = cv.CellType
-                    number = cv.NumberValue : text = cv.StringValue : flag = cv.BooleanValue : errorCode = CByte(cv.ErrorValue And &HFF)
-                Else
-                    type = cell.CachedFormulaResultType
-                    Select Case type
-                        Case CellType.Numeric : number = cell.NumericCellValue
-                        Case CellType.String : text = cell.StringCellValue
-                        Case CellType.Boolean : flag = cell.BooleanCellValue
-                        Case CellType.Error : errorCode = CByte(cell.ErrorCellValue And &HFF)
-                    End Select
+                    Return Typed(cell, cv.CellType, cv.NumberValue, cv.StringValue, cv.BooleanValue, cv.ErrorValue, datesAsNumbers)
                 End If
-            Else
-                Select Case type
-                    Case CellType.Numeric : number = cell.NumericCellValue
-                    Case CellType.String : text = cell.StringCellValue
-                    Case CellType.Boolean : flag = cell.BooleanCellValue
-                    Case CellType.Error : errorCode = CByte(cell.ErrorCellValue And &HFF)
-                End Select
+                type = cell.CachedFormulaResultType
             End If
+            Select Case type
+                Case CellType.Numeric : Return Typed(cell, type, cell.NumericCellValue, Nothing, False, 0, datesAsNumbers)
+                Case CellType.String : Return cell.StringCellValue
+                Case CellType.Boolean : Return cell.BooleanCellValue
+                Case CellType.Error : Return Typed(cell, type, 0, Nothing, False, cell.ErrorCellValue, datesAsNumbers)
+                Case Else : Return Nothing
+            End Select
+        End Function
+
+        ' A number is a Date where the cell's format shows a date; an error is its text ("#DIV/0!").
+        Private Shared Function Typed(cell As ICell, type As CellType, number As Double, text As String, flag As Boolean, errorCode As Integer, datesAsNumbers As Boolean) As Object
             Select Case type
                 Case CellType.Numeric
                     If Not datesAsNumbers AndAlso IsDateStyle(cell.CellStyle) AndAlso DateUtil.IsValidExcelDate(number) Then
                         Return DateUtil.GetJavaDate(number)
                     End If
                     Return number
-                Case CellType.String
-                    Return text
-                Case CellType.Boolean
-                    Return flag
-                Case CellType.Error
-                    Return FormulaError.ForInt(errorCode).String
-                Case Else
-                    Return Nothing
+                Case CellType.String : Return text
+                Case CellType.Boolean : Return flag
+                Case CellType.Error : Return FormulaError.ForInt(errorCode And &HFF).String
+                Case Else : Return Nothing
             End Select
         End Function
 
