@@ -13,6 +13,8 @@ runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 cd bin/Debug/net48
 # Windows folders the code writes to (C:\temporal\...): with MONO_IOMAP=all, file contents land under ./C:/temporal
 mkdir -p "C:/temporal"; [ -e "c:" ] || ln -s "C:" "c:"
+# Templates the code opens under C:\ (valuation and TNP workbooks)
+cp -r "$root/templates/." "C:/"
 LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none "$@" 2>&1 | tee test.log
 summary=$(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' test.log | tail -1)
 if [ -z "$summary" ]; then echo "0 passed, 1 failed"; exit 1; fi
