@@ -15,10 +15,18 @@ cd bin/Debug/net48
 mkdir -p "C:/temporal"; [ -e "c:" ] || ln -s "C:" "c:"
 # Templates the code opens under C:\ (valuation and TNP workbooks)
 cp -r "$root/templates/." "C:/"
-LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none "$@" 2>&1 | tee test.log
+LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none -verbose "$@" > test.log 2>&1
+grep -vE '\[(STARTING|FINISHED)\]' test.log
+# Mono may crash while it unloads the test domain after the last test, before the runner prints its summary: then the
+# counts come from the per-test lines (-verbose), provided the run reached its end.
 summary=$(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' test.log | tail -1)
-if [ -z "$summary" ]; then echo "0 passed, 1 failed"; exit 1; fi
-read -r total errors failed skipped <<<"$(echo "$summary" | grep -oE '[0-9]+' | tr '\n' ' ')"
-failed=$((failed + errors))
+if [ -n "$summary" ]; then
+  read -r total errors failed skipped <<<"$(echo "$summary" | grep -oE '[0-9]+' | tr '\n' ' ')"
+  failed=$((failed + errors))
+elif grep -q 'Finished: *NorlaLor.Tests' test.log; then
+  total=$(($(grep -c '\[FINISHED\]' test.log) + $(grep -c '\[SKIP\]' test.log))); failed=$(grep -c '\[FAIL\]' test.log); skipped=$(grep -c '\[SKIP\]' test.log)
+else
+  echo "0 passed, 1 failed"; exit 1
+fi
 echo "$((total - failed - skipped)) passed, $failed failed"
 [ "$failed" -eq 0 ] && [ "$total" -gt 0 ]
