@@ -126,5 +126,9 @@ Public Module TestKit
             End Try
         Next
         Esperar(50)
+        ' Drop every default instance (a property set to Nothing), so the next test gets new ones
+        For Each p In GetType(NorlaLor.My.MyProject.MyForms).GetProperties()
+            If p.CanWrite Then p.SetValue(Formularios, Nothing)
+        Next
     End Sub
 End Module
