@@ -116,7 +116,6 @@ Partial Public Class Isometrico
                 comandstr = "INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre, id_revision, usuario_creacion, fecha_creacion) VALUES
                 (" & id_soporte_ingenieria & ", '" & EscaparSql(plantilla) & "', " & revision_standart_ingenieria & ", " & _auth_id & ", Now())"
                 cnx.manipuladorDatos(comandstr)
-                cnx.cerrarConexion()
 
 
             ElseIf id_soporte_ingenieria <> -1 And id_variante_soporte_ingenieria = -1 Then
@@ -126,7 +125,6 @@ Partial Public Class Isometrico
                 comandstr = "INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre, id_revision, usuario_creacion, fecha_creacion) VALUES
                 (" & id_soporte_ingenieria & ", '" & EscaparSql(plantilla) & "', " & revision_standart_ingenieria & ", " & _auth_id & ", Now())"
                 cnx.manipuladorDatos(comandstr)
-                cnx.cerrarConexion()
             End If
 
             MsgBox("Añada una imagen de la plantilla correspondiente al soporte que está creando")

@@ -964,6 +964,83 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub J5_15_lista_de_soportes_por_circuito()
+        Dim ids = CatalogoSoportes()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim otro = NuevoIsometrico("OTRO-" & marca)
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, NuevaUnion(iso, "1"))
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, peso) VALUES (@p0, @p1, 0, 2), (@p2, @p3, 0, 3)", "SOP" & marca, iso, "SOPX" & marca, otro)
+        Try
+            Dim f = AbrirSoportes(iso)
+            Elegir(f, f.ComboBox26, circ, "ComboBox26_SelectedIndexChanged")
+            f.RadioButton66.Checked = True
+            Esperar()
+            Dim nombres = f.DataGridView15.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nombre").Value)).Distinct().ToArray()
+            Assert.Equal({"SOP" & marca}, nombres)
+            Assert.Empty(Mensajes)
+        Finally
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    Private WithEvents cerrador As Timer
+
+    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
+    Private Sub CerrarDialogoDeFicheros()
+        cerrador = New Timer With {.Interval = 100}
+        cerrador.Start()
+    End Sub
+
+    Private Sub cerrador_Tick(sender As Object, e As EventArgs) Handles cerrador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                f.DialogResult = DialogResult.Cancel
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub J5_9_nuevo_soporte_standard_con_su_plantilla_subida_por_SFTP()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_ing_revision_standar_ing (id_standar, orden) VALUES (@p0, 0)", ids("std"))
+        Dim revision = CInt(Valor("SELECT MAX(id_revision_standar_ing) FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std")))
+        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), "plantilla" & marca & ".png")
+        Dim png As New Bitmap(3, 3)
+        png.Save(imagen, Imaging.ImageFormat.Png)
+        Dim subida As Integer = -1
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox82.SelectedValue = ids("std")
+            Poner(f.ComboBox81, ids("clase"))
+            f.NumericUpDown2.Value = 0
+            f.ComboBox78.Text = "NUEVO" & marca
+            f.ComboBox80.Text = "77"
+            f.ComboBox84.Text = "PL" & marca
+            f.OpenFileDialog1.FileName = imagen
+            CerrarDialogoDeFicheros()
+            f.Button77.PerformClick()
+            Esperar()
+            cerrador.Stop()
+            Dim fila = Filas("SELECT id_soporte_ingenieria, id_clase, indice_soporte, id_revision, imagen FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0", "NUEVO" & marca).Rows(0)
+            Assert.Equal(ids("clase"), CInt(fila("id_clase")))
+            Assert.Equal("77", CStr(fila("indice_soporte")))
+            Assert.Equal(revision, CInt(fila("id_revision")))
+            Assert.Equal("PL" & marca, CStr(Valor("SELECT nombre FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", fila("id_soporte_ingenieria"))))
+            subida = CInt(fila("imagen"))
+            Assert.Equal(IO.File.ReadAllBytes(imagen), IO.File.ReadAllBytes("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png"))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte IN (SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0)", "NUEVO" & marca)
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            BorrarCatalogoSoportes(ids)
+            IO.File.Delete(imagen)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
         Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
