@@ -15,6 +15,7 @@ Public Class IsometricoTests
     Protected ReadOnly empleado As Integer
     Protected ReadOnly acceso As Integer
     Protected ReadOnly diametro As Integer
+    Protected ReadOnly schedule As Integer
     Protected ReadOnly marca As String
 
     Public Sub New()
@@ -35,6 +36,8 @@ Public Class IsometricoTests
         acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", empleado))
         Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, diametro_centesimal, placas) VALUES (@p0, 4.5, 2)", "4" & marca)
         diametro = CInt(Valor("SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", "4" & marca))
+        Ejecutar("INSERT INTO gstpr_iso_schedule (`schedule`) VALUES (@p0)", "S" & marca)
+        schedule = CInt(Valor("SELECT MAX(id_schedule) FROM gstpr_iso_schedule WHERE `schedule` = @p0", "S" & marca))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -77,6 +80,8 @@ Public Class IsometricoTests
         Next
         Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
         Ejecutar("DELETE FROM gstpr_iso_diametros WHERE id_diametro = @p0", diametro)
+        Ejecutar("DELETE FROM gstpr_iso_schedule WHERE id_schedule = @p0", schedule)
+        Ejecutar("DELETE FROM gstpr_calidad_coeficientes_equivalentes WHERE id_diametro = @p0", diametro)
         For Each t In {"gstpr_iso_categoria|categoria", "gstpr_iso_servicio|servicio", "gstpr_iso_material|material",
                        "gstpr_iso_especificacion|especificacion", "gstpr_calidad_wps|procedimiento",
                        "gstpr_calidad_laboratorios|laboratorio"}
@@ -219,7 +224,11 @@ Public Class IsometricoTests
     Protected Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
         Dim antes = combo.SelectedIndex
         combo.SelectedValue = valor
-        If combo.SelectedIndex = antes Then Invocar(f, manejador, combo, EventArgs.Empty)
+        If combo.SelectedIndex = antes Then
+            ' the pick shows the entry's text, which the earlier reset had emptied
+            combo.Text = combo.GetItemText(combo.SelectedItem)
+            Invocar(f, manejador, combo, EventArgs.Empty)
+        End If
         Esperar()
     End Sub
 
@@ -304,8 +313,9 @@ Public Class IsometricoTests
     End Sub
 
     Private Sub GenerarFilas(f As Isometrico, inicio As String, cuantas As String)
-        f.ComboBox19.SelectedValue = diametro
-        f.ComboBox18.SelectedValue = 2
+        Poner(f.ComboBox16, schedule)
+        Poner(f.ComboBox19, diametro)
+        Poner(f.ComboBox18, 2)
         f.TextBox16.Text = inicio
         f.TextBox5.Text = cuantas
         Esperar()
@@ -318,6 +328,16 @@ Public Class IsometricoTests
         GenerarFilas(f, "10", "3")
         Assert.Equal({"10", "11", "12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
         Assert.Equal("INJ45", CStr(f.DataGridView1.Rows(0).Cells("tipo_union").Value))
+    End Sub
+
+    <Fact>
+    Public Sub J2_1_calculadora_de_pulgadas_equivalentes()
+        Ejecutar("INSERT INTO gstpr_calidad_coeficientes_equivalentes (id_tipo_union, id_diametro, id_sch, coeficiente) VALUES (2, @p0, @p1, 1.5)", diametro, schedule)
+        Dim f = Abrir()
+        Poner(f.ComboBox16, schedule)
+        Poner(f.ComboBox19, diametro)
+        Poner(f.ComboBox18, 2)
+        Assert.Equal("6,75", f.TextBox6.Text)
     End Sub
 
     <Fact>
@@ -810,6 +830,7 @@ Public Class IsometricoTests
             Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
         Finally
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf")
             IO.File.Delete(pdf)
         End Try
     End Sub
@@ -1035,9 +1056,91 @@ Public Class IsometricoTests
             Ejecutar("DELETE FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std"))
             Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte IN (SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0)", "NUEVO" & marca)
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png")
             BorrarCatalogoSoportes(ids)
             IO.File.Delete(imagen)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_11_descargar_las_imagenes_de_soportes()
+        Dim nombre = "img" & marca & ".png"
+        Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & nombre
+        IO.File.WriteAllText(remoto, "PNG " & marca)
+        Try
+            Dim f = Abrir()
+            f.Button83.PerformClick()
+            Esperar()
+            Assert.Equal("PNG " & marca, IO.File.ReadAllText("C:\temporal\" & nombre))
+        Finally
+            IO.File.Delete(remoto)
+            IO.File.Delete("C:/temporal/" & nombre)
+        End Try
+    End Sub
+
+    Private Function AbrirConfiguracion() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage13
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J4_3_anadir_empleado_al_organigrama_con_sus_eventos()
+        Dim cargo = 700000 + azar.Next(0, 99999)
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 99, 1)", cargo, "CARGO" & marca)
+        Ejecutar("INSERT INTO gstpr_eventos_a_comunicar (eventos) VALUES (@p0)", "EV" & marca)
+        Dim evento = CInt(Valor("SELECT MAX(id_eventos) FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & marca))
+        Try
+            Dim f = AbrirConfiguracion()
+            Elegir(f, f.ComboBox69, empleado, "ComboBox69_SelectedIndexChanged")
+            Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+            Invocar(f.Panel21.Controls("rbut_" & cargo & "_Panel21"), "OnClick", EventArgs.Empty)
+            CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = True
+            f.Button65.PerformClick()
+            Esperar()
+            Assert.Contains("Empleado añadido a organigrama", Mensajes)
+            Dim config = Filas("SELECT id_config, id_cargo, id_departamento, empleado_creacion FROM gstpr_config_organigrama WHERE cod_empleado = @p0 AND id_asunto = @p1", empleado, asunto).Rows(0)
+            Assert.Equal(cargo, CInt(config("id_cargo")))
+            Assert.Equal(1, CInt(config("id_departamento")))
+            Assert.Equal(1, CInt(Valor("SELECT comunicar FROM gstpr_config_evento_organigrama WHERE id_config = @p0 AND id_eventos = @p1", config("id_config"), evento)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_config_evento_organigrama WHERE id_config IN (SELECT id_config FROM gstpr_config_organigrama WHERE id_asunto = @p0)", asunto)
+            Ejecutar("DELETE FROM gstpr_eventos_a_comunicar WHERE id_eventos = @p0", evento)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos = @p0", cargo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J4_7_asignar_isometricos_a_un_empleado()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirConfiguracion()
+        Elegir(f, f.ComboBox69, empleado, "ComboBox69_SelectedIndexChanged")
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        CType(f.Panel23.Controls("iso_" & iso), CheckBox).Checked = True
+        f.Button67.PerformClick()
+        Esperar()
+        Assert.Contains("Los isometricos seleccionados se han asignado", Mensajes)
+        Dim fila = Filas("SELECT cod_empleado, id_departamento, empleado_crear FROM gstpr_config_asignar_isometrico WHERE id_isometrico = @p0", iso).Rows(0)
+        Assert.Equal(empleado, CInt(fila("cod_empleado")))
+        Assert.Equal(1, CInt(fila("id_departamento")))
+    End Sub
+
+    <Fact>
+    Public Sub J6_1_vista_de_isometricos_y_sus_revisiones()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage16
+        Esperar()
+        Dim fila = f.DataGridView18.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id_isometrico").Value) = iso)
+        Assert.Equal(2, CInt(fila.Cells("UNIONES").Value))
+        Invocar(f, "DataGridView18_CellDoubleClick", f.DataGridView18, New DataGridViewCellEventArgs(1, fila.Index))
+        Esperar()
+        Assert.True(f.DataGridView19.Visible)
+        Assert.Equal(2, f.DataGridView19.Rows.Count)
     End Sub
 
     <Fact>
