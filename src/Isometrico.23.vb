@@ -132,6 +132,9 @@ Partial Public Class Isometrico
                 AddHandler ComboBox46.SelectedIndexChanged, AddressOf ComboBox46_SelectedIndexChanged
                 cargar_coladas(ComboBox50, New DataTable)
                 cargar_material(ComboBox51, New DataTable)
+                ComboBox48.DataSource = New Materiales_Produccion(_asunto, _auth_id, id_cliente).GetUnidadesMedida()
+                ComboBox48.DisplayMember = "tipo"
+                ComboBox48.ValueMember = "tipo"
 
                 ComboBox52.ResetText()
                 ComboBox53.ResetText()

@@ -22,7 +22,7 @@ Partial Public Class Isometrico
             MsgBox("Falta descripción de material")
             Return
         End If
-        Dim id_linea As Long = IIf(IsNothing(ComboBox48.SelectedValue), -1, ComboBox48.SelectedValue)
+        Dim id_linea As String = IIf(IsNothing(ComboBox48.SelectedValue), -1, ComboBox48.SelectedValue)
         Dim id_colada As Long = IIf(IsNothing(ComboBox51.SelectedValue), -1, ComboBox51.SelectedValue)
         Dim id_tipo_material As Long = IIf(IsNothing(ComboBox66.SelectedValue), -1, ComboBox66.SelectedValue)
         Dim id_tipo_pieza As Long = IIf(IsNothing(ComboBox67.SelectedValue), -1, ComboBox67.SelectedValue)
@@ -184,7 +184,7 @@ GROUP_CONCAT(DISTINCT IF( e.id_estado=4, IFNULL(e.fecha,''),'') SEPARATOR '_') a
 FROM gstpr_prod_list_elementosdelalista as l
 LEFT JOIN gstpr_prod_list_estadoselementos as e on e.id_elemento=l.id_elementos_lista
 LEFT JOIN gstpr_prod_list_material_cliente as mc on mc.id_material=l.id_material
-WHERE l.id_lista = " & ComboBox44.SelectedValue & " GROUP BY l.id_elementos_lista"
+WHERE l.id_lista = " & IIf(IsNothing(ComboBox44.SelectedValue), -1, ComboBox44.SelectedValue) & " GROUP BY l.id_elementos_lista"
         Dim chain = cnx.conectionString
 
         Dim dataAdapter As New MySqlDataAdapter

@@ -395,7 +395,7 @@ LEFT JOIN gstpr_prod_list_elementosdelalista as el ON el.id_material=l.id_materi
         While lect.Read
             Label203.Text = lect("estandar") & " " & lect("id_unidad_medida")
             Label193.Text = lect("id_unidad_medida")
-            NumericUpDown7.Value = lect("cantidad")
+            If Not IsDBNull(lect("cantidad")) Then NumericUpDown7.Value = lect("cantidad")
             ComboBox50.SelectedValue = lect("colada")
         End While
         lect.Close()

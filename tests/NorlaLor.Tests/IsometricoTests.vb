@@ -69,7 +69,11 @@ Public Class IsometricoTests
             "DELETE FROM gstpr_iso_hoja WHERE id_asunto = @p0",
             "DELETE FROM gstpr_calidad_coladas WHERE id_colada IN (SELECT id_colada FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0)",
             "DELETE FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_despiece WHERE id_elementos_lista IN (SELECT id_elementos_lista FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0))",
+            "DELETE FROM gstpr_prod_list_estadoselementos WHERE id_elemento IN (SELECT id_elementos_lista FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0))",
+            "DELETE FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0)",
             "DELETE FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_material_cliente WHERE cliente = @p0",
             "DELETE FROM gstpr_config_organigrama WHERE id_asunto = @p0",
             "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
             "DELETE FROM gstpr_acceso WHERE usuario = @p0",
@@ -1141,6 +1145,84 @@ Public Class IsometricoTests
         Esperar()
         Assert.True(f.DataGridView19.Visible)
         Assert.Equal(2, f.DataGridView19.Rows.Count)
+    End Sub
+
+    Private Function AbrirMateriales(iso As Integer) As Isometrico
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage12
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J3_1_crear_una_lista_de_materiales_del_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirMateriales(iso)
+        f.ComboBox44.Text = "LISTA" & marca
+        f.DateTimePicker12.Value = New Date(2027, 9, 1)
+        f.Button43.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado una nueva lista", Mensajes)
+        Dim fila = Filas("SELECT id_isometrico, id_usuario, fecha_limite FROM gstpr_prod_list_listademateriales WHERE lista_materiales = @p0 AND id_asunto = @p1", "LISTA" & marca, asunto).Rows(0)
+        Assert.Equal(iso, CInt(fila("id_isometrico")))
+        Assert.Equal(New Date(2027, 9, 1), CDate(fila("fecha_limite")))
+    End Sub
+
+    <Fact>
+    Public Sub J3_2_J3_3_crear_un_material_de_cliente_y_verlo()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirMateriales(iso)
+        f.ComboBox46.Text = "MC" & marca
+        f.TextBox50.Text = "Codo 90 " & marca
+        Poner(f.ComboBox66, 1)
+        Poner(f.ComboBox67, diametro)
+        Poner(f.ComboBox48, "Mts")
+        f.RadioButton36.Checked = True
+        f.TextBox7.Text = "6"
+        f.Button44.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado un nuevo material", Mensajes)
+        Dim fila = Filas("SELECT id_material, descripcion, id_tipo_union, id_diametro, id_unidad_medida, tipo_pieza, Estandar FROM gstpr_prod_list_material_cliente WHERE cod_material_cliente = @p0 AND cliente = @p1", "MC" & marca, cliente).Rows(0)
+        Assert.Equal(1, CInt(fila("id_tipo_union")))
+        Assert.Equal(diametro, CInt(fila("id_diametro")))
+        Assert.Equal("Mts", CStr(fila("id_unidad_medida")))
+        Assert.Equal(f.RadioButton36.Text, CStr(fila("tipo_pieza")))
+        Assert.Equal(6D, CDec(fila("Estandar")))
+        ' shown again: the data comes back into the boxes
+        f.TextBox50.Text = ""
+        Poner(f.ComboBox48, "Kg")
+        Elegir(f, f.ComboBox46, CInt(fila("id_material")), "ComboBox46_SelectedIndexChanged")
+        Assert.Equal("Codo 90 " & marca, f.TextBox50.Text)
+        Assert.Equal("Mts", f.ComboBox48.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J3_4_anadir_un_elemento_a_la_lista()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_isometrico) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "LISTA0" & marca, asunto, iso, "LISTA" & marca)
+        Dim lista = CInt(Valor("SELECT MAX(id_lista_mat) FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida) VALUES (@p0, 'a', @p1, 6, 'Mts'), (@p2, 'b', @p1, 6, 'Mts')", "MC0" & marca, cliente, "MC" & marca)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", cliente))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0), (@p1)", "COL0" & marca, "COL" & marca)
+        Dim colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0 - 1, @p1), (@p0, @p1)", colada, asunto)
+        Dim f = AbrirMateriales(iso)
+        Elegir(f, f.ComboBox44, lista, "ComboBox44_SelectedIndexChanged")
+        f.RadioButton45.Checked = True
+        Esperar()
+        Elegir(f, f.ComboBox45, material, "ComboBox45_SelectedIndexChanged")
+        Poner(f.ComboBox50, colada)
+        f.NumericUpDown7.Value = 3
+        f.DateTimePicker12.Value = Date.Today.AddDays(10)
+        Mensajes.Clear()
+        f.Button42.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha añadido un nuevo elemento a la lista de material", Mensajes)
+        Dim elemento = Filas("SELECT id_elementos_lista, cantidad, colada FROM gstpr_prod_list_elementosdelalista WHERE id_lista = @p0 AND id_material = @p1", lista, material).Rows(0)
+        Assert.Equal(3D, CDec(elemento("cantidad")))
+        Assert.Equal(colada, CInt(elemento("colada")))
+        Assert.Equal(1, CInt(Valor("SELECT id_estado FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0", elemento("id_elementos_lista"))))
+        Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento("id_elementos_lista"))))
     End Sub
 
     <Fact>
