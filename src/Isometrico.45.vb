@@ -113,8 +113,9 @@ Partial Public Class Isometrico
         Me.DataGridView24.Columns("nombre").Width = 175
         Me.DataGridView24.AllowUserToAddRows = False
 
-        ' Buttons are added after the bound columns. With the two bound columns codigo and nombre
-        ' they get indexes 2, 3 and 4, which the cell click handler for DataGridView24 relies on.
+        ' Buttons are added after the bound columns. With the three bound columns codigo, nombre and
+        ' fecha_limite they get indexes 3, 4 and 5, which the cell click handler for DataGridView24
+        ' relies on.
         Dim Column1 As DataGridViewButtonColumn = New DataGridViewButtonColumn()
         Column1.Name = "Añadir"
         Column1.HeaderText = "+"
@@ -182,7 +183,7 @@ Partial Public Class Isometrico
             MsgBox("Seleccione primero una lista al menos de 1º Nivel")
             Exit Sub
         End If
-        todosListasdeMateriales2nivel = materiales.GetListasdeMateriales2nivel(Me._asunto)
+        todosListasdeMateriales2nivel = materiales.GetListasdeMateriales2nivel(Me._asunto, Me.DataGridView24)
 
         Me.bindingsource3.DataSource = todosListasdeMateriales2nivel
         Me.DataGridView25.DataSource = Me.bindingsource3
@@ -265,8 +266,9 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     End Sub
 
     Private Sub DataGridView24_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView24.CellClick
-        ' Indexes 2, 3 and 4 are the add, modify and delete buttons, in that order (actions 3 to 5).
-        If (e.ColumnIndex >= 2 And e.ColumnIndex <= 4) Then
+        ' After the bound columns codigo, nombre and fecha_limite, indexes 3, 4 and 5 are the add,
+        ' modify and delete buttons, in that order. The index is passed as the action.
+        If (e.ColumnIndex >= 3 And e.ColumnIndex <= 5) Then
             Dim _columna As Integer = e.ColumnIndex
             Dim _id As String = DataGridView24.Rows(e.RowIndex).Cells(0).Value.ToString
             Dim _lista As String = DataGridView24.Rows(e.RowIndex).Cells(1).Value.ToString
@@ -283,7 +285,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
             Dim _column_proyecto As Integer = -1
             ' First-level lists pass -1 as the last argument. Second-level lists pass their parent
             ' id there.
-            materiales.acciones_listas_materiales(1, _columna + 1, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, _column_proyecto)
+            materiales.acciones_listas_materiales(1, _columna, _id, _lista, _revision, Me._asunto, _fecha_limite, Me.origenlistamateriales, _column_numero_asunto, _column_cliente_listademateriales, _column_proyecto)
             Me.Button117.PerformClick()
         End If
     End Sub

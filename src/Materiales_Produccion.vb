@@ -451,7 +451,7 @@ WHERE id_material = " & numero(id_material)
         Return todosListasdeMateriales
     End Function
 
-    Public Function GetListasdeMateriales2nivel(asunto As Integer)
+    Public Function GetListasdeMateriales2nivel(asunto As Integer, Optional listas_1_nivel As DataGridView = Nothing)
         Dim conex As New Conexion()
 
         If conex.isOpen() = False Then
@@ -460,7 +460,8 @@ WHERE id_material = " & numero(id_material)
 
         Dim v_id_listas As New ArrayList
         Dim listas As String = Nothing
-        For Each c As DataGridViewRow In ControlMateriales.DataGridView24.Rows
+        ' The first-level grid of the form that asks (Isometrico passes its own; ControlMateriales by default).
+        For Each c As DataGridViewRow In If(listas_1_nivel, ControlMateriales.DataGridView24).Rows
             Dim valor As String = c.Cells("codigo").Value
             v_id_listas.Add(valor)
         Next

@@ -1225,6 +1225,57 @@ Public Class IsometricoTests
         Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento("id_elementos_lista"))))
     End Sub
 
+    Private Function AbrirMaterialesProduccion() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage17
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J7_4_J7_5_crear_una_lista_de_primer_nivel()
+        Dim f = AbrirMaterialesProduccion()
+        f.TextBox64.Text = "L1-" & marca
+        f.DateTimePicker12.Value = Date.Today.AddDays(30)
+        f.Button101.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado una nueva lista", Mensajes)
+        Assert.Equal(Date.Today.AddDays(30), CDate(Valor("SELECT fecha_limite FROM gstpr_prod_list_listademateriales WHERE lista_materiales = @p0 AND id_asunto = @p1", "L1-" & marca, asunto)))
+        Assert.Contains(f.DataGridView24.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("nombre").Value) = "L1-" & marca)
+    End Sub
+
+    <Fact>
+    Public Sub J7_6_modificar_una_lista_con_su_boton_M()
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, fecha_limite) VALUES (@p0, @p1, '2027-01-01')", "L1-" & marca, asunto)
+        Dim lista = CInt(Valor("SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", asunto))
+        Dim f = AbrirMaterialesProduccion()
+        f.Button117.PerformClick()
+        Esperar()
+        Dim fila = f.DataGridView24.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("codigo").Value) = lista)
+        fila.Cells("nombre").Value = "L1-MOD-" & marca
+        Invocar(f, "DataGridView24_CellClick", f.DataGridView24, New DataGridViewCellEventArgs(f.DataGridView24.Columns("Modificar").Index, fila.Index))
+        Esperar()
+        Dim guardada = Filas("SELECT lista_materiales, e_modificar, f_eliminar FROM gstpr_prod_list_listademateriales WHERE id_lista_mat = @p0", lista).Rows(0)
+        Assert.Equal("L1-MOD-" & marca, CStr(guardada("lista_materiales")))
+        Assert.Equal(empleado, CInt(guardada("e_modificar")))
+        Assert.True(IsDBNull(guardada("f_eliminar")))
+    End Sub
+
+    <Fact>
+    Public Sub J7_1_J7_2_catalogo_de_materiales_y_su_boton_Modificar()
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida, tipo_pieza) VALUES (@p0, 'a', @p1, 6, 'Mts', 'Tuberia')", "MC" & marca, cliente)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", cliente))
+        Dim f = AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        Esperar()
+        Dim fila = f.DataGridView22.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = CStr(material))
+        fila.Cells(2).Value = "Codo modificado " & marca
+        Invocar(f, "DataGridView22_CellClick", f.DataGridView22, New DataGridViewCellEventArgs(f.DataGridView22.Columns("Modificar").Index, fila.Index))
+        Esperar()
+        Assert.Equal("Codo modificado " & marca, CStr(Valor("SELECT descripcion FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+        Assert.True(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+    End Sub
+
     <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
