@@ -43,6 +43,8 @@ Public Class IsometricoTests
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.AppendAllText("/tmp/isot/msgs.txt", marca & ": " & String.Join(" | ", Mensajes) & vbLf)
         If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
+        If contestador IsNot Nothing Then contestador.Stop()
+        If cerrador IsNot Nothing Then cerrador.Stop()
         CerrarTodo()
         Dim isos = "(SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)"
         For Each sentencia In {
@@ -1274,6 +1276,67 @@ Public Class IsometricoTests
         Esperar()
         Assert.Equal("Codo modificado " & marca, CStr(Valor("SELECT descripcion FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
         Assert.True(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+    End Sub
+
+    Private WithEvents contestador As Timer
+    Private respuestaEscrita As String
+
+    ''' <summary>Answers the next input box (InputBox) with the given text and OK.</summary>
+    Private Sub ContestarInputBox(texto As String)
+        respuestaEscrita = texto
+        contestador = New Timer With {.Interval = 100}
+        contestador.Start()
+    End Sub
+
+    Private Sub contestador_Tick(sender As Object, e As EventArgs) Handles contestador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not TypeOf f Is Isometrico Then
+                Dim caja = TodosLos(Of TextBox)(f).FirstOrDefault()
+                If caja IsNot Nothing Then caja.Text = respuestaEscrita
+                Dim ok = TodosLos(Of Button)(f).FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK)
+                If ok IsNot Nothing Then ok.PerformClick() Else f.DialogResult = DialogResult.OK
+                contestador.Stop()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function TodosLos(Of T As Control)(padre As Control) As IEnumerable(Of T)
+        Return padre.Controls.OfType(Of T)().Concat(padre.Controls.Cast(Of Control)().SelectMany(Function(c) TodosLos(Of T)(c)))
+    End Function
+
+    <Fact>
+    Public Sub T3n_rechazo_RX_por_sectores_la_primera_vez()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim requerido = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim linea = NuevaLinea(remesa, iso, union, 1)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        Elegir(f, f.ComboBox54, informe, "ComboBox54_SelectedIndexChanged")
+        f.Button55.PerformClick()
+        Esperar()
+        ContestarInputBox("2")
+        Invocar(CasillaDe(f.Panel4, "NOaceptado_1_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        contestador.Stop()
+        Dim sectores = f.TabPage8.Controls.OfType(Of GroupBox)().OrderBy(Function(g) g.Top).ToList()
+        Assert.Equal(2, sectores.Count)
+        CType(sectores(0).Controls("noaceptado_0_1"), RadioButton).Checked = True
+        sectores(0).Controls("inicio_1").Text = "10"
+        sectores(0).Controls("fin_1").Text = "20"
+        CType(sectores(1).Controls("aceptado_1_2"), RadioButton).Checked = True
+        f.Button28.PerformClick()
+        Esperar()
+        Dim rechazo = Filas("SELECT Resultado, inicio, fin, id_linea_remesa, id_informe FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 0", union).Rows(0)
+        Assert.Equal(10, CInt(rechazo("inicio")))
+        Assert.Equal(20, CInt(rechazo("fin")))
+        Assert.Equal(linea, CInt(rechazo("id_linea_remesa")))
+        Assert.Equal(informe, CInt(rechazo("id_informe")))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_repeticion_ensayos WHERE id_union = @p0", union)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0 AND remesa = @p1 AND requerida = '1' AND realizado IS NULL", union, requerido)))
     End Sub
 
     <Fact>
