@@ -1340,6 +1340,48 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T6d_marcar_uniones_a_mano_para_un_END()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton54.Checked = True
+        Seleccionar(f, iso)
+        f.RadioButton31_16.Checked = True
+        Esperar()
+        CType(f.Panel1.Controls("ckbox_" & u2 & "_union_" & iso), CheckBox).Checked = True
+        Mensajes.Clear()
+        f.Button23.PerformClick()
+        Esperar()
+        Assert.Contains("Se han marcado las uniones seleccionadas. Total 1", Mensajes)
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1", "requerido ASUNTO " & marca, asunto))
+        Assert.Equal(u2, CInt(Valor("SELECT id_union FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 16 AND requerida = '1'", remesa)))
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", u1)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_3_datos_de_produccion_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        ' a fitter and welder with a plain ASCII name: Mono's RichTextBox shows no line that has accented letters
+        Dim operario = empleado + 1
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo, cod_soldador) VALUES (@p0, 'Luis', 'Perez', @p1, 'S7')", operario, "Luis Perez " & marca)
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado) VALUES (@p0, @p1, '2026-01-10', @p1, '2026-01-11')", union, operario)
+        Try
+            Dim f = AbrirProduccion(iso)
+            Invocar(CasillaDe(f.Panel5, "remesauni_" & union & "_union_"), "OnClick", EventArgs.Empty)
+            Esperar(1500)
+            Assert.Contains("Luis Perez " & marca, f.RichTextBox24.Text)
+            Assert.Contains("S7 - Luis Perez " & marca, f.RichTextBox14.Text)
+            Assert.Contains("10/01/2026", f.RichTextBox23.Text)
+        Finally
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", operario)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
         Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
