@@ -1382,6 +1382,51 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T3o_aceptar_en_bloque_las_uniones_marcadas()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 16)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto, id_remesa) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "INF0" & marca, asunto, remesa, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        Elegir(f, f.ComboBox54, informe, "ComboBox54_SelectedIndexChanged")
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & u1 & "_union_").Checked = True
+        CasillaDe(f.Panel4, "circckbox_" & u2 & "_union_").Checked = True
+        Mensajes.Clear()
+        Invocar(f, "Label159_Click", f.Label159, EventArgs.Empty)
+        Esperar()
+        Assert.Contains("Ha introducido 2 resultados con valor A", Mensajes)
+        Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union IN (@p0, @p1) AND id_ensayo = 16 AND Resultado = 1 AND id_informe = @p2", u1, u2, informe)))
+        Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND realizado = 1", remesa)))
+    End Sub
+
+    <Fact>
+    Public Sub T5e_pasar_uniones_a_otro_circuito()
+        Dim origen = NuevoCircuito()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C2-" & marca, asunto, obra)
+        Dim destino = CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", asunto))
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", origen, union)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, origen, "ComboBox35_SelectedIndexChanged")
+        CasillaDe(f.Panel2, "circckbox_" & union & "_union_").Checked = True
+        Poner(f.ComboBox38, destino)
+        f.Button21.PerformClick()
+        Esperar()
+        Assert.Contains("Las uniones indicadas se han cambiado de circuito", Mensajes)
+        Assert.Equal(destino, CInt(Valor("SELECT id_circuito FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
         Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
