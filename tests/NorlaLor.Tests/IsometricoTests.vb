@@ -1427,6 +1427,33 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub J1_2_ensayos_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button34.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "circckbox_" & union & "_union_"), "OnClick", EventArgs.Empty)
+        Esperar(1500)
+        Assert.Contains("R" & marca, f.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub H4_isometricos_de_un_circuito()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico("EN-" & marca)
+        NuevoIsometrico("FUERA-" & marca)
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, NuevaUnion(iso, "1"))
+        Dim f = Abrir()
+        Elegir(f, f.ComboBox26, circ, "ComboBox26_SelectedIndexChanged")
+        Dim lista = CType(f.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_isometrico"))).ToArray()
+        Assert.Equal({iso}, lista)
+    End Sub
+
+    <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
         Invocar(f, "Isometrico_Closed", f, EventArgs.Empty)
