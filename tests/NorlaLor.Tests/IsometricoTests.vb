@@ -41,7 +41,6 @@ Public Class IsometricoTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.AppendAllText("/tmp/isot/msgs.txt", marca & ": " & String.Join(" | ", Mensajes) & vbLf)
         If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
         If contestador IsNot Nothing Then contestador.Stop()
         If cerrador IsNot Nothing Then cerrador.Stop()
@@ -1451,6 +1450,54 @@ Public Class IsometricoTests
         Elegir(f, f.ComboBox26, circ, "ComboBox26_SelectedIndexChanged")
         Dim lista = CType(f.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_isometrico"))).ToArray()
         Assert.Equal({iso}, lista)
+    End Sub
+
+    <Fact>
+    Public Sub J5_10_configurar_plantilla_diametros_elementos_y_dimensiones()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_ing_tipos_elementos_soportes (tipo_elemento) VALUES (@p0)", "PERFIL" & marca)
+        Dim tipo = CInt(Valor("SELECT MAX(id_tipo_elemento) FROM gstpr_iso_ing_tipos_elementos_soportes"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variables_elementos_soporte (nombre_variable, id_tipo_elemento) VALUES ('L', @p0)", tipo)
+        Ejecutar("INSERT INTO gstpr_iso_ing_prontuario (definicion, elemento, peso_G_Kg_m) VALUES (@p0, @p1, 2.5)", "UPN80 " & marca, tipo)
+        Dim prontuario = CInt(Valor("SELECT MAX(id_prontuario) FROM gstpr_iso_ing_prontuario"))
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.Button81.PerformClick()
+            CType(f.Panel36.Controls("diametro_" & diametro), CheckBox).Checked = True
+            f.Button91.PerformClick()
+            Esperar()
+            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0 AND id_variante = @p1 AND id_diametro = @p2", ids("soporte"), ids("variante"), diametro)))
+            Poner(f.ComboBox96, tipo)
+            f.Button99.PerformClick()
+            CType(f.Panel37.Controls("elemento_" & tipo), CheckBox).Checked = True
+            f.Button92.PerformClick()
+            Esperar()
+            Dim elemento = CInt(Valor("SELECT id_elemento_soporte FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0 AND id_variante = @p1 AND id_tipo_elemento = @p2", ids("soporte"), ids("variante"), tipo))
+            Dim base = diametro & "_" & tipo & "_" & elemento
+            CType(f.Panel42.Controls(base & "_prontuario_0"), ComboBox).SelectedValue = prontuario
+            f.Panel42.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.StartsWith(base & "_")).Text = "12,5"
+            f.DateTimePicker16.Value = New Date(2027, 2, 1)
+            f.Button98.PerformClick()
+            Esperar()
+            Dim fila = Filas("SELECT id_elemento, id_elemento_soporte, id_prontuario, id_diametro_ppal, L, inicio_revision FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0 AND id_variante = @p1", ids("soporte"), ids("variante")).Rows(0)
+            Assert.Equal(tipo, CInt(fila("id_elemento")))
+            Assert.Equal(elemento, CInt(fila("id_elemento_soporte")))
+            Assert.Equal(prontuario, CInt(fila("id_prontuario")))
+            Assert.Equal(diametro, CInt(fila("id_diametro_ppal")))
+            Assert.Equal(12.5D, CDec(fila("L")))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE id_prontuario = @p0", prontuario)
+            Ejecutar("DELETE FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", tipo)
+            Ejecutar("DELETE FROM gstpr_iso_ing_tipos_elementos_soportes WHERE id_tipo_elemento = @p0", tipo)
+            BorrarCatalogoSoportes(ids)
+        End Try
     End Sub
 
     <Fact>
