@@ -1500,6 +1500,52 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    Private Const SinExcel As String = "needs the Excel stand-ins of stubs/ (ZZSkel.vb writes nothing); remove Skip once they are merged"
+
+    ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
+    Private Function LibrosDeLaPrueba() As String()
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Return IO.Directory.GetFiles(docs, "*" & marca & "*.xlsx")
+    End Function
+
+    <Fact(Skip:=SinExcel)>
+    Public Sub T3e_imprimir_una_remesa_a_Excel()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button14.PerformClick()
+        Esperar()
+        Dim libros = LibrosDeLaPrueba()
+        Try
+            Assert.Single(libros)
+            Assert.StartsWith("remesa_calidad_R" & marca, IO.Path.GetFileName(libros(0)))
+        Finally
+            For Each l In libros : IO.File.Delete(l) : Next
+        End Try
+    End Sub
+
+    <Fact(Skip:=SinExcel)>
+    Public Sub T9a_welding_book_de_un_isometrico_a_Excel()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage9
+        Esperar()
+        f.RadioButton57.Checked = True
+        f.RB_isometrico.Checked = True
+        f.Button27.PerformClick()
+        Esperar()
+        Dim libros = LibrosDeLaPrueba()
+        Try
+            Assert.NotEmpty(libros)
+        Finally
+            For Each l In libros : IO.File.Delete(l) : Next
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J0_2_cerrar_el_formulario_cierra_la_sesion()
         Dim f = Abrir()
