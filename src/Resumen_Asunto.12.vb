@@ -339,22 +339,22 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         DataGridView6.Columns("PERIODO").Width = 60
         DataGridView6.Columns("Cuenta_OT").Width = 60
         DataGridView6.Columns("TC").Width = 90
-        DataGridView6.Columns("Total_pte_acta").Width = 90
-        DataGridView6.Columns("Total_acta").Width = 90
+        DataGridView6.Columns("total_pte_acta").Width = 90
+        DataGridView6.Columns("total_acta").Width = 90
         DataGridView6.Columns("hcl").Width = 90
         DataGridView6.Columns("hr").Width = 90
         'bloqueamos las columnas
         DataGridView6.Columns("PERIODO").ReadOnly = True
         DataGridView6.Columns("Cuenta_OT").ReadOnly = True
         DataGridView6.Columns("TC").ReadOnly = True
-        DataGridView6.Columns("Total_pte_acta").ReadOnly = True
-        DataGridView6.Columns("Total_acta").ReadOnly = True
+        DataGridView6.Columns("total_pte_acta").ReadOnly = True
+        DataGridView6.Columns("total_acta").ReadOnly = True
         DataGridView6.Columns("hcl").ReadOnly = True
         DataGridView6.Columns("hr").ReadOnly = True
         DataGridView6.Columns("Cuenta_OT").DefaultCellStyle.Format = "N2"
         DataGridView6.Columns("TC").DefaultCellStyle.Format = "C2"
-        DataGridView6.Columns("Total_pte_acta").DefaultCellStyle.Format = "C2"
-        DataGridView6.Columns("Total_acta").DefaultCellStyle.Format = "C2"
+        DataGridView6.Columns("total_pte_acta").DefaultCellStyle.Format = "C2"
+        DataGridView6.Columns("total_acta").DefaultCellStyle.Format = "C2"
         DataGridView6.Columns("hcl").DefaultCellStyle.Format = "N2"
         DataGridView6.Columns("hr").DefaultCellStyle.Format = "N2"
         DataGridView6.AllowUserToAddRows = False
@@ -464,14 +464,14 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
                 ' filter expression.
                 Dim token As String = ComboBox1.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
-                    filterString = "nombre_completo like '%" & token & "%'"
+                    filterString = "nombre like '%" & token & "%'"
                 Else
-                    filterString = filterString & " and nombre_completo like '%" & token & "%'"
+                    filterString = filterString & " and nombre like '%" & token & "%'"
                 End If
             Next
 
             ComboBox1.DataSource = seleccionarDentroTabla(filterString, todosEmpleados)
-            ComboBox1.DisplayMember = "nombre_completo"
+            ComboBox1.DisplayMember = "nombre"
             ComboBox1.ValueMember = "codigo"
         End If
     End Sub
