@@ -264,15 +264,15 @@ Partial Class Isometrico
         'Chart2
         '
         ChartArea4.Name = "ChartArea1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart2.ChartAreas.Add(ChartArea4)
+        Me.Chart2.ChartAreas.Add(ChartArea4)
         Legend4.Name = "Legend1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart2.Legends.Add(Legend4)
+        Me.Chart2.Legends.Add(Legend4)
         Me.Chart2.Location = New System.Drawing.Point(614, 29)
         Me.Chart2.Name = "Chart2"
         Series4.ChartArea = "ChartArea1"
         Series4.Legend = "Legend1"
         Series4.Name = "Series1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart2.Series.Add(Series4)
+        Me.Chart2.Series.Add(Series4)
         Me.Chart2.Size = New System.Drawing.Size(585, 199)
         Me.Chart2.TabIndex = 3
         Me.Chart2.Text = "Chart2"
@@ -280,15 +280,15 @@ Partial Class Isometrico
         'Chart1
         '
         ChartArea3.Name = "ChartArea1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart1.ChartAreas.Add(ChartArea3)
+        Me.Chart1.ChartAreas.Add(ChartArea3)
         Legend3.Name = "Legend1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart1.Legends.Add(Legend3)
+        Me.Chart1.Legends.Add(Legend3)
         Me.Chart1.Location = New System.Drawing.Point(10, 29)
         Me.Chart1.Name = "Chart1"
         Series3.ChartArea = "ChartArea1"
         Series3.Legend = "Legend1"
         Series3.Name = "Series1"
-        ' (Mono: the chart collections do not implement Add) Me.Chart1.Series.Add(Series3)
+        Me.Chart1.Series.Add(Series3)
         Me.Chart1.Size = New System.Drawing.Size(585, 199)
         Me.Chart1.TabIndex = 2
         Me.Chart1.Text = "Chart1"
