@@ -1500,7 +1500,8 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    Private Const SinExcel As String = "needs the Excel stand-ins of stubs/ (ZZSkel.vb writes nothing); remove Skip once they are merged"
+    Private Const SinPlantilla As String = "Exportar.imprimir_remesa opens the template remesa_calidad.xlsx in My Documents, which nothing supplies yet"
+    Private Const Cuelga As String = "Exportar.imprimir (Welding Book, Exportar area) does not return under Mono yet"
 
     ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
     Private Function LibrosDeLaPrueba() As String()
@@ -1508,7 +1509,7 @@ Public Class IsometricoTests
         Return IO.Directory.GetFiles(docs, "*" & marca & "*.xlsx")
     End Function
 
-    <Fact(Skip:=SinExcel)>
+    <Fact(Skip:=SinPlantilla)>
     Public Sub T3e_imprimir_una_remesa_a_Excel()
         Dim iso = NuevoIsometrico()
         Dim union = NuevaUnion(iso, "1")
@@ -1527,7 +1528,7 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    <Fact(Skip:=SinExcel)>
+    <Fact(Skip:=Cuelga)>
     Public Sub T9a_welding_book_de_un_isometrico_a_Excel()
         Dim iso = NuevoIsometrico()
         NuevaUnion(iso, "1")
