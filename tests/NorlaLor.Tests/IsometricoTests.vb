@@ -15,6 +15,7 @@ Public Class IsometricoTests
     Protected ReadOnly empleado As Integer
     Protected ReadOnly acceso As Integer
     Protected ReadOnly diametro As Integer
+    Protected ReadOnly schedule As Integer
     Protected ReadOnly marca As String
 
     Public Sub New()
@@ -35,11 +36,14 @@ Public Class IsometricoTests
         acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", empleado))
         Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, diametro_centesimal, placas) VALUES (@p0, 4.5, 2)", "4" & marca)
         diametro = CInt(Valor("SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", "4" & marca))
+        Ejecutar("INSERT INTO gstpr_iso_schedule (`schedule`) VALUES (@p0)", "S" & marca)
+        schedule = CInt(Valor("SELECT MAX(id_schedule) FROM gstpr_iso_schedule WHERE `schedule` = @p0", "S" & marca))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.AppendAllText("/tmp/isot/msgs.txt", marca & ": " & String.Join(" | ", Mensajes) & vbLf)
         If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
+        If contestador IsNot Nothing Then contestador.Stop()
+        If cerrador IsNot Nothing Then cerrador.Stop()
         CerrarTodo()
         Dim isos = "(SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)"
         For Each sentencia In {
@@ -66,7 +70,11 @@ Public Class IsometricoTests
             "DELETE FROM gstpr_iso_hoja WHERE id_asunto = @p0",
             "DELETE FROM gstpr_calidad_coladas WHERE id_colada IN (SELECT id_colada FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0)",
             "DELETE FROM gstpr_calidad_coladas_asunto WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_despiece WHERE id_elementos_lista IN (SELECT id_elementos_lista FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0))",
+            "DELETE FROM gstpr_prod_list_estadoselementos WHERE id_elemento IN (SELECT id_elementos_lista FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0))",
+            "DELETE FROM gstpr_prod_list_elementosdelalista WHERE id_lista IN (SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0)",
             "DELETE FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0",
+            "DELETE FROM gstpr_prod_list_material_cliente WHERE cliente = @p0",
             "DELETE FROM gstpr_config_organigrama WHERE id_asunto = @p0",
             "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
             "DELETE FROM gstpr_acceso WHERE usuario = @p0",
@@ -77,6 +85,8 @@ Public Class IsometricoTests
         Next
         Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
         Ejecutar("DELETE FROM gstpr_iso_diametros WHERE id_diametro = @p0", diametro)
+        Ejecutar("DELETE FROM gstpr_iso_schedule WHERE id_schedule = @p0", schedule)
+        Ejecutar("DELETE FROM gstpr_calidad_coeficientes_equivalentes WHERE id_diametro = @p0", diametro)
         For Each t In {"gstpr_iso_categoria|categoria", "gstpr_iso_servicio|servicio", "gstpr_iso_material|material",
                        "gstpr_iso_especificacion|especificacion", "gstpr_calidad_wps|procedimiento",
                        "gstpr_calidad_laboratorios|laboratorio"}
@@ -219,7 +229,11 @@ Public Class IsometricoTests
     Protected Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
         Dim antes = combo.SelectedIndex
         combo.SelectedValue = valor
-        If combo.SelectedIndex = antes Then Invocar(f, manejador, combo, EventArgs.Empty)
+        If combo.SelectedIndex = antes Then
+            ' the pick shows the entry's text, which the earlier reset had emptied
+            combo.Text = combo.GetItemText(combo.SelectedItem)
+            Invocar(f, manejador, combo, EventArgs.Empty)
+        End If
         Esperar()
     End Sub
 
@@ -304,8 +318,9 @@ Public Class IsometricoTests
     End Sub
 
     Private Sub GenerarFilas(f As Isometrico, inicio As String, cuantas As String)
-        f.ComboBox19.SelectedValue = diametro
-        f.ComboBox18.SelectedValue = 2
+        Poner(f.ComboBox16, schedule)
+        Poner(f.ComboBox19, diametro)
+        Poner(f.ComboBox18, 2)
         f.TextBox16.Text = inicio
         f.TextBox5.Text = cuantas
         Esperar()
@@ -318,6 +333,16 @@ Public Class IsometricoTests
         GenerarFilas(f, "10", "3")
         Assert.Equal({"10", "11", "12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
         Assert.Equal("INJ45", CStr(f.DataGridView1.Rows(0).Cells("tipo_union").Value))
+    End Sub
+
+    <Fact>
+    Public Sub J2_1_calculadora_de_pulgadas_equivalentes()
+        Ejecutar("INSERT INTO gstpr_calidad_coeficientes_equivalentes (id_tipo_union, id_diametro, id_sch, coeficiente) VALUES (2, @p0, @p1, 1.5)", diametro, schedule)
+        Dim f = Abrir()
+        Poner(f.ComboBox16, schedule)
+        Poner(f.ComboBox19, diametro)
+        Poner(f.ComboBox18, 2)
+        Assert.Equal("6,75", f.TextBox6.Text)
     End Sub
 
     <Fact>
@@ -810,6 +835,7 @@ Public Class IsometricoTests
             Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
         Finally
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf")
             IO.File.Delete(pdf)
         End Try
     End Sub
@@ -960,6 +986,564 @@ Public Class IsometricoTests
         Finally
             Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
             BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_15_lista_de_soportes_por_circuito()
+        Dim ids = CatalogoSoportes()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim otro = NuevoIsometrico("OTRO-" & marca)
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, NuevaUnion(iso, "1"))
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, peso) VALUES (@p0, @p1, 0, 2), (@p2, @p3, 0, 3)", "SOP" & marca, iso, "SOPX" & marca, otro)
+        Try
+            Dim f = AbrirSoportes(iso)
+            Elegir(f, f.ComboBox26, circ, "ComboBox26_SelectedIndexChanged")
+            f.RadioButton66.Checked = True
+            Esperar()
+            Dim nombres = f.DataGridView15.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("nombre").Value)).Distinct().ToArray()
+            Assert.Equal({"SOP" & marca}, nombres)
+            Assert.Empty(Mensajes)
+        Finally
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    Private WithEvents cerrador As Timer
+
+    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
+    Private Sub CerrarDialogoDeFicheros()
+        cerrador = New Timer With {.Interval = 100}
+        cerrador.Start()
+    End Sub
+
+    Private Sub cerrador_Tick(sender As Object, e As EventArgs) Handles cerrador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                f.DialogResult = DialogResult.Cancel
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub J5_9_nuevo_soporte_standard_con_su_plantilla_subida_por_SFTP()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_ing_revision_standar_ing (id_standar, orden) VALUES (@p0, 0)", ids("std"))
+        Dim revision = CInt(Valor("SELECT MAX(id_revision_standar_ing) FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std")))
+        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), "plantilla" & marca & ".png")
+        Dim png As New Bitmap(3, 3)
+        png.Save(imagen, Imaging.ImageFormat.Png)
+        Dim subida As Integer = -1
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox82.SelectedValue = ids("std")
+            Poner(f.ComboBox81, ids("clase"))
+            f.NumericUpDown2.Value = 0
+            f.ComboBox78.Text = "NUEVO" & marca
+            f.ComboBox80.Text = "77"
+            f.ComboBox84.Text = "PL" & marca
+            f.OpenFileDialog1.FileName = imagen
+            CerrarDialogoDeFicheros()
+            f.Button77.PerformClick()
+            Esperar()
+            cerrador.Stop()
+            Dim fila = Filas("SELECT id_soporte_ingenieria, id_clase, indice_soporte, id_revision, imagen FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0", "NUEVO" & marca).Rows(0)
+            Assert.Equal(ids("clase"), CInt(fila("id_clase")))
+            Assert.Equal("77", CStr(fila("indice_soporte")))
+            Assert.Equal(revision, CInt(fila("id_revision")))
+            Assert.Equal("PL" & marca, CStr(Valor("SELECT nombre FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", fila("id_soporte_ingenieria"))))
+            subida = CInt(fila("imagen"))
+            Assert.Equal(IO.File.ReadAllBytes(imagen), IO.File.ReadAllBytes("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png"))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte IN (SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0)", "NUEVO" & marca)
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png")
+            BorrarCatalogoSoportes(ids)
+            IO.File.Delete(imagen)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_11_descargar_las_imagenes_de_soportes()
+        Dim nombre = "img" & marca & ".png"
+        Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & nombre
+        IO.File.WriteAllText(remoto, "PNG " & marca)
+        Try
+            Dim f = Abrir()
+            f.Button83.PerformClick()
+            Esperar()
+            Assert.Equal("PNG " & marca, IO.File.ReadAllText("C:\temporal\" & nombre))
+        Finally
+            IO.File.Delete(remoto)
+            IO.File.Delete("C:/temporal/" & nombre)
+        End Try
+    End Sub
+
+    Private Function AbrirConfiguracion() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage13
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J4_3_anadir_empleado_al_organigrama_con_sus_eventos()
+        Dim cargo = 700000 + azar.Next(0, 99999)
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 99, 1)", cargo, "CARGO" & marca)
+        Ejecutar("INSERT INTO gstpr_eventos_a_comunicar (eventos) VALUES (@p0)", "EV" & marca)
+        Dim evento = CInt(Valor("SELECT MAX(id_eventos) FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & marca))
+        Try
+            Dim f = AbrirConfiguracion()
+            Elegir(f, f.ComboBox69, empleado, "ComboBox69_SelectedIndexChanged")
+            Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+            Invocar(f.Panel21.Controls("rbut_" & cargo & "_Panel21"), "OnClick", EventArgs.Empty)
+            CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = True
+            f.Button65.PerformClick()
+            Esperar()
+            Assert.Contains("Empleado añadido a organigrama", Mensajes)
+            Dim config = Filas("SELECT id_config, id_cargo, id_departamento, empleado_creacion FROM gstpr_config_organigrama WHERE cod_empleado = @p0 AND id_asunto = @p1", empleado, asunto).Rows(0)
+            Assert.Equal(cargo, CInt(config("id_cargo")))
+            Assert.Equal(1, CInt(config("id_departamento")))
+            Assert.Equal(1, CInt(Valor("SELECT comunicar FROM gstpr_config_evento_organigrama WHERE id_config = @p0 AND id_eventos = @p1", config("id_config"), evento)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_config_evento_organigrama WHERE id_config IN (SELECT id_config FROM gstpr_config_organigrama WHERE id_asunto = @p0)", asunto)
+            Ejecutar("DELETE FROM gstpr_eventos_a_comunicar WHERE id_eventos = @p0", evento)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos = @p0", cargo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J4_7_asignar_isometricos_a_un_empleado()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirConfiguracion()
+        Elegir(f, f.ComboBox69, empleado, "ComboBox69_SelectedIndexChanged")
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        CType(f.Panel23.Controls("iso_" & iso), CheckBox).Checked = True
+        f.Button67.PerformClick()
+        Esperar()
+        Assert.Contains("Los isometricos seleccionados se han asignado", Mensajes)
+        Dim fila = Filas("SELECT cod_empleado, id_departamento, empleado_crear FROM gstpr_config_asignar_isometrico WHERE id_isometrico = @p0", iso).Rows(0)
+        Assert.Equal(empleado, CInt(fila("cod_empleado")))
+        Assert.Equal(1, CInt(fila("id_departamento")))
+    End Sub
+
+    <Fact>
+    Public Sub J6_1_vista_de_isometricos_y_sus_revisiones()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage16
+        Esperar()
+        Dim fila = f.DataGridView18.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id_isometrico").Value) = iso)
+        Assert.Equal(2, CInt(fila.Cells("UNIONES").Value))
+        Invocar(f, "DataGridView18_CellDoubleClick", f.DataGridView18, New DataGridViewCellEventArgs(1, fila.Index))
+        Esperar()
+        Assert.True(f.DataGridView19.Visible)
+        Assert.Equal(2, f.DataGridView19.Rows.Count)
+    End Sub
+
+    Private Function AbrirMateriales(iso As Integer) As Isometrico
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage12
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J3_1_crear_una_lista_de_materiales_del_isometrico()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirMateriales(iso)
+        f.ComboBox44.Text = "LISTA" & marca
+        f.DateTimePicker12.Value = New Date(2027, 9, 1)
+        f.Button43.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado una nueva lista", Mensajes)
+        Dim fila = Filas("SELECT id_isometrico, id_usuario, fecha_limite FROM gstpr_prod_list_listademateriales WHERE lista_materiales = @p0 AND id_asunto = @p1", "LISTA" & marca, asunto).Rows(0)
+        Assert.Equal(iso, CInt(fila("id_isometrico")))
+        Assert.Equal(New Date(2027, 9, 1), CDate(fila("fecha_limite")))
+    End Sub
+
+    <Fact>
+    Public Sub J3_2_J3_3_crear_un_material_de_cliente_y_verlo()
+        Dim iso = NuevoIsometrico()
+        Dim f = AbrirMateriales(iso)
+        f.ComboBox46.Text = "MC" & marca
+        f.TextBox50.Text = "Codo 90 " & marca
+        Poner(f.ComboBox66, 1)
+        Poner(f.ComboBox67, diametro)
+        Poner(f.ComboBox48, "Mts")
+        f.RadioButton36.Checked = True
+        f.TextBox7.Text = "6"
+        f.Button44.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado un nuevo material", Mensajes)
+        Dim fila = Filas("SELECT id_material, descripcion, id_tipo_union, id_diametro, id_unidad_medida, tipo_pieza, Estandar FROM gstpr_prod_list_material_cliente WHERE cod_material_cliente = @p0 AND cliente = @p1", "MC" & marca, cliente).Rows(0)
+        Assert.Equal(1, CInt(fila("id_tipo_union")))
+        Assert.Equal(diametro, CInt(fila("id_diametro")))
+        Assert.Equal("Mts", CStr(fila("id_unidad_medida")))
+        Assert.Equal(f.RadioButton36.Text, CStr(fila("tipo_pieza")))
+        Assert.Equal(6D, CDec(fila("Estandar")))
+        ' shown again: the data comes back into the boxes
+        f.TextBox50.Text = ""
+        Poner(f.ComboBox48, "Kg")
+        Elegir(f, f.ComboBox46, CInt(fila("id_material")), "ComboBox46_SelectedIndexChanged")
+        Assert.Equal("Codo 90 " & marca, f.TextBox50.Text)
+        Assert.Equal("Mts", f.ComboBox48.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J3_4_anadir_un_elemento_a_la_lista()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_isometrico) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "LISTA0" & marca, asunto, iso, "LISTA" & marca)
+        Dim lista = CInt(Valor("SELECT MAX(id_lista_mat) FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida) VALUES (@p0, 'a', @p1, 6, 'Mts'), (@p2, 'b', @p1, 6, 'Mts')", "MC0" & marca, cliente, "MC" & marca)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", cliente))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0), (@p1)", "COL0" & marca, "COL" & marca)
+        Dim colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0 - 1, @p1), (@p0, @p1)", colada, asunto)
+        Dim f = AbrirMateriales(iso)
+        Elegir(f, f.ComboBox44, lista, "ComboBox44_SelectedIndexChanged")
+        f.RadioButton45.Checked = True
+        Esperar()
+        Elegir(f, f.ComboBox45, material, "ComboBox45_SelectedIndexChanged")
+        Poner(f.ComboBox50, colada)
+        f.NumericUpDown7.Value = 3
+        f.DateTimePicker12.Value = Date.Today.AddDays(10)
+        Mensajes.Clear()
+        f.Button42.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha añadido un nuevo elemento a la lista de material", Mensajes)
+        Dim elemento = Filas("SELECT id_elementos_lista, cantidad, colada FROM gstpr_prod_list_elementosdelalista WHERE id_lista = @p0 AND id_material = @p1", lista, material).Rows(0)
+        Assert.Equal(3D, CDec(elemento("cantidad")))
+        Assert.Equal(colada, CInt(elemento("colada")))
+        Assert.Equal(1, CInt(Valor("SELECT id_estado FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0", elemento("id_elementos_lista"))))
+        Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento("id_elementos_lista"))))
+    End Sub
+
+    Private Function AbrirMaterialesProduccion() As Isometrico
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage17
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J7_4_J7_5_crear_una_lista_de_primer_nivel()
+        Dim f = AbrirMaterialesProduccion()
+        f.TextBox64.Text = "L1-" & marca
+        f.DateTimePicker12.Value = Date.Today.AddDays(30)
+        f.Button101.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha creado una nueva lista", Mensajes)
+        Assert.Equal(Date.Today.AddDays(30), CDate(Valor("SELECT fecha_limite FROM gstpr_prod_list_listademateriales WHERE lista_materiales = @p0 AND id_asunto = @p1", "L1-" & marca, asunto)))
+        Assert.Contains(f.DataGridView24.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("nombre").Value) = "L1-" & marca)
+    End Sub
+
+    <Fact>
+    Public Sub J7_6_modificar_una_lista_con_su_boton_M()
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, fecha_limite) VALUES (@p0, @p1, '2027-01-01')", "L1-" & marca, asunto)
+        Dim lista = CInt(Valor("SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", asunto))
+        Dim f = AbrirMaterialesProduccion()
+        f.Button117.PerformClick()
+        Esperar()
+        Dim fila = f.DataGridView24.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("codigo").Value) = lista)
+        fila.Cells("nombre").Value = "L1-MOD-" & marca
+        Invocar(f, "DataGridView24_CellClick", f.DataGridView24, New DataGridViewCellEventArgs(f.DataGridView24.Columns("Modificar").Index, fila.Index))
+        Esperar()
+        Dim guardada = Filas("SELECT lista_materiales, e_modificar, f_eliminar FROM gstpr_prod_list_listademateriales WHERE id_lista_mat = @p0", lista).Rows(0)
+        Assert.Equal("L1-MOD-" & marca, CStr(guardada("lista_materiales")))
+        Assert.Equal(empleado, CInt(guardada("e_modificar")))
+        Assert.True(IsDBNull(guardada("f_eliminar")))
+    End Sub
+
+    <Fact>
+    Public Sub J7_1_J7_2_catalogo_de_materiales_y_su_boton_Modificar()
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida, tipo_pieza) VALUES (@p0, 'a', @p1, 6, 'Mts', 'Tuberia')", "MC" & marca, cliente)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", cliente))
+        Dim f = AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        Esperar()
+        Dim fila = f.DataGridView22.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = CStr(material))
+        fila.Cells(2).Value = "Codo modificado " & marca
+        Invocar(f, "DataGridView22_CellClick", f.DataGridView22, New DataGridViewCellEventArgs(f.DataGridView22.Columns("Modificar").Index, fila.Index))
+        Esperar()
+        Assert.Equal("Codo modificado " & marca, CStr(Valor("SELECT descripcion FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+        Assert.True(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+    End Sub
+
+    Private WithEvents contestador As Timer
+    Private respuestaEscrita As String
+
+    ''' <summary>Answers the next input box (InputBox) with the given text and OK.</summary>
+    Private Sub ContestarInputBox(texto As String)
+        respuestaEscrita = texto
+        contestador = New Timer With {.Interval = 100}
+        contestador.Start()
+    End Sub
+
+    Private Sub contestador_Tick(sender As Object, e As EventArgs) Handles contestador.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Not TypeOf f Is Isometrico Then
+                Dim caja = TodosLos(Of TextBox)(f).FirstOrDefault()
+                If caja IsNot Nothing Then caja.Text = respuestaEscrita
+                Dim ok = TodosLos(Of Button)(f).FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK)
+                If ok IsNot Nothing Then ok.PerformClick() Else f.DialogResult = DialogResult.OK
+                contestador.Stop()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function TodosLos(Of T As Control)(padre As Control) As IEnumerable(Of T)
+        Return padre.Controls.OfType(Of T)().Concat(padre.Controls.Cast(Of Control)().SelectMany(Function(c) TodosLos(Of T)(c)))
+    End Function
+
+    <Fact>
+    Public Sub T3n_rechazo_RX_por_sectores_la_primera_vez()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim requerido = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim linea = NuevaLinea(remesa, iso, union, 1)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        Elegir(f, f.ComboBox54, informe, "ComboBox54_SelectedIndexChanged")
+        f.Button55.PerformClick()
+        Esperar()
+        ContestarInputBox("2")
+        Invocar(CasillaDe(f.Panel4, "NOaceptado_1_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        contestador.Stop()
+        Dim sectores = f.TabPage8.Controls.OfType(Of GroupBox)().OrderBy(Function(g) g.Top).ToList()
+        Assert.Equal(2, sectores.Count)
+        CType(sectores(0).Controls("noaceptado_0_1"), RadioButton).Checked = True
+        sectores(0).Controls("inicio_1").Text = "10"
+        sectores(0).Controls("fin_1").Text = "20"
+        CType(sectores(1).Controls("aceptado_1_2"), RadioButton).Checked = True
+        f.Button28.PerformClick()
+        Esperar()
+        Dim rechazo = Filas("SELECT Resultado, inicio, fin, id_linea_remesa, id_informe FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 0", union).Rows(0)
+        Assert.Equal(10, CInt(rechazo("inicio")))
+        Assert.Equal(20, CInt(rechazo("fin")))
+        Assert.Equal(linea, CInt(rechazo("id_linea_remesa")))
+        Assert.Equal(informe, CInt(rechazo("id_informe")))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_repeticion_ensayos WHERE id_union = @p0", union)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0 AND remesa = @p1 AND requerida = '1' AND realizado IS NULL", union, requerido)))
+    End Sub
+
+    <Fact>
+    Public Sub T6d_marcar_uniones_a_mano_para_un_END()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton54.Checked = True
+        Seleccionar(f, iso)
+        f.RadioButton31_16.Checked = True
+        Esperar()
+        CType(f.Panel1.Controls("ckbox_" & u2 & "_union_" & iso), CheckBox).Checked = True
+        Mensajes.Clear()
+        f.Button23.PerformClick()
+        Esperar()
+        Assert.Contains("Se han marcado las uniones seleccionadas. Total 1", Mensajes)
+        Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1", "requerido ASUNTO " & marca, asunto))
+        Assert.Equal(u2, CInt(Valor("SELECT id_union FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 16 AND requerida = '1'", remesa)))
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", u1)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_3_datos_de_produccion_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        ' a fitter and welder with a plain ASCII name: Mono's RichTextBox shows no line that has accented letters
+        Dim operario = empleado + 1
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo, cod_soldador) VALUES (@p0, 'Luis', 'Perez', @p1, 'S7')", operario, "Luis Perez " & marca)
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado) VALUES (@p0, @p1, '2026-01-10', @p1, '2026-01-11')", union, operario)
+        Try
+            Dim f = AbrirProduccion(iso)
+            Invocar(CasillaDe(f.Panel5, "remesauni_" & union & "_union_"), "OnClick", EventArgs.Empty)
+            Esperar(1500)
+            Assert.Contains("Luis Perez " & marca, f.RichTextBox24.Text)
+            Assert.Contains("S7 - Luis Perez " & marca, f.RichTextBox14.Text)
+            Assert.Contains("10/01/2026", f.RichTextBox23.Text)
+        Finally
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", operario)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T3o_aceptar_en_bloque_las_uniones_marcadas()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 16)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto, id_remesa) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "INF0" & marca, asunto, remesa, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        Elegir(f, f.ComboBox54, informe, "ComboBox54_SelectedIndexChanged")
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & u1 & "_union_").Checked = True
+        CasillaDe(f.Panel4, "circckbox_" & u2 & "_union_").Checked = True
+        Mensajes.Clear()
+        Invocar(f, "Label159_Click", f.Label159, EventArgs.Empty)
+        Esperar()
+        Assert.Contains("Ha introducido 2 resultados con valor A", Mensajes)
+        Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union IN (@p0, @p1) AND id_ensayo = 16 AND Resultado = 1 AND id_informe = @p2", u1, u2, informe)))
+        Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND realizado = 1", remesa)))
+    End Sub
+
+    <Fact>
+    Public Sub T5e_pasar_uniones_a_otro_circuito()
+        Dim origen = NuevoCircuito()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto, id_obra_generica, tipo_prueba) VALUES (@p0, @p1, @p2, 1)", "C2-" & marca, asunto, obra)
+        Dim destino = CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", asunto))
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", origen, union)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, origen, "ComboBox35_SelectedIndexChanged")
+        CasillaDe(f.Panel2, "circckbox_" & union & "_union_").Checked = True
+        Poner(f.ComboBox38, destino)
+        f.Button21.PerformClick()
+        Esperar()
+        Assert.Contains("Las uniones indicadas se han cambiado de circuito", Mensajes)
+        Assert.Equal(destino, CInt(Valor("SELECT id_circuito FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub J1_2_ensayos_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button34.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "circckbox_" & union & "_union_"), "OnClick", EventArgs.Empty)
+        Esperar(1500)
+        Assert.Contains("R" & marca, f.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub H4_isometricos_de_un_circuito()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico("EN-" & marca)
+        NuevoIsometrico("FUERA-" & marca)
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union = @p1", circ, NuevaUnion(iso, "1"))
+        Dim f = Abrir()
+        Elegir(f, f.ComboBox26, circ, "ComboBox26_SelectedIndexChanged")
+        Dim lista = CType(f.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_isometrico"))).ToArray()
+        Assert.Equal({iso}, lista)
+    End Sub
+
+    <Fact>
+    Public Sub J5_10_configurar_plantilla_diametros_elementos_y_dimensiones()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_ing_tipos_elementos_soportes (tipo_elemento) VALUES (@p0)", "PERFIL" & marca)
+        Dim tipo = CInt(Valor("SELECT MAX(id_tipo_elemento) FROM gstpr_iso_ing_tipos_elementos_soportes"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variables_elementos_soporte (nombre_variable, id_tipo_elemento) VALUES ('L', @p0)", tipo)
+        Ejecutar("INSERT INTO gstpr_iso_ing_prontuario (definicion, elemento, peso_G_Kg_m) VALUES (@p0, @p1, 2.5)", "UPN80 " & marca, tipo)
+        Dim prontuario = CInt(Valor("SELECT MAX(id_prontuario) FROM gstpr_iso_ing_prontuario"))
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.Button81.PerformClick()
+            CType(f.Panel36.Controls("diametro_" & diametro), CheckBox).Checked = True
+            f.Button91.PerformClick()
+            Esperar()
+            Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0 AND id_variante = @p1 AND id_diametro = @p2", ids("soporte"), ids("variante"), diametro)))
+            Poner(f.ComboBox96, tipo)
+            f.Button99.PerformClick()
+            CType(f.Panel37.Controls("elemento_" & tipo), CheckBox).Checked = True
+            f.Button92.PerformClick()
+            Esperar()
+            Dim elemento = CInt(Valor("SELECT id_elemento_soporte FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0 AND id_variante = @p1 AND id_tipo_elemento = @p2", ids("soporte"), ids("variante"), tipo))
+            Dim base = diametro & "_" & tipo & "_" & elemento
+            CType(f.Panel42.Controls(base & "_prontuario_0"), ComboBox).SelectedValue = prontuario
+            f.Panel42.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.StartsWith(base & "_")).Text = "12,5"
+            f.DateTimePicker16.Value = New Date(2027, 2, 1)
+            f.Button98.PerformClick()
+            Esperar()
+            Dim fila = Filas("SELECT id_elemento, id_elemento_soporte, id_prontuario, id_diametro_ppal, L, inicio_revision FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0 AND id_variante = @p1", ids("soporte"), ids("variante")).Rows(0)
+            Assert.Equal(tipo, CInt(fila("id_elemento")))
+            Assert.Equal(elemento, CInt(fila("id_elemento_soporte")))
+            Assert.Equal(prontuario, CInt(fila("id_prontuario")))
+            Assert.Equal(diametro, CInt(fila("id_diametro_ppal")))
+            Assert.Equal(12.5D, CDec(fila("L")))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE id_prontuario = @p0", prontuario)
+            Ejecutar("DELETE FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", tipo)
+            Ejecutar("DELETE FROM gstpr_iso_ing_tipos_elementos_soportes WHERE id_tipo_elemento = @p0", tipo)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    Private Const SinPlantilla As String = "Exportar.imprimir_remesa opens the template remesa_calidad.xlsx in My Documents, which nothing supplies yet"
+    Private Const Cuelga As String = "Exportar.imprimir (Welding Book, Exportar area) does not return under Mono yet"
+
+    ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
+    Private Function LibrosDeLaPrueba() As String()
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Return IO.Directory.GetFiles(docs, "*" & marca & "*.xlsx")
+    End Function
+
+    <Fact(Skip:=SinPlantilla)>
+    Public Sub T3e_imprimir_una_remesa_a_Excel()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, union, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button14.PerformClick()
+        Esperar()
+        Dim libros = LibrosDeLaPrueba()
+        Try
+            Assert.Single(libros)
+            Assert.StartsWith("remesa_calidad_R" & marca, IO.Path.GetFileName(libros(0)))
+        Finally
+            For Each l In libros : IO.File.Delete(l) : Next
+        End Try
+    End Sub
+
+    <Fact(Skip:=Cuelga)>
+    Public Sub T9a_welding_book_de_un_isometrico_a_Excel()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.TabControl1.SelectedTab = f.TabPage9
+        Esperar()
+        f.RadioButton57.Checked = True
+        f.RB_isometrico.Checked = True
+        f.Button27.PerformClick()
+        Esperar()
+        Dim libros = LibrosDeLaPrueba()
+        Try
+            Assert.NotEmpty(libros)
+        Finally
+            For Each l In libros : IO.File.Delete(l) : Next
         End Try
     End Sub
 
