@@ -90,7 +90,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("server=127.0.0.1;port=3306;database=intranet;user id=app.user;password=<DB_PASSWORD>;SslMode = none;UseCompression=True;Allow User Variables=True")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("server=127.0.0.1;port=3306;database=intranet;user id=app.user;password=<DB_PASSWORD>;SslMode = none;UseCompression=True;Allow User Variables=True;IgnoreCommandTransaction=True")>  _
         Public ReadOnly Property CadenaConexion() As String
             Get
                 Return CType(Me("CadenaConexion"),String)
