@@ -13,8 +13,10 @@ runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 cd bin/Debug/net48
 # Windows folders the code writes to (C:\temporal\...): with MONO_IOMAP=all, file contents land under ./C:/temporal
 mkdir -p "C:/temporal"; [ -e "c:" ] || ln -s "C:" "c:"
-# Templates the code opens under C:\ (valuation and TNP workbooks)
-cp -r "$root/templates/." "C:/"
+# Templates the code opens under C:\ (valuation and TNP workbooks); templates/Documentos goes to My Documents
+find "$root/templates" -mindepth 1 -maxdepth 1 ! -name Documentos -exec cp -r {} "C:/" \;
+# Templates the code opens in My Documents (SpecialFolder.Personal: $HOME under Mono); a user's own copy stays
+cp -rn "$root/templates/Documentos/." "$HOME/"
 LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none -verbose "$@" > test.log 2>&1
 grep -vE '\[(STARTING|FINISHED)\]' test.log
 # Mono may crash while it unloads the test domain after the last test, before the runner prints its summary: then the

@@ -1500,22 +1500,21 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    Private Const SinPlantilla As String = "Exportar.imprimir_remesa opens the template remesa_calidad.xlsx in My Documents, which nothing supplies yet"
-    Private Const Cuelga As String = "Exportar.imprimir (Welding Book, Exportar area) does not return under Mono yet"
-
     ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
     Private Function LibrosDeLaPrueba() As String()
         Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Return IO.Directory.GetFiles(docs, "*" & marca & "*.xlsx")
     End Function
 
-    <Fact(Skip:=SinPlantilla)>
+    <Fact>
     Public Sub T3e_imprimir_una_remesa_a_Excel()
         Dim iso = NuevoIsometrico()
         Dim union = NuevaUnion(iso, "1")
         Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
         NuevaLinea(remesa, iso, union, 16)
         Dim f = AbrirEnsayos()
+        ' The list opens on its first batch with the text cleared (ResetText): the user picks it again.
+        f.ComboBox22.SelectedIndex = -1
         f.ComboBox22.SelectedValue = remesa
         f.Button14.PerformClick()
         Esperar()
@@ -1528,7 +1527,7 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    <Fact(Skip:=Cuelga)>
+    <Fact>
     Public Sub T9a_welding_book_de_un_isometrico_a_Excel()
         Dim iso = NuevoIsometrico()
         NuevaUnion(iso, "1")
@@ -1537,6 +1536,7 @@ Public Class IsometricoTests
         Esperar()
         f.RadioButton57.Checked = True
         f.RB_isometrico.Checked = True
+        WeldingBookTests.ElegirCarpeta(Environment.GetFolderPath(Environment.SpecialFolder.Personal))
         f.Button27.PerformClick()
         Esperar()
         Dim libros = LibrosDeLaPrueba()

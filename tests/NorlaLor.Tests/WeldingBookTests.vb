@@ -474,30 +474,7 @@ Public Class WeldingBookTests
 
     <Fact>
     Public Sub WB22_imprimir_una_remesa_en_un_libro_excel()
-        ' The user's template remesa_calidad.xlsx in My Documents, with its sheet "Remesa".
-        Const plantilla As String =
-            "UEsDBBQAAAAIADozj129XP2Q8gAAABwCAAATAAAAW0NvbnRlbnRfVHlwZXNdLnhtbK2RvU7DMBDHX8XyWsVOOyCEknQodASG8gCHc0ms+Es+t4" &
-            "S3x0kLAyqwMJ3s/8fvZFfbyRp2wkjau5qvRckZOuVb7fqavxz2xS3fNtXhPSCxbHVU8yGlcCclqQEtkPABXVY6Hy2kfIy9DKBG6FFuyvJGKu8S" &
-            "ulSkuYM31T12cDSJPUz5+oyNaIiz3dk4s2oOIRitIGVdnlz7jVJcCCInFw8NOtAqG7i8SpiVnwGX3FN+h6hbZM8Q0yPY7JKTkW8+jq/ej+L3ki" &
-            "tb+q7TCluvjjZHBIWI0NKAmKwRyxQWtFv9zV/MJJex/udFvvo/95DLdzcfUEsDBBQAAAAIADozj10cSfe+pAAAABYBAAALAAAAX3JlbHMvLnJl" &
-            "bHONz8EOwiAMBuBXIb07pgdjzNguxmRXMx8AWcfIBiWAOt9ejs548Nj0/7+mVbPYmT0wRENOwLYogaFT1BunBVy78+YATV1dcJYpJ+JofGS54q" &
-            "KAMSV/5DyqEa2MBXl0eTNQsDLlMWjupZqkRr4ryz0PnwasTdb2AkLbb4F1L4//2DQMRuGJ1N2iSz9OfCWyLIPGJGCZ+ZPCdCOaiowCryu+erB+" &
-            "A1BLAwQUAAAACAA6M49d4+qCp68AAAAKAQAADwAAAHhsL3dvcmtib29rLnhtbI2Pyw6CQAxFf2XSvQy6MIbw2BgTtkY/YIQCE5gpacfH5zsB2b" &
-            "tqe9ue9ubVx03qhSyWfAH7JAWFvqHW+r6A++2yO0FV5m/i8UE0qjjtpYAhhDnTWpoBnZGEZvSx0xE7E2LJvZaZ0bQyIAY36UOaHrUz1sNKyPgf" &
-            "BnWdbfBMzdOhDyuEcTIh/iqDnQXKfLkgv6i8cVjAFR2KAbVodRttgeLMxoTrdg+6zPW2pjdn5RdQSwMEFAAAAAgAOjOPXfCmYoGmAAAAFwEAAB" &
-            "oAAAB4bC9fcmVscy93b3JrYm9vay54bWwucmVsc43PSwrCMBAA0KuE2dtpXYhI025E6FbqAUI6TUqbD0n83d7gQiy4cDXM7w1Ttw+zsBuFODnL" &
-            "oSpKYGSlGyarOFz602YPbVOfaREpT0Q9+cjyio0cdEr+gBilJiNi4TzZ3BldMCLlNCj0Qs5CEW7Lcofh24C1ybqBQ+iGClj/9PSP7cZxknR08m" &
-            "rIph8n8O7CHDVRyqgIihKHTyniO1RFVgGbGlcfNi9QSwMEFAAAAAgAOjOPXfI5uc94AAAAiwAAABgAAAB4bC93b3Jrc2hlZXRzL3NoZWV0MS54" &
-            "bWw9jEsOwjAMRK8SeU8dWCCEknRTcQI4gNWaJqL5KI6A4xN1wXLmzRszfuOm3lwl5GThOGhQnOa8hLRaeNxvhwuMznxyfYlnbqrPk1jwrZUros" &
-            "yeI8mQC6dOnrlGaj3WFaVUpmWX4oYnrc8YKSRwZu8maoTO4P/Z/QBQSwECFAMUAAAACAA6M49dvVz9kPIAAAAcAgAAEwAAAAAAAAAAAAAAgAEA" &
-            "AAAAW0NvbnRlbnRfVHlwZXNdLnhtbFBLAQIUAxQAAAAIADozj10cSfe+pAAAABYBAAALAAAAAAAAAAAAAACAASMBAABfcmVscy8ucmVsc1BLAQ" &
-            "IUAxQAAAAIADozj13j6oKnrwAAAAoBAAAPAAAAAAAAAAAAAACAAfABAAB4bC93b3JrYm9vay54bWxQSwECFAMUAAAACAA6M49d8KZigaYAAAAX" &
-            "AQAAGgAAAAAAAAAAAAAAgAHMAgAAeGwvX3JlbHMvd29ya2Jvb2sueG1sLnJlbHNQSwECFAMUAAAACAA6M49d8jm5z3gAAACLAAAAGAAAAAAAAA" &
-            "AAAAAAgAGqAwAAeGwvd29ya3NoZWV0cy9zaGVldDEueG1sUEsFBgAAAAAFAAUARQEAAFgEAAAAAA=="
         Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        Dim molde = IO.Path.Combine(docs, "remesa_calidad.xlsx")
-        Dim propio = Not IO.File.Exists(molde)
-        If propio Then IO.File.WriteAllBytes(molde, Convert.FromBase64String(plantilla))
         Dim iso = Isometrico("ISO-IMP")
         Dim u = UnionCompleta(iso, "1")
         RemesaConEnsayo("LAB-IMP", 0, iso, u)
@@ -510,13 +487,12 @@ Public Class WeldingBookTests
             Assert.True(IO.File.Exists(libro), libro)
         Finally
             IO.File.Delete(libro)
-            If propio Then IO.File.Delete(molde)
         End Try
     End Sub
 
 
     ''' <summary>Answers the next folder dialog with the given folder (set on the dialog behind Mono's form, then OK).</summary>
-    Private Shared Sub ElegirCarpeta(ruta As String)
+    Friend Shared Sub ElegirCarpeta(ruta As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
