@@ -259,21 +259,8 @@ Public Class NOTClienteTests
         Assert.False(IsDBNull(Valor("SELECT aceptada_supervisor FROM gstpr_prod_valoraciones WHERE id_valoracion = @p0", idv)))
     End Sub
 
-    ''' <summary>Puts a template of templates/ where the code opens it: under Mono a file opened as C:\GESTION…\x is
-    ''' ./C:/GESTION…/x of the build folder (README, "Local folders under Mono").</summary>
-    Private Sub Plantilla(relativa As String)
-        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While d IsNot Nothing AndAlso Not IO.Directory.Exists(IO.Path.Combine(d.FullName, "templates"))
-            d = d.Parent
-        End While
-        Dim destino = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/" & relativa
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(destino))
-        IO.File.Copy(IO.Path.Combine(d.FullName, "templates", "GESTION_DE_PPRODUCCION_SOLVIREL", relativa), destino, True)
-    End Sub
-
     <Fact>
     Public Sub N15_hoja_TNP_de_la_valoracion()
-        Plantilla("TNP/TNP.xlsx")
         Dim id = NuevaOT()
         Dim f = Valoracion(id)
         Elige(f.ComboBox8, A)
@@ -291,7 +278,6 @@ Public Class NOTClienteTests
 
     <Fact>
     Public Sub N14_valoracion_en_excel()
-        Plantilla("VALORACIONES/VALORACIONES.xls")
         Dim id = NuevaOT()
         Dim f = Valoracion(id)
         Elige(f.ComboBox8, A)
