@@ -340,6 +340,72 @@ Public Class ProduccionTests
             Assert.NotEqual(antes, fp.GroupBox12.Visible)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A24_al_cerrar_anota_la_salida()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
+            Try
+                Dim acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", d.Id))
+                Dim fp = d.AbrirProduccion()
+                fp.id_acceso = acceso
+                fp.Close()
+                ' As for the panel (PanelTests P3): the quit message that Application.ExitThread posts is taken here.
+                Esperar()
+                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
+    Private Shared Function CerrarDialogoDeFicheros() As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                                           f.DialogResult = DialogResult.Cancel
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub A19_importa_la_carga_de_trabajo_del_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, @p1, 1)", d.Id, "ACT" & d.Id)
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "carga_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                hoja.Cells(1, 1).Value = "Cabecera"
+                hoja.Cells(2, 1).Value = "1"
+                hoja.Cells(2, 9).Value = "Cambio de junta"
+                hoja.Cells(2, 19).Value = "TT"
+                hoja.Cells(2, 28).Value = CStr(d.Ot)
+                hoja.Cells(2, 30).Value = "ACT" & d.Id
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                fp.OpenFileDialog1.FileName = ruta
+                Dim reloj = CerrarDialogoDeFicheros()
+                Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
+                reloj.Stop()
+                Dim t = Filas("SELECT descripcion, tipo_actividad, estado_ot FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
+                Assert.Equal("Cambio de junta", t.Rows(0)("descripcion"))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_actividad")))
+                Assert.Equal("TT", t.Rows(0)("estado_ot"))
+                Assert.Contains("El proceso ha terminado", Mensajes)
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE FROM gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
