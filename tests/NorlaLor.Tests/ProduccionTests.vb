@@ -406,6 +406,43 @@ Public Class ProduccionTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A17_genera_la_certificacion_de_una_OT()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, 'Correctivo', 1)", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (id_certificado, asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p0, @p0, @p0, 3, CURDATE())", d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = @p0, tipo_actividad = @p0, id_tipo_not = 1, tag = 'TAG', fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            ' The program makes its output folder with Directory.CreateDirectory, which Mono takes literally (README).
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CERTIFICACIONES/C1/"
+            IO.Directory.CreateDirectory(carpeta)
+            Dim libro = carpeta & "C1_" & d.Ot & "_SUP" & d.Id & ".xls"
+            Dim listado = carpeta & Format(Date.Today, "yyyy-MM-dd") & ".xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox4.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Nº OT").Checked = True
+                fp.Button10.PerformClick()
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("Imputaciones")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("O9").Value))
+                Assert.Equal("Soldadura", CStr(hoja.Range("F15").Value))
+                Assert.Equal(30D, CDec(hoja.Range("R15").Value))
+                Assert.Equal(CDbl(d.Ot), CDbl(app.Workbooks.Open(IO.Path.GetFullPath(listado)).Sheets("Hoja1").Range("A2").Value))
+                app.Quit()
+            Finally
+                IO.File.Delete(libro)
+                IO.File.Delete(listado)
+                For Each t In {"gstpr_prod_supervisores WHERE id_supervisor", "gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente",
+                               "gstpr_prod_preciario WHERE id_preciario", "gstpr_prod_certificado WHERE id_certificado"}
+                    Ejecutar("DELETE FROM " & t & " = @p0", d.Id)
+                Next
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
