@@ -4844,7 +4844,8 @@ ALTER TABLE gstpr_prod_contrato_cliente
   ADD COLUMN IF NOT EXISTS id_clasificacion_solvirel INT NULL,
   ADD COLUMN IF NOT EXISTS id_centro_cotizacion INT NULL,
   ADD COLUMN IF NOT EXISTS contrato VARCHAR(255) NULL,
-  ADD COLUMN IF NOT EXISTS cod_contratista VARCHAR(255) NULL;
+  ADD COLUMN IF NOT EXISTS cod_contratista VARCHAR(255) NULL,
+  ADD COLUMN IF NOT EXISTS id_contrato INT NULL;
 CREATE TABLE IF NOT EXISTS gstpr_prod_tipo_hora (
   id_tipo_hora INT NOT NULL AUTO_INCREMENT PRIMARY KEY
 ) DEFAULT CHARSET=utf8mb4;
@@ -5270,6 +5271,15 @@ ALTER TABLE murano.murano_Proveedores
 -- 4/17 extra and 16 holiday for maintenance asuntos).
 INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora) VALUES (1, 'Normal'), (2, 'Extra'), (3, 'Festiva'),
   (4, 'Extra mantenimiento'), (5, 'Extra nocturna'), (6, 'Nocturna'), (16, 'Festiva mantenimiento'), (17, 'Extra nocturna mantenimiento');
+
+-- Client daily report (Exportar.generar_parte_norravex_NUEVO): DNIs and the subcontractors' client codes.
+ALTER TABLE empleados ADD COLUMN IF NOT EXISTS dni_sf VARCHAR(20) NULL;
+CREATE TABLE IF NOT EXISTS gstpr_prod_subcontratistas (
+  id_empresa_subcontratista INT NOT NULL AUTO_INCREMENT PRIMARY KEY
+) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_prod_subcontratistas ADD COLUMN IF NOT EXISTS cod_norravex VARCHAR(255) NULL;
+ALTER TABLE gstpr_prod_empleados_no_solvirel ADD COLUMN IF NOT EXISTS dni VARCHAR(20) NULL;
+ALTER TABLE gstpr_prod_empleados_no_solvirel ADD COLUMN IF NOT EXISTS id_empresa_subcontratista INT NULL;
 
 -- ==== isometrico ====
 ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre VARCHAR(100) NULL;

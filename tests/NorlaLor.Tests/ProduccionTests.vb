@@ -443,6 +443,44 @@ Public Class ProduccionTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A18_genera_el_parte_diario_del_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_contrato_cliente SET cod_contratista = '1001', id_contrato = @p0 WHERE id_asunto = @p0", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = @p0, fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            Ejecutar("UPDATE empleados SET dni_sf = @p1 WHERE cod_empleado = @p0", d.Id, "D" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 8, 8, 'S')", d.Id)
+            Dim fecha = Format(Date.Today, "yyyy-MM-dd")
+            ' The program makes its output folders with Directory.CreateDirectory, which Mono takes literally (README).
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/PARTES NORRAVEX/C1/" & MonthName(Date.Today.Month) & "-" & Date.Today.Year & "/" & fecha & "/"
+            IO.Directory.CreateDirectory(carpeta)
+            Dim libro = carpeta & "C1-SUP" & d.Id & "-1001-" & fecha & "-1.xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox3.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Fecha").Checked = True
+                fp.Button7.PerformClick()
+                Dim t = Filas("SELECT nombre_excel, hcl_N, id_supervisor, id_contrato_cliente FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0 AND fecha_eliminar IS NULL", d.Ot)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.EndsWith("C1-SUP" & d.Id & "-1001-" & fecha & "-1.xls", CStr(t.Rows(0)("nombre_excel")))
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("OT1")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("H2").Value))
+                Assert.Equal("D" & d.Id, CStr(hoja.Range("B8").Value))
+                Assert.Equal(8D, CDec(hoja.Range("G8").Value))
+                app.Quit()
+                Assert.Equal(8D, CDec(t.Rows(0)("hcl_N")))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("id_contrato_cliente")))
+            Finally
+                IO.File.Delete(libro)
+                Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
