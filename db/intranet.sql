@@ -5281,6 +5281,12 @@ ALTER TABLE gstpr_prod_subcontratistas ADD COLUMN IF NOT EXISTS cod_norravex VAR
 ALTER TABLE gstpr_prod_empleados_no_solvirel ADD COLUMN IF NOT EXISTS dni VARCHAR(20) NULL;
 ALTER TABLE gstpr_prod_empleados_no_solvirel ADD COLUMN IF NOT EXISTS id_empresa_subcontratista INT NULL;
 
+-- Import of the client's N+1/N+2 programming (Exportar.leer_fecha_programcion_Norravex).
+ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS siglas_prev VARCHAR(50) NULL;
+ALTER TABLE subasuntos ADD COLUMN IF NOT EXISTS siglas_post VARCHAR(50) NULL;
+ALTER TABLE gstpr_prod_programacion_n1_n2 ADD COLUMN IF NOT EXISTS empleado_crea INT NULL;
+ALTER TABLE gstpr_prod_programacion_n1_n2 ADD COLUMN IF NOT EXISTS fecha_crea DATETIME NULL;
+
 -- ==== isometrico ====
 ALTER TABLE empleados ADD COLUMN IF NOT EXISTS nombre VARCHAR(100) NULL;
 ALTER TABLE empleados ADD COLUMN IF NOT EXISTS apellidos VARCHAR(150) NULL;

@@ -481,6 +481,45 @@ Public Class ProduccionTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A19_importa_la_programacion_y_crea_la_OT_que_falta()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
+                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
+                For c = 0 To 6
+                    hoja.Cells(2, c + 1).Value = cabeceras(c)
+                    hoja.Cells(3, c + 1).Value = fila(c)
+                Next
+                hoja.Cells(1, 1).Value = "Programación"
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                fp.OpenFileDialog1.FileName = ruta
+                Dim reloj = CerrarDialogoDeFicheros()
+                ParteDiarioTests.ResponderInputBox(Format(carga, "yyyy-MM-dd"))
+                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                reloj.Stop()
+                Dim t = Filas("SELECT n.not_nueva, n.id_supervisor, n.tag, p.fecha_n1, p.unidad FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal("ST" & d.Id & "-1", t.Rows(0)("not_nueva"))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("id_supervisor")))
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+                Assert.Equal("El proceso ha terminado", Mensajes.Last())
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
