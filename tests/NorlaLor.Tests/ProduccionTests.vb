@@ -340,6 +340,186 @@ Public Class ProduccionTests
             Assert.NotEqual(antes, fp.GroupBox12.Visible)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A24_al_cerrar_anota_la_salida()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", d.Id)
+            Try
+                Dim acceso = CInt(Valor("SELECT MAX(id_acceso) FROM gstpr_acceso WHERE usuario = @p0", d.Id))
+                Dim fp = d.AbrirProduccion()
+                fp.id_acceso = acceso
+                fp.Close()
+                ' As for the panel (PanelTests P3): the quit message that Application.ExitThread posts is taken here.
+                Esperar()
+                Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", acceso)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
+    Private Shared Function CerrarDialogoDeFicheros() As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                                           f.DialogResult = DialogResult.Cancel
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub A19_importa_la_carga_de_trabajo_del_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, @p1, 1)", d.Id, "ACT" & d.Id)
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "carga_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                hoja.Cells(1, 1).Value = "Cabecera"
+                hoja.Cells(2, 1).Value = "1"
+                hoja.Cells(2, 9).Value = "Cambio de junta"
+                hoja.Cells(2, 19).Value = "TT"
+                hoja.Cells(2, 28).Value = CStr(d.Ot)
+                hoja.Cells(2, 30).Value = "ACT" & d.Id
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                fp.OpenFileDialog1.FileName = ruta
+                Dim reloj = CerrarDialogoDeFicheros()
+                Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
+                reloj.Stop()
+                Dim t = Filas("SELECT descripcion, tipo_actividad, estado_ot FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
+                Assert.Equal("Cambio de junta", t.Rows(0)("descripcion"))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_actividad")))
+                Assert.Equal("TT", t.Rows(0)("estado_ot"))
+                Assert.Contains("El proceso ha terminado", Mensajes)
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE FROM gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A17_genera_la_certificacion_de_una_OT()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, 'Correctivo', 1)", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (id_certificado, asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p0, @p0, @p0, 3, CURDATE())", d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = @p0, tipo_actividad = @p0, id_tipo_not = 1, tag = 'TAG', fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            ' The program makes its output folder with Directory.CreateDirectory, which Mono takes literally (README).
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CERTIFICACIONES/C1/"
+            IO.Directory.CreateDirectory(carpeta)
+            Dim libro = carpeta & "C1_" & d.Ot & "_SUP" & d.Id & ".xls"
+            Dim listado = carpeta & Format(Date.Today, "yyyy-MM-dd") & ".xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox4.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Nº OT").Checked = True
+                fp.Button10.PerformClick()
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("Imputaciones")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("O9").Value))
+                Assert.Equal("Soldadura", CStr(hoja.Range("F15").Value))
+                Assert.Equal(30D, CDec(hoja.Range("R15").Value))
+                Assert.Equal(CDbl(d.Ot), CDbl(app.Workbooks.Open(IO.Path.GetFullPath(listado)).Sheets("Hoja1").Range("A2").Value))
+                app.Quit()
+            Finally
+                IO.File.Delete(libro)
+                IO.File.Delete(listado)
+                For Each t In {"gstpr_prod_supervisores WHERE id_supervisor", "gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente",
+                               "gstpr_prod_preciario WHERE id_preciario", "gstpr_prod_certificado WHERE id_certificado"}
+                    Ejecutar("DELETE FROM " & t & " = @p0", d.Id)
+                Next
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A18_genera_el_parte_diario_del_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_contrato_cliente SET cod_contratista = '1001', id_contrato = @p0 WHERE id_asunto = @p0", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = @p0, fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            Ejecutar("UPDATE empleados SET dni_sf = @p1 WHERE cod_empleado = @p0", d.Id, "D" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 8, 8, 'S')", d.Id)
+            Dim fecha = Format(Date.Today, "yyyy-MM-dd")
+            ' The program makes its output folders with Directory.CreateDirectory, which Mono takes literally (README).
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/PARTES NORRAVEX/C1/" & MonthName(Date.Today.Month) & "-" & Date.Today.Year & "/" & fecha & "/"
+            IO.Directory.CreateDirectory(carpeta)
+            Dim libro = carpeta & "C1-SUP" & d.Id & "-1001-" & fecha & "-1.xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox3.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Fecha").Checked = True
+                fp.Button7.PerformClick()
+                Dim t = Filas("SELECT nombre_excel, hcl_N, id_supervisor, id_contrato_cliente FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0 AND fecha_eliminar IS NULL", d.Ot)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.EndsWith("C1-SUP" & d.Id & "-1001-" & fecha & "-1.xls", CStr(t.Rows(0)("nombre_excel")))
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("OT1")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("H2").Value))
+                Assert.Equal("D" & d.Id, CStr(hoja.Range("B8").Value))
+                Assert.Equal(8D, CDec(hoja.Range("G8").Value))
+                app.Quit()
+                Assert.Equal(8D, CDec(t.Rows(0)("hcl_N")))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("id_contrato_cliente")))
+            Finally
+                IO.File.Delete(libro)
+                Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_importa_la_programacion_y_crea_la_OT_que_falta()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_supervisores (id_supervisor, supervisor, cod_supervisor, id_cliente) VALUES (@p0, 'Supervisor', @p1, 1)", d.Id, "SUP" & d.Id)
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
+                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
+                For c = 0 To 6
+                    hoja.Cells(2, c + 1).Value = cabeceras(c)
+                    hoja.Cells(3, c + 1).Value = fila(c)
+                Next
+                hoja.Cells(1, 1).Value = "Programación"
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                fp.OpenFileDialog1.FileName = ruta
+                Dim reloj = CerrarDialogoDeFicheros()
+                ParteDiarioTests.ResponderInputBox(Format(carga, "yyyy-MM-dd"))
+                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                reloj.Stop()
+                Dim t = Filas("SELECT n.not_nueva, n.id_supervisor, n.tag, p.fecha_n1, p.unidad FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal("ST" & d.Id & "-1", t.Rows(0)("not_nueva"))
+                Assert.Equal(d.Id, CInt(t.Rows(0)("id_supervisor")))
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+                Assert.Equal("El proceso ha terminado", Mensajes.Last())
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
