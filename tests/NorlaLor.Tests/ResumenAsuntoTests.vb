@@ -387,4 +387,150 @@ Public Class ResumenAsuntoTests
         ' B9: the supervisor goes to the OT
         Assert.Equal(913002, CInt(Valor("SELECT id_supervisor FROM gstpr_prod_not WHERE id_not = @p0", OT1)))
     End Sub
+
+    ' ---- Exports (Excel / Word stand-ins). The list exports leave a visible workbook open and unsaved for the user,
+    ' as Excel does: nothing reaches the disk, so those tests check the run and the button the handler turns off.
+
+    <Fact>
+    Public Sub T0_4_exporta_el_desglose_de_OT()
+        Dim r = Abrir()
+        Assert.NotEqual(0, r.table_desglose_ot.Rows.Count)
+        r.Button55.PerformClick()
+        Assert.Empty(Mensajes)
+        Assert.False(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T1_5_exporta_el_informe_de_produccion()
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        r.Button11.PerformClick()
+        Assert.Empty(Mensajes)
+        Assert.False(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T2_4_exporta_los_tipos_de_actividad()
+        Dim r = Abrir()
+        Pestaña(r, 2)
+        r.Button5.PerformClick()
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T3_2_exporta_el_resumen_de_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 3)
+        r.Button7.PerformClick()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.table04.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T8_2_exporta_las_lineas_de_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 8)
+        Noviembre(r.DateTimePicker8, r.DateTimePicker7)
+        r.Button16.PerformClick()
+        Esperar()
+        r.Button15.PerformClick()
+        Assert.Empty(Mensajes)
+        Assert.False(r.Button15.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T9_2_exporta_la_evolucion_mensual_con_sus_graficos()
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        Noviembre(r.DateTimePicker12, r.DateTimePicker11)
+        r.Button18.PerformClick()
+        Esperar()
+        r.Button17.PerformClick()
+        Assert.Empty(Mensajes)
+        Assert.False(r.Button17.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T14_2_informe_de_mantenimiento_a_Excel()
+        ' The template is the client's own workbook (not shipped): a one-sheet stand-in takes its place.
+        Dim plantilla = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CONTROL DIARIO MTO.xlsx"
+        Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORME_MTO"
+        Dim hecha = Not IO.File.Exists(plantilla)
+        Dim app = CreateObject("Excel.Application")
+        If hecha Then app.Workbooks.Add().SaveAs(IO.Path.GetFullPath(plantilla))
+        IO.Directory.CreateDirectory(carpeta)
+        Try
+            Dim r = Abrir()
+            Pestaña(r, 14)
+            r.DateTimePicker19.Value = New Date(2026, 11, 10)
+            r.CheckBox6.Checked = True
+            r.Button35.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Dim libros = IO.Directory.GetFiles(carpeta, "CONTROL DIARIO MTO_Asunto Resumen Test_*.xlsx")
+            Assert.Single(libros)
+            Dim libro = app.Workbooks.Open(libros(0))
+            Assert.StartsWith("Asunto Resumen Test - ", CStr(libro.Sheets("Hoja1").Range("E1").Value))
+            Assert.False(r.CheckBox6.Checked)
+        Finally
+            app.Quit()
+            For Each f In IO.Directory.GetFiles(carpeta, "CONTROL DIARIO MTO_Asunto Resumen Test_*")
+                IO.File.Delete(f)
+            Next
+            If hecha Then IO.File.Delete(plantilla)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T16_5_actualiza_partes_desde_el_libro_de_Norravex()
+        Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado, parte_presencia_norravex, estado_parte_norravex) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L1', 8, 0, 913001, 1, 'PP-913001', 'Pendiente')", OT1)
+        Dim libro = IO.Path.Combine(IO.Path.GetTempPath(), "partes_913001.xlsx")
+        Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        Dim hoja = wb.CreateSheet("Partes")
+        hoja.CreateRow(0).CreateCell(0).SetCellValue("Parte")
+        Dim fila = hoja.CreateRow(1)
+        fila.CreateCell(0).SetCellValue("PP-913001") : fila.CreateCell(6).SetCellValue("Aceptado") : fila.CreateCell(7).SetCellValue("10/11/2026") : fila.CreateCell(8).SetCellValue("SUP1")
+        hoja.CreateRow(2).CreateCell(0).SetCellValue("fin")
+        Using fs As New IO.FileStream(libro, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+        Try
+            Dim r = Abrir()
+            r.TabControl1.SelectedIndex = 16
+            Esperar()
+            Respuesta = DialogResult.Yes
+            WeldingBookTests.ElegirFichero(libro)
+            r.Button56.PerformClick()
+            Esperar()
+            Assert.Equal({"El proceso ha terminado"}, Mensajes.Skip(1).ToArray())
+            Assert.Equal("Aceptado", Valor("SELECT estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
+            IO.File.Delete(libro)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T16_8_informe_diario_de_OT_en_Word_y_PDF()
+        Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1/" & DateAndTime.MonthName(11) & "-2026/20-11-2026"
+        IO.Directory.CreateDirectory(carpeta)
+        Try
+            Dim r = Abrir()
+            r.TabControl1.SelectedIndex = 16
+            Esperar()
+            r.DateTimePicker24.Value = New Date(2026, 11, 20)
+            r.Button78.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Dim doc = IO.Path.Combine(carpeta, "SOLVIREL_INFORME_NOT_913002_T02-B.doc")
+            Dim pdf = IO.Path.Combine(carpeta, "SOLVIREL_INFORME_NOT_913002_T02-B.pdf")
+            Assert.NotEqual(0L, New IO.FileInfo(doc).Length)
+            Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
+        Finally
+            IO.Directory.Delete("C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1", True)
+        End Try
+    End Sub
 End Class
