@@ -3777,3 +3777,6 @@ ALTER TABLE `gstpr_prod_produccion` MODIFY `hr` DECIMAL(12,2) NULL;
 ALTER TABLE `gstpr_prod_reten` MODIFY `hcl` DECIMAL(12,2) NULL;
 ALTER TABLE `gstpr_prod_reten` MODIFY `hr` DECIMAL(12,2) NULL;
 ALTER TABLE `gstpr_prod_valoraciones` MODIFY `nombre` INT NULL;
+-- The joint test boxes of Isometrico (RichTextBox1-11) show the test types by `orden`
+UPDATE gstpr_calidad_tipos_ensayos SET orden = CASE id_ensayo WHEN 16 THEN 1 WHEN 17 THEN 2 WHEN 1 THEN 3 WHEN 5 THEN 4
+  WHEN 15 THEN 5 WHEN 2 THEN 6 WHEN 6 THEN 7 WHEN 4 THEN 8 WHEN 3 THEN 9 WHEN 7 THEN 10 WHEN 8 THEN 11 ELSE id_ensayo + 3 END;
