@@ -5380,6 +5380,7 @@ CREATE TABLE IF NOT EXISTS gstpr_iso_repeticion_ensayos (
   id_repeticion INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_union INT NULL, fecha DATE NULL, id_informe INT NULL,
   cod_repeticion INT NULL, cod_repeticion_siguiente INT NULL
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_iso_repeticion_ensayos CHANGE COLUMN IF EXISTS id_repeticion_ensayo id_repeticion INT NOT NULL AUTO_INCREMENT;
 
 -- quality: circuits, batches, tests, reports, heats
 CREATE TABLE IF NOT EXISTS gstpr_calidad_coeficientes_equivalentes (

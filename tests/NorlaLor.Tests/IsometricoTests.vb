@@ -9,14 +9,14 @@ Public Class IsometricoTests
     Implements IDisposable
 
     Private Shared ReadOnly azar As New Random()
-    Protected ReadOnly asunto As Integer
-    Protected ReadOnly obra As Integer
-    Protected ReadOnly cliente As Integer
-    Protected ReadOnly empleado As Integer
-    Protected ReadOnly acceso As Integer
-    Protected ReadOnly diametro As Integer
-    Protected ReadOnly schedule As Integer
-    Protected ReadOnly marca As String
+    Friend ReadOnly asunto As Integer
+    Friend ReadOnly obra As Integer
+    Friend ReadOnly cliente As Integer
+    Friend ReadOnly empleado As Integer
+    Friend ReadOnly acceso As Integer
+    Friend ReadOnly diametro As Integer
+    Friend ReadOnly schedule As Integer
+    Friend ReadOnly marca As String
 
     Public Sub New()
         Preparar()
@@ -101,7 +101,7 @@ Public Class IsometricoTests
     ''' OK button among the box's controls), which an OK/Cancel MsgBox reads as "not OK"; this faster timer answers first
     ''' and records the text the same way; the kit's watcher pauses meanwhile.
     ''' </summary>
-    Protected Sub AceptarConOK()
+    Friend Sub AceptarConOK()
         VigilanteDelKit().Stop()
         aceptador = New Timer With {.Interval = 50}
         aceptador.Start()
@@ -123,7 +123,7 @@ Public Class IsometricoTests
     End Sub
 
     ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show).</summary>
-    Protected Function Abrir() As Isometrico
+    Friend Function Abrir() As Isometrico
         Dim f = Formularios.Isometrico
         f._asunto = asunto
         f._obra_generica = obra
@@ -137,7 +137,7 @@ Public Class IsometricoTests
     End Function
 
     ''' <summary>Makes an isometric of this asunto (with revision 0) and returns its id.</summary>
-    Protected Function NuevoIsometrico(Optional cod As String = Nothing) As Integer
+    Friend Function NuevoIsometrico(Optional cod As String = Nothing) As Integer
         Ejecutar("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_asunto, id_obra_generica, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, CURDATE())",
                  If(cod, "ISO-" & marca), diametro, asunto, obra)
         Dim id = CInt(Valor("SELECT MAX(id_isometrico) FROM gstpr_iso_isometricos WHERE id_asunto = @p0", asunto))
@@ -146,7 +146,7 @@ Public Class IsometricoTests
     End Function
 
     ''' <summary>Makes a joint of an isometric and returns its id.</summary>
-    Protected Function NuevaUnion(iso As Integer, cod As String, Optional tipo As Integer = 1) As Integer
+    Friend Function NuevaUnion(iso As Integer, cod As String, Optional tipo As Integer = 1) As Integer
         Ejecutar("INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, id_tipo_union, id_material, fecha_creacion) VALUES (@p0, @p1, @p2, @p3, NULL, CURDATE())",
                  cod, iso, diametro, tipo)
         Return CInt(Valor("SELECT MAX(id_union) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso))
@@ -226,7 +226,7 @@ Public Class IsometricoTests
     ''' Picks a value in a combo as the user does. Picking the entry already shown raises no SelectedIndexChanged, so the
     ''' form's handler then runs as the pick does.
     ''' </summary>
-    Protected Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
+    Friend Sub Elegir(f As Isometrico, combo As ComboBox, valor As Object, manejador As String)
         Dim antes = combo.SelectedIndex
         combo.SelectedValue = valor
         If combo.SelectedIndex = antes Then
@@ -241,13 +241,13 @@ Public Class IsometricoTests
     ''' Picks a value in a combo with no handler, from an empty pick: the combos are loaded and then have their text
     ''' reset, and choosing the entry that is still selected would leave the text empty.
     ''' </summary>
-    Protected Sub Poner(combo As ComboBox, valor As Object)
+    Friend Sub Poner(combo As ComboBox, valor As Object)
         combo.SelectedIndex = -1
         combo.SelectedValue = valor
     End Sub
 
     ''' <summary>Lists the asunto's isometrics with "Todos" (empty search) and selects one, as the user does.</summary>
-    Private Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
+    Friend Function Seleccionar(f As Isometrico, iso As Integer) As Isometrico
         f.ComboBox1.Text = ""
         f.Button52.PerformClick()
         Elegir(f, f.ComboBox1, iso, "ComboBox1_SelectedIndexChanged")
@@ -613,7 +613,7 @@ Public Class IsometricoTests
         Return CInt(Valor("SELECT MAX(id_ensayo_union) FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", union))
     End Function
 
-    Private Function AbrirEnsayos() As Isometrico
+    Friend Function AbrirEnsayos() As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage3
         Esperar()
@@ -1083,7 +1083,7 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    Private Function AbrirConfiguracion() As Isometrico
+    Friend Function AbrirConfiguracion() As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage13
         Esperar()
@@ -1148,7 +1148,7 @@ Public Class IsometricoTests
         Assert.Equal(2, f.DataGridView19.Rows.Count)
     End Sub
 
-    Private Function AbrirMateriales(iso As Integer) As Isometrico
+    Friend Function AbrirMateriales(iso As Integer) As Isometrico
         Dim f = Seleccionar(Abrir(), iso)
         f.TabControl1.SelectedTab = f.TabPage12
         Esperar()
@@ -1226,7 +1226,7 @@ Public Class IsometricoTests
         Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento("id_elementos_lista"))))
     End Sub
 
-    Private Function AbrirMaterialesProduccion() As Isometrico
+    Friend Function AbrirMaterialesProduccion() As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage17
         Esperar()
@@ -1501,7 +1501,7 @@ Public Class IsometricoTests
     End Sub
 
     ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
-    Private Function LibrosDeLaPrueba() As String()
+    Friend Function LibrosDeLaPrueba() As String()
         Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Return IO.Directory.GetFiles(docs, "*" & marca & "*.xlsx")
     End Function

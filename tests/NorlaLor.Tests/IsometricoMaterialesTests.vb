@@ -1,0 +1,223 @@
+Imports NorlaLor
+
+''' <summary>
+''' Isometrico's materials tab, org chart, supports and "Materiales y Producción" jobs not covered by IsometricoTests.
+''' The form is opened and the rows are made and removed by an IsometricoTests instance (its helpers).
+''' </summary>
+Public Class IsometricoMaterialesTests
+    Implements IDisposable
+
+    Private ReadOnly k As New IsometricoTests()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        k.Dispose()
+    End Sub
+
+    ''' <summary>A list of the isometric with one element (material of 6 Mts, a colada, 1 unit, requested) and its piece.</summary>
+    Private Function ListaConElemento(iso As Integer, ByRef lista As Integer, ByRef colada As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_isometrico) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "LISTA0" & k.marca, k.asunto, iso, "LISTA" & k.marca)
+        lista = CInt(Valor("SELECT MAX(id_lista_mat) FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", k.asunto))
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida) VALUES (@p0, 'tubo', @p1, 6, 'Mts')", "MC" & k.marca, k.cliente)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", k.cliente))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0)", "COL" & k.marca)
+        colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & k.marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0, @p1)", colada, k.asunto)
+        Ejecutar("INSERT INTO gstpr_prod_list_elementosdelalista (id_lista, id_material, cantidad, colada, fecha_limite) VALUES (@p0, @p1, 1, @p2, @p3)", lista, material, colada, Date.Today.AddDays(60))
+        Dim elemento = CInt(Valor("SELECT MAX(id_elementos_lista) FROM gstpr_prod_list_elementosdelalista WHERE id_lista = @p0", lista))
+        Ejecutar("INSERT INTO gstpr_prod_list_estadoselementos (id_elemento, id_estado, fecha) VALUES (@p0, 1, CURDATE())", elemento)
+        Return elemento
+    End Function
+
+    Private Function Pieza(elemento As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, usuario, fecha_alta) VALUES (@p0, 1, 6, 0, 0, @p1, Now())", elemento, k.empleado)
+        Return CInt(Valor("SELECT MAX(id_despiece) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento))
+    End Function
+
+    ''' <summary>The materials tab with the list chosen and one of the list views (RadioButton45/46/47).</summary>
+    Private Function AbrirLista(iso As Integer, lista As Integer, vista As Func(Of Isometrico, RadioButton)) As Isometrico
+        Dim f = k.AbrirMateriales(iso)
+        k.Elegir(f, f.ComboBox44, lista, "ComboBox44_SelectedIndexChanged")
+        Dim rb = vista(f)
+        rb.Checked = False
+        rb.Checked = True
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J3_5_modificar_un_elemento_de_la_lista()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton46)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        k.Poner(f.ComboBox50, colada)
+        f.NumericUpDown7.Value = 2
+        f.DateTimePicker12.Value = Date.Today.AddDays(10)
+        Mensajes.Clear()
+        f.Button40.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha modificado el elemento de la lista de material", Mensajes)
+        Assert.True(f.DataGridView9.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub J3_6_anotar_la_recepcion_de_un_elemento()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton46)
+        Dim fila = f.DataGridView9.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = elemento)
+        f.DataGridView9.ClearSelection()
+        fila.Selected = True
+        f.RadioButton32.Checked = True
+        f.DateTimePicker13.Value = Date.Today.AddDays(5)
+        f.Button45.PerformClick()
+        Esperar()
+        Assert.Equal(Date.Today.AddDays(5), CDate(Valor("SELECT fecha FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0 AND id_estado = 4", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_7_vista_Despiece_lista_los_elementos_por_pieza()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        Assert.True(f.DataGridView13.Visible)
+        Assert.Contains(f.DataGridView13.Rows.Cast(Of DataGridViewRow), Function(r) Not IsDBNull(r.Cells(0).Value) AndAlso CInt(r.Cells(0).Value) = pz)
+        Assert.Contains(elemento, CType(f.ComboBox45.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo"))))
+    End Sub
+
+    <Fact>
+    Public Sub J3_8_doble_clic_en_un_elemento_sin_despiece_crea_su_pieza()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        Dim fila = f.DataGridView13.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(1).Value) = elemento)
+        Invocar(f, "DataGridView13_CellDoubleClick", f.DataGridView13, New DataGridViewCellEventArgs(2, fila.Index))
+        Esperar()
+        Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_9_elegir_un_elemento_muestra_sus_piezas_disponibles()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        Assert.Equal("6 Mts", f.Label203.Text.Replace(",00", ""))
+        Assert.Equal(pz, CInt(f.DataGridView12.Rows(0).Cells("id_despiece").Value))
+    End Sub
+
+    <Fact>
+    Public Sub J3_10_guardar_un_plan_de_corte()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        f.DataGridView12.Rows(0).Cells("Nueva_pieza").Value = "2"
+        f.DataGridView12.Rows(0).Cells("largo").Value = "2"
+        f.Button57.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0 AND largo = 2 AND cantidad = 2", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_11_J3_13_panel_de_uniones_y_avance_del_isometrico()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        k.NuevaUnion(iso, "2")
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        Assert.NotNull(f.Panel13.Controls(u1 & "_union_"))
+        Assert.NotNull(f.Panel13.Controls(u1 & "_mat1_"))
+        Assert.Equal(2, f.Panel13.Controls.OfType(Of CheckBox).Count())
+        Assert.NotEmpty(f.DataGridView11.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow))
+    End Sub
+
+    <Fact>
+    Public Sub J3_12_asignar_piezas_a_una_union()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        f.Panel13.Controls(u1 & "_mat1_").Text = CStr(pz)
+        f.Panel13.Controls(u1 & "_mat2_").Text = CStr(pz)
+        CType(f.Panel13.Controls(u1 & "_union_"), CheckBox).Checked = True
+        Respuesta = MsgBoxResult.Yes
+        f.Button46.PerformClick()
+        Esperar()
+        Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)))
+        Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
+    End Sub
+
+    <Fact>
+    Public Sub J3_14_imprimir_la_lista_de_materiales()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        ListaConElemento(iso, lista, colada)
+        Dim f = k.AbrirMateriales(iso)
+        f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
+        f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
+        f.Panel17.Controls.OfType(Of RadioButton).First().Checked = True
+        f.Button48.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal("tubo", CStr(f.tabla03.Rows.Cast(Of DataRow).Single()("descripcion")))
+    End Sub
+
+    <Fact>
+    Public Sub J3_15_imprimir_la_orden_de_fabricacion()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_zona_trabajo = 2 WHERE id_union = @p0", u1)
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Ejecutar("INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2) VALUES (@p0, @p1, @p1)", u1, pz)
+        Try
+            Dim f = k.AbrirMateriales(iso)
+            f.RadioButton34.Checked = False
+            f.RadioButton34.Checked = True
+            Esperar()
+            CType(f.Panel13.Controls(u1 & "_union_"), CheckBox).Checked = True
+            f.RadioButton44.Checked = True
+            f.RadioButton49.Checked = True
+            f.GroupBox10.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "WS").Checked = True
+            Mensajes.Clear()
+            f.Button48.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Assert.Equal(6D, CDec(f.tabla03.Rows.Cast(Of DataRow).Single()("largo1")))
+            Assert.Equal("WS", f.localizacion)
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J3_16_doble_clic_borra_la_eleccion()
+        Dim f = k.AbrirMateriales(k.NuevoIsometrico())
+        Dim rb = f.GroupBox40.Controls.OfType(Of RadioButton).First()
+        rb.Checked = True
+        Invocar(f, "groupbox40_DoubleClick", f.GroupBox40, EventArgs.Empty)
+        Assert.False(rb.Checked)
+        f.RadioButton44.Checked = True
+        Invocar(f, "RadioButton44_DoubleClick", f.RadioButton44, EventArgs.Empty)
+        Assert.False(f.RadioButton44.Checked)
+    End Sub
+End Class
