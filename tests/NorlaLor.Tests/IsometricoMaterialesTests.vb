@@ -28,6 +28,17 @@ Public Class IsometricoMaterialesTests
         Return elemento
     End Function
 
+    ''' <summary>
+    ''' The logos the workbooks take, where Mono's file streams read them: the program saves them through GDI+, which
+    ''' writes the Windows path (Documents\logo-….png) literally, not into the Documents folder.
+    ''' </summary>
+    Private Sub Logos()
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        For Each n In {"logo-solvirel.png", "logo-norravex.png"}
+            Using b As New Bitmap(4, 4) : b.Save(IO.Path.Combine(docs, n), Imaging.ImageFormat.Png) : End Using
+        Next
+    End Sub
+
     Private Function Pieza(elemento As Integer) As Integer
         Ejecutar("INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, usuario, fecha_alta) VALUES (@p0, 1, 6, 0, 0, @p1, Now())", elemento, k.empleado)
         Return CInt(Valor("SELECT MAX(id_despiece) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento))
@@ -123,9 +134,10 @@ Public Class IsometricoMaterialesTests
         k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
         f.DataGridView12.Rows(0).Cells("Nueva_pieza").Value = "2"
         f.DataGridView12.Rows(0).Cells("largo").Value = "2"
+        Mensajes.Clear()
         f.Button57.PerformClick()
         Esperar()
-        Assert.Empty(Mensajes)
+        Assert.Equal("", String.Join("|", Mensajes))
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0 AND largo = 2 AND cantidad = 2", elemento)))
     End Sub
 
@@ -157,7 +169,7 @@ Public Class IsometricoMaterialesTests
         Esperar()
         f.Panel13.Controls(u1 & "_mat1_").Text = CStr(pz)
         f.Panel13.Controls(u1 & "_mat2_").Text = CStr(pz)
-        CType(f.Panel13.Controls(u1 & "_union_"), CheckBox).Checked = True
+        ' a ticked joint is one already assigned: the unticked ones are saved
         Respuesta = MsgBoxResult.Yes
         f.Button46.PerformClick()
         Esperar()
@@ -174,9 +186,11 @@ Public Class IsometricoMaterialesTests
         f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
         f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
         f.Panel17.Controls.OfType(Of RadioButton).First().Checked = True
+        Logos()
+        Mensajes.Clear()
         f.Button48.PerformClick()
         Esperar()
-        Assert.Empty(Mensajes)
+        Assert.Equal("", String.Join("|", Mensajes))
         Assert.Equal("tubo", CStr(f.tabla03.Rows.Cast(Of DataRow).Single()("descripcion")))
     End Sub
 
@@ -184,7 +198,8 @@ Public Class IsometricoMaterialesTests
     Public Sub J3_15_imprimir_la_orden_de_fabricacion()
         Dim iso = k.NuevoIsometrico()
         Dim u1 = k.NuevaUnion(iso, "1")
-        Ejecutar("UPDATE gstpr_iso_union SET id_zona_trabajo = 2 WHERE id_union = @p0", u1)
+        Ejecutar("INSERT INTO gstpr_iso_spool (spool, id_isometrico) VALUES ('SP1', @p0)", iso)
+        Ejecutar("UPDATE gstpr_iso_union SET id_zona_trabajo = 2, spool = (SELECT MAX(id_spool) FROM gstpr_iso_spool WHERE id_isometrico = @p1) WHERE id_union = @p0", u1, iso)
         Dim lista, colada As Integer
         Dim elemento = ListaConElemento(iso, lista, colada)
         Dim pz = Pieza(elemento)
@@ -199,7 +214,8 @@ Public Class IsometricoMaterialesTests
             f.RadioButton49.Checked = True
             f.GroupBox10.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "WS").Checked = True
             Mensajes.Clear()
-            f.Button48.PerformClick()
+            Logos()
+        f.Button48.PerformClick()
             Esperar()
             Assert.Empty(Mensajes)
             Assert.Equal(6D, CDec(f.tabla03.Rows.Cast(Of DataRow).Single()("largo1")))
