@@ -5468,6 +5468,12 @@ CREATE TABLE IF NOT EXISTS gstpr_config_asignar_circuito (
   id_asignar_circuito INT NOT NULL AUTO_INCREMENT PRIMARY KEY, id_circuito INT NULL, cod_empleado INT NULL, id_departamento INT NULL,
   empleado_crear INT NULL, fecha_crear DATETIME NULL, empleado_modificar INT NULL, fecha_modificar DATETIME NULL
 ) DEFAULT CHARSET=utf8mb4;
+ALTER TABLE gstpr_config_asignar_isometrico CHANGE COLUMN IF EXISTS id_config_asignar_isometrico id_asignar_iso INT NOT NULL AUTO_INCREMENT,
+  ADD COLUMN IF NOT EXISTS cod_empleado INT NULL, ADD COLUMN IF NOT EXISTS id_departamento INT NULL, ADD COLUMN IF NOT EXISTS empleado_crear INT NULL,
+  ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL, ADD COLUMN IF NOT EXISTS empleado_modificar INT NULL, ADD COLUMN IF NOT EXISTS fecha_modificar DATETIME NULL;
+ALTER TABLE gstpr_config_asignar_circuito CHANGE COLUMN IF EXISTS id_config_asignar_circuito id_asignar_circuito INT NOT NULL AUTO_INCREMENT,
+  ADD COLUMN IF NOT EXISTS cod_empleado INT NULL, ADD COLUMN IF NOT EXISTS id_departamento INT NULL, ADD COLUMN IF NOT EXISTS empleado_crear INT NULL,
+  ADD COLUMN IF NOT EXISTS fecha_crear DATETIME NULL, ADD COLUMN IF NOT EXISTS empleado_modificar INT NULL, ADD COLUMN IF NOT EXISTS fecha_modificar DATETIME NULL;
 
 -- material lists
 CREATE TABLE IF NOT EXISTS gstpr_prod_list_listademateriales (

@@ -10,7 +10,99 @@ Public Class IsometricoMaterialesTests
     Private ReadOnly k As New IsometricoTests()
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If cargo <> 0 Then
+            Ejecutar("DELETE FROM gstpr_config_evento_organigrama WHERE id_config IN (SELECT id_config FROM gstpr_config_organigrama WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_config_asignar_isometrico WHERE id_isometrico IN (SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_config_asignar_circuito WHERE id_circuito IN (SELECT id_circuito FROM gstpr_calidad_circuitos WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & k.marca)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos IN (@p0, @p0 + 1, @p0 + 2)", cargo)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", jefe)
+        End If
         k.Dispose()
+    End Sub
+
+    Private cargo, jefe, evento As Integer
+
+    ''' <summary>
+    ''' An org chart of this asunto: cargos c, c+1 (production) and c+2 (quality), an event, and two employees: a boss
+    ''' (cargo c, production) and the test's employee in quality (cargo c+2).
+    ''' </summary>
+    Private Sub Organigrama()
+        cargo = 700000 + New Random().Next(0, 99990)
+        jefe = k.empleado + 1100000
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 98, 1), (@p0 + 1, @p2, 99, 1), (@p0 + 2, @p3, 99, 2)", cargo, "JEFE" & k.marca, "CARGO" & k.marca, "CAL" & k.marca)
+        Ejecutar("INSERT INTO gstpr_eventos_a_comunicar (eventos) VALUES (@p0)", "EV" & k.marca)
+        evento = CInt(Valor("SELECT MAX(id_eventos) FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & k.marca))
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', 'Pérez', @p1)", jefe, "Luis Pérez " & k.marca)
+        Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_asunto, id_cargo, superior, id_departamento) VALUES (@p0, @p1, @p2, 0, 1), (@p3, @p1, @p2 + 2, 0, 2)", jefe, k.asunto, cargo, k.empleado)
+    End Sub
+
+    <Fact>
+    Public Sub J4_1_organigramas_cargos_eventos_isometricos_y_circuitos()
+        Organigrama()
+        Dim iso = k.NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto) VALUES (@p0, @p1)", "C" & k.marca, k.asunto)
+        Dim circuito = CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", k.asunto))
+        Dim f = k.AbrirConfiguracion()
+        Assert.Contains("Luis Pérez " & k.marca, f.Panel18.Controls("label_" & jefe & "_Panel18").Text)
+        Assert.Contains("Ana García " & k.marca, f.Panel19.Controls("label_" & k.empleado & "_panel19").Text)
+        Assert.True(CType(f.Panel20.Controls("rbut_1_Panel20"), RadioButton).Checked)
+        Assert.NotNull(f.Panel21.Controls("rbut_" & cargo & "_Panel21"))
+        Assert.NotNull(f.Panel22.Controls("rbut_" & evento & "_Panel22"))
+        Assert.NotNull(f.Panel23.Controls("iso_" & iso))
+        Assert.NotNull(f.Panel24.Controls("circ_" & circuito))
+    End Sub
+
+    <Fact>
+    Public Sub J4_2_departamento_cargos_y_superiores()
+        Organigrama()
+        Dim f = k.AbrirConfiguracion()
+        Invocar(f.Panel20.Controls("rbut_2_Panel20"), "OnClick", EventArgs.Empty)
+        Assert.NotNull(f.Panel21.Controls("rbut_" & (cargo + 2) & "_Panel21"))
+        Assert.Null(f.Panel21.Controls("rbut_" & cargo & "_Panel21"))
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        Invocar(f.Panel21.Controls("rbut_" & (cargo + 1) & "_Panel21"), "OnClick", EventArgs.Empty)
+        Assert.Equal({jefe}, CType(f.ComboBox70.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("cod_empleado"))))
+    End Sub
+
+    <Fact>
+    Public Sub J4_4_J4_5_modificar_un_empleado_y_volver_a_verlo()
+        Organigrama()
+        Dim f = k.AbrirConfiguracion()
+        k.Elegir(f, f.ComboBox69, k.empleado, "ComboBox69_SelectedIndexChanged")
+        ' the saved configuration comes back: quality, cargo c+2
+        Assert.True(CType(f.Panel20.Controls("rbut_2_Panel20"), RadioButton).Checked)
+        Assert.True(CType(f.Panel21.Controls("rbut_" & (cargo + 2) & "_Panel21"), RadioButton).Checked)
+        ' moved to production under the boss, with the event
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        Invocar(f.Panel21.Controls("rbut_" & (cargo + 1) & "_Panel21"), "OnClick", EventArgs.Empty)
+        k.Poner(f.ComboBox70, jefe)
+        CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = True
+        Respuesta = MsgBoxResult.Yes
+        f.Button66.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha modificado el organigrama", Mensajes)
+        Dim fila = Filas("SELECT id_config, id_cargo, superior, id_departamento, empleado_modifica FROM gstpr_config_organigrama WHERE cod_empleado = @p0 AND id_asunto = @p1", k.empleado, k.asunto).Rows(0)
+        Assert.Equal(cargo + 1, CInt(fila("id_cargo")))
+        Assert.Equal(jefe, CInt(fila("superior")))
+        Assert.Equal(1, CInt(fila("id_departamento")))
+        Assert.Equal(1, CInt(Valor("SELECT comunicar FROM gstpr_config_evento_organigrama WHERE id_config = @p0 AND id_eventos = @p1", fila("id_config"), evento)))
+        Assert.NotNull(f.Panel18.Controls("label_" & k.empleado & "_Panel18"))
+        ' chosen again: the event is ticked from what was saved and the boss is the superior
+        CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = False
+        Invocar(f, "ComboBox69_SelectedIndexChanged", f.ComboBox69, EventArgs.Empty)
+        Assert.True(CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked)
+        Assert.Equal(jefe, CInt(f.ComboBox70.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub J4_8_marcar_un_isometrico_resalta_a_quien_lo_tiene()
+        Organigrama()
+        Dim iso = k.NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_config_asignar_isometrico (id_isometrico, cod_empleado, id_departamento) VALUES (@p0, @p1, 1)", iso, jefe)
+        Dim f = k.AbrirConfiguracion()
+        Invocar(f.Panel23.Controls("iso_" & iso), "OnClick", EventArgs.Empty)
+        Assert.Equal(Color.Yellow, f.Panel18.Controls("label_" & jefe & "_Panel18").BackColor)
     End Sub
 
     ''' <summary>A list of the isometric with one element (material of 6 Mts, a colada, 1 unit, requested) and its piece.</summary>
