@@ -351,7 +351,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     Private Sub TextBox66_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox66.Enter
         Dim proveedores As New Materiales_Produccion(Me._asunto, Me._auth_id, Me.id_cliente)
         ' The supplier list is fetched again each time the box gets focus.
-        Me.todosproveedores = proveedores.Getproveedores(48956)
+        Me.todosproveedores = proveedores.Getproveedores(Me._asunto)
         proveedores.Get_Listbox(Me.TextBox66, Me.todosproveedores)
     End Sub
 

@@ -212,7 +212,7 @@ Public Class IsometricoMaterialesTests
         Dim pz = Pieza(elemento)
         Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
         k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
-        Assert.Equal("6 Mts", f.Label203.Text.Replace(",00", ""))
+        Assert.Equal("6 Mts", f.Label203.Text.Replace(",000", ""))
         Assert.Equal(pz, CInt(f.DataGridView12.Rows(0).Cells("id_despiece").Value))
     End Sub
 
@@ -327,5 +327,159 @@ Public Class IsometricoMaterialesTests
         f.RadioButton44.Checked = True
         Invocar(f, "RadioButton44_DoubleClick", f.RadioButton44, EventArgs.Empty)
         Assert.False(f.RadioButton44.Checked)
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with this file and its Open button, as a user picks a file.</summary>
+    Private Sub ElegirFichero(ruta As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       Dim todos As New List(Of Control)
+                                       Dim pendientes As New Queue(Of Control)({d})
+                                       While pendientes.Count > 0
+                                           Dim c = pendientes.Dequeue()
+                                           todos.Add(c)
+                                           For Each h As Control In c.Controls : pendientes.Enqueue(h) : Next
+                                       End While
+                                       todos.OfType(Of ComboBox)().First(Function(c) c.GetType().Name = "ComboBox").Text = ruta
+                                       todos.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Abrir").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact(Skip:="Mono's open-file dialog is not answered by ElegirFichero yet: the test waits on it")>
+    Public Sub J1_5_subir_un_pdf_al_informe_por_SFTP()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & k.marca, k.asunto, "INF" & k.marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", k.asunto))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & k.marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 uno " & k.marca)
+        Dim f = k.AbrirEnsayos()
+        f.ComboBox54.SelectedValue = informe
+        ElegirFichero(pdf)
+        f.Button38.PerformClick()
+        Esperar()
+        Dim subida = Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)
+        Try
+            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
+            Assert.Equal(k.empleado, CInt(Valor("SELECT id_empleado_upload FROM uploads WHERE id = @p0", subida)))
+            Assert.Equal("%PDF-1.4 uno " & k.marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf"))
+        Finally
+            If Not IsDBNull(subida) Then
+                Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+                IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf")
+            End If
+            IO.File.Delete(pdf)
+        End Try
+    End Sub
+
+    Private Function AbrirSoportes() As Isometrico
+        Dim f = k.Abrir()
+        f.TabControl1.SelectedTab = f.TabPage15
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J5_12_la_rueda_amplia_y_reduce_la_imagen_del_soporte()
+        Dim f = AbrirSoportes()
+        f.PictureBox4.Width = 500
+        Dim alto = f.PictureBox4.Height
+        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+        Assert.Equal(560, f.PictureBox4.Width)
+        Assert.Equal(alto + CInt(alto * 120 / 1000), f.PictureBox4.Height)
+        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+        Assert.Equal(493, f.PictureBox4.Width)
+    End Sub
+
+    <Fact>
+    Public Sub J5_16_planilla_de_soporte()
+        Dim f = AbrirSoportes()
+        IO.Directory.CreateDirectory("C:/temporal")
+        For Each n In {"248783.png", "6.png"}
+            Using b As New Bitmap(4, 4) : b.Save("C:/temporal/" & n, Imaging.ImageFormat.Png) : End Using
+        Next
+        Using hoja As New Bitmap(1169, 827), g = Graphics.FromImage(hoja)
+            Dim area As New Rectangle(0, 0, 1169, 827)
+            Dim e As New Printing.PrintPageEventArgs(g, area, area, f.PrintDocument1.DefaultPageSettings)
+            Invocar(f, "planilla", f.PrintDocument1, e)
+            Assert.False(e.HasMorePages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J5_17_orden_de_prioridad_sube_y_baja()
+        Dim f = AbrirSoportes()
+        f.Orden_prioridad.SelectedIndex = 2
+        f.Button87.PerformClick()
+        Assert.Equal({"Isométrico", "Zona", "Tipo Soporte"}, f.Orden_prioridad.Items.Cast(Of String))
+        Assert.Equal(1, f.Orden_prioridad.SelectedIndex)
+        f.Orden_prioridad.SelectedIndex = 0
+        f.Button88.PerformClick()
+        Assert.Equal({"Zona", "Isométrico", "Tipo Soporte"}, f.Orden_prioridad.Items.Cast(Of String))
+    End Sub
+
+    <Fact(Skip:="Under Mono/Xvfb the clipboard text does not reach Clipboard.GetText in the handler")>
+    Public Sub J7_3_pegar_filas_en_el_catalogo()
+        Dim f = k.AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        Esperar()
+        Dim antes = f.DataGridView22.Rows.Count
+        Dim celdas = Enumerable.Range(0, f.DataGridView22.ColumnCount).Select(Function(i) If(i = 2, "Pegado " & k.marca, "")).ToArray()
+        Clipboard.SetText(String.Join(vbTab, celdas) & vbCrLf)
+        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(antes + 1, f.DataGridView22.Rows.Count)
+        Assert.Contains(f.DataGridView22.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value) = "Pegado " & k.marca)
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub J7_7_origen_cliente_oculta_las_listas_internas()
+        Dim f = k.AbrirMaterialesProduccion()
+        Dim cliente = {f.RadioButton76, f.RadioButton77}.Single(Function(r) r.Text = "Cliente")
+        Dim interna = {f.RadioButton76, f.RadioButton77}.Single(Function(r) r.Text <> "Cliente")
+        cliente.Checked = True
+        Assert.False(f.SplitContainer6.Visible)
+        interna.Checked = True
+        Assert.True(f.SplitContainer6.Visible)
+        Assert.Equal("Null", CStr(f.origenlistamateriales))
+    End Sub
+
+    <Fact>
+    Public Sub J7_8_candado_bloquea_y_desbloquea()
+        Dim f = k.AbrirMaterialesProduccion()
+        Dim inicial = f.bloqueo_acciones
+        f.Button108.PerformClick()
+        Assert.Equal(1 - inicial, f.bloqueo_acciones)
+        Assert.NotNull(f.Button108.BackgroundImage)
+        f.Button108.PerformClick()
+        Assert.Equal(inicial, f.bloqueo_acciones)
+    End Sub
+
+    <Fact>
+    Public Sub J7_9_proveedores_del_asunto()
+        Dim codigo = "P" & k.marca
+        Ejecutar("INSERT INTO murano.murano_Proveedores (CodigoEmpresa, CodigoProveedor, RazonSocial) VALUES (1001, @p0, @p1)", codigo, "Proveedor " & k.marca)
+        Ejecutar("INSERT INTO gstpr_prod_subc_albaranes (id_asunto, id_subcontratista) VALUES (@p0, @p1)", k.asunto, "2_" & codigo)
+        Try
+            Dim f = k.AbrirMaterialesProduccion()
+            Invocar(f, "TextBox66_Enter", f.TextBox66, EventArgs.Empty)
+            Dim lista = f.TextBox66.Parent.Controls.OfType(Of ListBox).Last()
+            Assert.Equal({"Proveedor " & k.marca}, lista.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_subc_albaranes WHERE id_asunto = @p0", k.asunto)
+            Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", codigo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J7_10_el_temporizador_apaga_el_aviso()
+        Dim f = k.AbrirMaterialesProduccion()
+        f.SplitContainer18.Panel2.BackColor = Color.Red
+        Invocar(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
+        Assert.Equal(Color.Transparent, f.SplitContainer18.Panel2.BackColor)
     End Sub
 End Class
