@@ -1,0 +1,485 @@
+Imports NorlaLor
+
+''' <summary>
+''' Isometrico's materials tab, org chart, supports and "Materiales y Producción" jobs not covered by IsometricoTests.
+''' The form is opened and the rows are made and removed by an IsometricoTests instance (its helpers).
+''' </summary>
+Public Class IsometricoMaterialesTests
+    Implements IDisposable
+
+    Private ReadOnly k As New IsometricoTests()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If cargo <> 0 Then
+            Ejecutar("DELETE FROM gstpr_config_evento_organigrama WHERE id_config IN (SELECT id_config FROM gstpr_config_organigrama WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_config_asignar_isometrico WHERE id_isometrico IN (SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_config_asignar_circuito WHERE id_circuito IN (SELECT id_circuito FROM gstpr_calidad_circuitos WHERE id_asunto = @p0)", k.asunto)
+            Ejecutar("DELETE FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & k.marca)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos IN (@p0, @p0 + 1, @p0 + 2)", cargo)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", jefe)
+        End If
+        k.Dispose()
+    End Sub
+
+    Private cargo, jefe, evento As Integer
+
+    ''' <summary>
+    ''' An org chart of this asunto: cargos c, c+1 (production) and c+2 (quality), an event, and two employees: a boss
+    ''' (cargo c, production) and the test's employee in quality (cargo c+2).
+    ''' </summary>
+    Private Sub Organigrama()
+        cargo = 700000 + New Random().Next(0, 99990)
+        jefe = k.empleado + 1100000
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 98, 1), (@p0 + 1, @p2, 99, 1), (@p0 + 2, @p3, 99, 2)", cargo, "JEFE" & k.marca, "CARGO" & k.marca, "CAL" & k.marca)
+        Ejecutar("INSERT INTO gstpr_eventos_a_comunicar (eventos) VALUES (@p0)", "EV" & k.marca)
+        evento = CInt(Valor("SELECT MAX(id_eventos) FROM gstpr_eventos_a_comunicar WHERE eventos = @p0", "EV" & k.marca))
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', 'Pérez', @p1)", jefe, "Luis Pérez " & k.marca)
+        Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_asunto, id_cargo, superior, id_departamento) VALUES (@p0, @p1, @p2, 0, 1), (@p3, @p1, @p2 + 2, 0, 2)", jefe, k.asunto, cargo, k.empleado)
+    End Sub
+
+    <Fact>
+    Public Sub J4_1_organigramas_cargos_eventos_isometricos_y_circuitos()
+        Organigrama()
+        Dim iso = k.NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto) VALUES (@p0, @p1)", "C" & k.marca, k.asunto)
+        Dim circuito = CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", k.asunto))
+        Dim f = k.AbrirConfiguracion()
+        Assert.Contains("Luis Pérez " & k.marca, f.Panel18.Controls("label_" & jefe & "_Panel18").Text)
+        Assert.Contains("Ana García " & k.marca, f.Panel19.Controls("label_" & k.empleado & "_panel19").Text)
+        Assert.True(CType(f.Panel20.Controls("rbut_1_Panel20"), RadioButton).Checked)
+        Assert.NotNull(f.Panel21.Controls("rbut_" & cargo & "_Panel21"))
+        Assert.NotNull(f.Panel22.Controls("rbut_" & evento & "_Panel22"))
+        Assert.NotNull(f.Panel23.Controls("iso_" & iso))
+        Assert.NotNull(f.Panel24.Controls("circ_" & circuito))
+    End Sub
+
+    <Fact>
+    Public Sub J4_2_departamento_cargos_y_superiores()
+        Organigrama()
+        Dim f = k.AbrirConfiguracion()
+        Invocar(f.Panel20.Controls("rbut_2_Panel20"), "OnClick", EventArgs.Empty)
+        Assert.NotNull(f.Panel21.Controls("rbut_" & (cargo + 2) & "_Panel21"))
+        Assert.Null(f.Panel21.Controls("rbut_" & cargo & "_Panel21"))
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        Invocar(f.Panel21.Controls("rbut_" & (cargo + 1) & "_Panel21"), "OnClick", EventArgs.Empty)
+        Assert.Equal({jefe}, CType(f.ComboBox70.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("cod_empleado"))))
+    End Sub
+
+    <Fact>
+    Public Sub J4_4_J4_5_modificar_un_empleado_y_volver_a_verlo()
+        Organigrama()
+        Dim f = k.AbrirConfiguracion()
+        k.Elegir(f, f.ComboBox69, k.empleado, "ComboBox69_SelectedIndexChanged")
+        ' the saved configuration comes back: quality, cargo c+2
+        Assert.True(CType(f.Panel20.Controls("rbut_2_Panel20"), RadioButton).Checked)
+        Assert.True(CType(f.Panel21.Controls("rbut_" & (cargo + 2) & "_Panel21"), RadioButton).Checked)
+        ' moved to production under the boss, with the event
+        Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+        Invocar(f.Panel21.Controls("rbut_" & (cargo + 1) & "_Panel21"), "OnClick", EventArgs.Empty)
+        k.Poner(f.ComboBox70, jefe)
+        CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = True
+        Respuesta = MsgBoxResult.Yes
+        f.Button66.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha modificado el organigrama", Mensajes)
+        Dim fila = Filas("SELECT id_config, id_cargo, superior, id_departamento, empleado_modifica FROM gstpr_config_organigrama WHERE cod_empleado = @p0 AND id_asunto = @p1", k.empleado, k.asunto).Rows(0)
+        Assert.Equal(cargo + 1, CInt(fila("id_cargo")))
+        Assert.Equal(jefe, CInt(fila("superior")))
+        Assert.Equal(1, CInt(fila("id_departamento")))
+        Assert.Equal(1, CInt(Valor("SELECT comunicar FROM gstpr_config_evento_organigrama WHERE id_config = @p0 AND id_eventos = @p1", fila("id_config"), evento)))
+        Assert.NotNull(f.Panel18.Controls("label_" & k.empleado & "_Panel18"))
+        ' chosen again: the event is ticked from what was saved and the boss is the superior
+        CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked = False
+        Invocar(f, "ComboBox69_SelectedIndexChanged", f.ComboBox69, EventArgs.Empty)
+        Assert.True(CType(f.Panel22.Controls("rbut_" & evento & "_Panel22"), CheckBox).Checked)
+        Assert.Equal(jefe, CInt(f.ComboBox70.SelectedValue))
+    End Sub
+
+    <Fact>
+    Public Sub J4_8_marcar_un_isometrico_resalta_a_quien_lo_tiene()
+        Organigrama()
+        Dim iso = k.NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_config_asignar_isometrico (id_isometrico, cod_empleado, id_departamento) VALUES (@p0, @p1, 1)", iso, jefe)
+        Dim f = k.AbrirConfiguracion()
+        Invocar(f.Panel23.Controls("iso_" & iso), "OnClick", EventArgs.Empty)
+        Assert.Equal(Color.Yellow, f.Panel18.Controls("label_" & jefe & "_Panel18").BackColor)
+    End Sub
+
+    ''' <summary>A list of the isometric with one element (material of 6 Mts, a colada, 1 unit, requested) and its piece.</summary>
+    Private Function ListaConElemento(iso As Integer, ByRef lista As Integer, ByRef colada As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_isometrico) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "LISTA0" & k.marca, k.asunto, iso, "LISTA" & k.marca)
+        lista = CInt(Valor("SELECT MAX(id_lista_mat) FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", k.asunto))
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida) VALUES (@p0, 'tubo', @p1, 6, 'Mts')", "MC" & k.marca, k.cliente)
+        Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", k.cliente))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada) VALUES (@p0)", "COL" & k.marca)
+        colada = CInt(Valor("SELECT MAX(id_colada) FROM gstpr_calidad_coladas WHERE colada = @p0", "COL" & k.marca))
+        Ejecutar("INSERT INTO gstpr_calidad_coladas_asunto (id_colada, id_asunto) VALUES (@p0, @p1)", colada, k.asunto)
+        Ejecutar("INSERT INTO gstpr_prod_list_elementosdelalista (id_lista, id_material, cantidad, colada, fecha_limite) VALUES (@p0, @p1, 1, @p2, @p3)", lista, material, colada, Date.Today.AddDays(60))
+        Dim elemento = CInt(Valor("SELECT MAX(id_elementos_lista) FROM gstpr_prod_list_elementosdelalista WHERE id_lista = @p0", lista))
+        Ejecutar("INSERT INTO gstpr_prod_list_estadoselementos (id_elemento, id_estado, fecha) VALUES (@p0, 1, CURDATE())", elemento)
+        Return elemento
+    End Function
+
+    ''' <summary>
+    ''' The logos the workbooks take, where Mono's file streams read them: the program saves them through GDI+, which
+    ''' writes the Windows path (Documents\logo-….png) literally, not into the Documents folder.
+    ''' </summary>
+    Private Sub Logos()
+        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        For Each n In {"logo-solvirel.png", "logo-norravex.png"}
+            Using b As New Bitmap(4, 4) : b.Save(IO.Path.Combine(docs, n), Imaging.ImageFormat.Png) : End Using
+        Next
+    End Sub
+
+    Private Function Pieza(elemento As Integer) As Integer
+        Ejecutar("INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, usuario, fecha_alta) VALUES (@p0, 1, 6, 0, 0, @p1, Now())", elemento, k.empleado)
+        Return CInt(Valor("SELECT MAX(id_despiece) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento))
+    End Function
+
+    ''' <summary>The materials tab with the list chosen and one of the list views (RadioButton45/46/47).</summary>
+    Private Function AbrirLista(iso As Integer, lista As Integer, vista As Func(Of Isometrico, RadioButton)) As Isometrico
+        Dim f = k.AbrirMateriales(iso)
+        k.Elegir(f, f.ComboBox44, lista, "ComboBox44_SelectedIndexChanged")
+        Dim rb = vista(f)
+        rb.Checked = False
+        rb.Checked = True
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J3_5_modificar_un_elemento_de_la_lista()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton46)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        k.Poner(f.ComboBox50, colada)
+        f.NumericUpDown7.Value = 2
+        f.DateTimePicker12.Value = Date.Today.AddDays(10)
+        Mensajes.Clear()
+        f.Button40.PerformClick()
+        Esperar()
+        Assert.Contains("Se ha modificado el elemento de la lista de material", Mensajes)
+        Assert.True(f.DataGridView9.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub J3_6_anotar_la_recepcion_de_un_elemento()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton46)
+        Dim fila = f.DataGridView9.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = elemento)
+        f.DataGridView9.ClearSelection()
+        fila.Selected = True
+        f.RadioButton32.Checked = True
+        f.DateTimePicker13.Value = Date.Today.AddDays(5)
+        f.Button45.PerformClick()
+        Esperar()
+        Assert.Equal(Date.Today.AddDays(5), CDate(Valor("SELECT fecha FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0 AND id_estado = 4", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_7_vista_Despiece_lista_los_elementos_por_pieza()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        Assert.True(f.DataGridView13.Visible)
+        Assert.Contains(f.DataGridView13.Rows.Cast(Of DataGridViewRow), Function(r) Not IsDBNull(r.Cells(0).Value) AndAlso CInt(r.Cells(0).Value) = pz)
+        Assert.Contains(elemento, CType(f.ComboBox45.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo"))))
+    End Sub
+
+    <Fact>
+    Public Sub J3_8_doble_clic_en_un_elemento_sin_despiece_crea_su_pieza()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        Dim fila = f.DataGridView13.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(1).Value) = elemento)
+        Invocar(f, "DataGridView13_CellDoubleClick", f.DataGridView13, New DataGridViewCellEventArgs(2, fila.Index))
+        Esperar()
+        Assert.Equal(6D, CDec(Valor("SELECT largo FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_9_elegir_un_elemento_muestra_sus_piezas_disponibles()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        Assert.Equal("6 Mts", f.Label203.Text.Replace(",000", ""))
+        Assert.Equal(pz, CInt(f.DataGridView12.Rows(0).Cells("id_despiece").Value))
+    End Sub
+
+    <Fact>
+    Public Sub J3_10_guardar_un_plan_de_corte()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Pieza(elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        f.DataGridView12.Rows(0).Cells("Nueva_pieza").Value = "2"
+        f.DataGridView12.Rows(0).Cells("largo").Value = "2"
+        Mensajes.Clear()
+        f.Button57.PerformClick()
+        Esperar()
+        Assert.Equal("", String.Join("|", Mensajes))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0 AND largo = 2 AND cantidad = 2", elemento)))
+    End Sub
+
+    <Fact>
+    Public Sub J3_11_J3_13_panel_de_uniones_y_avance_del_isometrico()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        k.NuevaUnion(iso, "2")
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        Assert.NotNull(f.Panel13.Controls(u1 & "_union_"))
+        Assert.NotNull(f.Panel13.Controls(u1 & "_mat1_"))
+        Assert.Equal(2, f.Panel13.Controls.OfType(Of CheckBox).Count())
+        Assert.NotEmpty(f.DataGridView11.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow))
+    End Sub
+
+    <Fact>
+    Public Sub J3_12_asignar_piezas_a_una_union()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        f.Panel13.Controls(u1 & "_mat1_").Text = CStr(pz)
+        f.Panel13.Controls(u1 & "_mat2_").Text = CStr(pz)
+        ' a ticked joint is one already assigned: the unticked ones are saved
+        Respuesta = MsgBoxResult.Yes
+        f.Button46.PerformClick()
+        Esperar()
+        Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)))
+        Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
+    End Sub
+
+    <Fact>
+    Public Sub J3_14_imprimir_la_lista_de_materiales()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        ListaConElemento(iso, lista, colada)
+        Dim f = k.AbrirMateriales(iso)
+        f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
+        f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
+        f.Panel17.Controls.OfType(Of RadioButton).First().Checked = True
+        Logos()
+        Mensajes.Clear()
+        f.Button48.PerformClick()
+        Esperar()
+        Assert.Equal("", String.Join("|", Mensajes))
+        Assert.Equal("tubo", CStr(f.tabla03.Rows.Cast(Of DataRow).Single()("descripcion")))
+    End Sub
+
+    <Fact>
+    Public Sub J3_15_imprimir_la_orden_de_fabricacion()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_iso_spool (spool, id_isometrico) VALUES ('SP1', @p0)", iso)
+        Ejecutar("UPDATE gstpr_iso_union SET id_zona_trabajo = 2, spool = (SELECT MAX(id_spool) FROM gstpr_iso_spool WHERE id_isometrico = @p1) WHERE id_union = @p0", u1, iso)
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Ejecutar("INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2) VALUES (@p0, @p1, @p1)", u1, pz)
+        Try
+            Dim f = k.AbrirMateriales(iso)
+            f.RadioButton34.Checked = False
+            f.RadioButton34.Checked = True
+            Esperar()
+            CType(f.Panel13.Controls(u1 & "_union_"), CheckBox).Checked = True
+            f.RadioButton44.Checked = True
+            f.RadioButton49.Checked = True
+            f.GroupBox10.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "WS").Checked = True
+            Mensajes.Clear()
+            Logos()
+        f.Button48.PerformClick()
+            Esperar()
+            Assert.Empty(Mensajes)
+            Assert.Equal(6D, CDec(f.tabla03.Rows.Cast(Of DataRow).Single()("largo1")))
+            Assert.Equal("WS", f.localizacion)
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J3_16_doble_clic_borra_la_eleccion()
+        Dim f = k.AbrirMateriales(k.NuevoIsometrico())
+        Dim rb = f.GroupBox40.Controls.OfType(Of RadioButton).First()
+        rb.Checked = True
+        Invocar(f, "groupbox40_DoubleClick", f.GroupBox40, EventArgs.Empty)
+        Assert.False(rb.Checked)
+        f.RadioButton44.Checked = True
+        Invocar(f, "RadioButton44_DoubleClick", f.RadioButton44, EventArgs.Empty)
+        Assert.False(f.RadioButton44.Checked)
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with this file and its Open button, as a user picks a file.</summary>
+    Private Sub ElegirFichero(ruta As String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d.GetType().Name = "DialogForm" Then
+                                       t.Stop()
+                                       Dim todos As New List(Of Control)
+                                       Dim pendientes As New Queue(Of Control)({d})
+                                       While pendientes.Count > 0
+                                           Dim c = pendientes.Dequeue()
+                                           todos.Add(c)
+                                           For Each h As Control In c.Controls : pendientes.Enqueue(h) : Next
+                                       End While
+                                       todos.OfType(Of ComboBox)().First(Function(c) c.GetType().Name = "ComboBox").Text = ruta
+                                       todos.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Abrir").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact(Skip:="Mono's open-file dialog is not answered by ElegirFichero yet: the test waits on it")>
+    Public Sub J1_5_subir_un_pdf_al_informe_por_SFTP()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & k.marca, k.asunto, "INF" & k.marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", k.asunto))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & k.marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 uno " & k.marca)
+        Dim f = k.AbrirEnsayos()
+        f.ComboBox54.SelectedValue = informe
+        ElegirFichero(pdf)
+        f.Button38.PerformClick()
+        Esperar()
+        Dim subida = Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)
+        Try
+            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
+            Assert.Equal(k.empleado, CInt(Valor("SELECT id_empleado_upload FROM uploads WHERE id = @p0", subida)))
+            Assert.Equal("%PDF-1.4 uno " & k.marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf"))
+        Finally
+            If Not IsDBNull(subida) Then
+                Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+                IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf")
+            End If
+            IO.File.Delete(pdf)
+        End Try
+    End Sub
+
+    Private Function AbrirSoportes() As Isometrico
+        Dim f = k.Abrir()
+        f.TabControl1.SelectedTab = f.TabPage15
+        Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J5_12_la_rueda_amplia_y_reduce_la_imagen_del_soporte()
+        Dim f = AbrirSoportes()
+        f.PictureBox4.Width = 500
+        Dim alto = f.PictureBox4.Height
+        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+        Assert.Equal(560, f.PictureBox4.Width)
+        Assert.Equal(alto + CInt(alto * 120 / 1000), f.PictureBox4.Height)
+        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+        Assert.Equal(493, f.PictureBox4.Width)
+    End Sub
+
+    <Fact>
+    Public Sub J5_16_planilla_de_soporte()
+        Dim f = AbrirSoportes()
+        IO.Directory.CreateDirectory("C:/temporal")
+        For Each n In {"248783.png", "6.png"}
+            Using b As New Bitmap(4, 4) : b.Save("C:/temporal/" & n, Imaging.ImageFormat.Png) : End Using
+        Next
+        Using hoja As New Bitmap(1169, 827), g = Graphics.FromImage(hoja)
+            Dim area As New Rectangle(0, 0, 1169, 827)
+            Dim e As New Printing.PrintPageEventArgs(g, area, area, f.PrintDocument1.DefaultPageSettings)
+            Invocar(f, "planilla", f.PrintDocument1, e)
+            Assert.False(e.HasMorePages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J5_17_orden_de_prioridad_sube_y_baja()
+        Dim f = AbrirSoportes()
+        f.Orden_prioridad.SelectedIndex = 2
+        f.Button87.PerformClick()
+        Assert.Equal({"Isométrico", "Zona", "Tipo Soporte"}, f.Orden_prioridad.Items.Cast(Of String))
+        Assert.Equal(1, f.Orden_prioridad.SelectedIndex)
+        f.Orden_prioridad.SelectedIndex = 0
+        f.Button88.PerformClick()
+        Assert.Equal({"Zona", "Isométrico", "Tipo Soporte"}, f.Orden_prioridad.Items.Cast(Of String))
+    End Sub
+
+    <Fact(Skip:="Under Mono/Xvfb the clipboard text does not reach Clipboard.GetText in the handler")>
+    Public Sub J7_3_pegar_filas_en_el_catalogo()
+        Dim f = k.AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        Esperar()
+        Dim antes = f.DataGridView22.Rows.Count
+        Dim celdas = Enumerable.Range(0, f.DataGridView22.ColumnCount).Select(Function(i) If(i = 2, "Pegado " & k.marca, "")).ToArray()
+        Clipboard.SetText(String.Join(vbTab, celdas) & vbCrLf)
+        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(antes + 1, f.DataGridView22.Rows.Count)
+        Assert.Contains(f.DataGridView22.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value) = "Pegado " & k.marca)
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub J7_7_origen_cliente_oculta_las_listas_internas()
+        Dim f = k.AbrirMaterialesProduccion()
+        Dim cliente = {f.RadioButton76, f.RadioButton77}.Single(Function(r) r.Text = "Cliente")
+        Dim interna = {f.RadioButton76, f.RadioButton77}.Single(Function(r) r.Text <> "Cliente")
+        cliente.Checked = True
+        Assert.False(f.SplitContainer6.Visible)
+        interna.Checked = True
+        Assert.True(f.SplitContainer6.Visible)
+        Assert.Equal("Null", CStr(f.origenlistamateriales))
+    End Sub
+
+    <Fact>
+    Public Sub J7_8_candado_bloquea_y_desbloquea()
+        Dim f = k.AbrirMaterialesProduccion()
+        Dim inicial = f.bloqueo_acciones
+        f.Button108.PerformClick()
+        Assert.Equal(1 - inicial, f.bloqueo_acciones)
+        Assert.NotNull(f.Button108.BackgroundImage)
+        f.Button108.PerformClick()
+        Assert.Equal(inicial, f.bloqueo_acciones)
+    End Sub
+
+    <Fact>
+    Public Sub J7_9_proveedores_del_asunto()
+        Dim codigo = "P" & k.marca
+        Ejecutar("INSERT INTO murano.murano_Proveedores (CodigoEmpresa, CodigoProveedor, RazonSocial) VALUES (1001, @p0, @p1)", codigo, "Proveedor " & k.marca)
+        Ejecutar("INSERT INTO gstpr_prod_subc_albaranes (id_asunto, id_subcontratista) VALUES (@p0, @p1)", k.asunto, "2_" & codigo)
+        Try
+            Dim f = k.AbrirMaterialesProduccion()
+            Invocar(f, "TextBox66_Enter", f.TextBox66, EventArgs.Empty)
+            Dim lista = f.TextBox66.Parent.Controls.OfType(Of ListBox).Last()
+            Assert.Equal({"Proveedor " & k.marca}, lista.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_subc_albaranes WHERE id_asunto = @p0", k.asunto)
+            Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", codigo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J7_10_el_temporizador_apaga_el_aviso()
+        Dim f = k.AbrirMaterialesProduccion()
+        f.SplitContainer18.Panel2.BackColor = Color.Red
+        Invocar(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
+        Assert.Equal(Color.Transparent, f.SplitContainer18.Panel2.BackColor)
+    End Sub
+End Class
