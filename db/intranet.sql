@@ -3742,7 +3742,6 @@ ALTER TABLE gstpr_chkl_filtro_inferior ADD COLUMN IF NOT EXISTS campo_definicion
 -- ==== columns and keys that one section uses in a table another section creates first ====
 ALTER TABLE `gstpr_prod_tipo_actividad_cliente` ADD COLUMN IF NOT EXISTS `tipo_Actividad_cliente` varchar(255) NULL;
 ALTER TABLE `gstpr_prod_produccion` ADD COLUMN IF NOT EXISTS `nocturno` tinyint(4) NULL;
-ALTER TABLE `gstpr_config_asignar_isometrico` DROP COLUMN `id_config_asignar_isometrico`, ADD COLUMN `id_asignar_iso` int(11) NOT NULL AUTO_INCREMENT PRIMARY KEY FIRST;
 ALTER TABLE `gstpr_config_asignar_isometrico` ADD COLUMN IF NOT EXISTS `cod_empleado` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_isometrico` ADD COLUMN IF NOT EXISTS `id_departamento` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_isometrico` ADD COLUMN IF NOT EXISTS `empleado_crear` int(11) NULL;
@@ -3753,14 +3752,12 @@ ALTER TABLE `gstpr_iso_union` ADD COLUMN IF NOT EXISTS `observaciones` text NULL
 ALTER TABLE `gstpr_calidad_resultados_ensayos` ADD COLUMN IF NOT EXISTS `sector` varchar(50) NULL;
 ALTER TABLE `historico_contratos` ADD COLUMN IF NOT EXISTS `id` int(11) NULL; -- key in another section: ['id_historico_contrato']
 ALTER TABLE `gstpr_prod_list_asignacionmateriales` ADD COLUMN IF NOT EXISTS `id_asignacion` int(11) NULL; -- key in another section: ['id_asign_materiales']
-ALTER TABLE `gstpr_config_asignar_circuito` DROP COLUMN `id_config_asignar_circuito`, ADD COLUMN `id_asignar_circuito` int(11) NOT NULL AUTO_INCREMENT PRIMARY KEY FIRST;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `cod_empleado` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `id_departamento` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `empleado_crear` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `fecha_crear` datetime NULL;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `empleado_modificar` int(11) NULL;
 ALTER TABLE `gstpr_config_asignar_circuito` ADD COLUMN IF NOT EXISTS `fecha_modificar` datetime NULL;
-ALTER TABLE `gstpr_iso_repeticion_ensayos` DROP COLUMN `id_repeticion_ensayo`, ADD COLUMN `id_repeticion` int(11) NOT NULL AUTO_INCREMENT PRIMARY KEY FIRST;
 ALTER TABLE `desglose_picaje` MODIFY `horas` DECIMAL(12,2) NULL;
 ALTER TABLE `gstpr_calidad_coeficientes_equivalentes` MODIFY `coeficiente` DECIMAL(10,4) NULL;
 ALTER TABLE `gstpr_iso_diametros` MODIFY `diametro_centesimal` DECIMAL(10,3) NULL;

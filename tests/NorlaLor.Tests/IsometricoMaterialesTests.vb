@@ -351,31 +351,6 @@ Public Class IsometricoMaterialesTests
         t.Start()
     End Sub
 
-    <Fact(Skip:="Mono's open-file dialog is not answered by ElegirFichero yet: the test waits on it")>
-    Public Sub J1_5_subir_un_pdf_al_informe_por_SFTP()
-        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & k.marca, k.asunto, "INF" & k.marca)
-        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", k.asunto))
-        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & k.marca & ".pdf")
-        IO.File.WriteAllText(pdf, "%PDF-1.4 uno " & k.marca)
-        Dim f = k.AbrirEnsayos()
-        f.ComboBox54.SelectedValue = informe
-        ElegirFichero(pdf)
-        f.Button38.PerformClick()
-        Esperar()
-        Dim subida = Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)
-        Try
-            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
-            Assert.Equal(k.empleado, CInt(Valor("SELECT id_empleado_upload FROM uploads WHERE id = @p0", subida)))
-            Assert.Equal("%PDF-1.4 uno " & k.marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf"))
-        Finally
-            If Not IsDBNull(subida) Then
-                Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
-                IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & CInt(subida) & ".pdf")
-            End If
-            IO.File.Delete(pdf)
-        End Try
-    End Sub
-
     Private Function AbrirSoportes() As Isometrico
         Dim f = k.Abrir()
         f.TabControl1.SelectedTab = f.TabPage15
@@ -420,20 +395,6 @@ Public Class IsometricoMaterialesTests
         f.Orden_prioridad.SelectedIndex = 0
         f.Button88.PerformClick()
         Assert.Equal({"Zona", "Isométrico", "Tipo Soporte"}, f.Orden_prioridad.Items.Cast(Of String))
-    End Sub
-
-    <Fact(Skip:="Under Mono/Xvfb the clipboard text does not reach Clipboard.GetText in the handler")>
-    Public Sub J7_3_pegar_filas_en_el_catalogo()
-        Dim f = k.AbrirMaterialesProduccion()
-        f.Button100.PerformClick()
-        Esperar()
-        Dim antes = f.DataGridView22.Rows.Count
-        Dim celdas = Enumerable.Range(0, f.DataGridView22.ColumnCount).Select(Function(i) If(i = 2, "Pegado " & k.marca, "")).ToArray()
-        Clipboard.SetText(String.Join(vbTab, celdas) & vbCrLf)
-        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
-        Assert.Equal(antes + 1, f.DataGridView22.Rows.Count)
-        Assert.Contains(f.DataGridView22.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(2).Value) = "Pegado " & k.marca)
-        Assert.Empty(Mensajes)
     End Sub
 
     <Fact>
