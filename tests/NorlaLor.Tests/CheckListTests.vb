@@ -63,12 +63,6 @@ Public Class CheckListTests
         Return f
     End Function
 
-    ''' <summary>Selects an item as a user pick does (from no selection, so the change is raised).</summary>
-    Private Sub Elige(cb As ComboBox, valor As Integer)
-        cb.SelectedIndex = -1
-        cb.SelectedValue = valor
-    End Sub
-
     Private Function Vivos(sql As String, ParamArray v() As Object) As String()
         Return Filas(sql, v).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
     End Function

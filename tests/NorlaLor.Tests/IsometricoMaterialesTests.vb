@@ -329,28 +329,6 @@ Public Class IsometricoMaterialesTests
         Assert.False(f.RadioButton44.Checked)
     End Sub
 
-    ''' <summary>Answers the next open-file dialog with this file and its Open button, as a user picks a file.</summary>
-    Private Sub ElegirFichero(ruta As String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If d.GetType().Name = "DialogForm" Then
-                                       t.Stop()
-                                       Dim todos As New List(Of Control)
-                                       Dim pendientes As New Queue(Of Control)({d})
-                                       While pendientes.Count > 0
-                                           Dim c = pendientes.Dequeue()
-                                           todos.Add(c)
-                                           For Each h As Control In c.Controls : pendientes.Enqueue(h) : Next
-                                       End While
-                                       todos.OfType(Of ComboBox)().First(Function(c) c.GetType().Name = "ComboBox").Text = ruta
-                                       todos.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Abrir").PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Function AbrirSoportes() As Isometrico
         Dim f = k.Abrir()
         f.TabControl1.SelectedTab = f.TabPage15

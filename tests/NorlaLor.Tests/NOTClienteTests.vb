@@ -61,12 +61,6 @@ Public Class NOTClienteTests
         Invocar(f, "ComboBox5_1_LostFocus", f.ComboBox5_1, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Selects an item as a user pick does (from no selection, so the box shows its text).</summary>
-    Private Sub Elige(cb As ComboBox, valor As Integer)
-        cb.SelectedIndex = -1
-        cb.SelectedValue = valor
-    End Sub
-
     <Fact>
     Public Sub N1_abre_con_los_datos_del_asunto_y_las_listas()
         Dim f = Abrir()

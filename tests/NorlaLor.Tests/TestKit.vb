@@ -41,6 +41,13 @@ Public Module TestKit
         Return f.Controls.OfType(Of Button)().Any(Function(b) b.DialogResult = r)
     End Function
 
+    ''' <summary>Selects a combo's item as a user pick does: from no selection, so Mono raises the change even when the
+    ''' item was already selected.</summary>
+    Public Sub Elige(cb As ComboBox, valor As Object)
+        cb.SelectedIndex = -1
+        cb.SelectedValue = valor
+    End Sub
+
     ''' <summary>Lets pending window messages and timers run for the given milliseconds.</summary>
     Public Sub Esperar(Optional ms As Integer = 200)
         Dim fin = DateTime.Now.AddMilliseconds(ms)

@@ -543,9 +543,7 @@ Public Class WeldingBookTests
             Invocar(f, "empleados1_tubero")
             Esperar(1500)
             Boton(f.TableLayoutPanel5, "btn_tubero_0").PerformClick()
-            Dim cb = Control(Of ComboBox)(f.TableLayoutPanel5, "cb1_produccion_tubero")
-            cb.SelectedIndex = -1 ' Mono raises no change when the only item, already selected, is chosen again
-            cb.SelectedValue = tubero
+            Elige(Control(Of ComboBox)(f.TableLayoutPanel5, "cb1_produccion_tubero"), tubero)
             Invocar(f, "guardar_produccion_union", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(1, 0))
             Esperar()
             Dim p = Filas("SELECT armado1, fecha_armado FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u).Rows(0)
