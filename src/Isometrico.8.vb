@@ -527,8 +527,6 @@ WHERE s.id_isometrico= " & ComboBox1.SelectedValue & " GROUP BY s.id_spool"
                 data.SelectCommand.Parameters.AddWithValue("@p" & palab, "%" & keywords(palab) & "%")
             Next
 
-            ' tabla14 is shared with buscar_carpeta, so a combo bound to it shows whichever of the
-            ' two searches ran last.
             tabla14.Clear()
             data.Fill(tabla14)
             'cerramos la conexion
@@ -585,12 +583,12 @@ WHERE s.id_isometrico= " & ComboBox1.SelectedValue & " GROUP BY s.id_spool"
                 data.SelectCommand.Parameters.AddWithValue("@p" & palab, "%" & keywords(palab) & "%")
             Next
 
-            tabla14.Clear()
-            data.Fill(tabla14)
+            tabla16.Clear()
+            data.Fill(tabla16)
             'cerramos la conexion
             cnx.cerrarConexion()
 
-            sender.DataSource = tabla14
+            sender.DataSource = tabla16
             sender.DisplayMember = "carpeta"
             sender.ValueMember = "id_carpeta"
 

@@ -716,6 +716,60 @@ Public Class IsometricoTests
         Assert.Equal(otra, CInt(Valor("SELECT remesa FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
     End Sub
 
+    <Fact>
+    Public Sub T3b_buscar_remesas_por_palabras()
+        Dim remesa = NuevaRemesa("AB-" & marca, New Date(2030, 2, 3))
+        NuevaRemesa("CD-" & marca, New Date(2030, 2, 4))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.Text = "AB " & marca
+        f.Button56.PerformClick()
+        Esperar()
+        Dim filas = CType(f.ComboBox22.DataSource, DataTable).Rows
+        Assert.Equal(1, filas.Count)
+        Assert.Equal(remesa, CInt(filas(0)("id_remesa")))
+    End Sub
+
+    <Fact>
+    Public Sub T3g_buscar_informes_y_carpetas_por_palabras()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p2), (@p1, @p2)", "AB-INF" & marca, "CD-INF" & marca, asunto)
+        Ejecutar("INSERT INTO gstpr_ubicacion_carpetas (carpeta, id_asunto, completa) VALUES (@p0, @p2, 0), (@p1, @p2, 0)", "AB-CARP" & marca, "CD-CARP" & marca, asunto)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE informe = @p0", "AB-INF" & marca))
+        Dim carpeta = CInt(Valor("SELECT id_carpeta FROM gstpr_ubicacion_carpetas WHERE carpeta = @p0", "AB-CARP" & marca))
+        Dim f = AbrirEnsayos()
+        f.ComboBox54.Text = "AB " & marca
+        f.Button58.PerformClick()
+        f.ComboBox14.Text = "AB " & marca
+        f.Button60.PerformClick()
+        Esperar()
+        Assert.Equal({informe}, CType(f.ComboBox54.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_informe"))).ToArray())
+        Assert.Equal({carpeta}, CType(f.ComboBox14.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_carpeta"))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub T3m_rechazar_el_ensayo_de_una_union()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "NOaceptado_16_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", union).Rows(0)
+        Assert.Equal(16, CInt(fila("id_ensayo")))
+        Assert.Equal(informe, CInt(fila("id_informe")))
+        Assert.Equal(0, CInt(fila("Resultado")))
+        Assert.Equal(linea, CInt(fila("id_linea_remesa")))
+        Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
+        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+        Assert.DoesNotContain(f.Panel4.Controls.OfType(Of CheckBox)(), Function(c) c.Name.StartsWith("NOaceptado_16_" & union & "_"))
+    End Sub
+
     Private Function AbrirProduccion(iso As Integer) As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage2
