@@ -1361,6 +1361,52 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub H7_filtrar_por_zona_el_panel_de_marcar_END()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET id_zona_trabajo = (SELECT id_zona_trabajo FROM gstpr_iso_zonas_trabajo WHERE zona_trabajo = IF(id_union = @p0, 'FW', 'WS')) WHERE id_isometrico = @p1", u1, iso)
+        Dim f = Seleccionar(AbrirEnsayos(), iso)
+        Dim uniones = Function() f.Panel3.Controls.OfType(Of CheckBox)().Where(Function(c) c.Name.EndsWith("_union_" & iso)).Select(Function(c) c.Name).ToArray()
+        Assert.Equal(2, uniones().Length)
+        f.RadioButton8.Checked = True
+        Elegir(f, f.ComboBox1, iso, "ComboBox1_SelectedIndexChanged")
+        Assert.Equal({"remesauni_" & u2 & "_union_" & iso}, uniones())
+        Assert.Equal("Desglose Isometrico WS", f.Label153.Text)
+    End Sub
+
+    <Fact>
+    Public Sub T6a_porcentajes_y_cuentas_de_un_END_por_linea()
+        Dim linea = NuevaLinea()
+        Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end) VALUES (@p0, 1)", "MAT" & marca)
+        Dim iso = NuevoIsometrico()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim u3 = NuevaUnion(iso, "3")
+        Ejecutar("UPDATE gstpr_iso_union SET id_material = (SELECT id_material FROM gstpr_iso_material WHERE material = @p0) WHERE id_isometrico = @p1", "MAT" & marca, iso)
+        Ejecutar("INSERT INTO gstpr_calidad_porcentajes_end (id_tipo_union, id_material_porcentaje_end, porcentaje, id_asunto, id_obra_generica, id_tipoensayo) VALUES (1, 1, 50, @p0, @p1, 1)", asunto, obra)
+        Dim remesa = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
+        Dim hecha = NuevaLinea(remesa, iso, u1, 1)
+        NuevaLinea(remesa, iso, u2, 1)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_union, Resultado, id_linea_remesa) VALUES (1, @p0, 1, @p1)", u1, hecha)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage6
+        Esperar()
+        f.RadioButton55.Checked = True
+        Elegir(f, f.ComboBox39, linea, "ComboBox39_SelectedIndexChanged")
+        f.RadioButton33_1.Checked = True
+        Esperar()
+        Assert.Equal("50", f.AC_1.Text)
+        Assert.Equal("2 / 3", f.tb_AC_1.Text)
+        Assert.Equal("2 / 1", f.TextBox83_AC_1.Text)
+        Assert.Equal(Color.Red, f.TextBox83_AC_1.BackColor)
+        Dim amarillas = f.Panel1.Controls.OfType(Of CheckBox)().Where(Function(c) c.BackColor = Color.Yellow).Select(Function(c) c.Name).ToArray()
+        Assert.Equal({"ckbox_" & u1 & "_union_" & iso, "ckbox_" & u2 & "_union_" & iso}, amarillas)
+        Assert.NotNull(f.Panel1.Controls("ckbox_" & u3 & "_union_" & iso))
+    End Sub
+
+    <Fact>
     Public Sub J1_3_datos_de_produccion_de_una_union()
         Dim iso = NuevoIsometrico()
         Dim union = NuevaUnion(iso, "1")
