@@ -47,10 +47,10 @@ Partial Public Class Isometrico
                 Dim Filas As String() = System.Windows.Forms.Clipboard.GetText().Split(ControlChars.Cr)
                 For Each Linea As String In Filas
                     Dim Celdas As String() = Linea.Trim.Split(ControlChars.Tab)
-                    ' Lines whose cell count differs from the grid's column count are skipped
-                    ' without notice.
-                    If Celdas.Length = DataGridView22.ColumnCount Then
-                        DataGridView22.Rows.Add(Celdas)
+                    ' Lines whose cell count differs from the column count of the list the grid
+                    ' shows are skipped without notice.
+                    If Celdas.Length = todoslistaMateriales.Columns.Count Then
+                        todoslistaMateriales.Rows.Add(Celdas)
                     End If
                 Next
             Catch ex As Exception

@@ -421,4 +421,16 @@ Public Class IsometricoMaterialesTests
         Invocar(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
         Assert.Equal(Color.Transparent, f.SplitContainer18.Panel2.BackColor)
     End Sub
+
+    <Fact>
+    Public Sub J7_3_pegar_filas_en_el_catalogo()
+        Dim f = k.AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        Esperar()
+        Clipboard.SetText(String.Join(vbTab, {"0", "MC" & k.marca, "Pegado " & k.marca, k.cliente, "0", "Tuberia", 1, k.diametro, k.schedule, 1, 1, 6, "Mts"}) & vbCrLf)
+        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Contains(f.DataGridView22.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("Descripcion").Value) = "Pegado " & k.marca)
+    End Sub
 End Class
