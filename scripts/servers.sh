@@ -4,6 +4,7 @@
 #   slapd    :389   base dc=empresa,dc=example, test users uid=<name>,ou=people,dc=empresa,dc=example
 #   sshd     :222   SFTP users and folders that the code names
 #   SMTP     :587   STARTTLS + AUTH (checked against the LDAP users), each message kept in $MAILDIR/new
+#   CUPS     :631   a virtual PDF printer (cups-pdf queue `PDF`, the default destination) for the office printer
 # Shared by .ci/run and the README's start command. Safe to run again: a server already running is left as it is.
 # An existing `intranet` database is kept; `--reset` drops it and loads db/intranet.sql again.
 set -euo pipefail
@@ -27,6 +28,8 @@ command -v ldapwhoami >/dev/null || need+=(ldap-utils)
 /usr/bin/python3 -c 'import aiosmtpd' 2>/dev/null || need+=(python3-aiosmtpd)
 command -v openssl >/dev/null || need+=(openssl)
 command -v cert-sync >/dev/null || need+=(ca-certificates-mono)
+[ -x /usr/sbin/cupsd ] || need+=(cups)
+[ -x /usr/lib/cups/backend/cups-pdf ] || need+=(printer-driver-cups-pdf)
 if [ ${#need[@]} -gt 0 ]; then
   # slapd's own service (Debian's default directory) is not used: this script runs its own instance.
   echo "slapd slapd/no_configuration boolean true" | debconf-set-selections
@@ -150,3 +153,12 @@ if ! up 587; then
   for i in $(seq 1 30); do up 587 && break; sleep 0.5; done
 fi
 echo "servers: SMTP ready (127.0.0.1:587, mail kept in $MAILDIR/new)"
+
+# ---- Printer (CUPS with a cups-pdf queue, the default destination; Mono's printing reads it through libcups) ----
+if ! lpstat -r 2>/dev/null | grep -qx 'scheduler is running'; then
+  /usr/sbin/cupsd
+  for i in $(seq 1 30); do lpstat -r 2>/dev/null | grep -qx 'scheduler is running' && break; sleep 0.5; done
+fi
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpstat -d 2>/dev/null | grep -q ': PDF$' || lpadmin -d PDF
+echo "servers: CUPS ready (default printer PDF, cups-pdf)"

@@ -355,12 +355,23 @@ Public Class IsometricoMaterialesTests
         For Each n In {"248783.png", "6.png"}
             Using b As New Bitmap(4, 4) : b.Save("C:/temporal/" & n, Imaging.ImageFormat.Png) : End Using
         Next
-        Using hoja As New Bitmap(1169, 827), g = Graphics.FromImage(hoja)
-            Dim area As New Rectangle(0, 0, 1169, 827)
-            Dim e As New Printing.PrintPageEventArgs(g, area, area, f.PrintDocument1.DefaultPageSettings)
-            Invocar(f, "planilla", f.PrintDocument1, e)
-            Assert.False(e.HasMorePages)
+        ' the print dialog (local PDF printer) is accepted; the preview is closed once it has drawn its pages, kept here
+        Dim paginas As Printing.PreviewPageInfo() = Nothing, hoja As Bitmap = Nothing
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If d.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then CType(d.AcceptButton, Button).PerformClick()
+                                       If TypeOf d Is PrintPreviewDialog Then paginas = TryCast(CampoPrivado(CType(d, PrintPreviewDialog).PrintPreviewControl, "page_infos"), Printing.PreviewPageInfo())
+                                       If paginas IsNot Nothing AndAlso hoja Is Nothing Then hoja = New Bitmap(paginas.Single().Image) : d.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            f.Button82.PerformClick()
         End Using
+        Assert.Empty(Mensajes)
+        ' one page, landscape, with planilla's red box of the drawing number from (10, 10)
+        Assert.True(f.PrintPreviewDialog1.Document.DefaultPageSettings.Landscape)
+        Assert.Equal(Color.Red.ToArgb(), hoja.GetPixel(10, 10).ToArgb())
     End Sub
 
     <Fact>
