@@ -840,6 +840,31 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J1_5_subir_un_pdf_al_informe_por_SFTP()
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
+        Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        ' a folder of its own, with no pictures for the dialog to make thumbnails of (the temp folder has some)
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), marca)).FullName
+        Dim pdf = IO.Path.Combine(carpeta, "acta" & marca & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
+        Dim f = AbrirEnsayos()
+        f.ComboBox54.SelectedValue = informe
+        ElegirFicheroEnDialogo(f.OpenFileDialog1, pdf)
+        f.Button38.PerformClick()
+        Esperar()
+        Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
+        Try
+            Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_upload FROM uploads WHERE id = @p0 AND extension = 'pdf' AND id_tipo_fichero = 45", subida)))
+            Assert.Equal("%PDF-1.4 " & marca, IO.File.ReadAllText("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf"))
+            Assert.Contains("Los archivos seleccionados han sido subidos", Mensajes)
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf")
+            IO.Directory.Delete(carpeta, True)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A support picture where the program reads it: C:\temporal\ of the build folder. Under Mono the file streams read
     ''' it as C:/temporal/ (MONO_IOMAP) while Image.FromFile asks File.Exists for the literal name.
@@ -1023,6 +1048,33 @@ Public Class IsometricoTests
             If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 f.DialogResult = DialogResult.Cancel
                 f.Close()
+            End If
+        Next
+    End Sub
+
+    Private WithEvents elector As Timer
+    Private ficheroElegido As String
+
+    ''' <summary>
+    ''' Answers the program's next open-file dialog with OK and this file, as a user picks it in Mono's FileDialog (the
+    ''' owner of the dialog's form): its FileName set first, so that it opens in the file's folder, then the full path
+    ''' typed in its file-name box and its Open button clicked. The folder should hold no pictures: Mono's file view
+    ''' makes their thumbnails on a thread that fails once the dialog is closed, or hangs when it goes to another folder.
+    ''' </summary>
+    Private Sub ElegirFicheroEnDialogo(dialogo As FileDialog, ruta As String)
+        dialogo.FileName = ruta
+        ficheroElegido = ruta
+        elector = New Timer With {.Interval = 100}
+        elector.Start()
+    End Sub
+
+    Private Sub elector_Tick(sender As Object, e As EventArgs) Handles elector.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                elector.Stop()
+                Dim dialogo = CampoPrivado(f, "owner")
+                CType(CampoPrivado(dialogo, "fileNameComboBox"), ComboBox).Text = ficheroElegido
+                CType(CampoPrivado(dialogo, "openSaveButton"), Button).PerformClick()
             End If
         Next
     End Sub
@@ -1545,6 +1597,24 @@ Public Class IsometricoTests
         Finally
             For Each l In libros : IO.File.Delete(l) : Next
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub J2_3_el_alcance_lista_los_isometricos_o_los_circuitos_del_asunto()
+        Dim iso = NuevoIsometrico()
+        Dim circ = NuevoCircuito()
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage9
+        Esperar()
+        f.RB_isometrico.Checked = True
+        Dim filas = CType(CType(f.DataGridView2.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow)
+        Assert.Equal({iso}, filas.Select(Function(r) CInt(r("codigo"))))
+        Assert.Equal({"ISO-" & marca}, filas.Select(Function(r) CStr(r("nombre"))))
+        f.RB_circuito.Checked = True
+        filas = CType(CType(f.DataGridView2.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow)
+        Assert.Equal({"C0-" & marca, "C-" & marca}, filas.Select(Function(r) CStr(r("nombre"))))
+        Assert.Contains(circ, filas.Select(Function(r) CInt(r("codigo"))))
+        Assert.False(f.DataGridView2.Columns("codigo").Visible)
     End Sub
 
     <Fact>
