@@ -132,10 +132,10 @@ Partial Public Class ControlMateriales
                 ' or spaces left at the row ends.
                 For Each row As String In Clipboard.GetText.Split(ControlChars.CrLf)
                     Dim CellsText() As String = row.Trim.Split(ControlChars.Tab)
-                    ' A pasted row is added only if its tab-separated cell count equals the grid's
-                    ' column count. Other rows are skipped without a message.
-                    If CellsText.Length = DataGridView22.ColumnCount Then
-                        DataGridView22.Rows.Add(CellsText)
+                    ' A pasted row is added only if its tab-separated cell count equals the column
+                    ' count of the list the grid shows. Other rows are skipped without a message.
+                    If CellsText.Length = todoslistaMateriales.Columns.Count Then
+                        todoslistaMateriales.Rows.Add(CellsText)
                     End If
                 Next
             Catch ex As Exception

@@ -87,6 +87,10 @@ Public Class ControlMaterialesTests
         f.Button100.PerformClick()
         Assert.Equal(1, f.DataGridView22.Rows.Count)
         Assert.Equal(18, f.DataGridView22.Columns.Count)
+        ' Ctrl+V adds the copied rows (a line of the list's cells, tab-separated) to the catalogue shown
+        Clipboard.SetText(String.Join(vbTab, {"0", "MC-" & A, "Codo pegado", A, "0", "Accesorio", 1, A, A, 1, 1, 6, "Uds"}) & vbCrLf)
+        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(2, f.DataGridView22.Rows.Count)
         f.TextBox63.Text = "tubo"
         Assert.Equal(1, f.DataGridView22.Rows.Count)
         f.TextBox63.Text = "brida"

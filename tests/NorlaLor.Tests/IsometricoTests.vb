@@ -575,17 +575,23 @@ Public Class IsometricoTests
         Assert.Equal(10, CInt(Valor("SELECT porcentaje FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
     End Sub
 
-    <Fact>
-    Public Sub T6c_automarcado_de_uniones_por_linea()
+    ''' <summary>
+    ''' A line with an isometric whose joints 1..n are of a material of END class 1, where 50 % of the butt welds need
+    ''' RX ATT (test 1): the line, the isometric and its joints.
+    ''' </summary>
+    Private Function LineaConUniones(n As Integer) As (linea As Integer, iso As Integer, uniones As Integer())
         Dim linea = NuevaLinea()
         Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end) VALUES (@p0, 1)", "MAT" & marca)
-        Dim mat = CInt(Valor("SELECT id_material FROM gstpr_iso_material WHERE material = @p0", "MAT" & marca))
         Dim iso = NuevoIsometrico()
         Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
-        Dim u1 = NuevaUnion(iso, "1")
-        Dim u2 = NuevaUnion(iso, "2")
-        Ejecutar("UPDATE gstpr_iso_union SET id_material = @p0 WHERE id_isometrico = @p1", mat, iso)
+        Dim uniones = Enumerable.Range(1, n).Select(Function(i) NuevaUnion(iso, CStr(i))).ToArray()
+        Ejecutar("UPDATE gstpr_iso_union SET id_material = (SELECT id_material FROM gstpr_iso_material WHERE material = @p0) WHERE id_isometrico = @p1", "MAT" & marca, iso)
         Ejecutar("INSERT INTO gstpr_calidad_porcentajes_end (id_tipo_union, id_material_porcentaje_end, porcentaje, id_asunto, id_obra_generica, id_tipoensayo) VALUES (1, 1, 50, @p0, @p1, 1)", asunto, obra)
+        Return (linea, iso, uniones)
+    End Function
+
+    ''' <summary>Opens the END tab calculating by line, on this line, with RX ATT chosen.</summary>
+    Private Function AbrirENDPorLinea(linea As Integer) As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage6
         Esperar()
@@ -593,11 +599,18 @@ Public Class IsometricoTests
         Elegir(f, f.ComboBox39, linea, "ComboBox39_SelectedIndexChanged")
         f.RadioButton33_1.Checked = True
         Esperar()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub T6c_automarcado_de_uniones_por_linea()
+        Dim l = LineaConUniones(2)
+        Dim f = AbrirENDPorLinea(l.linea)
         Mensajes.Clear()
         f.Button22.PerformClick()
         Esperar()
         Dim remesa = CInt(Valor("SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa = @p0 AND id_asunto = @p1", "requerido ASUNTO " & marca, asunto))
-        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 1 AND requerida = '1' AND id_union IN (@p1, @p2)", remesa, u1, u2)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_datos_remesa WHERE remesa = @p0 AND id_tipo_ensayo = 1 AND requerida = '1' AND id_union IN (@p1, @p2)", remesa, l.uniones(0), l.uniones(1))))
     End Sub
 
     ''' <summary>A laboratory batch of this asunto (test date given) and its id.</summary>
@@ -659,11 +672,12 @@ Public Class IsometricoTests
     End Function
 
     <Fact>
-    Public Sub T3l_aceptar_el_ensayo_de_una_union()
+    Public Sub T3l_T3m_aceptar_un_ensayo_y_rechazar_otro()
         Dim iso = NuevoIsometrico()
-        Dim union = NuevaUnion(iso, "1")
+        Dim aceptada = NuevaUnion(iso, "1")
+        Dim rechazada = NuevaUnion(iso, "2")
         Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
-        Dim linea = NuevaLinea(remesa, iso, union, 16)
+        Dim lineas = {NuevaLinea(remesa, iso, aceptada, 16), NuevaLinea(remesa, iso, rechazada, 16)}
         Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
         Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
         Dim f = AbrirEnsayos()
@@ -671,15 +685,20 @@ Public Class IsometricoTests
         f.ComboBox54.SelectedValue = informe
         f.Button55.PerformClick()
         Esperar()
-        Invocar(CasillaDe(f.Panel4, "aceptado_16_" & union & "_"), "OnClick", EventArgs.Empty)
+        Invocar(CasillaDe(f.Panel4, "aceptado_16_" & aceptada & "_"), "OnClick", EventArgs.Empty)
         Esperar()
-        Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, liberado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", union).Rows(0)
-        Assert.Equal(16, CInt(fila("id_ensayo")))
-        Assert.Equal(informe, CInt(fila("id_informe")))
-        Assert.Equal(1, CInt(fila("Resultado")))
-        Assert.Equal(linea, CInt(fila("id_linea_remesa")))
-        Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
-        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
+        Invocar(CasillaDe(f.Panel4, "NOaceptado_16_" & rechazada & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        For Each caso In {(aceptada, lineas(0), 1), (rechazada, lineas(1), 0)}
+            Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", caso.Item1).Rows(0)
+            Assert.Equal(16, CInt(fila("id_ensayo")))
+            Assert.Equal(informe, CInt(fila("id_informe")))
+            Assert.Equal(caso.Item3, CInt(fila("Resultado")))
+            Assert.Equal(caso.Item2, CInt(fila("id_linea_remesa")))
+            Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
+            Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", caso.Item2)))
+        Next
+        Assert.DoesNotContain(f.Panel4.Controls.OfType(Of CheckBox)(), Function(c) c.Name.Contains("aceptado_16_"))
     End Sub
 
     <Fact>
@@ -717,57 +736,24 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
-    Public Sub T3b_buscar_remesas_por_palabras()
+    Public Sub T3b_T3g_buscar_remesas_informes_y_carpetas_por_palabras()
         Dim remesa = NuevaRemesa("AB-" & marca, New Date(2030, 2, 3))
         NuevaRemesa("CD-" & marca, New Date(2030, 2, 4))
-        Dim f = AbrirEnsayos()
-        f.ComboBox22.Text = "AB " & marca
-        f.Button56.PerformClick()
-        Esperar()
-        Dim filas = CType(f.ComboBox22.DataSource, DataTable).Rows
-        Assert.Equal(1, filas.Count)
-        Assert.Equal(remesa, CInt(filas(0)("id_remesa")))
-    End Sub
-
-    <Fact>
-    Public Sub T3g_buscar_informes_y_carpetas_por_palabras()
         Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p2), (@p1, @p2)", "AB-INF" & marca, "CD-INF" & marca, asunto)
         Ejecutar("INSERT INTO gstpr_ubicacion_carpetas (carpeta, id_asunto, completa) VALUES (@p0, @p2, 0), (@p1, @p2, 0)", "AB-CARP" & marca, "CD-CARP" & marca, asunto)
         Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE informe = @p0", "AB-INF" & marca))
         Dim carpeta = CInt(Valor("SELECT id_carpeta FROM gstpr_ubicacion_carpetas WHERE carpeta = @p0", "AB-CARP" & marca))
         Dim f = AbrirEnsayos()
+        f.ComboBox22.Text = "AB " & marca
+        f.Button56.PerformClick()
         f.ComboBox54.Text = "AB " & marca
         f.Button58.PerformClick()
         f.ComboBox14.Text = "AB " & marca
         f.Button60.PerformClick()
         Esperar()
+        Assert.Equal({remesa}, CType(f.ComboBox22.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_remesa"))).ToArray())
         Assert.Equal({informe}, CType(f.ComboBox54.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_informe"))).ToArray())
         Assert.Equal({carpeta}, CType(f.ComboBox14.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_carpeta"))).ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub T3m_rechazar_el_ensayo_de_una_union()
-        Dim iso = NuevoIsometrico()
-        Dim union = NuevaUnion(iso, "1")
-        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
-        Dim linea = NuevaLinea(remesa, iso, union, 16)
-        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
-        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
-        Dim f = AbrirEnsayos()
-        f.ComboBox22.SelectedValue = remesa
-        f.ComboBox54.SelectedValue = informe
-        f.Button55.PerformClick()
-        Esperar()
-        Invocar(CasillaDe(f.Panel4, "NOaceptado_16_" & union & "_"), "OnClick", EventArgs.Empty)
-        Esperar()
-        Dim fila = Filas("SELECT id_ensayo, id_informe, Resultado, id_linea_remesa, fecha_modificacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", union).Rows(0)
-        Assert.Equal(16, CInt(fila("id_ensayo")))
-        Assert.Equal(informe, CInt(fila("id_informe")))
-        Assert.Equal(0, CInt(fila("Resultado")))
-        Assert.Equal(linea, CInt(fila("id_linea_remesa")))
-        Assert.Equal(New Date(2030, 2, 3), CDate(fila("fecha_modificacion")))
-        Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_ensayo_union = @p0", linea)))
-        Assert.DoesNotContain(f.Panel4.Controls.OfType(Of CheckBox)(), Function(c) c.Name.StartsWith("NOaceptado_16_" & union & "_"))
     End Sub
 
     Private Function AbrirProduccion(iso As Integer) As Isometrico
@@ -898,13 +884,11 @@ Public Class IsometricoTests
     Public Sub J1_5_subir_un_pdf_al_informe_por_SFTP()
         Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
         Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
-        ' a folder of its own, with no pictures for the dialog to make thumbnails of (the temp folder has some)
-        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), marca)).FullName
-        Dim pdf = IO.Path.Combine(carpeta, "acta" & marca & ".pdf")
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "acta" & marca & ".pdf")
         IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
         Dim f = AbrirEnsayos()
         f.ComboBox54.SelectedValue = informe
-        ElegirFicheroEnDialogo(f.OpenFileDialog1, pdf)
+        WeldingBookTests.ElegirFichero(pdf)
         f.Button38.PerformClick()
         Esperar()
         Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
@@ -915,7 +899,7 @@ Public Class IsometricoTests
         Finally
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
             IO.File.Delete("/var/www/html/portal/uploads/ficheros/" & subida & ".pdf")
-            IO.Directory.Delete(carpeta, True)
+            IO.File.Delete(pdf)
         End Try
     End Sub
 
@@ -1102,33 +1086,6 @@ Public Class IsometricoTests
             If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                 f.DialogResult = DialogResult.Cancel
                 f.Close()
-            End If
-        Next
-    End Sub
-
-    Private WithEvents elector As Timer
-    Private ficheroElegido As String
-
-    ''' <summary>
-    ''' Answers the program's next open-file dialog with OK and this file, as a user picks it in Mono's FileDialog (the
-    ''' owner of the dialog's form): its FileName set first, so that it opens in the file's folder, then the full path
-    ''' typed in its file-name box and its Open button clicked. The folder should hold no pictures: Mono's file view
-    ''' makes their thumbnails on a thread that fails once the dialog is closed, or hangs when it goes to another folder.
-    ''' </summary>
-    Private Sub ElegirFicheroEnDialogo(dialogo As FileDialog, ruta As String)
-        dialogo.FileName = ruta
-        ficheroElegido = ruta
-        elector = New Timer With {.Interval = 100}
-        elector.Start()
-    End Sub
-
-    Private Sub elector_Tick(sender As Object, e As EventArgs) Handles elector.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                elector.Stop()
-                Dim dialogo = CampoPrivado(f, "owner")
-                CType(CampoPrivado(dialogo, "fileNameComboBox"), ComboBox).Text = ficheroElegido
-                CType(CampoPrivado(dialogo, "openSaveButton"), Button).PerformClick()
             End If
         Next
     End Sub
@@ -1483,26 +1440,13 @@ Public Class IsometricoTests
 
     <Fact>
     Public Sub T6a_porcentajes_y_cuentas_de_un_END_por_linea()
-        Dim linea = NuevaLinea()
-        Ejecutar("INSERT INTO gstpr_iso_material (material, id_material_end) VALUES (@p0, 1)", "MAT" & marca)
-        Dim iso = NuevoIsometrico()
-        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
-        Dim u1 = NuevaUnion(iso, "1")
-        Dim u2 = NuevaUnion(iso, "2")
-        Dim u3 = NuevaUnion(iso, "3")
-        Ejecutar("UPDATE gstpr_iso_union SET id_material = (SELECT id_material FROM gstpr_iso_material WHERE material = @p0) WHERE id_isometrico = @p1", "MAT" & marca, iso)
-        Ejecutar("INSERT INTO gstpr_calidad_porcentajes_end (id_tipo_union, id_material_porcentaje_end, porcentaje, id_asunto, id_obra_generica, id_tipoensayo) VALUES (1, 1, 50, @p0, @p1, 1)", asunto, obra)
+        Dim l = LineaConUniones(3)
+        Dim iso = l.iso, u1 = l.uniones(0), u2 = l.uniones(1), u3 = l.uniones(2)
         Dim remesa = NuevaRemesa("requerido ASUNTO " & marca, New Date(2030, 1, 1))
         Dim hecha = NuevaLinea(remesa, iso, u1, 1)
         NuevaLinea(remesa, iso, u2, 1)
         Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_union, Resultado, id_linea_remesa) VALUES (1, @p0, 1, @p1)", u1, hecha)
-        Dim f = Abrir()
-        f.TabControl1.SelectedTab = f.TabPage6
-        Esperar()
-        f.RadioButton55.Checked = True
-        Elegir(f, f.ComboBox39, linea, "ComboBox39_SelectedIndexChanged")
-        f.RadioButton33_1.Checked = True
-        Esperar()
+        Dim f = AbrirENDPorLinea(l.linea)
         Assert.Equal("50", f.AC_1.Text)
         Assert.Equal("2 / 3", f.tb_AC_1.Text)
         Assert.Equal("2 / 1", f.TextBox83_AC_1.Text)
