@@ -672,7 +672,7 @@ Public Class IsometricoTests
     End Function
 
     <Fact>
-    Public Sub T3l_T3m_aceptar_un_ensayo_y_rechazar_otro()
+    Public Sub T3d_T3l_T3m_ver_la_remesa_aceptar_un_ensayo_y_rechazar_otro()
         Dim iso = NuevoIsometrico()
         Dim aceptada = NuevaUnion(iso, "1")
         Dim rechazada = NuevaUnion(iso, "2")
