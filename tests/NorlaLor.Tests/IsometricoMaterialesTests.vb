@@ -66,6 +66,18 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J4_6_doble_clic_en_Eventos_marca_y_desmarca_todos()
+        Organigrama()
+        Dim f = k.AbrirConfiguracion()
+        Dim casillas = f.Panel22.Controls.OfType(Of CheckBox)().ToList()
+        Assert.Contains(f.Panel22.Controls("rbut_" & evento & "_Panel22"), casillas)
+        Invocar(f, "Label209_DoubleClick", f.Label209, EventArgs.Empty)
+        Assert.All(casillas, Sub(c) Assert.True(c.Checked))
+        Invocar(f, "Label209_DoubleClick", f.Label209, EventArgs.Empty)
+        Assert.All(casillas, Sub(c) Assert.False(c.Checked))
+    End Sub
+
+    <Fact>
     Public Sub J4_4_J4_5_modificar_un_empleado_y_volver_a_verlo()
         Organigrama()
         Dim f = k.AbrirConfiguracion()

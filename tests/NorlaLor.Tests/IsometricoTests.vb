@@ -756,6 +756,30 @@ Public Class IsometricoTests
         Assert.Equal({carpeta}, CType(f.ComboBox14.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("id_carpeta"))).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub T3j_desglose_de_un_informe_con_un_ensayo_aceptado_y_otro_rechazado()
+        Dim iso = NuevoIsometrico()
+        Dim aceptada = NuevaUnion(iso, "1")
+        Dim rechazada = NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto, fecha) VALUES (@p0, @p1, @p2)", "INF" & marca, asunto, New Date(2030, 2, 3))
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_informe, id_union, Resultado, liberado, sector) VALUES (16, @p0, @p1, 1, 1, NULL), (1, @p0, @p2, 0, 0, @p3)",
+                 informe, aceptada, rechazada, "S1")
+        Dim f = AbrirEnsayos()
+        Elige(f.ComboBox54, informe)
+        f.Button12.PerformClick()
+        Esperar()
+        Assert.Same(f.TabPage8, f.TabControl2.SelectedTab)
+        For Each caso In {(aceptada, 16, True), (rechazada, 1, False)}
+            Dim a = CasillaDe(f.Panel4, "aceptado_" & caso.Item2 & "_" & caso.Item1 & "_")
+            Dim na = CasillaDe(f.Panel4, "NOaceptado_" & caso.Item2 & "_" & caso.Item1 & "_")
+            Assert.Equal(caso.Item3, a.Checked)
+            Assert.Equal(Not caso.Item3, na.Checked)
+            Assert.False(a.Enabled OrElse na.Enabled)
+        Next
+        Assert.Equal({"     S1(N/A)"}, f.Panel4.Controls.OfType(Of Label)().Where(Function(l) l.Name.StartsWith("etiqueta_")).Select(Function(l) l.Text).ToArray())
+    End Sub
+
     Private Function AbrirProduccion(iso As Integer) As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage2
