@@ -339,7 +339,7 @@ Partial Public Class Isometrico
     ''' Lower loads that revision and shows a warning; with a maximum of 3, entering 2 loads
     ''' revision 2 and the label reads "(3)". Higher shows an error and puts the maximum back.
     ''' </summary>
-    Private Sub NumericUpDown3_TextChanged(sender As NumericUpDown, e As EventArgs) Handles NumericUpDown3.TextChanged
+    Private Sub NumericUpDown3_TextChanged(sender As Object, e As EventArgs) Handles NumericUpDown3.TextChanged
         Dim consultas_soportes As New Consultas_soportes(_asunto, _auth_id, id_cliente)
         Dim _id_diametro_ppal As Integer
         'Todos los datos del conjunto

@@ -1073,6 +1073,117 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Adds to the catalogue one element of the standard support (variant ids("variante")): two units of a 2,5 kg/m
+    ''' profile with variables L and H. Its type id picks the weight formula, and 1-8 and 11 weigh a bar.
+    ''' </summary>
+    Private Sub ElementoDeSoporte(ids As Dictionary(Of String, Integer))
+        ids("tipo") = {1, 2, 3, 4, 5, 6, 7, 8, 11}.First(Function(n) Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_ing_tipos_elementos_soportes WHERE id_tipo_elemento = @p0", n)) = 0)
+        Ejecutar("INSERT INTO gstpr_iso_ing_tipos_elementos_soportes (id_tipo_elemento, tipo_elemento) VALUES (@p0, @p1)", ids("tipo"), "BARRA" & marca)
+        Ejecutar("INSERT INTO gstpr_iso_ing_variables_elementos_soporte (nombre_variable, id_tipo_elemento) VALUES ('L', @p0), ('H', @p0)", ids("tipo"))
+        ids("L") = CInt(Valor("SELECT MIN(id_variable) FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", ids("tipo")))
+        ids("H") = CInt(Valor("SELECT MAX(id_variable) FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", ids("tipo")))
+        Ejecutar("INSERT INTO gstpr_iso_ing_prontuario (definicion, elemento, peso_G_Kg_m) VALUES (@p0, @p1, 2.5)", "UPN80 " & marca, ids("tipo"))
+        ids("prontuario") = CInt(Valor("SELECT MAX(id_prontuario) FROM gstpr_iso_ing_prontuario WHERE definicion = @p0", "UPN80 " & marca))
+        Ejecutar("INSERT INTO gstpr_iso_ing_elementos_soporte (id_soporte_standart, id_variante, id_tipo_elemento, unidades) VALUES (@p0, @p1, @p2, 2)", ids("soporte"), ids("variante"), ids("tipo"))
+        ids("elemento") = CInt(Valor("SELECT MAX(id_elemento_soporte) FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0", ids("soporte")))
+    End Sub
+
+    Private Sub BorrarElementoDeSoporte(ids As Dictionary(Of String, Integer))
+        Ejecutar("DELETE FROM gstpr_iso_sop_datos_soportes_proyecto WHERE id_elemento = @p0", ids("elemento"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_elementos_soporte WHERE id_elemento_soporte = @p0", ids("elemento"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE id_prontuario = @p0", ids("prontuario"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", ids("tipo"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_tipos_elementos_soportes WHERE id_tipo_elemento = @p0", ids("tipo"))
+        BorrarCatalogoSoportes(ids)
+    End Sub
+
+    ''' <summary>
+    ''' Stores revision n of the project support "SOP"+marca of an isometric as Button76 does: the support row and one
+    ''' value row per variable of the element (L and H, with the element's weight). Returns its id.
+    ''' </summary>
+    Private Function RevisionDeSoporte(ids As Dictionary(Of String, Integer), iso As Integer, n As Integer, variante As Integer, delegacion As Integer, largo As Decimal, alto As Decimal, peso As Decimal) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, id_delegacion, peso) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                 "SOP" & marca, iso, n, ids("soporte"), variante, diametro, delegacion, peso)
+        Dim id = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 AND revision_del_soporte = @p1", "SOP" & marca, n))
+        Ejecutar("INSERT INTO gstpr_iso_sop_datos_soportes_proyecto (id_soporte_proyecto, id_elemento, id_prontuario, id_variable, valor_variable, unidades, peso) VALUES (@p0, @p1, @p2, @p3, @p4, 2, @p7), (@p0, @p1, @p2, @p5, @p6, 2, @p7)",
+                 id, ids("elemento"), ids("prontuario"), ids("L"), largo, ids("H"), alto, peso)
+        Return id
+    End Function
+
+    ''' <summary>A box of the element drawn in Panel28, by what follows "_TB_" in its name ("&lt;variable&gt;_L", "0_peso_"...).</summary>
+    Private Function CajaDelElemento(f As Isometrico, ids As Dictionary(Of String, Integer), campo As String) As TextBox
+        Return f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.StartsWith(ids("elemento") & "_TB_" & campo))
+    End Function
+
+    <Fact>
+    Public Sub J5_3_J5_4_elegir_un_soporte_de_proyecto_y_ver_su_revision_anterior()
+        Dim ids = CatalogoSoportes()
+        ElementoDeSoporte(ids)
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim variante0 = CInt(Valor("SELECT id_variante_soporte FROM gstpr_iso_ing_variante_soportes WHERE nombre = @p0", "V0" & marca))
+        Dim delegacion0 = CInt(Valor("SELECT id_delegacion FROM delegaciones WHERE delegacion = @p0", "ZD0" & marca))
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte) VALUES (@p0, @p1, 0)", "SOP0" & marca, iso)
+        Dim anterior = RevisionDeSoporte(ids, iso, 0, variante0, delegacion0, 200, 400, 3)
+        Dim ultima = RevisionDeSoporte(ids, iso, 1, ids("variante"), ids("delegacion"), 600, 400, 5)
+        Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET fecha_elimina = Now() WHERE id_soporte = @p0", anterior)
+        Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET id_codigo_union = @p0 WHERE id_soporte = @p1", union, ultima)
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = ultima
+            Esperar()
+            Assert.Equal(ids("soporte"), CInt(f.ComboBox78.SelectedValue))
+            Assert.Equal(ids("clase"), CInt(f.ComboBox81.SelectedValue))
+            Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
+            Assert.Equal(diametro, CInt(f.ComboBox83.SelectedValue))
+            Assert.Equal(ids("delegacion"), CInt(f.ComboBox85.SelectedValue))
+            Assert.Equal(union, CInt(f.ComboBox88.SelectedValue))
+            Assert.Equal("1", f.NumericUpDown3.Text)
+            Assert.Equal(600D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("5,00", f.TextBox59.Text)
+            Assert.False(f.Label260.Visible)
+            ' revision 0 typed in (under Mono the box's text does not reach its Value, so its arrows would step from 0):
+            ' the older values, and the warning that it is not the latest
+            f.NumericUpDown3.Text = "0"
+            Esperar()
+            Assert.True(f.Label260.Visible)
+            Assert.Equal("La revision seleccionada no es la última (1)", f.Label260.Text)
+            Assert.Equal(variante0, CInt(f.ComboBox84.SelectedValue))
+            Assert.Equal(delegacion0, CInt(f.ComboBox85.SelectedValue))
+            Assert.Equal(200D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("3,00", f.TextBox59.Text)
+            Assert.Empty(Mensajes)
+        Finally
+            BorrarElementoDeSoporte(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_6_cambiar_una_medida_recalcula_el_peso_del_elemento_y_el_total()
+        Dim ids = CatalogoSoportes()
+        ElementoDeSoporte(ids)
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte) VALUES (@p0, @p1, 0)", "SOP0" & marca, iso)
+        Dim soporte = RevisionDeSoporte(ids, iso, 0, ids("variante"), ids("delegacion"), 600, 400, 5)
+        Try
+            Dim f = AbrirSoportes(iso)
+            f.ComboBox92.SelectedValue = soporte
+            Esperar()
+            Dim caja = CajaDelElemento(f, ids, ids("L") & "_L")
+            Assert.False(caja.Enabled)
+            Invocar(f, "TextBox_enabled", f.Panel28.Controls(ids("elemento") & "_LB_" & ids("L") & "_L"), EventArgs.Empty)
+            Assert.True(caja.Enabled)
+            caja.Text = "1000"
+            Invocar(f, "TextBox_Valor_Variable_Change", caja, EventArgs.Empty)
+            ' 2,5 kg/m x 2 units x (1000 + 400) mm
+            Assert.Equal("7,00", CajaDelElemento(f, ids, "0_peso_").Text)
+            Assert.Equal("7,00", f.TextBox59.Text)
+        Finally
+            BorrarElementoDeSoporte(ids)
+        End Try
+    End Sub
+
     Private WithEvents cerrador As Timer
 
     ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
