@@ -336,6 +336,34 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1g_anadir_cambiar_y_borrar_filas_de_la_tabla()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Dim f = Seleccionar(Abrir(), iso)
+        Dim grid = f.DataGridView1
+        grid.CurrentCell = grid.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        Assert.Equal({"1", "", "2"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) If(TryCast(r.Cells("cod_union").Value, String), "")).ToArray())
+        Assert.Equal(diametro, CInt(grid.Rows(1).Cells("id_diametro").Value))
+        Poner(f.ComboBox18, 2)
+        Invocar(f, "Label22_Click", f.Label22, EventArgs.Empty)
+        Assert.Equal(Color.Orange, f.ComboBox18.BackColor)
+        grid.ClearSelection()
+        grid.Rows(1).Selected = True
+        f.Button10.PerformClick()
+        Assert.Equal("INJ45", CStr(grid.Rows(1).Cells("tipo_union").Value))
+        Assert.Equal(2, CInt(grid.Rows(1).Cells("id_tipo_union").Value))
+        Assert.Equal(1, CInt(grid.Rows(0).Cells("id_tipo_union").Value))
+        grid.ClearSelection()
+        grid.Rows(2).Selected = True
+        f.Button9.PerformClick()
+        Assert.Equal({"1", ""}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) If(TryCast(r.Cells("cod_union").Value, String), "")).ToArray())
+        Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0 AND fecha_eliminar IS NULL", iso)))
+        Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
     Public Sub J2_1_calculadora_de_pulgadas_equivalentes()
         Ejecutar("INSERT INTO gstpr_calidad_coeficientes_equivalentes (id_tipo_union, id_diametro, id_sch, coeficiente) VALUES (2, @p0, @p1, 1.5)", diametro, schedule)
         Dim f = Abrir()
@@ -396,6 +424,29 @@ Public Class IsometricoTests
         f.Button47.PerformClick()
         Esperar()
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_spool WHERE id_isometrico = @p0 AND spool = @p1 AND id_usuario_crear = @p2", iso, "SP" & marca, empleado)))
+    End Sub
+
+    <Fact>
+    Public Sub T1j_resumen_del_spool_con_sus_uniones_y_produccion()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_spool (spool, id_isometrico, fecha_trameado, empleado_tramear, responsable_ejecucion) VALUES (@p0, @p1, '2026-01-05', @p2, @p2)", "SP" & marca, iso, empleado)
+        Dim spool = CInt(Valor("SELECT MAX(id_spool) FROM gstpr_iso_spool WHERE id_isometrico = @p0", iso))
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        NuevaUnion(iso, "3")
+        Ejecutar("UPDATE gstpr_iso_union SET spool = @p0 WHERE id_isometrico = @p1", spool, iso)
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado) VALUES (@p0, @p2, '2026-01-10', @p2, '2026-01-12'), (@p1, @p2, '2026-01-11', @p2, '2026-01-13')", u1, u2, empleado)
+        Dim f = Seleccionar(Abrir(), iso)
+        Elegir(f, f.ComboBox47, spool, "ComboBox47_SelectedIndexChanged")
+        Assert.Equal({"3", "2", "1", "3", "2", "1"}, {f.TextBox21, f.TextBox14, f.TextBox12, f.TextBox15, f.TextBox13, f.TextBox10}.Select(Function(t) t.Text).ToArray())
+        Assert.Equal({New Date(2026, 1, 10), New Date(2026, 1, 11), New Date(2026, 1, 12), New Date(2026, 1, 13)}, {f.TextBox26, f.TextBox40, f.TextBox27, f.TextBox41}.Select(Function(t) CDate(t.Text)).ToArray())
+        Assert.Equal(empleado, CInt(f.ComboBox42.SelectedValue))
+        Assert.Equal(empleado, CInt(f.ComboBox43.SelectedValue))
+        Dim fila = CType(CType(f.DataGridView20.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow).Single()
+        Assert.Equal("SP" & marca, CStr(fila("spool")))
+        Assert.Equal("Ana García " & marca, CStr(fila("empleado_tramear")))
+        Assert.Equal(3L, Convert.ToInt64(fila("total_uniones")))
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact>
