@@ -979,7 +979,7 @@ FROM gstpr_iso_linea as l
 INNER JOIN gstpr_iso_isometricos as i on i.id_linea=l.id_linea
 LEFT JOIN gstpr_iso_diametros as d on d.id_diametro=i.id_diametro 
 LEFT JOIN gstpr_iso_especificacion as e on e.id_especificacion=i.id_especificacion
-where l.asunto= " & asunto & " GROUP BY l.id_linea ORDER BY nombre"
+where l.id_asunto= " & asunto & " GROUP BY l.id_linea ORDER BY nombre"
         Dim dataAdaptertodosLineas As New MySqlConnector.MySqlDataAdapter(consulta, con.conexion)
         todosLineas.Clear()
         dataAdaptertodosLineas.Fill(todosLineas)

@@ -115,6 +115,7 @@ Partial Public Class Isometrico
         RemoveHandler ComboBox81.SelectedIndexChanged, AddressOf ComboBox81_SelectedIndexChanged
         RemoveHandler ComboBox92.SelectedIndexChanged, AddressOf ComboBox92_SelectedIndexChanged
         RemoveHandler ComboBox78.SelectedIndexChanged, AddressOf ComboBox78_SelectedIndexChanged
+        RemoveHandler ComboBox39.SelectedIndexChanged, AddressOf ComboBox39_SelectedIndexChanged
 
         ComboBox76.DataSource = todosIngenieria
         ComboBox76.DisplayMember = "nombre"
@@ -167,6 +168,7 @@ Partial Public Class Isometrico
         AddHandler ComboBox81.SelectedIndexChanged, AddressOf ComboBox81_SelectedIndexChanged
         AddHandler ComboBox92.SelectedIndexChanged, AddressOf ComboBox92_SelectedIndexChanged
         AddHandler ComboBox78.SelectedIndexChanged, AddressOf ComboBox78_SelectedIndexChanged
+        AddHandler ComboBox39.SelectedIndexChanged, AddressOf ComboBox39_SelectedIndexChanged
     End Sub
 
     ''' <summary>

@@ -1052,6 +1052,97 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The template of the catalogue's support and variant for one main diameter: one element of a new type with its
+    ''' variable L, a profile of the prontuario and its dimension row. Returns the element's id.
+    ''' </summary>
+    Private Function PlantillaSoporte(ids As Dictionary(Of String, Integer), diam As Integer, perfil As String, largo As Decimal) As Integer
+        Ejecutar("INSERT INTO gstpr_iso_ing_tipos_elementos_soportes (tipo_elemento) VALUES (@p0)", "PERFIL" & marca)
+        Dim tipo = CInt(Valor("SELECT MAX(id_tipo_elemento) FROM gstpr_iso_ing_tipos_elementos_soportes"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variables_elementos_soporte (nombre_variable, id_tipo_elemento) VALUES ('L', @p0)", tipo)
+        Ejecutar("INSERT INTO gstpr_iso_ing_prontuario (definicion, elemento, peso_G_Kg_m) VALUES (@p0, @p1, 2.5)", perfil & " " & marca, tipo)
+        Dim prontuario = CInt(Valor("SELECT MAX(id_prontuario) FROM gstpr_iso_ing_prontuario"))
+        Ejecutar("INSERT INTO gstpr_iso_ing_elementos_soporte (id_soporte_standart, id_variante, id_tipo_elemento, unidades) VALUES (@p0, @p1, @p2, 2)", ids("soporte"), ids("variante"), tipo)
+        Dim elemento = CInt(Valor("SELECT MAX(id_elemento_soporte) FROM gstpr_iso_ing_elementos_soporte WHERE id_tipo_elemento = @p0", tipo))
+        Ejecutar("INSERT INTO gstpr_iso_ing_dimensiones_elementos_soportes (id_soporte, id_variante, id_elemento, id_diametro_ppal, id_elemento_soporte, id_prontuario, L) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
+                 ids("soporte"), ids("variante"), tipo, diam, elemento, prontuario, largo)
+        Return elemento
+    End Function
+
+    Private Sub BorrarPlantillaSoporte(ids As Dictionary(Of String, Integer))
+        Ejecutar("DELETE FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0", ids("soporte"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0", ids("soporte"))
+        Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE definicion LIKE @p0", "% " & marca)
+        Ejecutar("DELETE FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento IN (SELECT id_tipo_elemento FROM gstpr_iso_ing_tipos_elementos_soportes WHERE tipo_elemento = @p0)", "PERFIL" & marca)
+        Ejecutar("DELETE FROM gstpr_iso_ing_tipos_elementos_soportes WHERE tipo_elemento = @p0", "PERFIL" & marca)
+    End Sub
+
+    <Fact>
+    Public Sub J5_1_J5_2_catalogo_de_soportes_y_elegir_uno_con_su_dibujo_y_elementos()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Dim linea = NuevaLinea()
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = @p0 WHERE id_isometrico = @p1", linea, iso)
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte) VALUES (@p0, @p1, 0)", "SOP" & marca, iso)
+        Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        Ejecutar("UPDATE gstpr_iso_ing_soportes_standar SET imagen = @p0 WHERE id_soporte_ingenieria = @p1", asunto, ids("soporte"))
+        ImagenTemporal(asunto & ".png")
+        Dim elemento = PlantillaSoporte(ids, diametro, "UPN80", 12.5D)
+        Try
+            Dim f = AbrirSoportes(iso)
+            Dim codigos = Function(cb As ComboBox) CType(cb.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("codigo")))
+            Assert.Contains(ids("soporte"), codigos(f.ComboBox78))
+            Assert.Contains(ids("delegacion"), codigos(f.ComboBox85))
+            Assert.Contains(soporte, codigos(f.ComboBox92))
+            Assert.Contains(linea, codigos(f.ComboBox39))
+            Assert.Contains(empleado, codigos(f.ComboBox86))
+            Poner(f.ComboBox83, diametro)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            Assert.NotNull(f.PictureBox4.Image)
+            Assert.Equal(ids("clase"), CInt(f.ComboBox81.SelectedValue))
+            Assert.Equal({"V0" & marca, "V" & marca}, CType(f.ComboBox84.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre"))).ToArray())
+            Assert.Equal("UPN80 " & marca, f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_elemento")).Text)
+            Assert.Equal("2,00", f.Panel28.Controls(elemento & "_TB_0_unidades").Text)
+            Assert.Equal("12,50", f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_L")).Text)
+            Assert.Empty(Mensajes)
+        Finally
+            BorrarPlantillaSoporte(ids)
+            BorrarCatalogoSoportes(ids)
+            IO.File.Delete("C:/temporal/" & asunto & ".png")
+            IO.File.Delete("C:\temporal\" & asunto & ".png")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_5_J5_8_otro_diametro_redibuja_sus_elementos()
+        Dim ids = CatalogoSoportes()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, diametro_centesimal, placas) VALUES (@p0, 6.6, 2)", "6" & marca)
+        Dim otro = CInt(Valor("SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0", "6" & marca))
+        PlantillaSoporte(ids, diametro, "UPN80", 12.5D)
+        Dim elemento = PlantillaSoporte(ids, otro, "UPN120", 30D)
+        Try
+            Dim f = AbrirSoportes(iso)
+            Poner(f.ComboBox83, diametro)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            Elegir(f, f.ComboBox83, otro, "ComboBox83_SelectedIndexChanged")
+            Dim largo = f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_L"))
+            Assert.StartsWith(elemento & "_TB_", largo.Name)
+            Assert.Equal("30,00", largo.Text)
+            Assert.Equal("UPN120 " & marca, f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_elemento")).Text)
+            ' "+" draws the form again from the diameter's template: a value typed over is dropped
+            largo.Text = "99"
+            f.Button80.PerformClick()
+            Assert.Equal("30,00", f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_L")).Text)
+        Finally
+            BorrarPlantillaSoporte(ids)
+            BorrarCatalogoSoportes(ids)
+            Ejecutar("DELETE FROM gstpr_iso_diametros WHERE id_diametro = @p0", otro)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub J5_15_lista_de_soportes_por_circuito()
         Dim ids = CatalogoSoportes()
