@@ -43,7 +43,6 @@ Public Class IsometricoTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If aceptador IsNot Nothing Then aceptador.Stop() : VigilanteDelKit().Start()
         If contestador IsNot Nothing Then contestador.Stop()
-        If cerrador IsNot Nothing Then cerrador.Stop()
         CerrarTodo()
         Dim isos = "(SELECT id_isometrico FROM gstpr_iso_isometricos WHERE id_asunto = @p0)"
         For Each sentencia In {
@@ -1350,30 +1349,15 @@ Public Class IsometricoTests
         End Try
     End Sub
 
-    Private WithEvents cerrador As Timer
-
-    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
-    Private Sub CerrarDialogoDeFicheros()
-        cerrador = New Timer With {.Interval = 100}
-        cerrador.Start()
-    End Sub
-
-    Private Sub cerrador_Tick(sender As Object, e As EventArgs) Handles cerrador.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                f.DialogResult = DialogResult.Cancel
-                f.Close()
-            End If
-        Next
-    End Sub
-
     <Fact>
     Public Sub J5_9_nuevo_soporte_standard_con_su_plantilla_subida_por_SFTP()
         Dim ids = CatalogoSoportes()
         Dim iso = NuevoIsometrico()
         Ejecutar("INSERT INTO gstpr_iso_ing_revision_standar_ing (id_standar, orden) VALUES (@p0, 0)", ids("std"))
         Dim revision = CInt(Valor("SELECT MAX(id_revision_standar_ing) FROM gstpr_iso_ing_revision_standar_ing WHERE id_standar = @p0", ids("std")))
-        Dim imagen = IO.Path.Combine(IO.Path.GetTempPath(), "plantilla" & marca & ".png")
+        ' in a folder of its own: Mono's open-file dialog makes thumbnails of the pictures in the folder it shows
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), marca)).FullName
+        Dim imagen = IO.Path.Combine(carpeta, "plantilla" & marca & ".png")
         Dim png As New Bitmap(3, 3)
         png.Save(imagen, Imaging.ImageFormat.Png)
         Dim subida As Integer = -1
@@ -1385,11 +1369,9 @@ Public Class IsometricoTests
             f.ComboBox78.Text = "NUEVO" & marca
             f.ComboBox80.Text = "77"
             f.ComboBox84.Text = "PL" & marca
-            f.OpenFileDialog1.FileName = imagen
-            CerrarDialogoDeFicheros()
+            WeldingBookTests.ElegirFichero(imagen)
             f.Button77.PerformClick()
             Esperar()
-            cerrador.Stop()
             Dim fila = Filas("SELECT id_soporte_ingenieria, id_clase, indice_soporte, id_revision, imagen FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0", "NUEVO" & marca).Rows(0)
             Assert.Equal(ids("clase"), CInt(fila("id_clase")))
             Assert.Equal("77", CStr(fila("indice_soporte")))
@@ -1403,7 +1385,7 @@ Public Class IsometricoTests
             Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
             IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png")
             BorrarCatalogoSoportes(ids)
-            IO.File.Delete(imagen)
+            IO.Directory.Delete(carpeta, True)
         End Try
     End Sub
 
