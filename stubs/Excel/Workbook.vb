@@ -82,6 +82,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
         ' an .xls template is written as .xls, a new workbook as .xlsx.
         Private Sub Write(filename As String)
             RefreshFormulas()
+            ' The folder it goes in, where Mono (MONO_IOMAP) puts a Windows path's file; Excel needs it to exist
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(filename.Replace("\"c, Path.DirectorySeparatorChar))))
             Using fs As New FileStream(filename, FileMode.Create, FileAccess.Write)
                 Book.Write(fs, True)
             End Using

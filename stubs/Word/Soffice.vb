@@ -29,6 +29,8 @@ Namespace Global.Microsoft.Office.Interop.Word
                 Dim setup = doc.Sections(1)
                 Patch(odt, setup.PageSetup.LeftMargin, setup.Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Shapes)
                 Dim result = Convert(odt, filter, Nothing, Path.Combine(work, "out"))
+                ' The folder it goes in, where Mono (MONO_IOMAP) puts a Windows path's file; Word needs it to exist
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(target.Replace("\"c, Path.DirectorySeparatorChar))))
                 File.Copy(result, target, True)
             Finally
                 Try
