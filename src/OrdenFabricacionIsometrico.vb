@@ -70,10 +70,10 @@ Public Class OrdenFabricacionIsometrico
         llenar_despiece()
     End Sub
 
-    ''' <summary>Production rows of the joints of the chosen isometric (without one, of every joint in an order).</summary>
+    ''' <summary>Production rows of the joints of the chosen isometric (none without one, or when it has no joints).</summary>
     Public Sub obtener_todosUnion()
-        Dim id_iso As Integer = valor(ComboBox2)
-        DataGridView1.DataSource = consultas().GetUnion(IIf(id_iso = -1, -1, 0), id_iso).Copy()
+        Dim c = consultas(), uniones = c.GetUnion(0, valor(ComboBox2)).Copy()
+        DataGridView1.DataSource = If(c.todosUnion_id.Rows.Count = 0, uniones.Clone(), uniones)
     End Sub
 
     Private Sub ComboBox2_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox2.SelectionChangeCommitted

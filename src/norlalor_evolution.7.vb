@@ -364,11 +364,8 @@ Partial Public Class norlalor_evolution
 
 #Region "Ordenes de fabricacion, END y duplicado"
 
-    ''' <summary>
-    ''' "Orden de Fabricacion": a new order of the asunto holding the unions of the selected rows (unions, sections
-    ''' or isometrics), dated today (characteristic 43), then opened in its tab.
-    ''' </summary>
-    Public Sub Orden_Fabricacion(sender As Object, e As EventArgs)
+    ''' <summary>The unions of the selected rows of the current tab (unions, or those of the selected sections or isometrics).</summary>
+    Private Function uniones_seleccionadas() As List(Of Integer)
         Dim uniones As New List(Of Integer)
         For Each campo In {"id_union", "id_tramo", "id_isometrico"}
             For Each id In ids_seleccionados(campo)
@@ -382,6 +379,15 @@ Partial Public Class norlalor_evolution
             Next
             If uniones.Count > 0 Then Exit For
         Next
+        Return uniones
+    End Function
+
+    ''' <summary>
+    ''' "Orden de Fabricacion": a new order of the asunto holding the unions of the selected rows (unions, sections
+    ''' or isometrics), dated today (characteristic 43), then opened in its tab.
+    ''' </summary>
+    Public Sub Orden_Fabricacion(sender As Object, e As EventArgs)
+        Dim uniones = uniones_seleccionadas()
         If uniones.Count = 0 Then
             MsgBox("Seleccione las uniones de la orden")
             Exit Sub
@@ -421,7 +427,7 @@ Partial Public Class norlalor_evolution
     End Sub
 
     ''' <summary>
-    ''' "Gestion Ord. Fabric.": opens the tab of the selected order, or of the order of the selected union.
+    ''' "Gestion Ord. Fabric.": opens the tab of the selected order, or the orders of the selected rows' unions.
     ''' </summary>
     Public Sub Modificar_Fabricacion(sender As Object, e As EventArgs)
         Dim asunto As Integer = CInt(BT_asunto.Tag)
@@ -429,7 +435,7 @@ Partial Public Class norlalor_evolution
         Dim ordenes = cof.wm_GetOrdenFabricacion(asunto).Copy()
         Dim ids = ids_seleccionados("id_orden_fabricacion")
         If ids.Count = 0 Then
-            For Each id_union In ids_seleccionados("id_union")
+            For Each id_union In uniones_seleccionadas()
                 Dim cod = Valor_sql("SELECT o.id_orden_fabricacion FROM gstpr_wm_datos_produccion_union AS p JOIN gstpr_wm_ordenes_fabricacion AS o ON o.id_orden_fabricacion = p.id_orden_fabricacion WHERE p.f_eliminar IS NULL AND o.f_eliminar IS NULL AND p.id_union = @id", id_union)
                 If cod IsNot Nothing AndAlso Not IsDBNull(cod) Then ids.Add(CInt(cod))
             Next

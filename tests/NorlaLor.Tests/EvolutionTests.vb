@@ -181,13 +181,38 @@ Public Class EvolutionTests
         Assert.Equal(1, CInt(Valor("SELECT id_estado_ensayo FROM gstpr_wm_datos_estados_union WHERE id_union = @p0 AND f_eliminar IS NULL", union)))
         f.TCInicio.SelectedIndex = 1
         Invocar(f, "Modificar_Fabricacion", Ribbon(f, "Gestion Ord. Fabric."), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
-        Assert.Equal(1, f.TCInicio.SelectedIndex)
+        Assert.Equal(2, f.TCInicio.SelectedIndex)
         f.TCInicio.SelectedIndex = 2
         ' Cerrar Hoja closes the order tab, Cerrar Asunto the asunto's other tabs
         Invocar(f, "cerrar_hoja", Ribbon(f, "Cerrar Hoja"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal(2, f.TCInicio.TabPages.Count)
         Invocar(f, "cerrar_asunto", Ribbon(f, "Cerrar Asunto"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         Assert.Equal(1, f.TCInicio.TabPages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub S11_gestion_ord_fabric_reabre_la_orden_desde_tramos_e_isometricos()
+        Dim tramo = NuevoElemento("tramos", "tramo", "cod_tramo", "T-" & emp, iso, "id_isometrico")
+        Dim union = NuevoElemento("uniones", "union", "cod_union", "U1", iso, "id_isometrico")
+        Ejecutar("UPDATE gstpr_wm_uniones SET id_tramo = @p0 WHERE id_union = @p1", tramo, union)
+        Dim orden = NuevoElemento("ordenes_fabricacion", "orden_fabricacion", "cod_orden_fabricacion", "OF-" & emp, asunto)
+        Ejecutar("INSERT INTO gstpr_wm_datos_produccion_union (id_union, id_orden_fabricacion, e_crear) VALUES (@p0, @p1, @p2)", union, orden, emp)
+        Dim f = Abrir()
+        ' from the sections list: the selected section's union is in the order
+        f.Button4.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_tramo", tramo)
+        Invocar(f, "Modificar_Fabricacion", Ribbon(f, "Gestion Ord. Fabric."), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(asunto & " 10_" & orden, f.TCInicio.SelectedTab.Name)
+        ' closed, the order tab opens again from the isometrics list
+        Invocar(f, "cerrar_hoja", Ribbon(f, "Cerrar Hoja"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        f.TCInicio.SelectedIndex = 0
+        f.Button2.PerformClick()
+        Esperar()
+        SeleccionarFila(Rejilla(f), "id_isometrico", iso)
+        Invocar(f, "Modificar_Fabricacion", Ribbon(f, "Gestion Ord. Fabric."), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+        Assert.Equal(asunto & " 10_" & orden, f.TCInicio.SelectedTab.Name)
+        Assert.Equal("U1", CStr(Rejilla(f).Rows(0).Cells("cod_union").Value))
     End Sub
     <Fact>
     Public Sub S8_panel_en_pestaña_propia_remesas_y_empleados_por_fecha()

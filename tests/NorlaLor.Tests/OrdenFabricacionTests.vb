@@ -74,6 +74,17 @@ Public Class OrdenFabricacionTests
     End Sub
 
     <Fact>
+    Public Sub OF1_solo_las_uniones_del_isometrico_elegido()
+        Dim vacio = Nuevo("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_asunto) VALUES (@p0, @p1)", "gstpr_iso_isometricos", "id_isometrico", "ISO0-" & emp, asunto)
+        Dim f = Abrir()
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+        ' an isometric with no joints lists none
+        f.ComboBox2.SelectedValue = vacio
+        Invocar(f, "ComboBox2_SelectionChangeCommitted", f.ComboBox2, EventArgs.Empty)
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub OF2_crear_orden()
         Dim f = Abrir()
         f.Button1.PerformClick()
