@@ -1794,6 +1794,11 @@ CREATE TABLE IF NOT EXISTS `gstpr_calidad_homol_diseño` (
 ) DEFAULT CHARSET=utf8mb4;
 ALTER TABLE `gstpr_calidad_homol_diseño`
   ADD COLUMN IF NOT EXISTS diseno VARCHAR(100) NULL;
+-- The values the WPS parameter buttons of HomologacionSoldador cycle through (ids 1..max).
+INSERT IGNORE INTO gstpr_calidad_homol_probetas (id_probetas, material, probeta_material) VALUES
+  (1, 'Acero al carbono', 'P-1'), (2, 'Acero de baja aleación', 'P-4'), (3, 'Acero inoxidable', 'P-8');
+INSERT IGNORE INTO gstpr_calidad_homol_tipounion (id_tipo_union_homologacion, nombre_tipo_union) VALUES (1, 'A tope'), (2, 'En ángulo');
+INSERT IGNORE INTO `gstpr_calidad_homol_diseño` (id_diseno_homologacion, diseno) VALUES (1, 'Sin respaldo'), (2, 'Con respaldo');
 CREATE TABLE IF NOT EXISTS gstpr_calidad_homol_pqr (
   id_pqr INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   pqr VARCHAR(150) NULL,
@@ -2667,8 +2672,8 @@ ALTER TABLE murano.murano_Proveedores
   ADD COLUMN IF NOT EXISTS CodigoProveedor VARCHAR(255) NULL,
   ADD COLUMN IF NOT EXISTS RazonSocial VARCHAR(255) NULL;
 -- The hour types Form_Produccion.definir_tipohora books by fixed id (1/6 normal day/night, 2/5 extra day/night, 3 holiday;
--- 4/17 extra and 16 holiday for maintenance asuntos).
-INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora) VALUES (1, 'Normal'), (2, 'Extra'), (3, 'Festiva'),
+-- 4/17 extra and 16 holiday for maintenance asuntos); 1 and 2 are named as the code reads them (N, E).
+INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora) VALUES (1, 'N'), (2, 'E'), (3, 'Festiva'),
   (4, 'Extra mantenimiento'), (5, 'Extra nocturna'), (6, 'Nocturna'), (16, 'Festiva mantenimiento'), (17, 'Extra nocturna mantenimiento');
 
 -- Client daily report (Exportar.generar_parte_norravex_NUEVO): DNIs and the subcontractors' client codes.

@@ -517,12 +517,13 @@ WHERE p.fecha_eliminar IS NULL AND n.id_asunto = " & Me.asunto & consultafiltro 
 
 
         Return htmlFile.Trim.Replace("{{imagen2}}", contenidoParaMostrar & "<br>") _
-            .Replace("{{n_ot}}", n_ot) _
+            .Replace("{{not}}", n_ot) _
             .Replace("{{contrato}}", contrato) _
             .Replace("{{fecha}}", fecha) _
             .Replace("{{tag}}", tag) _
             .Replace("{{descripcion}}", descripcion) _
-            .Replace("{{descripcion_trabajos}}", descripcion_trabajos)
+            .Replace("{{descripcion trabajos}}", descripcion_trabajos) _
+            .Replace("{{documentos}}", "")
 
     End Function
     Public Function GetDatosInformeOT_fechafin(fecha_fin As String) As DataTable

@@ -215,6 +215,7 @@ Partial Public Class Resumen_Asunto
         ' into <br /> so its line breaks show in HTML.
         informe_html = informe_html.Replace("{{descripcion trabajos}}", descripcion_trabajos.Replace(vbCrLf, "<br />"))
         informe_html = informe_html.Replace("{{documentos}}", documentos_necesarios_informe)
+        informe_html = informe_html.Replace("{{imagen2}}", "") ' the logo goes in the Word header below
 
 
         '---------BLOQUE GUARDAR EN CARPETAS PARA CENTRALIZAR-------------
@@ -236,8 +237,8 @@ Partial Public Class Resumen_Asunto
         End If
 
         'comprobamos si existe la carpeta FECHA
-        If Not IO.Directory.Exists("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion) Then
-            IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion)
+        If Not IO.Directory.Exists(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
+            IO.Directory.CreateDirectory(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar))
         End If
 
         '-----crear word y pdf

@@ -148,6 +148,11 @@ Public Class HomologacionTests
         f.CheckBox1.Checked = False
         f.CheckBox1.Checked = True
         Assert.Equal(1, CInt(CampoPrivado(f, "wps_espesort")))
+        ' material, tipo de unión and diseño step to the next seeded reference row
+        f.btmaterial1.PerformClick()
+        f.bttipoun.PerformClick()
+        f.btdiseno.PerformClick()
+        Assert.Equal({"Acero de baja aleación", "P-4", "En ángulo", "Con respaldo"}, {f.btmaterial1.Text, f.btp1.Text, f.bttipoun.Text, f.btdiseno.Text})
     End Sub
 
     Private Function ProcesoListo(f As HomologacionSoldador, w As Integer) As Integer

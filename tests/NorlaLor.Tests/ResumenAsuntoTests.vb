@@ -34,8 +34,6 @@ Public Class ResumenAsuntoTests
                  "(@p2, @p0, '913002', '913002-1', 913002, 913001, 'CTR-1', '2026-11-02', '2026-11-20', 'C1', 'Terminado', 'TT', 'Segunda', 'T02-B', 2)", A, OT1, OT2)
         Ejecutar("INSERT INTO gstpr_prod_tipo_mano_obra_solvirel (id_tipo_mo_solvirel, mod_moi) VALUES (913001, 'MOD')")
         Ejecutar("INSERT INTO gstpr_prod_empleadosmeisa (id_empleados, tipo_mo_solvirel, obra_generica) VALUES (913001, 913001, 913001), (913002, 913001, 913001)")
-        ' The hour types 1 (N) and 2 (E) are added only when missing, and then removed again.
-        tipos_puestos = Ejecutar("INSERT IGNORE INTO gstpr_prod_tipo_hora (id_tipo_hora, tipo_hora, iniciales) VALUES (1, 'N', 'N'), (2, 'E', 'E')") > 0
         Ejecutar("INSERT INTO gstpr_prod_ejecutado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 2, '2026-11-10')", A, OT1)
         Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 4, '2026-11-25')", A, OT2)
         Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, id_jefeequipo, administracion, Nocturno, festiva) VALUES " &
@@ -44,11 +42,7 @@ Public Class ResumenAsuntoTests
                  "(913003, '2026-11-15', @p2, @p0, 913002, 913002, 2, 4, 4, 'S', 913001, 1, 0, 0)", A, OT1, OT2)
     End Sub
 
-    Private Shared tipos_puestos As Boolean
-
     Friend Shared Sub Borrar()
-        If tipos_puestos Then Ejecutar("DELETE FROM gstpr_prod_tipo_hora WHERE id_tipo_hora IN (1, 2) AND tipo_hora IN ('N', 'E')")
-        tipos_puestos = False
         Ejecutar("DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0 OR id_produccion BETWEEN 913000 AND 913999", A)
         Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_certificado WHERE asunto = @p0", A)
@@ -270,6 +264,7 @@ Public Class ResumenAsuntoTests
         Dim r = HorasAdministracion()
         Assert.Empty(Mensajes)
         Assert.Equal(2, r.DataGridView15.Rows.Count)
+        Assert.Equal({"6,00", "4,00"}, {r.TextBox79.Text, r.TextBox80.Text}) ' normal and extra hours (seeded types N, E)
         ' B7, B8: the team leader of two rows, and observations left empty
         r.DataGridView15.ClearSelection()
         r.DataGridView15.Rows(0).Selected = True
@@ -455,13 +450,8 @@ Public Class ResumenAsuntoTests
 
     <Fact>
     Public Sub T14_2_informe_de_mantenimiento_a_Excel()
-        ' The template is the client's own workbook (not shipped): a one-sheet stand-in takes its place.
-        Dim plantilla = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CONTROL DIARIO MTO.xlsx"
         Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORME_MTO"
-        Dim hecha = Not IO.File.Exists(plantilla)
         Dim app = CreateObject("Excel.Application")
-        If hecha Then app.Workbooks.Add().SaveAs(IO.Path.GetFullPath(plantilla))
-        IO.Directory.CreateDirectory(carpeta)
         Try
             Dim r = Abrir()
             Pestaña(r, 14)
@@ -477,10 +467,7 @@ Public Class ResumenAsuntoTests
             Assert.False(r.CheckBox6.Checked)
         Finally
             app.Quit()
-            For Each f In IO.Directory.GetFiles(carpeta, "CONTROL DIARIO MTO_Asunto Resumen Test_*")
-                IO.File.Delete(f)
-            Next
-            If hecha Then IO.File.Delete(plantilla)
+            If IO.Directory.Exists(carpeta) Then IO.Directory.Delete(carpeta, True)
         End Try
     End Sub
 
@@ -516,7 +503,6 @@ Public Class ResumenAsuntoTests
     <Fact>
     Public Sub T16_8_informe_diario_de_OT_en_Word_y_PDF()
         Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1/" & DateAndTime.MonthName(11) & "-2026/20-11-2026"
-        IO.Directory.CreateDirectory(carpeta)
         Try
             Dim r = Abrir()
             r.TabControl1.SelectedIndex = 16
@@ -527,10 +513,12 @@ Public Class ResumenAsuntoTests
             Assert.Empty(Mensajes)
             Dim doc = IO.Path.Combine(carpeta, "SOLVIREL_INFORME_NOT_913002_T02-B.doc")
             Dim pdf = IO.Path.Combine(carpeta, "SOLVIREL_INFORME_NOT_913002_T02-B.pdf")
-            Assert.NotEqual(0L, New IO.FileInfo(doc).Length)
+            Dim texto = Text.Encoding.Unicode.GetString(IO.File.ReadAllBytes(doc))
+            Assert.Contains("Informe de OT 913002" & vbCr, texto)
+            Assert.DoesNotContain("{{", texto)
             Assert.Equal("%PDF", IO.File.ReadAllText(pdf).Substring(0, 4))
         Finally
-            IO.Directory.Delete("C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1", True)
+            If IO.Directory.Exists(carpeta) Then IO.Directory.Delete("C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1", True)
         End Try
     End Sub
 End Class
