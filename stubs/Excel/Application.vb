@@ -1,6 +1,6 @@
 ' Stands in for Microsoft.Office.Interop.Excel.Application and Workbooks (Excel's automation
-' object and its list of open workbooks). Nothing is shown: the workbooks live in memory
-' (NPOI) and reach the disk only through SaveAs/SaveCopyAs.
+' object and its list of open workbooks). The workbooks live in memory (NPOI) and reach the disk
+' through SaveAs/SaveCopyAs; what a visible Excel would show is written to My Documents\Excel.
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports NPOI.SS.UserModel
@@ -16,8 +16,35 @@ Namespace Global.Microsoft.Office.Interop.Excel
             _workbooks = New Workbooks(Me)
         End Sub
 
-        ''' <summary>Accepted; there is no window to show.</summary>
+        Private _visible As Boolean
+        Private _showing As System.Windows.Forms.Timer
+
+        ''' <summary>
+        ''' What Excel shows the user, in its plainest form: once the program's handler is done (the first tick
+        ''' when Windows Forms handles messages again; Mono raises Application.Idle in Application.Run only, not in
+        ''' DoEvents), each open workbook that the program has not saved is written to My Documents\Excel, and
+        ''' written again after a change.
+        ''' </summary>
         Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                ShowLater()
+            End Set
+        End Property
+
+        Friend Sub ShowLater()
+            If Not _visible OrElse _showing IsNot Nothing Then Return
+            _showing = New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler _showing.Tick, Sub()
+                                          _showing.Dispose()
+                                          _showing = Nothing
+                                          _workbooks.Show()
+                                      End Sub
+            _showing.Start()
+        End Sub
 
         ''' <summary>Accepted; no prompt is ever shown.</summary>
         Public Property DisplayAlerts As Boolean
@@ -65,6 +92,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
 
         Private ReadOnly _app As Application
         Private ReadOnly _open As New List(Of Workbook)
+        Private Shared _added As Integer
 
         Friend Sub New(app As Application)
             _app = app
@@ -73,8 +101,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Friend Property Active As Workbook
 
         ''' <summary>
-        ''' A new workbook. With no template its one sheet is "Hoja1" (a Spanish Excel); the
-        ''' bytes of a workbook file give an unsaved copy of that workbook.
+        ''' A new workbook, "Libro1", "Libro2"… (counted from the program's start). With no template its
+        ''' one sheet is "Hoja1" (a Spanish Excel); the bytes of a workbook file give an unsaved copy of that workbook.
         ''' </summary>
         Public Function Add(Optional Template As Object = Nothing) As Workbook
             Dim book As IWorkbook
@@ -84,7 +112,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 book = New NPOI.XSSF.UserModel.XSSFWorkbook()
                 book.CreateSheet("Hoja1")
             End If
-            Return Track(New Workbook(_app, book, Nothing))
+            _added += 1
+            Return Track(New Workbook(_app, book, Nothing) With {.Title = "Libro" & _added})
         End Function
 
         ''' <summary>
@@ -112,6 +141,12 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Friend Sub Forget(book As Workbook)
             _open.Remove(book)
             If Active Is book Then Active = If(_open.Count > 0, _open(_open.Count - 1), Nothing)
+        End Sub
+
+        Friend Sub Show()
+            For Each b In _open
+                b.Show()
+            Next
         End Sub
 
         Friend Sub CloseAll()

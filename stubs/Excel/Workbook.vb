@@ -14,12 +14,23 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Private _evaluator As IFormulaEvaluator
         Private ReadOnly _styles As New Dictionary(Of String, ICellStyle)
         Private ReadOnly _fonts As New Dictionary(Of String, IFont)
-        Private _closed As Boolean
+        Private _closed, _dirty, _shown, _saved As Boolean
 
         Friend ReadOnly Book As IWorkbook
         Friend Property FullPath As String
-        ''' <summary>Set by every write, so that the next read recalculates the formulas.</summary>
+        ''' <summary>The name Excel gives a new workbook ("Libro1"…).</summary>
+        Friend Title As String
+
+        ''' <summary>Set by every write, so that the next read recalculates the formulas and a visible Excel shows the change.</summary>
         Friend Property Dirty As Boolean
+            Get
+                Return _dirty
+            End Get
+            Set(value As Boolean)
+                _dirty = value
+                If value Then _shown = False : _app.ShowLater()
+            End Set
+        End Property
 
         Friend Sub New(app As Application, book As IWorkbook, fullPath As String)
             _app = app
@@ -60,12 +71,25 @@ Namespace Global.Microsoft.Office.Interop.Excel
         ''' <summary>Writes the workbook at Filename and keeps working on that file.</summary>
         Public Sub SaveAs(Filename As String)
             Write(Filename)
+            _saved = True
             FullPath = Path.GetFullPath(Filename)
         End Sub
 
         ''' <summary>Writes a copy at Filename; the workbook stays as it was.</summary>
         Public Sub SaveCopyAs(Filename As String)
             Write(Filename)
+            _saved = True
+        End Sub
+
+        ''' <summary>
+        ''' What a visible Excel shows: a workbook the program has not saved is written to My Documents\Excel, a new one
+        ''' under its title, one opened from a file under that file's name.
+        ''' </summary>
+        Friend Sub Show()
+            If _saved OrElse _shown Then Return
+            _shown = True
+            Dim name = If(FullPath Is Nothing, Title & If(TypeOf Book Is NPOI.HSSF.UserModel.HSSFWorkbook, ".xls", ".xlsx"), Path.GetFileName(FullPath.Replace("\"c, Path.DirectorySeparatorChar)))
+            Write(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Excel", name))
         End Sub
 
         ''' <summary>Closes the workbook; it is saved only when SaveChanges is True.</summary>

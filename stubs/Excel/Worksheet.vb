@@ -217,7 +217,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Public Sub AddPicture(Filename As String, LinkToFile As Microsoft.Office.Core.MsoTriState, SaveWithDocument As Microsoft.Office.Core.MsoTriState,
                               Left As Single, Top As Single, Width As Single, Height As Single)
             Dim kind = If(Path.GetExtension(Filename).ToLowerInvariant() Like ".jp*g", PictureType.JPEG, PictureType.PNG)
-            Place(File.ReadAllBytes(Filename), kind, Left, Top, Width, Height)
+            Place(ReadPicture(Filename), kind, Left, Top, Width, Height)
         End Sub
 
         Friend Sub Place(data As Byte(), kind As PictureType, left As Double, top As Double, width As Double, height As Double)

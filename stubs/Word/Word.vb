@@ -221,16 +221,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         ''' <summary>Puts the picture (kept in the document), Width x Height points, at the start of the header.</summary>
         Public Sub AddPicture(FileName As String, LinkToFile As Object, SaveWithDocument As Object,
                               Left As Single, Top As Single, Width As Single, Height As Single)
-            ' Under Mono, GDI+ (Image.Save) writes a name holding "\" literally, while File (MONO_IOMAP) turns "\" into
-            ' "/": a picture not found that way is read back through GDI+ (New Bitmap), as it was written.
-            If Not File.Exists(FileName) Then
-                Using img As New System.Drawing.Bitmap(FileName), ms As New MemoryStream()
-                    img.Save(ms, img.RawFormat)
-                    Picture = ms.ToArray()
-                End Using
-            Else
-                Picture = File.ReadAllBytes(FileName)
-            End If
+            Picture = ReadPicture(FileName)
             PictureExtension = Path.GetExtension(FileName).ToLowerInvariant()
             Me.Width = Width : Me.Height = Height
         End Sub

@@ -132,17 +132,6 @@ Public Class IsometricoMaterialesTests
         Return elemento
     End Function
 
-    ''' <summary>
-    ''' The logos the workbooks take, where Mono's file streams read them: the program saves them through GDI+, which
-    ''' writes the Windows path (Documents\logo-….png) literally, not into the Documents folder.
-    ''' </summary>
-    Private Sub Logos()
-        Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        For Each n In {"logo-solvirel.png", "logo-norravex.png"}
-            Using b As New Bitmap(4, 4) : b.Save(IO.Path.Combine(docs, n), Imaging.ImageFormat.Png) : End Using
-        Next
-    End Sub
-
     Private Function Pieza(elemento As Integer) As Integer
         Ejecutar("INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, usuario, fecha_alta) VALUES (@p0, 1, 6, 0, 0, @p1, Now())", elemento, k.empleado)
         Return CInt(Valor("SELECT MAX(id_despiece) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0", elemento))
@@ -290,12 +279,23 @@ Public Class IsometricoMaterialesTests
         f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
         f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
         f.Panel17.Controls.OfType(Of RadioButton).First().Checked = True
-        Logos()
         Mensajes.Clear()
         f.Button48.PerformClick()
         Esperar()
         Assert.Equal("", String.Join("|", Mensajes))
-        Assert.Equal("tubo", CStr(f.tabla03.Rows.Cast(Of DataRow).Single()("descripcion")))
+        Dim fila = f.tabla03.Rows.Cast(Of DataRow).Single()
+        Assert.Equal("tubo", CStr(fila("descripcion")))
+        ' The workbook left open in the visible Excel, as the user sees it: the newest file of My Documents\Excel
+        Dim libro = IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Excel")).OrderBy(Function(l) IO.File.GetLastWriteTimeUtc(l)).Last()
+        Dim app = CreateObject("Excel.Application")
+        Try
+            Dim hoja = app.Workbooks.Open(libro).Sheets("Hoja1")
+            Assert.Equal(CStr(fila("cod_isometrico")), CStr(hoja.Range("A5").Value))
+            Assert.Equal("tubo", CStr(hoja.Range("B7").Value))
+        Finally
+            app.Quit()
+            IO.File.Delete(libro)
+        End Try
     End Sub
 
     <Fact>
@@ -318,7 +318,6 @@ Public Class IsometricoMaterialesTests
             f.RadioButton49.Checked = True
             f.GroupBox10.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "WS").Checked = True
             Mensajes.Clear()
-            Logos()
         f.Button48.PerformClick()
             Esperar()
             Assert.Empty(Mensajes)

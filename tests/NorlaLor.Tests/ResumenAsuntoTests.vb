@@ -389,7 +389,8 @@ Public Class ResumenAsuntoTests
     End Sub
 
     ' ---- Exports (Excel / Word stand-ins). The list exports leave a visible workbook open and unsaved for the user,
-    ' as Excel does: nothing reaches the disk, so those tests check the run and the button the handler turns off.
+    ' as Excel does (the stand-in writes it to My Documents\Excel, checked by J3.14): those tests check the run and the
+    ' button the handler turns off.
 
     <Fact>
     Public Sub T0_4_exporta_el_desglose_de_OT()
