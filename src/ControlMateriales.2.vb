@@ -425,7 +425,7 @@ Partial Public Class ControlMateriales
     End Sub
 
     Private Sub DataGridView25_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView25.CellClick
-        If e.ColumnIndex >= 3 And e.ColumnIndex <= 5 Then
+        If e.ColumnIndex >= 0 AndAlso TypeOf DataGridView25.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Then
             Try
                 Dim lista_seleccionada_nivel_1 As Integer
                 ' Exactly one first-level row must be selected. Its id becomes the parent of the
@@ -444,7 +444,7 @@ Partial Public Class ControlMateriales
                     lista_seleccionada_nivel_1 = fila_selecccionada.Cells(0).Value
                 Next
 
-                Dim _accion As Integer = e.ColumnIndex
+                Dim _accion As Integer = Array.IndexOf({"Añadir", "Modificar", "Eliminar"}, DataGridView25.Columns(e.ColumnIndex).Name) + 3
                 Dim _id_lista_material_nivel2 As String = DataGridView25.Rows(e.RowIndex).Cells(0).Value.ToString()
                 Dim _nombre_lista As String = DataGridView25.Rows(e.RowIndex).Cells(1).Value.ToString()
                 Dim _idisometrico As Integer = IIf(ComboBox1.Text = "", -1, ComboBox1.SelectedValue)

@@ -1153,7 +1153,7 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             End If
             sql = "INSERT INTO gstpr_iso_tipo_aislamiento (tipo_aislamiento, codigo_aislamiento) VALUES ('" & nombre.Split("_"c)(0) & "', '" & nombre.Split("_"c)(1) & "')"
             myConexion.manipuladorDatos(sql)
-            resultado = myConexion.ultimo_id("id_tipo_aislamiento_isometrico")
+            resultado = myConexion.ultimo_id("gstpr_iso_tipo_aislamiento")
         End If
         MyReader_as.Close()
         myConexion.cerrarConexion()

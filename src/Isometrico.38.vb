@@ -91,7 +91,7 @@ Partial Public Class Isometrico
                                 End If
                             Next
                             sql = "INSERT INTO gstpr_iso_sop_datos_soportes_proyecto (id_soporte_proyecto, id_elemento, id_prontuario, id_variable, valor_variable, unidades, peso, usuario_creacion, fecha_creacion) VALUES
-            (" & cuenta & ", " & id_tipo_elemento & ", " & id_prontuario & ", " & codigo & ", " &
+            (" & cuenta & ", " & id_elemento & ", " & id_prontuario & ", " & codigo & ", " &
                         IIf(valor_variable = 0, "Null", valor_variable.ToString.Replace(",", ".")) & ", " & unidades.ToString.Replace(
                             ",", ".") & ", " & pesos.ToString.Replace(",", ".") & ", " & _auth_id & ", Now())"
                             C.manipuladorDatos(sql)

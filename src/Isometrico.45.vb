@@ -33,7 +33,7 @@ Partial Public Class Isometrico
             Dim observaciones As String = DataGridView22.Rows(e.RowIndex).Cells(11).Value.ToString
             Dim estado As String = DataGridView22.Rows(e.RowIndex).Cells(12).Value.ToString
 
-            materiales.acciones_materiales(_columna + 1, _id, _denominacion, _descripcion, cliente_id, proveedor, numPedido, fechaPedido, fecha_solicitud, fecha_solicitud, fecha_recepcion, entrada_almacen, ubicacion_entrega, observaciones, estado)
+            materiales.acciones_materiales(_columna + 1, _id, _denominacion, _descripcion, cliente_id, proveedor, numPedido, fechaPedido, fecha_solicitud, "-1", fecha_recepcion, entrada_almacen, ubicacion_entrega, observaciones, estado)
 
         End If
     End Sub
@@ -191,8 +191,7 @@ Partial Public Class Isometrico
         Me.DataGridView25.Columns("nombre").Width = 175
         Me.DataGridView25.AllowUserToAddRows = False
 
-        ' With three bound columns, these buttons get indexes 3, 4 and 5, the range the cell click
-        ' handler for DataGridView25 checks.
+        ' The cell click handler for DataGridView25 takes the action (3, 4, 5) from these names.
         Dim Column1 As DataGridViewButtonColumn = New DataGridViewButtonColumn()
         Column1.Name = "Añadir"
         Column1.HeaderText = "+"
@@ -291,7 +290,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     End Sub
 
     Private Sub DataGridView25_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView25.CellClick
-        If (e.ColumnIndex >= 3 And e.ColumnIndex <= 5) Then
+        If (e.ColumnIndex >= 0 AndAlso TypeOf DataGridView25.Columns(e.ColumnIndex) Is DataGridViewButtonColumn) Then
             Dim id_lista_padre As Integer
             ' Exactly one first-level row must be selected. Its id is sent as the parent of the
             ' second-level list.
@@ -307,7 +306,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
                     id_lista_padre = row.Cells(0).Value
                 Next
             End If
-            Dim _columna As Integer = e.ColumnIndex
+            Dim _columna As Integer = Array.IndexOf({"Añadir", "Modificar", "Eliminar"}, DataGridView25.Columns(e.ColumnIndex).Name) + 3
             Dim _id As String = DataGridView25.Rows(e.RowIndex).Cells(0).Value.ToString
             Dim _lista As String = DataGridView25.Rows(e.RowIndex).Cells(1).Value.ToString
             Dim _revision As Integer = IIf(Me.ComboBox1.Text = "", -1, Me.ComboBox1.SelectedValue)

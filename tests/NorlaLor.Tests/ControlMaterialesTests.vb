@@ -138,7 +138,7 @@ Public Class ControlMaterialesTests
         f.Button117.PerformClick()
         Assert.Equal(1, f.DataGridView25.Rows.Count)
         f.DataGridView24.Rows(0).Selected = True
-        Clic(f.DataGridView25, 0, 5)
+        Clic(f.DataGridView25, 0, f.DataGridView25.Columns("Eliminar").Index)
         Assert.Contains("Se ha eliminado la lista de material de 2ª nivel Hija.", Mensajes)
         Assert.False(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre)))
         Assert.True(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_listademateriales WHERE id_lista_mat = @p0", padre)))

@@ -1026,11 +1026,15 @@ Public Class IsometricoTests
     <Fact>
     Public Sub J5_7_guardar_un_soporte_de_proyecto_y_su_revision()
         Dim ids = CatalogoSoportes()
+        ' a spare element row of the support first, so the element's id differs from its type's id
+        Ejecutar("INSERT INTO gstpr_iso_ing_elementos_soporte (id_elemento_soporte, id_soporte_standart) SELECT GREATEST(MAX(id_tipo_elemento), (SELECT MAX(id_elemento_soporte) FROM gstpr_iso_ing_elementos_soporte)) + 2, @p0 FROM gstpr_iso_ing_tipos_elementos_soportes", ids("soporte"))
+        Dim elemento = PlantillaSoporte(ids, diametro, "UPN80", 12.5D)
         Dim iso = NuevoIsometrico()
         NuevaUnion(iso, "1")
         Dim union = NuevaUnion(iso, "2")
         Try
             Dim f = AbrirSoportes(iso)
+            Poner(f.ComboBox83, diametro)
             f.ComboBox78.SelectedValue = ids("soporte")
             Esperar()
             f.ComboBox84.SelectedValue = ids("variante")
@@ -1050,6 +1054,9 @@ Public Class IsometricoTests
             Assert.Equal(union, CInt(fila("id_codigo_union")))
             Assert.Equal(12.5D, CDec(fila("peso")))
             Assert.Equal(0, CInt(fila("revision_del_soporte")))
+            ' the element's values are stored under the element's id, and the saved support shows its element again
+            Assert.Equal(elemento, CInt(Valor("SELECT id_elemento FROM gstpr_iso_sop_datos_soportes_proyecto WHERE id_soporte_proyecto = @p0", fila("id_soporte"))))
+            Assert.Equal(12.5D, Decimal.Parse(f.Panel28.Controls.OfType(Of TextBox)().Single(Function(t) t.Name.EndsWith("_L")).Text))
             ' saved again under the same name: a revision that takes the old row's place
             f.Button76.PerformClick()
             Esperar()
@@ -1059,6 +1066,8 @@ Public Class IsometricoTests
             Assert.Equal(1, CInt(revisiones.Rows(1)("revision_del_soporte")))
             Assert.Equal(CInt(fila("id_soporte")), CInt(revisiones.Rows(1)("id_origen")))
         Finally
+            Ejecutar("DELETE FROM gstpr_iso_sop_datos_soportes_proyecto WHERE id_soporte_proyecto IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            BorrarPlantillaSoporte(ids)
             BorrarCatalogoSoportes(ids)
         End Try
     End Sub
@@ -1585,8 +1594,30 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub J7_6_modificar_una_lista_de_segundo_nivel_con_su_boton_M()
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, fecha_limite) VALUES (@p0, @p1, '2027-01-01')", "L1-" & marca, asunto)
+        Dim padre = CInt(Valor("SELECT id_lista_mat FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", asunto))
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, id_lista_original) VALUES (@p0, @p1)", "L2-" & marca, padre)
+        Try
+            Dim f = AbrirMaterialesProduccion()
+            f.Button117.PerformClick()
+            Esperar()
+            f.DataGridView24.Rows(0).Selected = True
+            f.TextBox67.Text = "123"   ' the albarán of the list
+            f.DataGridView25.Rows(0).Cells("nombre").Value = "L2-MOD-" & marca
+            Invocar(f, "DataGridView25_CellClick", f.DataGridView25, New DataGridViewCellEventArgs(f.DataGridView25.Columns("Modificar").Index, 0))
+            Esperar()
+            Dim guardada = Filas("SELECT lista_materiales2, f_eliminar FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre).Rows(0)
+            Assert.Equal("L2-MOD-" & marca, CStr(guardada("lista_materiales2")))
+            Assert.True(IsDBNull(guardada("f_eliminar")))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J7_1_J7_2_catalogo_de_materiales_y_su_boton_Modificar()
-        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida, tipo_pieza) VALUES (@p0, 'a', @p1, 6, 'Mts', 'Tuberia')", "MC" & marca, cliente)
+        Ejecutar("INSERT INTO gstpr_prod_list_material_cliente (cod_material_cliente, descripcion, cliente, Estandar, id_unidad_medida, tipo_pieza, id_diametro) VALUES (@p0, 'a', @p1, 6, 'Mts', 'Tuberia', @p2)", "MC" & marca, cliente, diametro)
         Dim material = CInt(Valor("SELECT MAX(id_material) FROM gstpr_prod_list_material_cliente WHERE cliente = @p0", cliente))
         Dim f = AbrirMaterialesProduccion()
         f.Button100.PerformClick()
@@ -1595,8 +1626,12 @@ Public Class IsometricoTests
         fila.Cells(2).Value = "Codo modificado " & marca
         Invocar(f, "DataGridView22_CellClick", f.DataGridView22, New DataGridViewCellEventArgs(f.DataGridView22.Columns("Modificar").Index, fila.Index))
         Esperar()
-        Assert.Equal("Codo modificado " & marca, CStr(Valor("SELECT descripcion FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
-        Assert.True(IsDBNull(Valor("SELECT f_eliminar FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material)))
+        Dim guardado = Filas("SELECT descripcion, f_eliminar, id_diametro, id_diametro_menor FROM gstpr_prod_list_material_cliente WHERE id_material = @p0", material).Rows(0)
+        Assert.Equal("Codo modificado " & marca, CStr(guardado("descripcion")))
+        Assert.True(IsDBNull(guardado("f_eliminar")))
+        ' the grid has no smaller diameter: its diameter stays the diameter only
+        Assert.Equal(diametro, CInt(guardado("id_diametro")))
+        Assert.True(IsDBNull(guardado("id_diametro_menor")))
     End Sub
 
     Private WithEvents contestador As Timer

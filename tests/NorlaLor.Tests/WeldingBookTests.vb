@@ -218,6 +218,21 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB12_anadir_un_tipo_de_aislamiento()
+        Dim f = Abrir()
+        f.ComboBox1.Text = nombreAsunto & "_C1"
+        f.Button4.PerformClick()
+        Esperar()
+        Try
+            Dim id = Valor("SELECT id_tipo_aislamiento_isometrico FROM gstpr_iso_tipo_aislamiento WHERE tipo_aislamiento = @p0 AND codigo_aislamiento = 'C1'", nombreAsunto)
+            Assert.NotNull(id)
+            Assert.Equal(CInt(id), CInt(f.ComboBox1.SelectedValue))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_tipo_aislamiento WHERE tipo_aislamiento = @p0", nombreAsunto)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WB13_duplicar_un_isometrico_con_sus_uniones()
         Dim iso = Isometrico("ISO-OR")
         Union(iso, "1") : Union(iso, "2")
