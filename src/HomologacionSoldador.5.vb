@@ -169,7 +169,7 @@ Partial Public Class HomologacionSoldador
                     If fileName.Name.Split(".")(0) = existe_nuevo_doc Then
                         Dim nombre_archivo As String = asunto_.Replace("/", "_") & "_" & descripcionregistro & ".pdf"
 
-                        If fileName.IsDirectory = False And File.Exists(Combine("C:\temporal\", nombre_archivo)) = False Then
+                        If fileName.IsDirectory = False And File.Exists(Combine("C:\temporal\", nombre_archivo).Replace("\"c, DirectorySeparatorChar)) = False Then
                             Dim fs As Stream = File.OpenWrite(Combine("C:\temporal\", fileName.Name))
                             client.DownloadFile(fileName.FullName, fs)
                             fs.Close()
@@ -221,7 +221,7 @@ Partial Public Class HomologacionSoldador
                     If fileName.Name.Split(".")(0) = existe_nuevo_doc Then
                         Dim nombre_archivo As String = asunto_.Replace("/", "_") & "_" & descripcionregistro & ".pdf"
 
-                        If fileName.IsDirectory = False And File.Exists(Combine("C:\temporal\", nombre_archivo)) = False Then
+                        If fileName.IsDirectory = False And File.Exists(Combine("C:\temporal\", nombre_archivo).Replace("\"c, DirectorySeparatorChar)) = False Then
                             Dim fs As Stream = File.OpenWrite(Combine("C:\temporal\", fileName.Name))
                             client.DownloadFile(fileName.FullName, fs)
                             fs.Close()

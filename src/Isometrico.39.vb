@@ -264,17 +264,8 @@ Partial Public Class Isometrico
         Dim obj_consulta_soporte = New Consultas_soportes(_asunto, _auth_id, id_cliente)
         Dim id_tipo = ComboBox78.SelectedValue
         Dim imagen_url = obj_consulta_soporte.Get_imagen_soporte(id_tipo)
-        Dim visor As New Process
-        With visor
-            .StartInfo.FileName = imagen_url
-            ' Shell execute opens the file in the program Windows associates with it. It also
-            ' requires output redirection to be off.
-            .StartInfo.UseShellExecute = True
-            .StartInfo.RedirectStandardOutput = False
-            .Start()
-            ' Dispose only releases this Process object. The viewer keeps running.
-            .Dispose()
-        End With
+        ' The system's viewer, as for a PDF (it finds where Mono puts a C:\temporal\ file)
+        VisorPdf.AbrirPdfExterno(imagen_url)
     End Sub
     Private Sub PictureBox4_MouseWheel(sender As Object, e As MouseEventArgs) Handles PictureBox4.MouseWheel
         If Not e.Delta = 0 Then
@@ -301,14 +292,7 @@ Partial Public Class Isometrico
         ' The id comes from segment 0 of the picture's name.
         Dim id_elemento = CInt(sender.Name.Split("_"c)(0))
         Dim imagen_url = obj_consulta_soporte.Get_imagen_elemento(id_elemento)
-        Dim visor As New Process
-        With visor
-            .StartInfo.FileName = imagen_url
-            .StartInfo.UseShellExecute = True
-            .StartInfo.RedirectStandardOutput = False
-            .Start()
-            .Dispose()
-        End With
+        VisorPdf.AbrirPdfExterno(imagen_url)
     End Sub
 
     Private Sub TextBox_enabled(ByVal sender As Label, ByVal e As EventArgs)

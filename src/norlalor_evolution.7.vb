@@ -591,8 +591,8 @@ Partial Public Class norlalor_evolution
             Return ""
         End If
         Dim remoto As String = doc.Rows(0)("id_upload") & "." & doc.Rows(0)("extension")
-        Dim local As String = Path.Combine("C:\temporal\", BT_asunto.Text.Replace("/", "_") & "_" & elemento & "_" & id & "." & doc.Rows(0)("extension"))
-        Directory.CreateDirectory(Path.GetDirectoryName(local.Replace("\"c, Path.DirectorySeparatorChar)))
+        Dim local As String = Path.Combine("C:\temporal\", BT_asunto.Text.Replace("/", "_") & "_" & elemento & "_" & id & "." & doc.Rows(0)("extension")).Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(local))
         Using client As New SftpClient(My.Settings.ServidorSftp, My.Settings.PuertoSftp, "usuario_sftp", "<SFTP_PASSWORD>")
             client.Connect()
             Using fs As Stream = File.Create(local)

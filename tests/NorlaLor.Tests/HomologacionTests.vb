@@ -249,10 +249,14 @@ Public Class HomologacionTests
         Dim upload = Valor("SELECT id_upload FROM gstpr_gestor_documental WHERE tabla = 'gstpr_calidad_wps' AND id_tabla = @p0 AND id_elemento_general = 3 AND fecha_eliminar IS NULL", w)
         Try
             Assert.Equal({"Documento subido"}, Mensajes.ToArray())
+            Dim abiertos = VisorDelSistema()
             f.btnvisor_3.PerformClick()
             Esperar()
             Assert.Contains(marca & "-DOC.pdf", f.PanelVisorPdf.Controls.OfType(Of Label)().Single().Text)
-            ' Under Mono the code's existence check on C:\temporal\ does not see the file it wrote, so the copy is removed first.
+            Assert.Equal({IO.Path.GetFullPath(local)}, abiertos())
+            ' a download after the view keeps the copy it finds; without it, it downloads again
+            f.btndown_3.PerformClick()
+            Assert.Equal("%PDF-1.4 " & marca, IO.File.ReadAllText(local))
             IO.File.Delete(local)
             f.btndown_3.PerformClick()
             Esperar()

@@ -349,8 +349,14 @@ Public Class IsometricoMaterialesTests
     End Function
 
     <Fact>
-    Public Sub J5_12_la_rueda_amplia_y_reduce_la_imagen_del_soporte()
+    Public Sub J5_12_el_doble_clic_abre_la_imagen_del_soporte_y_la_rueda_la_amplia_y_reduce()
         Dim f = AbrirSoportes()
+        ' no support picked (no catalogue here): its picture is the default one, handed to the system's viewer
+        IO.Directory.CreateDirectory("C:/temporal")
+        Using b As New Bitmap(4, 4) : b.Save("C:/temporal/solvirel.png", Imaging.ImageFormat.Png) : End Using
+        Dim abiertos = VisorDelSistema()
+        Invocar(f, "PictureBox4_DoubleClick", f.PictureBox4, EventArgs.Empty)
+        Assert.Equal({IO.Path.GetFullPath("C:/temporal/solvirel.png")}, abiertos())
         f.PictureBox4.Width = 500
         Dim alto = f.PictureBox4.Height
         Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))

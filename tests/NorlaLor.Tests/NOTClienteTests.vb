@@ -262,9 +262,6 @@ Public Class NOTClienteTests
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
         Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/TNP/CT-OT/" & A & "_1_REV_0.xlsx"
-        ' The code makes the contract folder with Directory.CreateDirectory, which Mono takes literally (README): make it
-        ' where the saved file lands.
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(salida))
         IO.File.Delete(salida)
         f.Button18.PerformClick()
         Assert.True(IO.File.Exists(salida))
@@ -279,9 +276,6 @@ Public Class NOTClienteTests
         f.TextBox20.Text = "3"
         f.Button10.PerformClick()
         Dim salida = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/VALORACIONES/CT-OT/CT-OT.xls"
-        ' The code makes the contract folder with Directory.CreateDirectory, which Mono takes literally (README): make it
-        ' where the saved file lands.
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(salida))
         IO.File.Delete(salida)
         f.Button16.PerformClick()
         Assert.True(IO.File.Exists(salida))

@@ -415,9 +415,7 @@ Public Class ProduccionTests
             Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
             Ejecutar("INSERT INTO gstpr_prod_certificado (id_certificado, asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p0, @p0, @p0, 3, CURDATE())", d.Id)
             Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = @p0, tipo_actividad = @p0, id_tipo_not = 1, tag = 'TAG', fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
-            ' The program makes its output folder with Directory.CreateDirectory, which Mono takes literally (README).
             Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CERTIFICACIONES/C1/"
-            IO.Directory.CreateDirectory(carpeta)
             Dim libro = carpeta & "C1_" & d.Ot & "_SUP" & d.Id & ".xls"
             Dim listado = carpeta & Format(Date.Today, "yyyy-MM-dd") & ".xls"
             Try
@@ -453,9 +451,7 @@ Public Class ProduccionTests
             Ejecutar("UPDATE empleados SET dni_sf = @p1 WHERE cod_empleado = @p0", d.Id, "D" & d.Id)
             Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 8, 8, 'S')", d.Id)
             Dim fecha = Format(Date.Today, "yyyy-MM-dd")
-            ' The program makes its output folders with Directory.CreateDirectory, which Mono takes literally (README).
             Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/PARTES NORRAVEX/C1/" & MonthName(Date.Today.Month) & "-" & Date.Today.Year & "/" & fecha & "/"
-            IO.Directory.CreateDirectory(carpeta)
             Dim libro = carpeta & "C1-SUP" & d.Id & "-1001-" & fecha & "-1.xls"
             Try
                 Dim fp = d.AbrirProduccion()

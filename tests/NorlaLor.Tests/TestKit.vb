@@ -57,6 +57,22 @@ Public Module TestKit
         Loop While DateTime.Now < fin
     End Sub
 
+    ''' <summary>Stands in for the system's viewer that the program hands a file to here (xdg-open, found on PATH): it
+    ''' writes down the paths it is given. Returns what it has been given so far, once it has run (up to 5 s).</summary>
+    Public Function VisorDelSistema() As Func(Of String())
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "visor-del-sistema"), abiertos = IO.Path.Combine(carpeta, "abiertos")
+        IO.Directory.CreateDirectory(carpeta)
+        IO.File.Delete(abiertos)
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & abiertos & "'" & vbLf)
+        Process.Start("chmod", "+x '" & carpeta & "/xdg-open'").WaitForExit()
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(carpeta & ":") Then Environment.SetEnvironmentVariable("PATH", carpeta & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return Function()
+                   Dim fin = DateTime.Now.AddSeconds(5)
+                   While Not IO.File.Exists(abiertos) AndAlso DateTime.Now < fin : Esperar(50) : End While
+                   Return If(IO.File.Exists(abiertos), IO.File.ReadAllLines(abiertos), {})
+               End Function
+    End Function
+
     ''' <summary>Calls a private or public member (a handler, usually) of an object, by name.</summary>
     Public Function Invocar(objeto As Object, metodo As String, ParamArray args() As Object) As Object
         Dim m = objeto.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).

@@ -432,7 +432,7 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
-    Public Sub WB24_subir_y_descargar_el_plano_del_isometrico()
+    Public Sub WB24_subir_ver_y_descargar_el_plano_del_isometrico()
         Dim iso = Isometrico("ISO-DOC")
         Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), nombreAsunto & ".pdf")
         IO.File.WriteAllText(pdf, "%PDF-1.4 " & nombreAsunto)
@@ -447,6 +447,9 @@ Public Class WeldingBookTests
             Assert.Equal({"Documento subido"}, Mensajes.ToArray())
             Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & upload.ToString & ".pdf"
             Assert.Equal("%PDF-1.4 " & nombreAsunto, IO.File.ReadAllText(remoto))
+            Dim abiertos = VisorDelSistema()
+            f.btnvisor_1.PerformClick()
+            Assert.Equal({IO.Path.GetFullPath("C:/temporal/" & nombreAsunto & "_ISO-DOC.pdf")}, abiertos())
             f.btndown_1.PerformClick()
             Esperar()
             Assert.Equal("Documento descargado: " & nombreAsunto & "_ISO-DOC.pdf", Mensajes.Last())
