@@ -215,7 +215,7 @@ Partial Public Class HomologacionSoldador
     Private Sub ver_wps_compatible(sender As Button, e As EventArgs)
         ' When the selection changes, this raises ComboBox4.SelectedIndexChanged, which reloads
         ' every field and rebuilds the procedure buttons.
-        ComboBox4.SelectedValue = sender.Name
+        ComboBox4.SelectedValue = CInt(sender.Name)
     End Sub
 
 

@@ -365,7 +365,7 @@ WHERE id_asunto = " & _id_asunto
     Private Sub etiquetas_organigramas(sender As Label, e As EventArgs)
         ' The label name carries the employee code after the first "_". Setting the combo loads
         ' that employee through ComboBox69_SelectedIndexChanged when the selection changes.
-        ComboBox69.SelectedValue = sender.Name.Split("_")(1)
+        ComboBox69.SelectedValue = CInt(sender.Name.Split("_")(1))
     End Sub
 
     Private Sub seleccion_cargos(sender As RadioButton, e As EventArgs)

@@ -454,6 +454,7 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
 
                         ' The grid now shows only the generated rows. The joints loaded from the
                         ' database stay out of view until a drawing is selected again.
+                        DataGridView1.DataSource = Nothing
                         DataGridView1.DataSource = tabla59
 
                         DataGridView1.AllowUserToAddRows = False

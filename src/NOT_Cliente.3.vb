@@ -55,9 +55,9 @@ Partial Public Class NOT_Cliente
         ComboBox5_1.DataSource = todosnot
         ComboBox5_1.DisplayMember = "nombre"
         ComboBox5_1.ValueMember = "codigo"
-        ' Binding auto-selects the first row, and ResetText clears that text so the box starts
-        ' empty before the stored order is applied.
-        ComboBox5_1.ResetText()
+        ' Binding auto-selects the first row, and clearing the selection empties the box before
+        ' the stored order is applied.
+        ComboBox5_1.SelectedIndex = -1
 
         ' N_ot_ = -1 means the order number is free text that is not in the list, so it is
         ' restored as text rather than as a selected value.
@@ -108,7 +108,7 @@ Partial Public Class NOT_Cliente
         ComboBox3.DataSource = todossupervisores
         ComboBox3.DisplayMember = "nombre"
         ComboBox3.ValueMember = "codigo"
-        ComboBox3.ResetText()
+        ComboBox3.SelectedIndex = -1
 
         ComboBox7.DataSource = todostipo_actividad
         ComboBox7.DisplayMember = "nombre"

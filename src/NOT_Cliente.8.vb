@@ -112,7 +112,7 @@ Partial Public Class NOT_Cliente
             MsgBox("Se ha modificado la valoracion, se ha creado la revision " & revision)
 
             cargar_revision_valoracion(ComboBox18, tabla10)
-            ComboBox18.SelectedValue = c.ultimo_id("gstpr_prod_revision_valoraciones")
+            ComboBox18.SelectedValue = CInt(c.ultimo_id("gstpr_prod_revision_valoraciones"))
 
             c.cerrarConexion()
             TextBox25.ResetText()

@@ -340,7 +340,7 @@ Partial Public Class Resumen_Asunto
             DataGridView18.Columns("id_not").Visible = False
             DataGridView18.Columns("nombre_completo").Visible = True
             DataGridView18.Columns("subasunto").Visible = False
-            DataGridView18.Columns("N_OT").Visible = False
+            DataGridView18.Columns("n_ot").Visible = False
 
             DataGridView18.Columns("nombre_completo").Width = 190
             DataGridView18.Columns("nombre_completo").Frozen = True
@@ -348,8 +348,8 @@ Partial Public Class Resumen_Asunto
             DataGridView18.Columns("subasunto").Width = 150
             DataGridView18.Columns("subasunto").Frozen = True
 
-            DataGridView18.Columns("N_OT").Width = 75
-            DataGridView18.Columns("N_OT").Frozen = True
+            DataGridView18.Columns("n_ot").Width = 75
+            DataGridView18.Columns("n_ot").Frozen = True
 
             For k As Integer = 6 To DataGridView18.ColumnCount() - 1
                 DataGridView18.Columns(k).Width = 35

@@ -121,7 +121,7 @@ Public Class HomologacionTests
         Ejecutar("INSERT INTO gstpr_calidad_homol_probetas (material, probeta_material) VALUES (@p0, 'P-1')", marca)
         Dim probeta = CInt(Valor("SELECT MAX(id_probetas) FROM gstpr_calidad_homol_probetas WHERE material = @p0", marca))
         Dim w1 = Wps("-A", probeta)
-        Wps("-B", probeta, 3, 10)
+        Dim w2 = Wps("-B", probeta, 3, 10)
         Wps("-C", probeta, 1, 10)
         Dim f = Abrir()
         f.ComboBox4.SelectedIndex = -1
@@ -133,6 +133,9 @@ Public Class HomologacionTests
         Assert.Equal("2", f.TextBox27.Text.Replace(",00", ""))
         Dim compatibles = f.SplitContainer6.Panel2.Controls.OfType(Of TableLayoutPanel)().Single().Controls.Cast(Of Control).Select(Function(b) b.Text).ToArray()
         Assert.Equal({marca & "-B"}, compatibles)
+        CType(f.SplitContainer6.Panel2.Controls.OfType(Of TableLayoutPanel)().Single().Controls(0), Button).PerformClick()
+        Esperar()
+        Assert.Equal(w2, CInt(f.ComboBox4.SelectedValue))
     End Sub
 
     <Fact>

@@ -329,8 +329,9 @@ Public Class IsometricoTests
     Public Sub T1f_generar_filas_de_uniones()
         Dim iso = NuevoIsometrico()
         Dim f = Seleccionar(Abrir(), iso)
-        GenerarFilas(f, "10", "3")
-        Assert.Equal({"10", "11", "12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
+        GenerarFilas(f, "10", "1")
+        f.TextBox5.Text = "13"   ' typed as "1", then "13"
+        Assert.Equal(Enumerable.Range(10, 13).Select(Function(n) n.ToString).ToArray(), f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("cod_union").Value)).ToArray())
         Assert.Equal("INJ45", CStr(f.DataGridView1.Rows(0).Cells("tipo_union").Value))
     End Sub
 
@@ -1434,6 +1435,25 @@ Public Class IsometricoTests
         Finally
             Ejecutar("DELETE FROM gstpr_config_evento_organigrama WHERE id_config IN (SELECT id_config FROM gstpr_config_organigrama WHERE id_asunto = @p0)", asunto)
             Ejecutar("DELETE FROM gstpr_eventos_a_comunicar WHERE id_eventos = @p0", evento)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos = @p0", cargo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J4_5_clic_en_un_nombre_del_organigrama_carga_su_configuracion()
+        Dim cargo = 700000 + azar.Next(0, 99999)
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 99, 1)", cargo, "CARGO" & marca)
+        Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_cargo, superior, id_asunto, id_departamento) VALUES (@p0, @p1, 0, @p2, 1)", empleado, cargo, asunto)
+        ' another employee listed first, as in a real list, so the click changes the selection
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre_completo) VALUES (@p0 - 400000, @p1)", empleado, "AAA " & marca)
+        Try
+            Dim f = AbrirConfiguracion()
+            Invocar(f.Panel18.Controls("label_" & empleado & "_Panel18"), "OnClick", EventArgs.Empty)
+            Esperar()
+            Assert.Equal(empleado, CInt(f.ComboBox69.SelectedValue))
+            Assert.True(CType(f.Panel21.Controls("rbut_" & cargo & "_Panel21"), RadioButton).Checked)
+        Finally
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0 - 400000", empleado)
             Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos = @p0", cargo)
         End Try
     End Sub

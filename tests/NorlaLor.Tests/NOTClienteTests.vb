@@ -98,7 +98,9 @@ Public Class NOTClienteTests
         Ejecutar("UPDATE gstpr_prod_not SET descripcion = 'Revisar valvula' WHERE id_not = @p0", id)
         Ejecutar("INSERT INTO gstpr_prod_previsto_a_fin (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 3, CURDATE(), @p1)", A, id)
         Dim f = Abrir(id)
+        Assert.Equal(A.ToString(), f.ComboBox5_1.Text)
         Elegir(f, id)
+        Assert.Equal("SUP-OT", f.ComboBox3.Text)
         Assert.Equal("1", f.TextBox1.Text)
         Assert.Equal("Revisar valvula", f.TextBox8.Text)
         Assert.Equal(1, f.DataGridView2.Rows.Count)
@@ -226,14 +228,17 @@ Public Class NOTClienteTests
     Public Sub N12_linea_de_valoracion_con_su_clasificacion()
         Dim id = NuevaOT()
         Dim f = Valoracion(id)
+        f.TextBox25.Text = "Cambio de alcance"
+        f.Button14.PerformClick()
         f.ComboBox8.SelectedValue = A + 1
         f.TextBox19.Text = "2"
         f.TextBox20.Text = "1,5"
         f.RadioButton20.Checked = True
         f.Button10.PerformClick()
         Esperar()
-        Dim l = Filas("SELECT cantidad, horas, clasificacion_trabajos FROM gstpr_lineas_valoracion WHERE id_not = @p0", id)
+        Dim l = Filas("SELECT cantidad, horas, clasificacion_trabajos, r.revision FROM gstpr_lineas_valoracion LEFT JOIN gstpr_prod_revision_valoraciones AS r USING (id_revision_valoracion) WHERE id_not = @p0", id)
         Assert.Equal(1, l.Rows.Count)
+        Assert.Equal(1, CInt(l.Rows(0)("revision")))
         Assert.Equal("Medios Elevación", l.Rows(0)("clasificacion_trabajos"))
         Assert.Equal(1.5D, CDec(l.Rows(0)("horas")))
         Assert.Equal(1, f.DataGridView3.Rows.Count)

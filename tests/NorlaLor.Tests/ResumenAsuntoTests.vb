@@ -319,6 +319,18 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T13_2_cuadrante_mensual_con_incidencias()
+        Dim r = Abrir()
+        Pestaña(r, 13)
+        r.DateTimePicker18.Value = New Date(2026, 11, 10)
+        r.RadioButton74.Checked = True
+        r.Button48.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.NotEqual(0, r.DataGridView18.Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub T14_resumen_de_mantenimiento()
         Dim r = Abrir()
         Pestaña(r, 14)
