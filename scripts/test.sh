@@ -20,7 +20,8 @@ find "$root/templates" -mindepth 1 -maxdepth 1 ! -name Documentos -exec cp -r {}
 cp -rn "$root/templates/Documentos/." "$HOME/"
 # An empty temp folder of its own: Mono's file dialog hangs making thumbnails of stray pictures in the folder it shows
 export TMPDIR=$(mktemp -d); trap 'rm -rf "$TMPDIR"' EXIT
-LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none -verbose "$@" > test.log 2>&1
+# no-gdb-backtrace also turns off Mono's crash report, which can hang after a crash at unload (see below)
+LANG=es_ES.UTF-8 LC_ALL=es_ES.UTF-8 MONO_IOMAP=all MONO_DEBUG=no-gdb-backtrace xvfb-run -a mono "$runner" NorlaLor.Tests.dll -parallel none -verbose "$@" > test.log 2>&1
 grep -vE '\[(STARTING|FINISHED)\]' test.log
 # Mono may crash while it unloads the test domain after the last test, before the runner prints its summary: then the
 # counts come from the per-test lines (-verbose), provided the run reached its end.

@@ -20,6 +20,7 @@ Public Class NOTClienteTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CerrarTodo()
+        Ejecutar("DELETE r FROM gstpr_prod_revision_valoraciones AS r JOIN gstpr_prod_valoraciones AS v USING (id_valoracion) WHERE v.id_asunto = @p0", A)
         For Each t In {"gstpr_prod_previsto_a_fin|asunto", "gstpr_prod_not|id_asunto", "gstpr_prod_preciario|id_asunto", "subasuntos|id_asunto",
                        "gstpr_prod_contrato_cliente|id_asunto", "asuntos|id_asunto", "gstpr_prod_descripciones_tipo|asunto", "gstpr_prod_valoraciones|id_asunto",
                        "gstpr_prod_ejecutado|asunto"}
