@@ -145,7 +145,7 @@ Partial Public Class Isometrico
         sender.DataSource = tbl
         sender.DisplayMember = "nombre_completo"
         sender.ValueMember = "cod_empleado"
-        sender.ResetText()
+        sender.SelectedIndex = -1
         cnx.cerrarConexion()
     End Sub
 
@@ -423,7 +423,7 @@ Partial Public Class Isometrico
         sender.DataSource = tabla19
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
-        sender.ResetText()
+        sender.SelectedIndex = -1
         cnx.cerrarConexion()
     End Sub
 

@@ -309,7 +309,7 @@ Partial Public Class Isometrico
             ComboBox88.SelectedValue = isNullSoportesPrincipales
             ' Setting the revision here must not run the revision check and its queries again.
             RemoveHandler NumericUpDown3.TextChanged, AddressOf NumericUpDown3_TextChanged
-            NumericUpDown3.Text = row("revision_del_soporte")
+            NumericUpDown3.Value = row("revision_del_soporte")
             AddHandler NumericUpDown3.TextChanged, AddressOf NumericUpDown3_TextChanged
         Next
 
@@ -347,6 +347,8 @@ Partial Public Class Isometrico
         'Todos los datos del conjunto
 
         MaximaRevision = consultas_soportes.GetMaximaRevisionSoprteProyecto(ComboBox92.SelectedValue)
+        ' Value is taken from the text first: under Mono it can keep an earlier number after typing.
+        sender.Value = Val(sender.Text)
 
         If (MaximaRevision = sender.Value) Then
         ElseIf (MaximaRevision > sender.Value) Then

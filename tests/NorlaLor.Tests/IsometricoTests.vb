@@ -1301,8 +1301,9 @@ Public Class IsometricoTests
         Dim delegacion0 = CInt(Valor("SELECT id_delegacion FROM delegaciones WHERE delegacion = @p0", "ZD0" & marca))
         Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte) VALUES (@p0, @p1, 0)", "SOP0" & marca, iso)
         Dim anterior = RevisionDeSoporte(ids, iso, 0, variante0, delegacion0, 200, 400, 3)
-        Dim ultima = RevisionDeSoporte(ids, iso, 1, ids("variante"), ids("delegacion"), 600, 400, 5)
-        Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET fecha_elimina = Now() WHERE id_soporte = @p0", anterior)
+        Dim intermedia = RevisionDeSoporte(ids, iso, 1, ids("variante"), ids("delegacion"), 300, 400, 4)
+        Dim ultima = RevisionDeSoporte(ids, iso, 2, ids("variante"), ids("delegacion"), 600, 400, 5)
+        Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET fecha_elimina = Now() WHERE id_soporte IN (@p0, @p1)", anterior, intermedia)
         Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET id_codigo_union = @p0 WHERE id_soporte = @p1", union, ultima)
         Try
             Dim f = AbrirSoportes(iso)
@@ -1314,20 +1315,32 @@ Public Class IsometricoTests
             Assert.Equal(diametro, CInt(f.ComboBox83.SelectedValue))
             Assert.Equal(ids("delegacion"), CInt(f.ComboBox85.SelectedValue))
             Assert.Equal(union, CInt(f.ComboBox88.SelectedValue))
-            Assert.Equal("1", f.NumericUpDown3.Text)
+            Assert.Equal("2", f.NumericUpDown3.Text)
             Assert.Equal(600D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
             Assert.Equal("5,00", f.TextBox59.Text)
             Assert.False(f.Label260.Visible)
-            ' revision 0 typed in (under Mono the box's text does not reach its Value, so its arrows would step from 0):
-            ' the older values, and the warning that it is not the latest
-            f.NumericUpDown3.Text = "0"
+            ' the down arrow: revision 1, and the warning that it is not the latest
+            f.NumericUpDown3.DownButton()
             Esperar()
             Assert.True(f.Label260.Visible)
-            Assert.Equal("La revision seleccionada no es la última (1)", f.Label260.Text)
+            Assert.Equal("La revision seleccionada no es la última (2)", f.Label260.Text)
+            Assert.Equal(300D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("4,00", f.TextBox59.Text)
+            ' revision 0 typed in the box: the older values
+            Dim caja = f.NumericUpDown3.Controls.OfType(Of TextBox)().Single()
+            caja.Text = "0"
+            Esperar()
             Assert.Equal(variante0, CInt(f.ComboBox84.SelectedValue))
             Assert.Equal(delegacion0, CInt(f.ComboBox85.SelectedValue))
             Assert.Equal(200D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
             Assert.Equal("3,00", f.TextBox59.Text)
+            ' then revision 1 typed in
+            caja.Text = "1"
+            Esperar()
+            Assert.Equal(1D, f.NumericUpDown3.Value)
+            Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
+            Assert.Equal(300D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("4,00", f.TextBox59.Text)
             Assert.Empty(Mensajes)
         Finally
             BorrarElementoDeSoporte(ids)
@@ -1453,17 +1466,46 @@ Public Class IsometricoTests
         Dim cargo = 700000 + azar.Next(0, 99999)
         Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0, @p1, 99, 1)", cargo, "CARGO" & marca)
         Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_cargo, superior, id_asunto, id_departamento) VALUES (@p0, @p1, 0, @p2, 1)", empleado, cargo, asunto)
-        ' another employee listed first, as in a real list, so the click changes the selection
-        Ejecutar("INSERT INTO empleados (cod_empleado, nombre_completo) VALUES (@p0 - 400000, @p1)", empleado, "AAA " & marca)
+        ' another employee, in the chart with cargo + 1, whose name comes first in the employees' list (by name)
+        Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0 + 1, @p1, 98, 1)", cargo, "PRIMERO" & marca)
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre_completo) VALUES (@p0 - 400000, @p1)", empleado, " AAA " & marca)
+        Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_cargo, superior, id_asunto, id_departamento) VALUES (@p0 - 400000, @p1 + 1, 0, @p2, 1)", empleado, cargo, asunto)
         Try
             Dim f = AbrirConfiguracion()
+            Assert.Equal(empleado - 400000, CInt(CType(f.ComboBox69.Items(0), DataRowView)("cod_empleado")))
+            ' the first of the list first, then the test's employee
+            Invocar(f.Panel18.Controls("label_" & (empleado - 400000) & "_Panel18"), "OnClick", EventArgs.Empty)
+            Esperar()
+            Assert.Equal(" AAA " & marca, f.ComboBox69.Text)
+            Assert.True(CType(f.Panel21.Controls("rbut_" & (cargo + 1) & "_Panel21"), RadioButton).Checked)
             Invocar(f.Panel18.Controls("label_" & empleado & "_Panel18"), "OnClick", EventArgs.Empty)
             Esperar()
             Assert.Equal(empleado, CInt(f.ComboBox69.SelectedValue))
             Assert.True(CType(f.Panel21.Controls("rbut_" & cargo & "_Panel21"), RadioButton).Checked)
         Finally
             Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0 - 400000", empleado)
-            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos = @p0", cargo)
+            Ejecutar("DELETE FROM gstpr_cargos WHERE id_cargos IN (@p0, @p0 + 1)", cargo)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J1_el_asunto_del_usuario_primero_de_la_lista_se_ve_en_su_caja()
+        ' the user's asunto is the first row of asuntos (the loader reads them in id order)
+        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", -asunto, "PRIMERO " & marca)
+        Try
+            Dim f = Formularios.Isometrico
+            f._asunto = -asunto
+            f._obra_generica = obra
+            f._auth_id = empleado
+            f.id_cliente = cliente
+            f.id_acceso = acceso
+            f._permisos = New ArrayList
+            f.Show()
+            Esperar()
+            Assert.Equal(-asunto, CInt(CType(f.ComboBox23.Items(0), DataRowView)("codigo")))
+            Assert.Equal("PRIMERO " & marca, f.ComboBox23.Text)
+        Finally
+            Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", -asunto)
         End Try
     End Sub
 
