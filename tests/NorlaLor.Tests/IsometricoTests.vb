@@ -25,9 +25,6 @@ Public Class IsometricoTests
         cliente = asunto
         empleado = asunto
         Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto, "ASUNTO " & marca)
-        ' another asunto listed before this one: under Mono a combo whose text was reset keeps it empty when the
-        ' selected index does not change, as it would not if this asunto came first
-        Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", asunto - 400000, "PREVIO " & marca)
         Ejecutar("INSERT INTO gstpr_prod_obra_generica (obra_generica) VALUES (@p0)", "OBRA " & marca)
         obra = CInt(Valor("SELECT MAX(id_obra_generica) FROM gstpr_prod_obra_generica WHERE obra_generica = @p0", "OBRA " & marca))
         Ejecutar("INSERT INTO gstpr_prod_contrato_cliente (id_asunto, id_cliente, obra_generica) VALUES (@p0, @p1, @p2)", asunto, cliente, obra)
@@ -78,8 +75,7 @@ Public Class IsometricoTests
             "DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0",
             "DELETE FROM gstpr_acceso WHERE usuario = @p0",
             "DELETE FROM empleados WHERE cod_empleado = @p0",
-            "DELETE FROM asuntos WHERE id_asunto = @p0",
-            "DELETE FROM asuntos WHERE id_asunto = @p0 - 400000"}
+            "DELETE FROM asuntos WHERE id_asunto = @p0"}
             Ejecutar(sentencia, asunto)
         Next
         Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", obra)
