@@ -229,7 +229,8 @@ WHERE s.id_soporte_ingenieria = " & id_name
         Return todos_nameinversa
     End Function
     ''' <summary>
-    ''' Returns a local path under C:\temporal. Use the database name plus ".png", or the default
+    ''' Returns a local path under C:\temporal (in the system's separators: Mono's Image.FromFile takes a Windows name
+    ''' literally). Use the database name plus ".png", or the default
     ''' file when there is no row or imagen is NULL. If several rows match, the last one read wins.
     ''' </summary>
     Public Function Get_imagen_soporte(imagen As Integer)
@@ -257,7 +258,7 @@ WHERE s.id_soporte_ingenieria = " & id_name
             dataReader.Close()
         End If
         con.cerrarConexion()
-        Return foto2
+        Return foto2.Replace("\"c, IO.Path.DirectorySeparatorChar)
     End Function
     Public Function GetVariante(id_soporte As Integer) As DataTable
         Dim con = New Conexion()
@@ -344,7 +345,7 @@ WHERE s.id_soporte_ingenieria = " & id_name
             dataReader.Close()
         End If
         con.cerrarConexion()
-        Return foto2
+        Return foto2.Replace("\"c, IO.Path.DirectorySeparatorChar)
     End Function
     ''' <summary>
     ''' No ORDER BY, so the row order is whatever the server returns.

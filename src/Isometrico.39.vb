@@ -289,8 +289,8 @@ Partial Public Class Isometrico
 
     Private Sub PictureBox_DoubleClick(ByVal sender As PictureBox, ByVal e As EventArgs)
         Dim obj_consulta_soporte = New Consultas_soportes(_asunto, _auth_id, id_cliente)
-        ' The id comes from segment 0 of the picture's name.
-        Dim id_elemento = CInt(sender.Name.Split("_"c)(0))
+        ' The element type comes from segment 2 of the picture's name (<element>_PB_<type>_imagen).
+        Dim id_elemento = CInt(sender.Name.Split("_"c)(2))
         Dim imagen_url = obj_consulta_soporte.Get_imagen_elemento(id_elemento)
         VisorPdf.AbrirPdfExterno(imagen_url)
     End Sub

@@ -349,20 +349,39 @@ Public Class IsometricoMaterialesTests
 
     <Fact>
     Public Sub J5_12_el_doble_clic_abre_la_imagen_del_soporte_y_la_rueda_la_amplia_y_reduce()
-        Dim f = AbrirSoportes()
-        ' no support picked (no catalogue here): its picture is the default one, handed to the system's viewer
-        IO.Directory.CreateDirectory("C:/temporal")
-        Using b As New Bitmap(4, 4) : b.Save("C:/temporal/solvirel.png", Imaging.ImageFormat.Png) : End Using
-        Dim abiertos = VisorDelSistema()
-        Invocar(f, "PictureBox4_DoubleClick", f.PictureBox4, EventArgs.Empty)
-        Assert.Equal({IO.Path.GetFullPath("C:/temporal/solvirel.png")}, abiertos())
-        f.PictureBox4.Width = 500
-        Dim alto = f.PictureBox4.Height
-        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
-        Assert.Equal(560, f.PictureBox4.Width)
-        Assert.Equal(alto + CInt(alto * 120 / 1000), f.PictureBox4.Height)
-        Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
-        Assert.Equal(493, f.PictureBox4.Width)
+        Dim ids = k.CatalogoSoportes()
+        ' a spare element row of the support first, so the element's id differs from its type's id
+        Ejecutar("INSERT INTO gstpr_iso_ing_elementos_soporte (id_elemento_soporte, id_soporte_standart) SELECT GREATEST(MAX(id_tipo_elemento), (SELECT MAX(id_elemento_soporte) FROM gstpr_iso_ing_elementos_soporte)) + 2, @p0 FROM gstpr_iso_ing_tipos_elementos_soportes", ids("soporte"))
+        Dim elemento = k.PlantillaSoporte(ids, k.diametro, "UPN80", 12.5D)
+        Dim tipo = CInt(Valor("SELECT id_tipo_elemento FROM gstpr_iso_ing_elementos_soporte WHERE id_elemento_soporte = @p0", elemento))
+        Ejecutar("UPDATE gstpr_iso_ing_tipos_elementos_soportes SET imagen = @p0 WHERE id_tipo_elemento = @p1", k.asunto, tipo)
+        Using b As New Bitmap(4, 4) : b.Save("C:/temporal/" & k.asunto & ".png", Imaging.ImageFormat.Png) : End Using
+        Try
+            Dim f = AbrirSoportes()
+            k.Poner(f.ComboBox83, k.diametro)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            ' a support without a picture of its own shows the default one (shipped in C:\temporal), handed to the viewer
+            Assert.NotNull(f.PictureBox4.Image)
+            Dim abiertos = VisorDelSistema()
+            Invocar(f, "PictureBox4_DoubleClick", f.PictureBox4, EventArgs.Empty)
+            Assert.Equal({IO.Path.GetFullPath("C:/temporal/solvirel.png")}, abiertos())
+            ' an element's picture opens its type's picture
+            abiertos = VisorDelSistema()
+            Invocar(f, "PictureBox_DoubleClick", f.Panel28.Controls(elemento & "_PB_" & tipo & "_imagen"), EventArgs.Empty)
+            Assert.Equal({IO.Path.GetFullPath("C:/temporal/" & k.asunto & ".png")}, abiertos())
+            f.PictureBox4.Width = 500
+            Dim alto = f.PictureBox4.Height
+            Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
+            Assert.Equal(560, f.PictureBox4.Width)
+            Assert.Equal(alto + CInt(alto * 120 / 1000), f.PictureBox4.Height)
+            Invocar(f, "PictureBox4_MouseWheel", f.PictureBox4, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+            Assert.Equal(493, f.PictureBox4.Width)
+        Finally
+            k.BorrarPlantillaSoporte(ids)
+            k.BorrarCatalogoSoportes(ids)
+            IO.File.Delete("C:/temporal/" & k.asunto & ".png")
+        End Try
     End Sub
 
     <Fact>

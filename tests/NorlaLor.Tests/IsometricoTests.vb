@@ -979,18 +979,16 @@ Public Class IsometricoTests
     End Sub
 
     ''' <summary>
-    ''' A support picture where the program reads it: C:\temporal\ of the build folder. Under Mono the file streams read
-    ''' it as C:/temporal/ (MONO_IOMAP) while Image.FromFile asks File.Exists for the literal name.
+    ''' A support picture where the program reads it: C:\temporal\ of the build folder (C:/temporal/ under Mono).
     ''' </summary>
     Private Sub ImagenTemporal(nombre As String)
         Dim png As New Bitmap(4, 4)
         IO.Directory.CreateDirectory("C:/temporal")
         png.Save("C:/temporal/" & nombre, Imaging.ImageFormat.Png)
-        png.Save("C:\temporal\" & nombre, Imaging.ImageFormat.Png)
     End Sub
 
     ''' <summary>The catalogue a support picks from: engineering, standard, class, standard support, variant, delegation.</summary>
-    Private Function CatalogoSoportes() As Dictionary(Of String, Integer)
+    Friend Function CatalogoSoportes() As Dictionary(Of String, Integer)
         Dim ids As New Dictionary(Of String, Integer)
         Ejecutar("INSERT INTO gstpr_iso_ing_ingenierias (ingenieria) VALUES (@p0)", "ING" & marca)
         ids("ing") = CInt(Valor("SELECT MAX(id_ingenieria) FROM gstpr_iso_ing_ingenierias"))
@@ -1004,11 +1002,10 @@ Public Class IsometricoTests
         ids("variante") = CInt(Valor("SELECT MAX(id_variante_soporte) FROM gstpr_iso_ing_variante_soportes"))
         Ejecutar("INSERT INTO delegaciones (delegacion, cod_tipo, id_empresa) VALUES (@p0, 'Delegacion', 1), (@p1, 'Delegacion', 1)", "ZD0" & marca, "ZD" & marca)
         ids("delegacion") = CInt(Valor("SELECT MAX(id_delegacion) FROM delegaciones"))
-        ImagenTemporal("solvirel.png")
         Return ids
     End Function
 
-    Private Sub BorrarCatalogoSoportes(ids As Dictionary(Of String, Integer))
+    Friend Sub BorrarCatalogoSoportes(ids As Dictionary(Of String, Integer))
         Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", ids("soporte"))
         Ejecutar("DELETE FROM gstpr_iso_ing_soportes_standar WHERE id_clase = @p0", ids("clase"))
         Ejecutar("DELETE FROM gstpr_iso_ing_clases_standar_ing WHERE id_clases_standar_soportes = @p0", ids("clase"))
@@ -1140,7 +1137,7 @@ Public Class IsometricoTests
     ''' The template of the catalogue's support and variant for one main diameter: one element of a new type with its
     ''' variable L, a profile of the prontuario and its dimension row. Returns the element's id.
     ''' </summary>
-    Private Function PlantillaSoporte(ids As Dictionary(Of String, Integer), diam As Integer, perfil As String, largo As Decimal) As Integer
+    Friend Function PlantillaSoporte(ids As Dictionary(Of String, Integer), diam As Integer, perfil As String, largo As Decimal) As Integer
         Ejecutar("INSERT INTO gstpr_iso_ing_tipos_elementos_soportes (tipo_elemento) VALUES (@p0)", "PERFIL" & marca)
         Dim tipo = CInt(Valor("SELECT MAX(id_tipo_elemento) FROM gstpr_iso_ing_tipos_elementos_soportes"))
         Ejecutar("INSERT INTO gstpr_iso_ing_variables_elementos_soporte (nombre_variable, id_tipo_elemento) VALUES ('L', @p0)", tipo)
@@ -1153,7 +1150,7 @@ Public Class IsometricoTests
         Return elemento
     End Function
 
-    Private Sub BorrarPlantillaSoporte(ids As Dictionary(Of String, Integer))
+    Friend Sub BorrarPlantillaSoporte(ids As Dictionary(Of String, Integer))
         Ejecutar("DELETE FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0", ids("soporte"))
         Ejecutar("DELETE FROM gstpr_iso_ing_elementos_soporte WHERE id_soporte_standart = @p0", ids("soporte"))
         Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE definicion LIKE @p0", "% " & marca)
@@ -1194,7 +1191,6 @@ Public Class IsometricoTests
             BorrarPlantillaSoporte(ids)
             BorrarCatalogoSoportes(ids)
             IO.File.Delete("C:/temporal/" & asunto & ".png")
-            IO.File.Delete("C:\temporal\" & asunto & ".png")
         End Try
     End Sub
 
@@ -1401,15 +1397,22 @@ Public Class IsometricoTests
 
     <Fact>
     Public Sub J5_11_descargar_las_imagenes_de_soportes()
-        Dim nombre = "img" & marca & ".png"
+        Dim nombre = asunto & ".png"
         Dim remoto = "/var/www/html/portalSolvirel/uploads/darwing/" & nombre
-        IO.File.WriteAllText(remoto, "PNG " & marca)
+        Using b As New Bitmap(7, 5) : b.Save(remoto, Imaging.ImageFormat.Png) : End Using
+        Dim ids = CatalogoSoportes()
+        Ejecutar("UPDATE gstpr_iso_ing_soportes_standar SET imagen = @p0 WHERE id_soporte_ingenieria = @p1", asunto, ids("soporte"))
         Try
-            Dim f = Abrir()
+            Dim f = AbrirSoportes(NuevoIsometrico())
             f.Button83.PerformClick()
             Esperar()
-            Assert.Equal("PNG " & marca, IO.File.ReadAllText("C:\temporal\" & nombre))
+            Assert.Equal(IO.File.ReadAllBytes(remoto), IO.File.ReadAllBytes("C:\temporal\" & nombre))
+            ' J5.2 then shows the downloaded picture of the support picked
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            Assert.Equal(New Size(7, 5), f.PictureBox4.Image.Size)
         Finally
+            BorrarCatalogoSoportes(ids)
             IO.File.Delete(remoto)
             IO.File.Delete("C:/temporal/" & nombre)
         End Try
