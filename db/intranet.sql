@@ -2761,6 +2761,9 @@ CREATE TABLE IF NOT EXISTS gstpr_iso_material (
 CREATE TABLE IF NOT EXISTS gstpr_iso_diametros (
   id_diametro INT NOT NULL AUTO_INCREMENT PRIMARY KEY, diametro_pulgadas VARCHAR(20) NULL, diametro_centesimal DECIMAL(10,3) NULL, placas INT NULL
 ) DEFAULT CHARSET=utf8mb4;
+-- a few standard pipe sizes (nominal inches, RT films a joint): Isometrico's Load needs one to open
+INSERT IGNORE INTO gstpr_iso_diametros (id_diametro, diametro_pulgadas, diametro_centesimal, placas) VALUES (1,'1/2"',0.5,2),(2,'3/4"',0.75,2),
+  (3,'1"',1,2),(4,'1 1/2"',1.5,2),(5,'2"',2,2),(6,'3"',3,3),(7,'4"',4,3),(8,'6"',6,4),(9,'8"',8,4),(10,'10"',10,5),(11,'12"',12,6);
 CREATE TABLE IF NOT EXISTS gstpr_iso_rating (
   id_rating INT NOT NULL AUTO_INCREMENT PRIMARY KEY, rating VARCHAR(50) NULL
 ) DEFAULT CHARSET=utf8mb4;

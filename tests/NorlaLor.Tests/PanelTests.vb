@@ -75,4 +75,17 @@ Public Class PanelTests
         Assert.False(IsDBNull(Valor("SELECT fecha_salida FROM gstpr_acceso WHERE id_acceso = @p0", id)))
         Assert.Empty(Application.OpenForms.OfType(Of Form_Accesos_Directos)())
     End Sub
+
+    <Fact>
+    Public Sub P4_isometricos_abre_con_los_catalogos_que_trae_la_base()
+        ' No diameters of the test's own: Isometrico's Load needs one of those db/intranet.sql ships (issue 26 item 7).
+        Dim panel = AbrirPanel(0)
+        panel.ComboBox23.SelectedValue = asunto
+        panel.Button2.PerformClick()
+        Esperar()
+        Assert.True(Formularios.Isometrico.Visible)
+        Dim diametros = CType(Formularios.Isometrico.ComboBox2.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("nombre")))
+        Assert.Contains("1/2""", diametros)
+        Assert.Contains("12""", diametros)
+    End Sub
 End Class
