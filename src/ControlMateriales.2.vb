@@ -363,9 +363,9 @@ Partial Public Class ControlMateriales
 
     Private Sub Rbt_Origen_ListaMaterial_CheckedChanged(sender As RadioButton, e As EventArgs) Handles RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
 
-        ' Branches on the sender's text, not on Checked. Client origin sends the client id and
-        ' hides the area controls. Any other origin sends the literal "Null" and shows them.
-        If sender.Text = "Cliente" Then
+        ' Branches on the sender's text, not on Checked. "Interna" sends the literal "Null" (SQL NULL) and shows the
+        ' area controls; any other text, also the default Cliente checked before its text is set, the client id.
+        If sender.Text <> "Interna" Then
             Button104.Visible = False
             Button105.Visible = False
             TextBox66.Visible = False

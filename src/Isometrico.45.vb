@@ -251,9 +251,9 @@ Partial Public Class Isometrico
 
     Private Sub Rbt_Origen_ListaMaterial_CheckedChanged(ByVal sender As RadioButton, ByVal e As System.EventArgs) Handles _
 RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
-        ' Any button text other than "Cliente" shows both panels and sets the origin to the
-        ' literal text Null.
-        If sender.Text = "Cliente" Then
+        ' "Interna" shows both panels and sets the origin to the literal text Null (written as SQL
+        ' NULL); any other text, also the default Cliente checked before its text is set, the client.
+        If sender.Text <> "Interna" Then
             Me.SplitContainer6.Visible = False
             Me.SplitContainer7.Visible = False
             Me.origenlistamateriales = Me.id_cliente

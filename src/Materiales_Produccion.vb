@@ -544,7 +544,7 @@ fecha_limite = " & IIf(fecha_limite = "#", "Null", "'" & escapar(fecha_limite) &
                 If accion = 3 Then
                     If GetExisteMaterial(lista_materiales, lista_materiales) = 0 Then
                         consulta = "INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, solvirel_cliente, id_lista_original, id_proveeor, albaran, e_crear, f_crear) VALUES ('" + escapar(lista_materiales) + "', 
-'" + escapar(origenlistamateriales) + "', " & lista_original & ", " & IIf(proveedor = -1, "Null", proveedor) & ", " & IIf(albaran = -1, "Null", albaran) & ", " + _auth_id + ", Now())"
+" & IIf(origenlistamateriales = "Null", "Null", "'" & escapar(origenlistamateriales) & "'") & ", " & lista_original & ", " & IIf(proveedor = -1, "Null", proveedor) & ", " & IIf(albaran = "" OrElse albaran = -1, "Null", albaran) & ", " + _auth_id + ", Now())"
                         conex.manipuladorDatos(consulta)
 
                         If ControlMateriales.bloqueo_acciones = 1 Then
@@ -564,8 +564,8 @@ fecha_limite = " & IIf(fecha_limite = "#", "Null", "'" & escapar(fecha_limite) &
                     End If
                 ElseIf accion = 4 Then
                     consulta = "UPDATE gstpr_prod_list_listademateriales_2_nivel SET f_modificar=  Now(), e_modificar = " + _auth_id + ", lista_materiales2 = '" + escapar(lista_materiales) + "', 
-solvirel_cliente = '" + escapar(origenlistamateriales) + "', id_lista_original = " & lista_original & ", id_proveeor = " & IIf(proveedor = -1, "Null", proveedor) & ", albaran = 
-" & IIf(albaran = -1, "Null", albaran) & " WHERE id_lista_materiales2 = " & id_
+solvirel_cliente = " & IIf(origenlistamateriales = "Null", "Null", "'" & escapar(origenlistamateriales) & "'") & ", id_lista_original = " & lista_original & ", id_proveeor = " & IIf(proveedor = -1, "Null", proveedor) & ", albaran = 
+" & IIf(albaran = "" OrElse albaran = -1, "Null", albaran) & " WHERE id_lista_materiales2 = " & id_
                     conex.manipuladorDatos(consulta)
                     If ControlMateriales.bloqueo_acciones = 1 Then
                         confirmacion_acciones(1)

@@ -145,6 +145,26 @@ Public Class ControlMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub C6_lista_de_segundo_nivel_interna_se_anade_sin_cliente()
+        Dim padre = Lista("Padre")
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, id_lista_original, solvirel_cliente) VALUES ('Hija', @p0, @p1)", padre, A)
+        Dim f = Abrir()
+        f.RadioButton76.Checked = True   ' origin Interna: the area box shows
+        f.TextBox67.Text = "7"
+        f.Button117.PerformClick()
+        f.DataGridView24.Rows(0).Selected = True
+        f.DataGridView25.Rows(0).Cells("nombre").Value = "Hija interna"
+        Clic(f.DataGridView25, 0, f.DataGridView25.Columns("Añadir").Index)
+        Assert.Contains("Se ha añadido la lista de material de 2ª nivel Hija interna.", Mensajes)
+        Dim fila = Filas("SELECT solvirel_cliente, albaran FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0 AND lista_materiales2 = 'Hija interna'", padre).Rows(0)
+        Assert.True(IsDBNull(fila("solvirel_cliente")))
+        Assert.Equal("7", CStr(fila("albaran")))
+        Dim origen = f.DataGridView25.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells("nombre").Value), Function(r) CStr(r.Cells("Origen").Value))
+        Assert.Equal("Interna", origen("Hija interna"))
+        Assert.Equal("Cliente", origen("Hija"))
+    End Sub
+
+    <Fact>
     Public Sub C7_C8_anadir_material_a_la_lista_y_ver_su_contenido()
         Dim lst = Lista("Acopio")
         Dim f = Abrir()

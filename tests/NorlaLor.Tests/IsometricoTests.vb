@@ -1623,13 +1623,15 @@ Public Class IsometricoTests
             f.Button117.PerformClick()
             Esperar()
             f.DataGridView24.Rows(0).Selected = True
-            f.TextBox67.Text = "123"   ' the albarán of the list
+            ' default origin Cliente: the albarán box is hidden and empty
             f.DataGridView25.Rows(0).Cells("nombre").Value = "L2-MOD-" & marca
             Invocar(f, "DataGridView25_CellClick", f.DataGridView25, New DataGridViewCellEventArgs(f.DataGridView25.Columns("Modificar").Index, 0))
             Esperar()
-            Dim guardada = Filas("SELECT lista_materiales2, f_eliminar FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre).Rows(0)
+            Dim guardada = Filas("SELECT lista_materiales2, f_eliminar, albaran FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre).Rows(0)
             Assert.Equal("L2-MOD-" & marca, CStr(guardada("lista_materiales2")))
             Assert.True(IsDBNull(guardada("f_eliminar")))
+            Assert.True(IsDBNull(guardada("albaran")))
+            Assert.Equal("Cliente", CStr(f.DataGridView25.Rows(0).Cells("Origen").Value))
         Finally
             Ejecutar("DELETE FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre)
         End Try
