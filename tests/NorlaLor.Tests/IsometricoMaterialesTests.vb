@@ -355,7 +355,7 @@ Public Class IsometricoMaterialesTests
         Dim elemento = k.PlantillaSoporte(ids, k.diametro, "UPN80", 12.5D)
         Dim tipo = CInt(Valor("SELECT id_tipo_elemento FROM gstpr_iso_ing_elementos_soporte WHERE id_elemento_soporte = @p0", elemento))
         Ejecutar("UPDATE gstpr_iso_ing_tipos_elementos_soportes SET imagen = @p0 WHERE id_tipo_elemento = @p1", k.asunto, tipo)
-        Using b As New Bitmap(4, 4) : b.Save("C:/temporal/" & k.asunto & ".png", Imaging.ImageFormat.Png) : End Using
+        k.ImagenTemporal(k.asunto & ".png")
         Try
             Dim f = AbrirSoportes()
             k.Poner(f.ComboBox83, k.diametro)

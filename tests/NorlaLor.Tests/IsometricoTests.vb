@@ -117,10 +117,11 @@ Public Class IsometricoTests
         Next
     End Sub
 
-    ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show).</summary>
-    Friend Function Abrir() As Isometrico
+    ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show), with this
+    ''' asunto or another one.</summary>
+    Friend Function Abrir(Optional otroAsunto As Integer = 0) As Isometrico
         Dim f = Formularios.Isometrico
-        f._asunto = asunto
+        f._asunto = If(otroAsunto = 0, asunto, otroAsunto)
         f._obra_generica = obra
         f._auth_id = empleado
         f.id_cliente = cliente
@@ -977,7 +978,7 @@ Public Class IsometricoTests
     ''' <summary>
     ''' A support picture where the program reads it: C:\temporal\ of the build folder (C:/temporal/ under Mono).
     ''' </summary>
-    Private Sub ImagenTemporal(nombre As String)
+    Friend Sub ImagenTemporal(nombre As String)
         Dim png As New Bitmap(4, 4)
         IO.Directory.CreateDirectory("C:/temporal")
         png.Save("C:/temporal/" & nombre, Imaging.ImageFormat.Png)
@@ -1492,15 +1493,7 @@ Public Class IsometricoTests
         ' the user's asunto is the first row of asuntos (the loader reads them in id order)
         Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", -asunto, "PRIMERO " & marca)
         Try
-            Dim f = Formularios.Isometrico
-            f._asunto = -asunto
-            f._obra_generica = obra
-            f._auth_id = empleado
-            f.id_cliente = cliente
-            f.id_acceso = acceso
-            f._permisos = New ArrayList
-            f.Show()
-            Esperar()
+            Dim f = Abrir(-asunto)
             Assert.Equal(-asunto, CInt(CType(f.ComboBox23.Items(0), DataRowView)("codigo")))
             Assert.Equal("PRIMERO " & marca, f.ComboBox23.Text)
         Finally
