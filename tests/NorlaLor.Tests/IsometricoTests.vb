@@ -1470,9 +1470,21 @@ Public Class IsometricoTests
         Ejecutar("INSERT INTO gstpr_cargos (id_cargos, cargo, orden, id_departamento) VALUES (@p0 + 1, @p1, 98, 1)", cargo, "PRIMERO" & marca)
         Ejecutar("INSERT INTO empleados (cod_empleado, nombre_completo) VALUES (@p0 - 400000, @p1)", empleado, " AAA " & marca)
         Ejecutar("INSERT INTO gstpr_config_organigrama (cod_empleado, id_cargo, superior, id_asunto, id_departamento) VALUES (@p0 - 400000, @p1 + 1, 0, @p2, 1)", empleado, cargo, asunto)
+        Dim iso = NuevoIsometrico()
         Try
             Dim f = AbrirConfiguracion()
             Assert.Equal(empleado - 400000, CInt(CType(f.ComboBox69.Items(0), DataRowView)("cod_empleado")))
+            ' another tab and back: the employees are reloaded, the box stays blank and assigns nothing
+            f.TabControl1.SelectedIndex = 0
+            f.TabControl1.SelectedTab = f.TabPage13
+            Esperar()
+            Assert.Equal("", f.ComboBox69.Text)
+            Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+            CType(f.Panel23.Controls("iso_" & iso), CheckBox).Checked = True
+            f.Button67.PerformClick()
+            Esperar()
+            Assert.Contains("Introduce un empleado", Mensajes)
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_config_asignar_isometrico WHERE id_isometrico = @p0", iso)))
             ' the first of the list first, then the test's employee
             Invocar(f.Panel18.Controls("label_" & (empleado - 400000) & "_Panel18"), "OnClick", EventArgs.Empty)
             Esperar()
