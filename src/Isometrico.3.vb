@@ -146,6 +146,7 @@ Partial Public Class Isometrico
         sender.DisplayMember = "nombre_completo"
         sender.ValueMember = "cod_empleado"
         sender.SelectedIndex = -1
+        sender.ResetText()
         cnx.cerrarConexion()
     End Sub
 

@@ -447,6 +447,21 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1j_otro_isometrico_deja_en_blanco_los_empleados_del_spool()
+        Dim iso = NuevoIsometrico("A-" & marca)
+        Dim otro = NuevoIsometrico("B-" & marca)
+        ' a second employee: with one alone Mono leaves the boxes blank anyway
+        Ejecutar("INSERT INTO empleados (cod_empleado, nombre, apellidos, nombre_completo) VALUES (@p0, 'Luis', 'Abad', @p1)", empleado + 1, "Luis Abad " & marca)
+        Try
+            Dim f = Seleccionar(Seleccionar(Abrir(), iso), otro)
+            Assert.Equal({"", ""}, {f.ComboBox42.Text, f.ComboBox43.Text})
+            Assert.Equal({-1, -1}, {f.ComboBox42.SelectedIndex, f.ComboBox43.SelectedIndex})
+        Finally
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", empleado + 1)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub T2e_doble_clic_en_Colada_1_la_anade()
         Dim f = Abrir()
         f.ComboBox32.Text = "COL" & marca
