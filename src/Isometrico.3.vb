@@ -387,6 +387,7 @@ Partial Public Class Isometrico
         sender.DataSource = tabla18
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
+        sender.SelectedIndex = -1
         sender.ResetText()
         cnx.cerrarConexion()
     End Sub
@@ -424,6 +425,7 @@ Partial Public Class Isometrico
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
         sender.SelectedIndex = -1
+        sender.ResetText()
         cnx.cerrarConexion()
     End Sub
 

@@ -118,11 +118,11 @@ Public Class IsometricoTests
     End Sub
 
     ''' <summary>Opens the form as the shortcuts panel does (default instance, the panel's fields, Show), with this
-    ''' asunto or another one.</summary>
-    Friend Function Abrir(Optional otroAsunto As Integer = 0) As Isometrico
+    ''' asunto or another one (and this obra or another one).</summary>
+    Friend Function Abrir(Optional otroAsunto As Integer = 0, Optional otraObra As Integer = 0) As Isometrico
         Dim f = Formularios.Isometrico
         f._asunto = If(otroAsunto = 0, asunto, otroAsunto)
-        f._obra_generica = obra
+        f._obra_generica = If(otraObra = 0, obra, otraObra)
         f._auth_id = empleado
         f.id_cliente = cliente
         f.id_acceso = acceso
@@ -1490,14 +1490,19 @@ Public Class IsometricoTests
 
     <Fact>
     Public Sub J1_el_asunto_del_usuario_primero_de_la_lista_se_ve_en_su_caja()
-        ' the user's asunto is the first row of asuntos (the loader reads them in id order)
+        ' the user's asunto is the first row of asuntos, and its obra the first of the obras (the loaders read them in id order)
         Ejecutar("INSERT INTO asuntos (id_asunto, asunto) VALUES (@p0, @p1)", -asunto, "PRIMERO " & marca)
+        Ejecutar("INSERT INTO gstpr_prod_obra_generica (id_obra_generica, obra_generica) VALUES (@p0, @p1)", -asunto, "OBRA PRIMERA " & marca)
         Try
-            Dim f = Abrir(-asunto)
+            Dim f = Abrir(-asunto, -asunto)
             Assert.Equal(-asunto, CInt(CType(f.ComboBox23.Items(0), DataRowView)("codigo")))
             Assert.Equal("PRIMERO " & marca, f.ComboBox23.Text)
+            Assert.Equal(-asunto, CInt(CType(f.ComboBox30.Items(0), DataRowView)("codigo")))
+            Assert.Equal("OBRA PRIMERA " & marca, f.ComboBox30.Text)
+            Assert.Equal(-asunto, CInt(f.ComboBox30.SelectedValue))
         Finally
             Ejecutar("DELETE FROM asuntos WHERE id_asunto = @p0", -asunto)
+            Ejecutar("DELETE FROM gstpr_prod_obra_generica WHERE id_obra_generica = @p0", -asunto)
         End Try
     End Sub
 
