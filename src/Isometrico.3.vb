@@ -388,6 +388,7 @@ Partial Public Class Isometrico
         sender.DataSource = tabla18
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
+        sender.SelectedIndex = -1
         sender.ResetText()
         cnx.cerrarConexion()
     End Sub
@@ -425,6 +426,7 @@ Partial Public Class Isometrico
         sender.DisplayMember = "nombre"
         sender.ValueMember = "codigo"
         sender.SelectedIndex = -1
+        sender.ResetText()
         cnx.cerrarConexion()
     End Sub
 
