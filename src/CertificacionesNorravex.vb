@@ -255,6 +255,7 @@ WHERE c.fecha_eliminacion IS NULL AND c.id_not = " & id_not
             End If
 
             xlsApp1 = New Excel.Application()
+            Try
             xlsApp1.Visible = True
             ' With alerts off, SaveAs replaces an existing file of the same name without asking.
             xlsApp1.DisplayAlerts = False
@@ -279,12 +280,12 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             Dim tipo_act As String
 
             While dr.Read
-                supervisor = dr("cod_supervisor")
+                supervisor = IIf(IsDBNull(dr("cod_supervisor")), "", dr("cod_supervisor"))
                 f_ini_ot = dr("fecha")
                 f_fin_ot = dr("fecha_fin")
                 desc_ot = IIf(IsDBNull(dr("descripcion")), "", dr("descripcion"))
                 ot_tag = dr("tag")
-                tipo_act = dr("t_actividad")
+                tipo_act = IIf(IsDBNull(dr("t_actividad")), "", dr("t_actividad"))
             End While
             dr.Close()
 
@@ -310,6 +311,7 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
 
             End While
             dr.Close()
+            mysqlcon.cerrarConexion()
 
             ' If any certified line on the order has sumar_horas_certif = 0, the client hours are
             ' written as 0.
@@ -364,6 +366,10 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             xlsWB1.Close()
             xlsApp1.DisplayAlerts = True
             xlsApp1.Quit()
+            Catch
+                xlsApp1.Quit()
+                Throw
+            End Try
 
         Next
     End Sub
@@ -380,6 +386,7 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             System.IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\CERTIFICACIONES\" & contrato.Replace("/", "_"))
         End If
         xlsApp1 = New Excel.Application()
+        Try
         xlsApp1.Visible = True
         xlsApp1.DisplayAlerts = False
         xlsWB1 = xlsApp1.Workbooks.Open(archivo1)
@@ -397,10 +404,10 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
         Dim hr_cliente As Decimal
         Dim sum_hr_cliente As Decimal = 0
 
-        ' This total is the denominator of the weighted split below. Each row's hcl must hold a
-        ' number.
+        ' This total is the denominator of the weighted split below. A row whose hcl is null
+        ' counts as 0.
         For Each row As Object In TablaCertificaciones.Rows 'sumo las hr para utilizar con media ponderada
-            sum_hr_cliente += row("hcl")
+            sum_hr_cliente += IIf(IsDBNull(row("hcl")), 0, row("hcl"))
         Next
 
         ' The form value is divided by 8758.1 and rounded to 8 decimals. For example, 1000 gives
@@ -423,7 +430,7 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             ' The last row is found by its position in the table, so rows must not be reordered or
             ' removed between the sum above and this loop.
             If filas <> TablaCertificaciones.Rows.IndexOf(row) + 1 Then
-                hr_cliente = Math.Round(Decimal.Parse(((row("hcl") / sum_hr_cliente) * hr_cliente_nueva)), 3)
+                hr_cliente = Math.Round(Decimal.Parse(((IIf(IsDBNull(row("hcl")), 0, row("hcl")) / sum_hr_cliente) * hr_cliente_nueva)), 3)
 
                 hr_certificadas = hr_certificadas + hr_cliente
             Else
@@ -487,6 +494,10 @@ WHERE p.linea= @linea AND p.id_asunto= " & Me.asunto
         xlsWB1.SaveAs(archivo)
         xlsWB1.Close()
         xlsApp1.Quit()
+        Catch
+            xlsApp1.Quit()
+            Throw
+        End Try
 
     End Sub
 
@@ -504,6 +515,7 @@ WHERE p.linea= @linea AND p.id_asunto= " & Me.asunto
             System.IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\CERTIFICACIONES\" & contrato.Replace("/", "_"))
         End If
         xlsApp1 = New Excel.Application()
+        Try
         xlsApp1.Visible = True
         xlsApp1.DisplayAlerts = False
         xlsWB1 = xlsApp1.Workbooks.Open(archivo1)
@@ -554,6 +566,10 @@ GROUP BY z.id_not"
         xlsWB1.SaveAs(archivo)
         xlsWB1.Close()
         xlsApp1.Quit()
+        Catch
+            xlsApp1.Quit()
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
