@@ -522,21 +522,22 @@ Public Class Check_List
         Dim selectedRadioButton As RadioButton = SplitContainer8.Panel1.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
 
         ' Expects one generated radio in SplitContainer8.Panel1 to be checked. FirstOrDefault
-        ' gives Nothing when none is.
+        ' gives Nothing when none is, and then no summary is drawn.
+        If selectedRadioButton Is Nothing Then Exit Sub
         filtro_super_definido = Integer.Parse(selectedRadioButton.Name)
 
         Dim filtros_inferiores_definidos As String = listado_filtro()
         Dim asunto_seleccionado As Integer = ComboBox7.SelectedValue
         Dim filtro_item_lote As Integer = ComboBox1.SelectedValue
         Dim filtros_item_lote_definidos As Integer
-        If Not IsDBNull(filtro_item_lote) Then
+        If ComboBox1.SelectedValue IsNot Nothing AndAlso Not IsDBNull(ComboBox1.SelectedValue) Then
             filtros_item_lote_definidos = ComboBox2.SelectedValue
         Else
             filtros_item_lote_definidos = -1
         End If
 
         Dim consultas_ As New Consultas_check_list(asunto, _auth_id, id_cliente, _obra_generica)
-        todosFiltroInferiorDefinido = consultas_.consulta_checkList_personalizados(asunto, filtro_id, filtro_super_definido, filtros_inferiores_definidos, filtro_item_lote, filtros_item_lote_definidos)
+        todosFiltroInferiorDefinido = consultas_.consulta_checkList_personalizados(asunto_seleccionado, filtro_id, filtro_super_definido, filtros_inferiores_definidos, filtro_item_lote, filtros_item_lote_definidos)
 
         Dim arraylist As New ArrayList
 
@@ -561,6 +562,7 @@ Public Class Check_List
                 CType(controlPpal, DataGridView).Columns.Clear()
             End If
             SplitContainer5.Panel2.Controls.Remove(controlPpal)
+            controlPpal.Dispose()
 
         Next
 
