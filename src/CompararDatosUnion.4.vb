@@ -267,6 +267,7 @@ WHERE a.fecha_quitar_asignacion IS NULL AND a.id_union= " & id_union
         ' The filler heat (colada de material de aporte) is stored in material_aporte.
         If sel_tubero1 + sel_tubero2 + sel_soldador1 + sel_soldador2 + sel_material1 + sel_material2 + sel_material_aporte + sel_wps + sel_colada_mat_aporte = 0 Then
             MsgBox("No hay datos para modificar")
+            c_a.cerrarConexion()
             Exit Sub
         End If
 
