@@ -88,9 +88,12 @@ WHERE u.id_isometrico= " & id_isometrico & " and u.fecha_eliminar IS NULL AND m.
         ' Clearing before Fill keeps rows from the previous call from piling up in the shared
         ' table.
         TodosUnionesProduccion.Clear()
-        Adaptador_datos_remesa.Fill(TodosUnionesProduccion)
-        ' Each call opens its own Conexion and closes it once the data is in the DataTable.
-        NewConexion.cerrarConexion()
+        Try
+            Adaptador_datos_remesa.Fill(TodosUnionesProduccion)
+        Finally
+            ' Each call opens its own Conexion and closes it once Fill has finished or failed.
+            NewConexion.cerrarConexion()
+        End Try
         Return TodosUnionesProduccion
 
     End Function
@@ -164,7 +167,7 @@ x.*,
 if(z.marcadas IS NULL, 0, z.marcadas) as marcadas,
 if(z.realizadas IS NULL, 0, z.realizadas) as realizadas,
 if(z.marcadas IS NULL, '0.00 %', CONCAT(ROUND((z.marcadas/x.total)*100, 0), ' %')) as `% Marcadas`,
-if(z.realizadas IS NULL, '0.00 %', CONCAT(ROUND((z.realizadas/z.marcadas)*100, 0), ' %')) as `% Realizadas`,
+if(z.realizadas IS NULL OR z.marcadas = 0, '0.00 %', CONCAT(ROUND((z.realizadas/z.marcadas)*100, 0), ' %')) as `% Realizadas`,
 CONCAT(x.Total, ' - ', if(z.marcadas IS NULL, 0, z.marcadas), ' - ', if(z.realizadas IS NULL, 0, z.realizadas)) as mostrar
 FROM(
 SELECT me.id_materiales_porcentaje_end AS material,
@@ -178,7 +181,7 @@ FROM
   LEFT JOIN gstpr_iso_union AS u ON m.id_material = u.id_material and u.fecha_eliminar IS NULL
 	LEFT JOIN gstpr_iso_isometricos AS i ON i.id_isometrico = u.id_isometrico AND i.fecha_eliminar IS NULL 
 	LEFT JOIN gstpr_iso_tipo_union AS t ON t.id_tipo_union = u.id_tipo_union
-		WHERE " & seleccion & " AND i.id_asunto = " & asunto & FiltroUbicacion & FiltroSpool & FiltroSchedule & FiltroRating & FiltroHlink & FiltroTieIn & FiltroPieza1 & FiltroPieza2 & " GROUP BY
+		WHERE " & seleccion & " AND i.id_asunto = " & asunto & filterMaterial & FiltrotipoUnion & FiltroUbicacion & FiltroSpool & FiltroSchedule & FiltroRating & FiltroHlink & FiltroTieIn & FiltroPieza1 & FiltroPieza2 & " GROUP BY
 	me.id_materiales_porcentaje_end, u.id_tipo_union, " & select_end & ") as x
 	LEFT JOIN (SELECT COUNT( u.id_union ) AS Total,
 	sum(if(d.id_tipo_ensayo= " & id_tipo_ensayo & ", d.requerida, 0 )) AS marcadas,
@@ -203,8 +206,11 @@ FROM
         Dim Adaptador_dgvRemesas As New MySqlDataAdapter(sqlQuery, NewConexion.conexion)
         Adaptador_dgvRemesas.SelectCommand.Parameters.AddWithValue("@tie_in", NorlalorWeldingBook.TextBox9.Text)
         TodosUnionesTotalesRequeridas.Clear()
-        Adaptador_dgvRemesas.Fill(TodosUnionesTotalesRequeridas)
-        NewConexion.cerrarConexion()
+        Try
+            Adaptador_dgvRemesas.Fill(TodosUnionesTotalesRequeridas)
+        Finally
+            NewConexion.cerrarConexion()
+        End Try
         Return TodosUnionesTotalesRequeridas
     End Function
 
@@ -307,13 +313,16 @@ FROM
 	LEFT JOIN gstpr_iso_material AS m ON m.id_material = u.id_material
     LEFT JOIN gstpr_iso_materiales_end AS me ON me.id_materiales_porcentaje_end=m.id_material_end
 	WHERE " & seleccion & " AND i.id_asunto = " & asunto & " AND p.id_cod_repeticion IS NULL AND p.fecha_eliminar IS NULL 
-    " & FiltroSpool & FiltroSchedule & FiltroRating & FiltroHlink & FiltroTieIn & FiltroPieza1 & FiltroPieza2 & " GROUP BY 
+    " & FiltroUbicacion & FiltroSpool & FiltroSchedule & FiltroRating & FiltroHlink & FiltroTieIn & FiltroPieza1 & FiltroPieza2 & " GROUP BY 
 	u.id_tipo_union, me.id_materiales_porcentaje_end, " & select_end & ") as z on z.material=x.material and z.id_tipo_union=x.id_tipo_union"
         Dim Adaptador_dgvRemesas As New MySqlDataAdapter(sqlQuery, NewConexion.conexion)
         Adaptador_dgvRemesas.SelectCommand.Parameters.AddWithValue("@tie_in", NorlalorWeldingBook.TextBox9.Text)
         TodosUnionesTotalesFabricadas.Clear()
-        Adaptador_dgvRemesas.Fill(TodosUnionesTotalesFabricadas)
-        NewConexion.cerrarConexion()
+        Try
+            Adaptador_dgvRemesas.Fill(TodosUnionesTotalesFabricadas)
+        Finally
+            NewConexion.cerrarConexion()
+        End Try
         Return TodosUnionesTotalesFabricadas
     End Function
 
@@ -491,8 +500,11 @@ LEFT JOIN gstpr_calidad_remesas AS r ON r.id_remesa=dr.remesa
 WHERE dr.fecha_eliminacion IS NULL AND dr.id_union= " & union & filtro_id_tipo_ensayo & " GROUP BY dr.id_tipo_ensayo"
         Dim Adaptador_datos_remesa As New MySqlDataAdapter(sqlQuery, NewConexion.conexion)
         TodosFechasEnd.Clear()
-        Adaptador_datos_remesa.Fill(TodosFechasEnd)
-        NewConexion.cerrarConexion()
+        Try
+            Adaptador_datos_remesa.Fill(TodosFechasEnd)
+        Finally
+            NewConexion.cerrarConexion()
+        End Try
         Return TodosFechasEnd
 
     End Function
