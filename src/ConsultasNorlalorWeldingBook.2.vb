@@ -619,9 +619,11 @@ selection2 & ", " & vbCrLf &
         ' Cleared for the same reason as the lookup tables; the returned instance is shared
         ' between calls.
         DesgloseIsometricos.Clear()
-        comando.Fill(DesgloseIsometricos)
-
-        conex.cerrarConexion()
+        Try
+            comando.Fill(DesgloseIsometricos)
+        Finally
+            conex.cerrarConexion()
+        End Try
 
         Return (DesgloseIsometricos)
     End Function
