@@ -143,10 +143,11 @@ WHERE t.mostrar_siempre IN (" & filtro & ")"
         s.nombre,
         s.id_ensayo_union
 		FROM gstpr_calidad_tipos_ensayos AS t
-	LEFT JOIN (SELECT MAX( d.id_ensayo_union ) AS id_ensayo_union, d.id_tipo_ensayo, d.remesa, r.remesa as nombre, d.requerida, d.realizado
+	LEFT JOIN (SELECT d.id_ensayo_union, d.id_tipo_ensayo, d.remesa, r.remesa as nombre, d.requerida, d.realizado
 	FROM gstpr_calidad_datos_remesa AS d 
-    LEFT JOIN gstpr_calidad_remesas as r on r.id_remesa=d.remesa
-	WHERE d.fecha_eliminacion IS NULL AND d.id_union = " & id_union & " GROUP BY d.id_union, d.id_tipo_ensayo) AS s ON s.id_tipo_ensayo = t.id_ensayo
+    INNER JOIN (SELECT MAX( d2.id_ensayo_union ) AS id_ultimo FROM gstpr_calidad_datos_remesa AS d2
+	WHERE d2.fecha_eliminacion IS NULL AND d2.id_union = " & id_union & " GROUP BY d2.id_union, d2.id_tipo_ensayo) AS ult ON ult.id_ultimo = d.id_ensayo_union
+    LEFT JOIN gstpr_calidad_remesas as r on r.id_remesa=d.remesa) AS s ON s.id_tipo_ensayo = t.id_ensayo
     WHERE t.orden < 13 ORDER BY t.id_ensayo ASC"
 
         Dim adp As New MySqlDataAdapter(sql, conector.conexion)
@@ -342,10 +343,11 @@ LEFT JOIN gstpr_iso_isometricos as i on i.id_isometrico=u.id_isometrico and i.fe
 LEFT JOIN gstpr_iso_material as m on m.id_material=u.id_material
 LEFT JOIN gstpr_iso_codigo_repeticion AS cr ON cr.id_cod_repeticion=u.id_cod_repeticion
 LEFT JOIN gstpr_calidad_tipos_ensayos AS e ON 1=1
-LEFT JOIN (SELECT MAX( d.id_ensayo_union ) AS id_ensayo_union, d.id_union, d.id_tipo_ensayo, d.remesa, r.remesa as nombre, d.requerida, d.realizado
+LEFT JOIN (SELECT d.id_ensayo_union, d.id_union, d.id_tipo_ensayo, d.remesa, r.remesa as nombre, d.requerida, d.realizado
 FROM gstpr_calidad_datos_remesa AS d 
-LEFT JOIN gstpr_calidad_remesas as r on r.id_remesa=d.remesa
-WHERE d.fecha_eliminacion IS NULL GROUP BY d.id_union, d.id_tipo_ensayo) AS s ON s.id_tipo_ensayo = e.id_ensayo and s.id_union=u.id_union
+INNER JOIN (SELECT MAX( d2.id_ensayo_union ) AS id_ultimo FROM gstpr_calidad_datos_remesa AS d2
+WHERE d2.fecha_eliminacion IS NULL GROUP BY d2.id_union, d2.id_tipo_ensayo) AS ult ON ult.id_ultimo = d.id_ensayo_union
+LEFT JOIN gstpr_calidad_remesas as r on r.id_remesa=d.remesa) AS s ON s.id_tipo_ensayo = e.id_ensayo and s.id_union=u.id_union
 where " & condicion_principal & " and u.fecha_eliminar IS NULL " & selector_condicion_principal & condicion_diametro & condicion_schedule & condicion_rating & condicion_spool & condicion_tie_in & condicion_pieza1 & condicion_pieza2 & "
 ORDER BY e.id_ensayo) as y WHERE y.id_material " & condicion_material & " AND y.id_tipo_union " & condicion_tipo_union & " AND y.id_zona_trabajo " & condicion_zona_trabajo & " GROUP BY y.id_union ORDER BY y.cod_isometrico, 
 CAST(y.orden1 as INT) ASC"
