@@ -70,31 +70,36 @@ Partial Public Class ConsultasNorlalorWeldingBook
 
 
         Dim conn As New Conexion
-        If conn.isOpen <> True Then conn.abrirConexion()
+        Try
+            If conn.isOpen <> True Then conn.abrirConexion()
 
-        Dim sql As String = "SELECT g.tabla, g.id_tabla, c.campo_nombre, c.campo_id FROM gstpr_gestor_documental as g LEFT JOIN gstpr_calidad_documentacion as c on c.id_tabla_documentacion = g.id_elemento_general " & vbCrLf &
-                                "WHERE g.id_gestor_documentacion = " & id_gestor_documental
+            Dim sql As String = "SELECT g.tabla, g.id_tabla, c.campo_nombre, c.campo_id FROM gstpr_gestor_documental as g LEFT JOIN gstpr_calidad_documentacion as c on c.id_tabla_documentacion = g.id_elemento_general " & vbCrLf &
+                                    "WHERE g.id_gestor_documentacion = " & id_gestor_documental
 
-        consulta = conn.consulta(sql)
-        While consulta.Read
-            tabla = consulta("tabla")
-            campo_nombre = consulta("campo_nombre")
-            campo_id = consulta("campo_id")
-            id_tabla = consulta("id_tabla")
+            consulta = conn.consulta(sql)
+            While consulta.Read
+                tabla = If(IsDBNull(consulta("tabla")), Nothing, CStr(consulta("tabla")))
+                campo_nombre = If(IsDBNull(consulta("campo_nombre")), Nothing, CStr(consulta("campo_nombre")))
+                campo_id = If(IsDBNull(consulta("campo_id")), Nothing, CStr(consulta("campo_id")))
+                id_tabla = consulta("id_tabla")
 
-        End While
-        consulta.Close()
+            End While
+            consulta.Close()
+            If String.IsNullOrEmpty(tabla) OrElse String.IsNullOrEmpty(campo_nombre) OrElse String.IsNullOrEmpty(campo_id) Then Return dato
 
-        sql = "SELECT " & campo_nombre & " FROM " & tabla & " WHERE " & campo_id & " = " & id_tabla
+            sql = "SELECT " & campo_nombre & " FROM " & tabla & " WHERE " & campo_id & " = " & id_tabla
 
-        consulta = conn.consulta(sql)
+            consulta = conn.consulta(sql)
 
-        While consulta.Read
-            dato = consulta(campo_nombre).ToString.Replace("""", " ")
-        End While
-        consulta.Close()
+            While consulta.Read
+                dato = consulta(campo_nombre).ToString.Replace("""", " ")
+            End While
+            consulta.Close()
 
-        conn.cerrarConexion()
+        Finally
+            If consulta IsNot Nothing AndAlso Not consulta.IsClosed Then consulta.Close()
+            conn.cerrarConexion()
+        End Try
         Return dato
     End Function
 
