@@ -108,7 +108,7 @@ Partial Public Class ConsultasNorlalorWeldingBook
         Next
 
         'in nulo no va la primera coma, se lo quitamos
-        cons = cons.Substring(2, cons.Length - 2)
+        If cons IsNot Nothing Then cons = cons.Substring(2, cons.Length - 2)
 
         cnn.cerrarConexion()
 
@@ -376,7 +376,7 @@ GROUP BY
     FROM gstpr_wm_uniones AS u LEFT JOIN gstpr_wm_tramos AS t ON t.id_tramo = u.id_tramo LEFT JOIN gstpr_wm_datos_estados_pintura AS ep ON ep.id_tramo = t.id_tramo and ep.f_eliminar IS NULL
 	LEFT JOIN gstpr_wm_estados_pintura AS e ON e.id_estado_pintura = ep.id_estado_pintura AND ep.f_eliminar IS NULL WHERE u.f_eliminar IS NULL GROUP BY u.id_union window w as 
     (PARTITION BY e.cod_estado_pintura ORDER BY u.id_union ASC ROWS BETWEEN UNBOUNDED PRECEDING AND CURRENT ROW ))
-    SELECT z.id_union, z.cod_union, z.cod_isometrico, z.cod_circuito, z.cod_tramo, z.est_activo, if(z.est_fabricacion='pintad@' AND (z.est_pintura <> 'liberado' OR NOT ISNULL(z.est_pintura)) , z.est_pintura, z.est_fabricacion) as est_fabricacion, z.est_ensayo, z.cod_orden_fabricacion, "
+    SELECT z.id_union, z.cod_union, z.cod_isometrico, z.cod_circuito, z.cod_tramo, z.est_activo, if(z.est_fabricacion='pintad@' AND (z.est_pintura <> 'liberado' AND NOT ISNULL(z.est_pintura)) , z.est_pintura, z.est_fabricacion) as est_fabricacion, z.est_ensayo, z.cod_orden_fabricacion, "
 
         Dim select_ As String = Nothing
 
@@ -426,16 +426,17 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
         ' Each characteristic adds two pieces. In the inner select, FIRST_VALUE over window d (one
         ' partition per characteristic and union) puts that characteristic's valor under its own
         ' column and '' under the others. In the outer select, GROUP_CONCAT(DISTINCT) folds those
-        ' rows into one row per union. The code is used bare as z.code and also inside a quoted
-        ' literal, so it has to be a plain identifier with no quotes.
+        ' rows into one row per union, and NULLIF leaves the '' out, so no stray comma is joined to
+        ' the value. The code is used bare as z.code and also inside a quoted literal, so it has to
+        ' be a plain identifier with no quotes.
         For Each row In caract_.Rows
-            select_ = select_ & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            select_ = select_ & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
 
             select_2 = select_2 & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
             num += 1
         Next
-        ' Removes the trailing ", " left by the loop. For example, "GROUP_CONCAT(DISTINCT z.A) as
-        ' `A`, " ends up as "GROUP_CONCAT(DISTINCT z.A) as `A`".
+        ' Removes the trailing ", " left by the loop. For example, "...NULLIF(z.A, '')), '') as
+        ' `A`, " ends up as "...NULLIF(z.A, '')), '') as `A`".
         select_ = select_.Substring(0, select_.Length - 2)
 
         select_2 = select_2.Substring(0, select_2.Length - 2)
@@ -456,7 +457,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
         Dim str_select As String = "WITH w as (SELECT t.id_isometrico, MIN( ep.id_estado_pintura ) over w as id_est_pintura, FIRST_VALUE(e.cod_estado_pintura) over w AS est_pintura 
     FROM gstpr_wm_datos_estados_pintura AS ep LEFT JOIN gstpr_wm_tramos AS t ON t.id_tramo = ep.id_tramo LEFT JOIN gstpr_wm_estados_pintura AS e ON e.id_estado_pintura = ep.id_estado_pintura 
     AND ep.f_eliminar IS NULL WHERE t.f_eliminar IS NULL window w as (PARTITION BY e.cod_estado_pintura ORDER BY ep.id_estado_pintura ASC ROWS BETWEEN UNBOUNDED PRECEDING AND CURRENT ROW )) 
-    SELECT z.id_isometrico, z.cod_isometrico, z.est_activo, if(z.est_fabricacion='pintad@' AND (z.est_pintura <> 'liberado' OR NOT ISNULL(z.est_pintura)) , z.est_pintura, z.est_fabricacion) as est_fabricacion, 
+    SELECT z.id_isometrico, z.cod_isometrico, z.est_activo, if(z.est_fabricacion='pintad@' AND (z.est_pintura <> 'liberado' AND NOT ISNULL(z.est_pintura)) , z.est_pintura, z.est_fabricacion) as est_fabricacion, 
     z.est_ensayo, "
         Dim select_ As String = Nothing
 
@@ -500,7 +501,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
 
         For Each row In caract_.Rows
 
-            select_ = select_ & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            select_ = select_ & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
 
             select_2 = select_2 & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
             num += 1
