@@ -54,16 +54,19 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
         Dim q_caracteristicas = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 2 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da As New MySqlDataAdapter(q_caracteristicas, cn.conexion)
         dtCaracteristicas.Clear()
-        da.Fill(dtCaracteristicas)
-        cn.cerrarConexion()
+        Try
+            da.Fill(dtCaracteristicas)
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Dim numfila = 1
         For Each row In dtCaracteristicas.Rows
             ' Each characteristic becomes a column named by its code. In the inner query that
             ' column holds the value on rows of that characteristic and '' on all others.
-            ' GROUP_CONCAT(DISTINCT) folds the rows back into one per circuit. The outer reference
-            ' must match the inner alias exactly.
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            ' GROUP_CONCAT(DISTINCT) folds the rows back into one per circuit, NULLIF leaving the ''
+            ' out. The outer reference must match the inner alias exactly.
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
 
             ' The joins multiply rows. A circuit with 3 state records and 2 characteristics gives
             ' 6 inner rows. Each d partition then holds 3 copies of the same car.valor, so
@@ -162,7 +165,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
                     cod_carac = "car.valor"
 
             End Select
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z.`" & row("cod_caracteristica") & "`) as `" & row("cod_caracteristica") & "`, "
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z.`" & row("cod_caracteristica") & "`, '')), '') as `" & row("cod_caracteristica") & "`, "
             q_from_coma = q_from_coma & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', " & cod_carac & ", '')) over d as `" & row("cod_caracteristica") & "`, "
 
             numfila += 1
@@ -218,7 +221,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
 
         Dim numfila = 1
         For Each row In dtCaracteristicas.Rows
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
 
             q_from_coma = q_from_coma & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
 
@@ -268,7 +271,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
 
         Dim numfila = 1
         For Each row In dtCaracteristicas.Rows
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
             q_from_coma = q_from_coma & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
 
             numfila += 1
@@ -315,7 +318,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
 
         Dim numfila = 1
         For Each row In dtCaracteristicas.Rows
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
             q_from_coma = q_from_coma & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
 
             numfila += 1
@@ -362,7 +365,7 @@ FIRST_VALUE(e3.cod_estado_ensayo) over w2 AS est_ensayo, "
 
         Dim numfila = 1
         For Each row In dtCaracteristicas.Rows
-            q_select_coma = q_select_coma & "GROUP_CONCAT(DISTINCT z." & row("cod_caracteristica") & ") as `" & row("cod_caracteristica") & "`, "
+            q_select_coma = q_select_coma & "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & row("cod_caracteristica") & ", '')), '') as `" & row("cod_caracteristica") & "`, "
             q_from_coma = q_from_coma & " FIRST_VALUE(IF(cr.cod_caracteristica ='" & row("cod_caracteristica") & "', car.valor, '')) over d as `" & row("cod_caracteristica") & "`, "
 
             numfila += 1
