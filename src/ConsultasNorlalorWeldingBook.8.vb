@@ -42,14 +42,18 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         ' The connection is only needed for this Fill and is closed straight after.
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
             ' cod_caracteristica is spliced in as a bare column name and as a backticked alias.
             ' The same value must also match the column name produced by the inner query. It has
             ' to be a plain identifier, with no backtick or quote.
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             ' Each inner row carries car.valor only in the column of its own characteristic and ''
             ' in the others. The outer GROUP_CONCAT(DISTINCT ...) then folds the rows of one item
             ' into a single row.
@@ -101,11 +105,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 16 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
@@ -144,11 +152,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 16 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
@@ -192,11 +204,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 13 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
@@ -237,11 +253,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 4 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
@@ -280,11 +300,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 5 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
@@ -323,11 +347,15 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         Dim sen As String = "SELECT id_caracteristica, cod_caracteristica, tabla_caracteristica, campoid FROM gstpr_wm_caracteristicas WHERE id_elemento_general = 5 AND id_tipo_caracteristica <> 2 ORDER BY orden;"
         Dim da = New MySqlConnector.MySqlDataAdapter(sen, c.conexion)
         dt.Clear()
-        da.Fill(dt)
-        c.cerrarConexion()
+        Try
+            da.Fill(dt)
+        Finally
+            c.cerrarConexion()
+            da.Dispose()
+        End Try
         Dim i As Integer = 1
         For Each dr_dt In dt.Rows
-            sentencia_select_primaria += "GROUP_CONCAT(DISTINCT z." & dr_dt("cod_caracteristica") & ") as `" & dr_dt("cod_caracteristica") & "`, "
+            sentencia_select_primaria += "COALESCE(GROUP_CONCAT(DISTINCT NULLIF(z." & dr_dt("cod_caracteristica") & ", '')), '') as `" & dr_dt("cod_caracteristica") & "`, "
             sentencia_select_interior_secundaria += " FIRST_VALUE(IF(cr.cod_caracteristica ='" & dr_dt("cod_caracteristica") & "', car.valor, '')) over d as `" & dr_dt("cod_caracteristica") & "`, "
             i += 1
         Next
