@@ -169,7 +169,7 @@ FROM(
 SELECT
 	eu.id_union,
 	@id_" + elemento + " AS " + elemento + ",
-	eu.id_estado_" + tipo_estado + ",
+	FIRST_VALUE( ef.id_estado_" + tipo_estado + " ) over w AS id_estado_" + tipo_estado + ",
 	FIRST_VALUE( ef.cod_estado_" + tipo_estado + " ) over w AS estado_" + tipo_estado + ",
 	z.est_" + elemento + "
 	 
@@ -186,7 +186,7 @@ WHERE
         For Each row In table.Rows
             ' A new parent state is written only when it differs from the parent's stored state,
             ' so repeat calls add nothing once the two match.
-            If Not (row(est_el_id) = row("id_estado_" + tipo_estado)) Then
+            If IsDBNull(row(est_el_id)) OrElse Not (row(est_el_id) = row("id_estado_" + tipo_estado)) Then
                 Dim nuevoEstado As New InsertNorlalorWeldingBook(asunto, _auth_id, id_cliente, id_ObraGenerica)
                 Call nuevoEstado.wm_anadir_estado(id_elememto_general, row(el_id), -1, row("id_estado_" + tipo_estado), -1, -1)
             End If
@@ -212,7 +212,7 @@ where r.id_union = " + id_union.ToString + " and r.f_eliminar is null;"
             id_end = Integer.Parse(id_estado_end_requerido)
         End If
         sql = "SELECT id_estado_ensayo FROM gstpr_wm_datos_estados_union WHERE f_eliminar IS NULL AND id_union = " & id_union.ToString
-        Dim estado_ensayo_union As Integer = consulta_string(sql, "id_estado_ensayo")
+        Dim estado_ensayo_union As Integer = Val(consulta_string(sql, "id_estado_ensayo"))
         ' 0 means tracking has not begun, so state 1 is written as the starting value.
         If id_end = 0 Then '-----aun no existe seguimiento END
             Call nuevoEstado.wm_anadir_estado(3, id_union, -1, -1, 1, -1)
@@ -238,7 +238,7 @@ where r.id_union = " + id_union.ToString + " and r.f_eliminar is null;"
         End If
         ' Characteristic 18 with value 6 or 15 forces one plate; otherwise the count comes from w.
         ' A weld with no live characteristic 18 row returns 0.
-        sql = "WITH w AS ( SELECT u.id_union, d.placas FROM gstpr_wm_datos_caracteristicas_union AS u LEFT JOIN gstpr_iso_diametros AS d ON d.id_diametro = u.id_caracteristica WHERE u.f_eliminar IS NULL AND u.id_caracteristica = 17 AND u.id_union = " + id_union.ToString + " ) SELECT
+        sql = "WITH w AS ( SELECT u.id_union, d.placas FROM gstpr_wm_datos_caracteristicas_union AS u LEFT JOIN gstpr_iso_diametros AS d ON d.id_diametro = u.id_valor WHERE u.f_eliminar IS NULL AND u.id_caracteristica = 17 AND u.id_union = " + id_union.ToString + " ) SELECT
 IF
 	( u.id_valor = 6 OR u.id_valor = 15, 1, w.placas ) AS placas 
 FROM
@@ -251,7 +251,7 @@ WHERE
         dr = con.consulta(sql)
         ' If several rows match, the last one read wins.
         While dr.Read
-            placas = dr.Item("placas")
+            placas = If(IsDBNull(dr.Item("placas")), 0, dr.Item("placas"))
         End While
         dr.Close()
         con.cerrarConexion()
