@@ -237,14 +237,17 @@ LEFT JOIN asuntos as a on a.id_asunto=i.id_asunto WHERE i.id_isometrico = " & id
         If cn.isOpen = False Then
             cn.abrirConexion()
         End If
-        Dim s As String = "SELECT max(fecha_revision) AS revis, id_revision, revision FROM gstpr_iso_revision WHERE id_isometrico= " & id_isometrico
+        Dim s As String = "SELECT fecha_revision AS revis, id_revision, revision FROM gstpr_iso_revision WHERE id_isometrico= " & id_isometrico & " ORDER BY fecha_revision DESC, id_revision DESC LIMIT 1"
         dr = cn.consulta(s)
-        While dr.Read
-            Revision = dr("id_revision")
-            revis = dr("revision")
-        End While
-        dr.Close()
-        cn.cerrarConexion()
+        Try
+            While dr.Read
+                Revision = dr("id_revision")
+                revis = dr("revision")
+            End While
+        Finally
+            dr.Close()
+            cn.cerrarConexion()
+        End Try
         Return Revision & "_" & revis
     End Function
 
