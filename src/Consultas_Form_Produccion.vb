@@ -280,6 +280,7 @@ WHERE c.fecha_eliminar IS NULL AND c.asunto = " & asunto & " ORDER BY c.concepto
         ' missing one.
         Ubicacion_TAG = Left(Ubicacion_TAG, 3)
 
+        ZonaRefineria.Clear()
         If Ubicacion_TAG <> "x" Then
             Dim sql As String = "SELECT t.id_tag as codigo, t.zona as nombre FROM gstpr_prod_tag AS t WHERE t.Ubicacion_TAG = @ubicacion_tag"
             adapter = New MySqlConnector.MySqlDataAdapter(sql, conn.conexion)
@@ -404,6 +405,7 @@ WHERE d.calidad = '1' AND d.id_documento= " & id_documento
             datareader.Close()
         End If
 
+        conn.cerrarConexion()
         Return calidad
     End Function
 
@@ -646,9 +648,8 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
     End Function
 
     ''' <summary>
-    ''' Returns "id_not_orden" for that OT number in this asunto, e.g. "812_2". MAX without GROUP BY
-    ''' always yields one row, so HasRows is true even when nothing matches. That case arrives as a
-    ''' null id_not and returns "-1".
+    ''' Returns "id_not_orden" for that OT number in this asunto, e.g. "812_2", taken from the row
+    ''' with the highest orden. When nothing matches there is no row and "-1" is returned.
     ''' </summary>
     Public Function GetMaximaReapertura(ByVal n_ot As String) As String
 
@@ -657,7 +658,7 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
 
         If Not conn.isOpen() Then conn.abrirConexion()
 
-        Dim sql_ As String = "SELECT id_not, MAX(orden) AS orden FROM gstpr_prod_not WHERE n_ot = '" & EscaparCadena(n_ot) & "' AND id_asunto= " & asunto
+        Dim sql_ As String = "SELECT id_not, orden FROM gstpr_prod_not WHERE n_ot = '" & EscaparCadena(n_ot) & "' AND id_asunto= " & asunto & " ORDER BY orden DESC, id_not DESC LIMIT 1"
         Dim adapter As New MySqlConnector.MySqlDataAdapter(sql_, conn.conexion)
         datareader = conn.consulta(sql_)
 
@@ -686,7 +687,7 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
         Dim filtro As String
 
         For u = 0 To tb.ToString.Split(" ").Count - 1
-            Dim cadena_dividida As String = tb.ToString.Split(" ")(u)
+            Dim cadena_dividida As String = tb.ToString.Split(" ")(u).Replace("'", "''")
             If u = 0 Then
                 filtro = "nombre like '%" & cadena_dividida & "%'"
             Else
@@ -740,11 +741,12 @@ SUM(p.hr) AS hr,
 SUM(IF(p.grabar_cliente= 'S',p.hcl, NULL)) AS hcl
 FROM gstpr_prod_not as n
 LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=n.id_not AND p.fecha_elimina IS NULL
-WHERE (n.id_asunto=  " & asunto & "  AND n.fecha_fin IS NULL AND p.fecha < DATE_SUB(now(),interval " & dias & " DAY) And n.id_not Not IN (SELECT 
+WHERE (n.id_asunto=  " & asunto & "  AND n.fecha_fin IS NULL And n.id_not Not IN (SELECT 
             c.id_not
         From gstpr_prod_certificado As c
             Where c.fecha_eliminacion IS NULL AND c.asunto =  " & asunto & " )) 
-GROUP BY n.id_not) AS p
+GROUP BY n.id_not
+HAVING MAX(p.fecha) < DATE_SUB(now(),interval " & dias & " DAY)) AS p
 LEFT JOIN gstpr_prod_ejecutado AS c3 ON c3.id_not=p.id_not AND c3.fecha_eliminacion IS NULL 
 LEFT JOIN gstpr_prod_preciario AS p3 ON p3.id_preciario=c3.linea
 GROUP BY p.id_not) as q
@@ -1193,8 +1195,8 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_asunto= " & asunto & "
             End While
 
             datareader.Close()
-            conn.cerrarConexion()
         End If
+        conn.cerrarConexion()
 
         Return check_result
 
@@ -1250,11 +1252,11 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_asunto= " & asunto & "
 
         While datareader_e.Read
 
-            If datareader_e.Item("mod_moi") = "MOD" Then
+            If datareader_e.Item("mod_moi").ToString() = "MOD" Then
                 id_subasunto = subasunto_inicial
-            ElseIf datareader_e.Item("mod_moi") = "MOI" Then
+            ElseIf datareader_e.Item("mod_moi").ToString() = "MOI" Then
                 id_subasunto = subasunto_inicial
-            ElseIf datareader_e.Item("mod_moi") = "Indirecto" Then
+            ElseIf datareader_e.Item("mod_moi").ToString() = "Indirecto" Then
                 tipo_mo_solvirel = datareader_e.Item("tipo_mo_solvirel")
             Else
                 tipo_mo_solvirel = 1
@@ -1334,10 +1336,10 @@ WHERE em.obra_generica= " & obra_generica & " ORDER BY nombre"
         If Not conn.isOpen() Then conn.abrirConexion()
 
         Dim sql As String = "SELECT 
-IF(id_tipohora=1 or id_tipohora=6, SUM(hr), 0) AS hr_N,
-IF(id_tipohora=1 or id_tipohora=6, SUM(hcl), 0) AS hcl_N,
-IF(id_tipohora=2 or id_tipohora=3 or id_tipohora=4 or id_tipohora=5, SUM(hr), 0) AS hr_E,
-IF(id_tipohora=2 or id_tipohora=3 or id_tipohora=4 or id_tipohora=5, SUM(hcl), 0) AS hcl_E
+COALESCE(SUM(IF(id_tipohora=1 or id_tipohora=6, hr, 0)), 0) AS hr_N,
+COALESCE(SUM(IF(id_tipohora=1 or id_tipohora=6, hcl, 0)), 0) AS hcl_N,
+COALESCE(SUM(IF(id_tipohora=2 or id_tipohora=3 or id_tipohora=4 or id_tipohora=5, hr, 0)), 0) AS hr_E,
+COALESCE(SUM(IF(id_tipohora=2 or id_tipohora=3 or id_tipohora=4 or id_tipohora=5, hcl, 0)), 0) AS hcl_E
 FROM gstpr_prod_produccion 
 WHERE fecha= @fecha AND id_empleado= " & empleado & " AND fecha_elimina IS NULL"
         Dim adapter As New MySqlConnector.MySqlDataAdapter(sql, conn.conexion)
@@ -1594,8 +1596,8 @@ LEFT JOIN gstpr_prod_not as n on n.tipo_actividad = t.id_tipo_actividad_cliente 
                     datareader.Close()
                 End If
             End If
-            conn.cerrarConexion()
         End If
+        conn.cerrarConexion()
         Return tenessubcontratas
     End Function
 
