@@ -41,16 +41,19 @@ Public Class Consultas_G_Isometricos
         Dim consulta = "SELECT id_isometrico, cod_isometrico FROM gstpr_iso_isometricos WHERE 
                         id_asunto= @asunto ORDER BY cod_isometrico"
 
-        Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
-        dt.SelectCommand.Parameters.AddWithValue("@asunto", asunto)
+        Try
+            Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
+            dt.SelectCommand.Parameters.AddWithValue("@asunto", asunto)
 
-        ' Fill appends rows, and this table has no primary key, so without Clear a repeated call
-        ' would duplicate every drawing.
-        todosIsometricos.Clear()
+            ' Fill appends rows, and this table has no primary key, so without Clear a repeated call
+            ' would duplicate every drawing.
+            todosIsometricos.Clear()
 
-        dt.Fill(todosIsometricos)
+            dt.Fill(todosIsometricos)
 
-        cn.cerrarConexion()
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Return todosIsometricos
 
@@ -113,13 +116,16 @@ GROUP BY w.id_isometrico) as x on x.id_isometrico=i.id_isometrico
 WHERE i.id_asunto= @asunto  
 GROUP BY i.id_isometrico ORDER BY cod_isometrico"
 
-        Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
-        dt.SelectCommand.Parameters.AddWithValue("@asunto", asunto)
+        Try
+            Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
+            dt.SelectCommand.Parameters.AddWithValue("@asunto", asunto)
 
-        DesgloseIsometricos.Clear()
-        dt.Fill(DesgloseIsometricos)
+            DesgloseIsometricos.Clear()
+            dt.Fill(DesgloseIsometricos)
 
-        cn.cerrarConexion()
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Return DesgloseIsometricos
 
@@ -143,7 +149,7 @@ r.id_revision,
 i.cod_isometrico as ISOMETRICOS, 
 r.revision, 
 COUNT(IF(u.id_revision_creacion>=r.revision, u.id_union, NULL)) AS UNIONES, 
-COUNT(IF(u.id_revision_creacion>=r.revision and u.fecha_anula IS NULL, NULL, u.id_union)) as ANULADAS, 
+COUNT(IF(u.id_revision_creacion>=r.revision and u.fecha_anula IS NOT NULL, u.id_union, NULL)) as ANULADAS, 
 COUNT(IF(p.fecha_armado IS NULL, NULL, p.id_union)) as FABRICADAS, 
 COUNT(IF(p.fecha_soldado IS NULL, NULL, p.id_union)) as SOLDADAS,
 if(z.END_LIBERADAS>0, z.END_LIBERADAS,NULL) as END_LIBERADAS,
@@ -180,13 +186,16 @@ GROUP BY w.id_isometrico) as x on x.id_isometrico=i.id_isometrico
 WHERE i.id_isometrico= @id_isometrico   
 GROUP BY r.revision ORDER BY cod_isometrico"
 
-        Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
-        dt.SelectCommand.Parameters.AddWithValue("@id_isometrico", id_isometrico)
+        Try
+            Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
+            dt.SelectCommand.Parameters.AddWithValue("@id_isometrico", id_isometrico)
 
-        DesgloseIsometricosRev.Clear()
-        dt.Fill(DesgloseIsometricosRev)
+            DesgloseIsometricosRev.Clear()
+            dt.Fill(DesgloseIsometricosRev)
 
-        cn.cerrarConexion()
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Return DesgloseIsometricosRev
 
@@ -212,7 +221,7 @@ i.cod_isometrico as ISOMETRICOS,
 r.revision, 
 u.cod_union,
 COUNT(IF(u.id_revision_creacion>=r.revision, u.id_union, NULL)) AS UNIONES, 
-COUNT(IF(u.id_revision_creacion>=r.revision and u.fecha_anula IS NULL, NULL, u.id_union)) as ANULADAS, 
+COUNT(IF(u.id_revision_creacion>=r.revision and u.fecha_anula IS NOT NULL, u.id_union, NULL)) as ANULADAS, 
 COUNT(IF(p.fecha_armado IS NULL, NULL, p.id_union)) as FABRICADAS, 
 COUNT(IF(p.fecha_soldado IS NULL, NULL, p.id_union)) as SOLDADAS,
 if(z.END_LIBERADAS>0, z.END_LIBERADAS,NULL) as END_LIBERADAS,
@@ -230,7 +239,8 @@ dr.id_union,
 dr.id_isometrico,
 COUNT(IF(dr.requerida, dr.id_tipo_ensayo, NULL)) as requeridos,
 COUNT(IF(dr.realizado=1, dr.id_tipo_ensayo, NULL)) as realizados,
-COUNT(IF(re.liberado=1, re.id_linea_remesa, NULL)) as end_liberados
+COUNT(IF(re.liberado=1, re.id_linea_remesa, NULL)) as liberados,
+IF(COUNT(IF(dr.requerida, dr.id_tipo_ensayo, NULL))=COUNT(IF(re.liberado=1, re.id_linea_remesa, NULL)),1,0) as end_liberados
 FROM gstpr_calidad_datos_remesa as dr
 LEFT JOIN gstpr_calidad_resultados_ensayos as re on re.id_linea_remesa=dr.id_ensayo_union
 WHERE dr.fecha_eliminacion IS NULL GROUP BY dr.id_union) as y
@@ -243,14 +253,17 @@ FROM gstpr_iso_sop_soportes_proyecto as sp
 WHERE sp.fecha_elimina IS NULL GROUP BY sp.id_codigo_union) as x on x.id_codigo_union=u.id_union
 WHERE i.id_isometrico= @isometrico AND r.id_revision = @revision GROUP BY u.id_union ORDER BY cod_isometrico"
 
-        Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
-        dt.SelectCommand.Parameters.AddWithValue("@isometrico", isometrico)
-        dt.SelectCommand.Parameters.AddWithValue("@revision", revision)
+        Try
+            Dim dt As New MySqlConnector.MySqlDataAdapter(consulta, cn.conexion)
+            dt.SelectCommand.Parameters.AddWithValue("@isometrico", isometrico)
+            dt.SelectCommand.Parameters.AddWithValue("@revision", revision)
 
-        DesgloseIsometricosRevFiltros.Clear()
-        dt.Fill(DesgloseIsometricosRevFiltros)
+            DesgloseIsometricosRevFiltros.Clear()
+            dt.Fill(DesgloseIsometricosRevFiltros)
 
-        cn.cerrarConexion()
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Return DesgloseIsometricosRevFiltros
 
