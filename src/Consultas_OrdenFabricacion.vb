@@ -95,9 +95,9 @@ Public Class Consultas_OrdenFabricacion
         Dim c As New Conexion
         If Not c.isOpen Then c.abrirConexion()
         Dim _id_asunto = ""
-        If asunto = -1 Then
+        If id_asunto = -1 Then
         Else
-            _id_asunto = " AND lm.id_asunto = " & asunto
+            _id_asunto = " AND lm.id_asunto = " & id_asunto
         End If
         Dim _id_lista = ""
         If id_lista = -1 Then
@@ -503,8 +503,10 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
                     c.manipuladorDatos(sql)
                     sql = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece = " & id_despiece
                     c.manipuladorDatos(sql)
+                    c.cerrarConexion()
                 Catch ex As Exception
                     c.cerrarConexion()
+                    MsgBox("Error numero: " & Err.Number, , Err.Description)
                 End Try
             Case 6 'meter pieza comercial (desde stock) en despiece resto
                 Try
@@ -515,6 +517,7 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
                     c.manipuladorDatos(sql)
                     sql = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece = " & id_despiece
                     c.manipuladorDatos(sql)
+                    c.cerrarConexion()
                 Catch ex As Exception
                     c.cerrarConexion()
                     MsgBox("Error numero: " & Err.Number, , Err.Description)
@@ -591,6 +594,7 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
             c.cerrarConexion()
         Catch ex As Exception
             c.cerrarConexion()
+            MsgBox("Error numero: " & Err.Number, , Err.Description)
         End Try
         Return dev
     End Function
@@ -624,6 +628,7 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
             c.cerrarConexion()
         Catch ex As Exception
             c.cerrarConexion()
+            MsgBox("Error numero: " & Err.Number, , Err.Description)
         End Try
         Return dev
     End Function
@@ -633,7 +638,7 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
         Dim c As New Conexion()
         If Not c.isOpen Then c.abrirConexion()
         Try
-            If OrdenFabricada(id_ordenfabricacion) = 0 Then
+            If OrdenConUnionFabricada(id_ordenfabricacion) = 0 Then
                 Dim sql As String
                 sql = "UPDATE gstpr_prod_list_ordenfabricacion SET f_eliminar = Now(), u_eliminar = " & _auth_id & " WHERE id_orden_fabricacion = " & id_ordenfabricacion
                 c.manipuladorDatos(sql)
@@ -641,12 +646,24 @@ Now()," & IIf(id_reserva = -1, "Null", id_reserva) & ", " & IIf(id_reserva_str =
                 c.manipuladorDatos(sql)
                 c.cerrarConexion()
             Else
+                c.cerrarConexion()
                 MsgBox("La union se encuentra fabricada, no se puede eliminar")
             End If
 
         Catch ex As Exception
             c.cerrarConexion()
         End Try
+        Return dev
+    End Function
+
+    Private Function OrdenConUnionFabricada(ByVal id_ordenfabricacion As Integer) As Integer
+        Dim dev As Integer = 0
+        Dim c As New Conexion
+        If Not c.isOpen Then c.abrirConexion()
+        Dim dr As MySqlDataReader = c.consulta("SELECT id_produccion_iso FROM gstpr_iso_produccion WHERE fecha_eliminar IS NULL AND fabricado IS NOT NULL AND orden_fabricacion = " & id_ordenfabricacion)
+        If dr.HasRows Then dev = 1
+        dr.Close()
+        c.cerrarConexion()
         Return dev
     End Function
 
@@ -762,11 +779,11 @@ WHERE p.fecha_eliminar IS NULL AND p.fabricado IS NOT NULL AND (a.id_material1 =
         Try
             Dim sql As String
             If tt = 0 Then
-                sql = "INSERT INTO gstpr_iso_produccion (fabricado, fecha_armado) SELECT 2, '" & MySqlHelper.EscapeString(If(fecha, "")) & "' FROM 
-gstpr_iso_produccion ON DUPLICATE KEY UPDATE fecha_eliminar IS NULL AND id_union = " & id_union
+                sql = "UPDATE gstpr_iso_produccion SET fabricado = 2, fecha_armado = '" & MySqlHelper.EscapeString(If(fecha, "")) & "' 
+WHERE fecha_eliminar IS NULL AND id_union = " & id_union
             Else
-                sql = "INSERT INTO gstpr_iso_produccion (fabricado, fecha_fabricado, fecha_armado, fecha_soldado) SELECT 1, Now(), IFNULL(fecha_armado, '" & MySqlHelper.EscapeString(If(fecha, "")) & "'), '" & MySqlHelper.EscapeString(If(fecha, "")) & "' FROM 
-gstpr_iso_produccion ON DUPLICATE KEY UPDATE fecha_eliminar IS NULL AND id_union = " & id_union
+                sql = "UPDATE gstpr_iso_produccion SET fabricado = 1, fecha_fabricado = Now(), fecha_armado = IFNULL(fecha_armado, '" & MySqlHelper.EscapeString(If(fecha, "")) & "'), fecha_soldado = '" & MySqlHelper.EscapeString(If(fecha, "")) & "' 
+WHERE fecha_eliminar IS NULL AND id_union = " & id_union
             End If
             c.manipuladorDatos(sql)
             c.cerrarConexion()
@@ -855,8 +872,8 @@ id_wps, empleado_crear, fecha_crear, empleado_modificar, fecha_modificar, " & id
                     sql = "UPDATE gstpr_prod_list_asignacionmateriales SET id_material2 = " & material2 & " WHERE id_union = 1 AND fecha_quitar_asignacion IS NULL AND id_usuario = " & _auth_id
                     c.manipuladorDatos(sql)
                 End If
-                c.cerrarConexion()
             End If
+            c.cerrarConexion()
 
         Catch ex As Exception
             c.cerrarConexion()
@@ -1002,6 +1019,7 @@ fecha_crear) VALUES (" & id_union & ", " & id_spool & ", " & ValorSql(pintar_en_
 " & repintado & ", " & _auth_id & ", Now())"
                         c.manipuladorDatos(sql)
                     Next
+                    c.cerrarConexion()
                 ElseIf accion = 2 Then
                     sql = "UPDATE gstpr_prod_pint_pintura SET empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_spool = " & id_spool & " AND estado = " & estado
                     c.manipuladorDatos(sql)
@@ -1148,9 +1166,10 @@ WHERE c.f_eliminar IS NULL AND e.f_eliminar IS NULL AND e.id_estado_activo <> 2 
 
         While (dr.Read())
             dev = dr("valor")
-            Return dev
+            Exit While
         End While
         dr.Close()
+        c.cerrarConexion()
         Return dev
     End Function
 
