@@ -119,6 +119,7 @@ And (hc.f_baja IS NULL or hc.f_baja > DATE_SUB(now(),INTERVAL 90 DAY))"
         todosDiferencias.Clear()
 
         comand.Fill(todosDiferencias)
+        c.cerrarConexion()
 
         Return Me.todosDiferencias
     End Function
@@ -257,11 +258,11 @@ GROUP BY z.cod_empleado"
         ' so it behaves like 3.
         Select Case periodo
             Case 1
-                condicion1 = " AND month(hp.f_picaje) = '" & Month(CDate(fecha)) & "'"
-                condicion2 = " AND month(p.fecha) = '" & Month(CDate(fecha)) & "'"
+                condicion1 = " AND month(hp.f_picaje) = '" & Month(CDate(fecha)) & "' AND year(hp.f_picaje) = '" & Year(CDate(fecha)) & "'"
+                condicion2 = " AND month(p.fecha) = '" & Month(CDate(fecha)) & "' AND year(p.fecha) = '" & Year(CDate(fecha)) & "'"
             Case 2
-                condicion1 = " AND month(hp.f_picaje) = '" & Month(Now) & "'"
-                condicion2 = " AND month(p.fecha) = '" & Month(Now) & "'"
+                condicion1 = " AND month(hp.f_picaje) = '" & Month(Now) & "' AND year(hp.f_picaje) = '" & Year(Now) & "'"
+                condicion2 = " AND month(p.fecha) = '" & Month(Now) & "' AND year(p.fecha) = '" & Year(Now) & "'"
             Case 3
                 condicion1 = " "
                 condicion2 = " "
@@ -413,6 +414,7 @@ GROUP BY z.id_asunto -- z.cod_empleado"
         Dim condicion_sin_comienzo As String = ""
         Dim zona As String = ""
         Dim condicion_estado_ot As String = ""
+        Dim condicion_sin_actividad As String = ""
         If Resumen_Asunto.CheckBox4.Checked = True Then
             zona = ", z.zona "
         End If
@@ -436,6 +438,7 @@ GROUP BY z.id_asunto -- z.cod_empleado"
         End If
         If Resumen_Asunto.CheckBox2.Checked Then
             ' Adds work orders dated inside the period that have no production rows in it.
+            condicion_sin_actividad = " OR ultimo_dia IS NULL"
             condicion_sin_comienzo = " UNION ALL 
 			SELECT DISTINCT n.id_not, n.fecha, n.fecha_fin FROM gstpr_prod_not AS n WHERE n.fecha_eliminacion IS NULL AND n.id_asunto = @asunto AND n.fecha >= @inicio AND n.fecha_fin <= @fin 
 			AND n.id_not NOT IN (SELECT DISTINCT p.id_not FROM gstpr_prod_produccion AS p WHERE p.id_asunto = @asunto AND p.fecha_elimina IS NULL AND p.fecha>=@inicio AND p.fecha<=@fin) "
@@ -509,7 +512,7 @@ LEFT JOIN e ON e.id_not=sel.id_not
 LEFT JOIN h_ct ON h_ct.id_not=sel.id_not 
 LEFT JOIN s on s.id_subasunto=if(ISNULL(pr.id_subasunto), n.id_subasunto, pr.id_subasunto)  
 GROUP BY id_not " & columnas_jefe_equipo & " 
-window w as (PARTITION BY pr.id_not)) as z HAVING ultimo_dia <> ''"
+window w as (PARTITION BY pr.id_not)) as z HAVING ultimo_dia <> ''" & condicion_sin_actividad
 
         Dim reader As MySqlDataReader
         If Not c.isOpen Then
@@ -569,7 +572,7 @@ window w as (PARTITION BY pr.id_not)) as z HAVING ultimo_dia <> ''"
             c.abrirConexion()
         End If
         Dim sql As String
-        sql = "SELECT
+        sql = "SELECT z.* FROM (SELECT
 p.id_empleado as cod_empleado,
 e.nombre_completo,
 p.fecha as fecha,
@@ -579,11 +582,12 @@ IF(p.grabar_cliente='S', sum(p.hcl), 0) as hcl_Norlalor_graban,
 sum(p.hcl) as hcl_Norlalor_total
 FROM gstpr_prod_produccion as p 
 LEFT JOIN empleados as e on e.cod_empleado=p.id_empleado
-WHERE p.fecha_elimina IS NULL AND p.id_asunto= " & Me.id_asunto_ & " AND p.fecha= @fecha GROUP BY cod_empleado) as z
+WHERE p.fecha_elimina IS NULL AND p.id_asunto= " & Me.id_asunto_ & " AND p.fecha>= @fecha AND p.fecha<= @fecha_fin GROUP BY cod_empleado) as z
 GROUP BY z.cod_empleado"
 
         Dim comand As New MySqlDataAdapter(sql, c.conexion)
         comand.SelectCommand.Parameters.AddWithValue("@fecha", fecha)
+        comand.SelectCommand.Parameters.AddWithValue("@fecha_fin", fecha_fin)
         todosDiferencias.Clear()
         comand.Fill(Me.todosDiferencias)
         c.cerrarConexion()
@@ -1048,7 +1052,7 @@ SUM(IF(r.id_tipohora IN (1, 2, 4, 9), r.hr,0)) AS HERT,
 SUM(IF(r.id_tipohora IN (3, 16), r.hr,0)) AS HERT_festivas
 FROM gstpr_prod_reten as r
 LEFT JOIN gstpr_prod_not as n ON r.id_not=n.id_not AND n.fecha_eliminacion IS NULL
-WHERE n.id_asunto= " & id_asunto & " AND r.fecha_reten <= @fecha AND r.fecha_eliminacion IS NULL " & periodo_2 & ") as z"
+WHERE n.id_asunto= " & id_asunto & " AND r.fecha_eliminacion IS NULL " & periodo_2 & ") as z"
 
         Dim comand As New MySqlDataAdapter(sql, c.conexion)
         comand.SelectCommand.Parameters.AddWithValue("@fecha", fecha)
@@ -1516,7 +1520,7 @@ WHERE p.id_asunto= " & Me.id_asunto_ & " and p.fecha_elimina is null " & condici
         count = tb.ToString.Split(" ").Count - 1
         For i = 0 To count
             Dim dato As String
-            dato = tb.ToString.Split(" ")(i)
+            dato = tb.ToString.Split(" ")(i).Replace("'", "''")
             If i = 0 Then
                 condicion = "nombre like '%" & dato & "%'"
             Else
@@ -1708,6 +1712,8 @@ if(z1.total_ot is null, z2.total_ot, z1.total_ot) as total_ot,
 z.descripcion_ot,
 z.supervisor,
 p0.jefe_equipo, 
+z.subcapitulo,
+z.cantidad_contrato, 
 sb.nombre_subasunto
 FROM 
 (SELECT
@@ -1721,7 +1727,9 @@ sum(pc.cuenta_equipos_dorranix*c.cantidad) as h_ind_contr,
 c.cantidad,
 sum(pc.precio_unitario*c.cantidad) as total,
 n.descripcion_ot,
-n.supervisor 
+n.supervisor,
+pc.subcapitulo,
+pc.cantidad as cantidad_contrato 
 FROM
 (SELECT
 n.id_not,
@@ -1990,9 +1998,9 @@ ORDER BY x.not_nueva"
         Dim condicion_hr_hcl As String
 
         If rbuton4 = "Hr" Then
-            condicion_hr_hcl = ""
+            condicion_hr_hcl = "p.hr"
         Else
-            condicion_hr_hcl = ""
+            condicion_hr_hcl = "p.hcl"
         End If
 
         ' Unless only certificates are wanted, executed quantities are added for orders with no
@@ -2100,7 +2108,7 @@ FROM ( WITH
 																INNER JOIN gstpr_prod_produccion AS p ON p.id_jefeequipo = e.cod_empleado 
 																WHERE p.id_asunto = @asunto AND p.fecha >= @inicio AND p.fecha <= @fin 
 														) 
-										SELECT p.id_not, sum( IF ( tm.mod_moi = 'MOD' AND p.id_tipohora IN ( 1, 2, 3, 4, 5, 6, 9, 16, 17 ), p.hcl, NULL )) AS MO_D, sum( IF (( tm.mod_moi = 'MOI' OR tm.mod_moi = 'Indirectos' ) AND p.id_tipohora IN ( 1, 2, 3, 4, 5, 6, 9, 16, 17 ), p.hcl,	NULL)) AS MO_I,	je.jefe_equipo,	p.id_subasunto,	p.id_asunto 
+										SELECT p.id_not, sum( IF ( tm.mod_moi = 'MOD' AND p.id_tipohora IN ( 1, 2, 3, 4, 5, 6, 9, 16, 17 ), " & condicion_hr_hcl & ", NULL )) AS MO_D, sum( IF (( tm.mod_moi = 'MOI' OR tm.mod_moi = 'Indirectos' ) AND p.id_tipohora IN ( 1, 2, 3, 4, 5, 6, 9, 16, 17 ), " & condicion_hr_hcl & ",	NULL)) AS MO_I,	je.jefe_equipo,	p.id_subasunto,	p.id_asunto 
 										FROM gstpr_prod_produccion AS p
 										LEFT JOIN tm ON tm.id_empleados = p.id_empleado
 										LEFT JOIN je ON je.cod_empleado = p.id_jefeequipo 
