@@ -360,11 +360,12 @@ WHERE
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
             Dim tabla As String = "gstpr_prod_subc_alias_art"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla & "', '" & accion & "', '" & id_articulo & "_" & Escapar(alias_art) & "', '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
             c.manipuladorDatos(consulta)
+            id_articulo = 0
         End Try
 
         c.cerrarConexion()
@@ -477,11 +478,12 @@ WHERE
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
             tabla_proceso = "gstpr_prod_subc_albaranes"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', '" & id_articulo & "_" & id_albaran & "', '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
             c.manipuladorDatos(consulta)
+            id_albaran = 0
         End Try
 
         c.cerrarConexion()
@@ -557,7 +559,7 @@ WHERE
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
             tabla_proceso = "gstpr_prod_subc_albaranes"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', " & id_albaran & ", '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
@@ -628,17 +630,17 @@ WHERE
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
             tabla_proceso = "gstpr_prod_subc_albaranes"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', " & id_albaran & ", '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
             c.manipuladorDatos(consulta)
+            id_articulo_albaran = 0
         End Try
 
         c.cerrarConexion()
         accion = Nothing
         id_albaran = 0
-        id_articulo_albaran = Nothing
         id_not = Nothing
         id_albaran = Nothing
         id_articulo = Nothing
@@ -686,11 +688,12 @@ WHERE
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
             tabla_proceso = "gstpr_mnto_posicion_gastos"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', '" & id_registro & "_" & Escapar(identificador) & "', '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
             c.manipuladorDatos(consulta)
+            id_registro = 0
         End Try
 
         c.cerrarConexion()
@@ -722,7 +725,7 @@ id_articulo_albaran = '" & Escapar(id_articulo_albaran) & "'"
             ElseIf accion = "DELETE" Then
 
             End If
-            tabla_proceso = "gstpr_mnto_posicion_gastos"
+            tabla_proceso = "gstpr_prod_subc_mant"
             consulta = "INSERT INTO gstpr_procesos_guardados (usuario, fecha, tabla, accion, id_registro) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', '" & Escapar(id_articulo_albaran) & "_cerrado')"
             c.manipuladorDatos(consulta)
@@ -730,8 +733,8 @@ id_articulo_albaran = '" & Escapar(id_articulo_albaran) & "'"
             c.mytrans.Commit()
         Catch ex As Exception
             c.mytrans.Rollback()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
-            tabla_proceso = "gstpr_mnto_posicion_gastos"
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
+            tabla_proceso = "gstpr_prod_subc_mant"
             consulta = "INSERT INTO gstpr_errores (usuario, fecha, tabla, accion, id_registro, error_num, error_descr) VALUES
                 (" & _auth_id & ", Now(), '" & tabla_proceso & "', '" & accion & "', '" & Escapar(id_articulo_albaran) & "_cerrado', '" & Err.Number & "', '" & Escapar(Err.Description) & "')"
             c.manipuladorDatos(consulta)
@@ -899,7 +902,7 @@ ROUND(sum(z.cantidad_incr), 2) as cantidad_incr,
 z.precio_incr, 
 ROUND(sum(z.cantidad*z.precio), 2) as total,
 ROUND(sum(z.cantidad_ad*z.precio_ad), 2) as total_ad,
-ROUND(sum(z.cantidad_incr*z.precio_incr), 2) as total_incr 
+ROUND(sum(z.total_incr), 2) as total_incr 
 FROM 
 (SELECT
 l.id_articulo_albaran,
@@ -932,16 +935,17 @@ aa.precio,
 ROUND(If(ISNULL(aa.precio_adicional), 0, DATEDIFF(ADDDATE(IF(ISNULL(l.f_fin), Now(), l.f_fin), 1), l.f_inicio)*If(l.cantidad=0, l.alto*l.largo*l.ancho, l.cantidad)), 2) as cantidad_ad,
 aa.precio_adicional as precio_ad,
 ROUND(i.cantidad, 2) as cantidad_incr, 
-i1.valor as precio_incr 
+i.precio_incr, 
+i.total_incr 
 FROM gstpr_prod_subc_mant AS l 
 LEFT JOIN gstpr_prod_subc_albaranes as a on a.id_albaran= l.id_albaran AND a.fecha_eliminar IS NULL 
-LEFT JOIN gstpr_prod_subc_incr_aplicados as i on i.id_articulo= l.id_articulo_albaran
-LEFT JOIN gstpr_prod_subc_incrementos as i1 on i1.id_incr= i.id_incremento
+LEFT JOIN (SELECT ia.id_articulo, SUM(ia.cantidad) as cantidad, MAX(ic.valor) as precio_incr, SUM(ia.cantidad*ic.valor) as total_incr FROM gstpr_prod_subc_incr_aplicados as ia 
+LEFT JOIN gstpr_prod_subc_incrementos as ic on ic.id_incr= ia.id_incremento WHERE ia.fecha_eliminar IS NULL GROUP BY ia.id_articulo) as i on i.id_articulo= l.id_articulo_albaran
 LEFT JOIN gstpr_prod_subc_alias_art as aa on aa.id_articulo= l.id_articulo
 LEFT JOIN gstpr_prod_not as n on n.id_not= l.id_not
 LEFT JOIN murano.murano_Proveedores as p on p.CodigoProveedor = SUBSTRING_INDEX (a.id_subcontratista, '_', -1) AND p.CodigoEmpresa=1001
 LEFT JOIN murano.murano_agrupaciones as po on po.id_agrupacion= a.id_posicion
-WHERE a.id_asunto = " & asunto & " AND l.fecha_eliminar IS NULL AND i.fecha_eliminar IS NULL " & filtro_posicion & filtro_subcontratista & filtro_pedido & filtro_albaran & filtro_not & filtro_articulo & filtro_periodo & filtro_cargo_cliente & filtro_abierto_cerrado & filtro_factura & ") AS z GROUP BY " & filtro_agrupar
+WHERE a.id_asunto = " & asunto & " AND l.fecha_eliminar IS NULL " & filtro_posicion & filtro_subcontratista & filtro_pedido & filtro_albaran & filtro_not & filtro_articulo & filtro_periodo & filtro_cargo_cliente & filtro_abierto_cerrado & filtro_factura & ") AS z GROUP BY " & filtro_agrupar
 
         Dim da As MySqlDataAdapter = New MySqlDataAdapter(consulta, c.conexion)
         VerlineaAlbaran.Clear()
