@@ -39,6 +39,11 @@ Partial Public Class ControlMateriales
         TodosIsometricos = ConsultasControlProduccion.GetTodosIsometricos
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, My.Application.Info.Title,
+            MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ComboBox6.DataSource = TodosDelegaciones
         ComboBox6.DisplayMember = "nombre"
         ComboBox6.ValueMember = "codigo"
@@ -73,6 +78,7 @@ Partial Public Class ControlMateriales
     End Sub
 
     Private Sub DataGridView22_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView22.CellClick
+        If e.RowIndex < 0 Then Exit Sub
         ' Cell 12 holds the schedule weight, the same cell sent as _Schedule_Weight below.
         TextBox5.Text = DataGridView22.Rows(e.RowIndex).Cells(12).Value.ToString()
         id_material_base_datos = DataGridView22.Rows(e.RowIndex).Cells(0).Value.ToString()
@@ -385,6 +391,7 @@ Partial Public Class ControlMateriales
 
         ' Set on any cell click, before the button check. Selecting a list always refreshes its
         ' material table.
+        If e.RowIndex < 0 Then Exit Sub
         id_lista_material_nivel1 = DataGridView24.Rows(e.RowIndex).Cells(0).Value.ToString()
         ' Date.Parse uses the current culture to read the grid's date before it is re-formatted.
         fecha_limite_lista_seleccionada = Format(Date.Parse(DataGridView24.Rows(e.RowIndex).Cells(2).Value.ToString()), "yyyy-MM-dd")
