@@ -31,10 +31,10 @@ Partial Public Class ControlMateriales
             cantidad = Math.Round(Decimal.Parse(0), 2)
 
         Else
-            ' Text must parse as a number in the current culture or Decimal.Parse throws, and this
-            ' happens before the Try below. Math.Round uses banker's rounding by default: 2.345
+            ' Text that does not parse as a number in the current culture gives 0, which the
+            ' quantity check further down rejects. Math.Round uses banker's rounding by default: 2.345
             ' becomes 2.34 and 2.355 becomes 2.36.
-            cantidad = Math.Round(Decimal.Parse(TextBox69.Text), 2)
+            If Decimal.TryParse(TextBox69.Text, cantidad) Then cantidad = Math.Round(cantidad, 2)
 
         End If
 
@@ -44,7 +44,7 @@ Partial Public Class ControlMateriales
             pulg_min = Math.Round(Decimal.Parse(0), 2)
 
         Else
-            ' Same parsing and rounding as the quantity; an empty box gives 0, and unlike the
+            ' Parsed with Decimal.Parse and rounded like the quantity; an empty box gives 0, and unlike the
             ' quantity, 0 is accepted here.
             pulg_min = Math.Round(Decimal.Parse(TextBox5.Text), 2)
 
@@ -107,7 +107,7 @@ Partial Public Class ControlMateriales
             cantidad = Math.Round(Decimal.Parse(0), 2)
 
         Else
-            cantidad = Math.Round(Decimal.Parse(TextBox69.Text), 2)
+            If Decimal.TryParse(TextBox69.Text, cantidad) Then cantidad = Math.Round(cantidad, 2)
 
         End If
 
@@ -221,7 +221,7 @@ Partial Public Class ControlMateriales
                     ' holds text. Any other row keeps its existing color.
                     row.DefaultCellStyle.BackColor = Color.PaleVioletRed
 
-                ElseIf row.Cells(4).Value = row.Cells(3).Value And row.Cells(10).Value <> "" Then
+                ElseIf row.Cells(4).Value = row.Cells(3).Value AndAlso Not IsDBNull(row.Cells(10).Value) AndAlso row.Cells(10).Value <> "" Then
                     row.DefaultCellStyle.BackColor = Color.PaleGreen
 
                 End If
@@ -229,7 +229,7 @@ Partial Public Class ControlMateriales
             Else
                 ' When column 4 is DBNull, only column 10 decides the color, and a row with empty
                 ' text there stays uncolored.
-                If row.Cells(10).Value <> "" Then
+                If Not IsDBNull(row.Cells(10).Value) AndAlso row.Cells(10).Value <> "" Then
                     'aplicamos que colo verde si cuando en la celda de "Recepcionado" lleva una fecha
                     row.DefaultCellStyle.BackColor = Color.PaleGreen
                 End If
@@ -720,6 +720,7 @@ Partial Public Class ControlMateriales
 
         ' When the isometric has no spools, SelectedValue is Nothing and CInt gives 0.
         idspool = CInt(ComboBox3.SelectedValue)
+        RemoveHandler ComboBox3.SelectedIndexChanged, AddressOf ComboBox3_SelectedIndexChanged
         AddHandler ComboBox3.SelectedIndexChanged, AddressOf ComboBox3_SelectedIndexChanged
 
         '-----en el momento que se hace una seleccion de un isometrico hay que calcular el numero de puJL
