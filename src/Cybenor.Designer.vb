@@ -928,7 +928,7 @@ Partial Class Cybenor
         Me.TableLayoutPanel13.Controls.Add(Me.ComboBox3, 1, 0)
         Me.TableLayoutPanel13.Controls.Add(Me.Button1, 0, 2)
         Me.TableLayoutPanel13.Controls.Add(Me.Button40, 2, 3)
-        Me.TableLayoutPanel13.Controls.Add(Me.Button37, 0, 3)
+        Me.TableLayoutPanel13.Controls.Add(Me.Button37, 1, 3)
         Me.TableLayoutPanel13.Controls.Add(Me.Button27, 0, 0)
         Me.TableLayoutPanel13.Controls.Add(Me.Button28, 2, 2)
         Me.TableLayoutPanel13.Controls.Add(Me.Button29, 0, 1)
