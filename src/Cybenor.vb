@@ -240,7 +240,7 @@ Public Class Cybenor
                 'renombramos el textbox tipo
                 cn.cambiar_nombre_textbox(Tabla.GetControlFromPosition(2, j), id_empleado, nombre_empleado, id_not, id_subasunto, Tabla, 2, j)
                 'renombramos el textbox observaciones de Tla_observaciones
-                cn.cambiar_nombre_textbox(TLP_observaciones.GetControlFromPosition(0, j), id_empleado, nombre_empleado, id_not, id_subasunto, Tabla, 0, j)
+                cn.cambiar_nombre_textbox(TLP_observaciones.GetControlFromPosition(0, j), id_empleado, nombre_empleado, id_not, id_subasunto, TLP_observaciones, 0, j)
             Case 2
                 TextBox3.Text = id_empleado
                 TextBox4.Text = nombre_empleado
@@ -435,7 +435,7 @@ Public Class Cybenor
         ' branch runs per paint, and storing the new value stops the partners' own repaints from
         ' pushing back.
         If Me.TLP_nombres.AutoScrollPosition <> mPrevPan1Pos Then
-            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_nombres.AutoScrollPosition.X, 0 - Me.TLP_nombres.AutoScrollPosition.Y)
+            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_horas.AutoScrollPosition.X, 0 - Me.TLP_nombres.AutoScrollPosition.Y)
             Me.TLP_observaciones.AutoScrollPosition = New Point(0 - Me.TLP_nombres.AutoScrollPosition.X, 0 - Me.TLP_nombres.AutoScrollPosition.Y)
             mPrevPan1Pos = Me.TLP_nombres.AutoScrollPosition
         ElseIf Me.TLP_horas.AutoScrollPosition <> mPrevPan2Pos Then
@@ -444,7 +444,7 @@ Public Class Cybenor
             mPrevPan2Pos = Me.TLP_horas.AutoScrollPosition
         ElseIf Me.TLP_observaciones.AutoScrollPosition <> mPrevPan3Pos Then
             Me.TLP_nombres.AutoScrollPosition = New Point(0 - Me.TLP_observaciones.AutoScrollPosition.X, 0 - Me.TLP_observaciones.AutoScrollPosition.Y)
-            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_observaciones.AutoScrollPosition.X, 0 - Me.TLP_observaciones.AutoScrollPosition.Y)
+            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_horas.AutoScrollPosition.X, 0 - Me.TLP_observaciones.AutoScrollPosition.Y)
             mPrevPan3Pos = Me.TLP_observaciones.AutoScrollPosition
         End If
     End Sub
@@ -455,7 +455,7 @@ Public Class Cybenor
     ''' </summary>
     Private Sub pnl_scrollH(sender As Panel, e As PaintEventArgs) Handles TLP_subasuntos.Paint, TLP_horas.Paint, TLP_totales.Paint
         If Me.TLP_subasuntos.AutoScrollPosition <> mPrevPan4Pos Then
-            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_subasuntos.AutoScrollPosition.X, 0 - Me.TLP_subasuntos.AutoScrollPosition.Y)
+            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_subasuntos.AutoScrollPosition.X, 0 - Me.TLP_horas.AutoScrollPosition.Y)
             Me.TLP_totales.AutoScrollPosition = New Point(0 - Me.TLP_subasuntos.AutoScrollPosition.X, 0 - Me.TLP_subasuntos.AutoScrollPosition.Y)
             mPrevPan4Pos = Me.TLP_subasuntos.AutoScrollPosition
         ElseIf Me.TLP_horas.AutoScrollPosition <> mPrevPan5Pos Then
@@ -464,7 +464,7 @@ Public Class Cybenor
             mPrevPan5Pos = Me.TLP_horas.AutoScrollPosition
         ElseIf Me.TLP_totales.AutoScrollPosition <> mPrevPan6Pos Then
             Me.TLP_subasuntos.AutoScrollPosition = New Point(0 - Me.TLP_totales.AutoScrollPosition.X, 0 - Me.TLP_totales.AutoScrollPosition.Y)
-            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_totales.AutoScrollPosition.X, 0 - Me.TLP_totales.AutoScrollPosition.Y)
+            Me.TLP_horas.AutoScrollPosition = New Point(0 - Me.TLP_totales.AutoScrollPosition.X, 0 - Me.TLP_horas.AutoScrollPosition.Y)
             mPrevPan6Pos = Me.TLP_totales.AutoScrollPosition
         End If
     End Sub
