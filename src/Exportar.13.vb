@@ -16,6 +16,7 @@ Partial Public Class Exportar
         Dim oSheet As Excel.Worksheet = Nothing
 
 
+        Try
         oExcel = New Excel.Application()
         oExcel.Visible = True
         ' With alerts off, SaveAs overwrites an existing file of the same name without asking.
@@ -24,9 +25,9 @@ Partial Public Class Exportar
 
         Thread.Sleep(5000) ' Es para que le de tiempo a crear las hojas por defecto
 
-        ' This requires the new workbook's first sheet to be named "Hoja1", as Excel names it in
-        ' Spanish.
-        oSheet = oBook.Sheets("Hoja1")
+        ' This takes the new workbook's first sheet by position, whatever name the Excel language
+        ' gives it.
+        oSheet = oBook.Sheets(1)
 
         ' All rows are set to 15 first, and the header rows are then raised to 27. Reversing the
         ' order would flatten the header.
@@ -360,9 +361,17 @@ Partial Public Class Exportar
         'Guardamos el libro 
         oBook.SaveAs(nombre_informe)
 
-        'Cerramos el libro y salimos de Excel
-        oBook.Close()
-        oExcel.Quit()
+        Finally
+            'Cerramos el libro y salimos de Excel
+            Try
+                If oBook IsNot Nothing Then oBook.Close(False)
+            Finally
+                If oExcel IsNot Nothing Then oExcel.Quit()
+                If oSheet IsNot Nothing AndAlso Marshal.IsComObject(oSheet) Then Marshal.ReleaseComObject(oSheet)
+                If oBook IsNot Nothing AndAlso Marshal.IsComObject(oBook) Then Marshal.ReleaseComObject(oBook)
+                If oExcel IsNot Nothing AndAlso Marshal.IsComObject(oExcel) Then Marshal.ReleaseComObject(oExcel)
+            End Try
+        End Try
 
 
     End Sub
