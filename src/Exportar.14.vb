@@ -12,10 +12,15 @@ Partial Public Class Exportar
         Dim dr As MySqlDataReader
 
         Dim objetoExcel = CreateObject("Excel.Application")
+        Dim excel_abierto As Boolean = True
+        Try
 
         Dim objetoLibro = objetoExcel.Workbooks.Add
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            objetoLibro.Close(SaveChanges:=False)
+            Exit Sub
+        End If
         Dim filename As String = Form_Produccion.OpenFileDialog1.FileName
 
         objetoLibro = objetoExcel.Workbooks.Open(filename, True, True, , "")
@@ -50,18 +55,19 @@ Partial Public Class Exportar
         Dim array_noty_solvirel As New ArrayList
 
         For i As Integer = 0 To ultima_fila - 3
-            nots(i) = (arr2(i + 1, 1).ToString)
+            nots(i) = If(arr2(i + 1, 1) Is Nothing, Nothing, arr2(i + 1, 1).ToString)
 
             ' Only orders dated after the sheet date whose column 5 contains SOLVIREL are kept.
             ' They are stored quoted and escaped, the same form that is checked later.
-            If (arr2(i + 1, 9) > _Fecha And arr2(i + 1, 5).ToString.Contains("SOLVIREL")) Then
-                array_noty_solvirel.Add("'" & texto_sql(arr2(i + 1, 1).ToString) & "'")
+            If (arr2(i + 1, 9) > _Fecha And Convert.ToString(arr2(i + 1, 5)).Contains("SOLVIREL")) Then
+                array_noty_solvirel.Add("'" & texto_sql(nots(i)) & "'")
             End If
         Next
 
         ' The workbook can be closed here because every later read uses arr2.
         objetoLibro.Close(SaveChanges:=False)
         objetoExcel.Quit()
+        excel_abierto = False
 
         If Not conec.isOpen Then
             conec.abrirConexion()
@@ -77,7 +83,7 @@ fecha,
 fecha_fin,
 certificacion
 FROM gstpr_prod_not
-WHERE fecha_eliminacion IS NULL AND n_ot IN (" & String.Join(", ", array_noty_solvirel.ToArray) & ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
+WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 0, "NULL", String.Join(", ", array_noty_solvirel.ToArray)) & ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
         Dim da As MySqlDataAdapter = New MySqlDataAdapter(sintaxis, conec.conexion)
         tabla01.Clear()
         da.Fill(tabla01)
@@ -94,8 +100,8 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & String.Join(", ", array_noty_so
             For Each elemento_not In nots
                 If IsNothing(elemento_not) Then
                 Else
-                    Dim id_supervisor, id_proceso, id_subproceso As Integer
-                    Dim contrato As String
+                    Dim id_supervisor As Integer = 0, id_proceso As Integer = 0, id_subproceso As Integer = 0
+                    Dim contrato As String = Nothing
                     Dim nr_not As String = elemento_not.ToString
                     ' IndexOf returns the first match, so a repeated order number always reads the
                     ' first row's data.
@@ -178,6 +184,9 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & String.Join(", ", array_noty_so
 
                             sintaxis = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, empleado_crea, fecha_crea) VALUES (" & nuevo_not & ", '" & fecha_carga & "', '" & fecha_n1 & "', '" & fecha_n2 & "', " & _auth_id & ", now())"
                             conec.manipuladorDatos(sintaxis)
+                            While array_noty_solvirel.Contains("'" & texto_sql(nr_not) & "'")
+                                array_noty_solvirel.Remove("'" & texto_sql(nr_not) & "'")
+                            End While
                         End If
                     End If
                 End If
@@ -193,6 +202,9 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & String.Join(", ", array_noty_so
             MsgBox(exi.Message, MsgBoxStyle.Exclamation)
             conec.mytrans.Rollback()
             conec.cerrarConexion()
+        End Try
+        Finally
+            If excel_abierto Then objetoExcel.Quit()
         End Try
     End Sub
 
