@@ -19,6 +19,7 @@ Partial Public Class Exportar
 
         ' Abrimos una instancia de Excel
         objApp = New Microsoft.Office.Interop.Excel.Application()
+        Try
         objApp.Visible = True
         ' With alerts off, SaveAs replaces an earlier report of the same name without asking.
         objApp.DisplayAlerts = False
@@ -149,10 +150,13 @@ Partial Public Class Exportar
         Dim informe_MTO As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORME_MTO\CONTROL DIARIO MTO_" & asunto.Replace("/", "_") & "_" & fecha.Replace("/", "_") & ".xlsx"
         objWB.SaveAs(informe_MTO)
 
+        Finally
         ' After SaveAs the workbook is the dated copy, so closing it leaves the template
         ' untouched.
-        objWB.Close()
+        If objWB IsNot Nothing Then objWB.Close(False)
         objApp.Quit()
+        objCon.cerrarConexion()
+        End Try
     End Sub
 #End Region
 
