@@ -134,6 +134,7 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
         ' valuation lines are loaded.
         tbl11.Clear()
         myAdapter.Fill(tbl11)
+        conn.conexion.Close()
 
         For Each row In tbl11.Rows
             totalHoras += Double.Parse(row("horas"))
