@@ -205,7 +205,7 @@ Partial Public Class Exportar
             xlsWb.SaveAs(ructor)
             xlsWb.Close()
             xlsApp.Quit()
-            File.Delete("c:\temporal\test.xlsx")
+            File.Delete("c:\temporal\test1.xlsx")
 
         End If
 
