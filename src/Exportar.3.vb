@@ -11,6 +11,7 @@ Partial Public Class Exportar
 
         appExcel = New Excel.Application()
 
+        Try
         appExcel.Visible = True
 
         ' Keeps Excel prompts from halting the automation.
@@ -62,9 +63,11 @@ WHERE p.id_asunto= @id_asunto AND pn.fecha_eliminacion IS NULL AND p.fecha_elimi
         ' Fill appends to existing rows, so the table is emptied before each report.
         tbl4.Clear()
 
-        adaptador.Fill(tbl4)
-
-        conec.cerrarConexion()
+        Try
+            adaptador.Fill(tbl4)
+        Finally
+            conec.cerrarConexion()
+        End Try
 
         Dim i, j As Integer
 
@@ -105,9 +108,17 @@ WHERE p.id_asunto= @id_asunto AND pn.fecha_eliminacion IS NULL AND p.fecha_elimi
         hojaDatos.Range("N1").Value = Form_Produccion.tipo_parterepsol
         hojaDatos.Range("DZ1").Value = "1"
 
-        libro.Close()
+        Finally
+            If libro IsNot Nothing Then
+                libro.Close()
+                If System.Runtime.InteropServices.Marshal.IsComObject(libro) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(libro)
+            End If
 
-        appExcel.Quit()
+            appExcel.Quit()
+            If System.Runtime.InteropServices.Marshal.IsComObject(appExcel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(appExcel)
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+        End Try
 
     End Sub
 End Class
