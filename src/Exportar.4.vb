@@ -47,6 +47,7 @@ Partial Public Class Exportar
         If c.isOpen = False Then
             c.abrirConexion()
         End If
+        Try
 
         ' One helper binds all five parameters to every command, so each condition string may use
         ' any of them. supervisor and empresa are read when the helper runs, so they must already
@@ -264,7 +265,7 @@ IF(SUM(IF(p.id_tipohora IN (2, 3, 4, 5, 16, 17), p.hcl, NULL)) IS NULL, NULL, tc
                         If row_not("num_linea") = 1 Then
                             consulta_nombre_presencia_linea = "SUM(IF(p.id_tipohora IN (1, 6, 9), p.hcl, NULL)) AS hcl_N,
 '0' as hcl_E,
-'Null' AS Tipo_HE,"
+NULL AS Tipo_HE,"
                             condicion_tipo_ot = "HAVING hcl_N>0"
                         Else
                             consulta_nombre_presencia_linea = "'0' as hcl_N, 
@@ -455,6 +456,9 @@ AND p.fecha= @fecha AND p.id_not=" & id_not & condicion_num_linea & " GROUP BY p
             guardar_parte_norravex_nuevo()
 
         Next
+        Finally
+            c.cerrarConexion()
+        End Try
 
     End Sub
 
