@@ -57,32 +57,39 @@ Partial Public Class Exportar
 
         Dim _conexion As Conexion = New Conexion
         Dim xlsApp = CreateObject("Excel.Application")
+        Dim xlsWB As Object = Nothing
+        Dim xlsWS1 As Object = Nothing
+        Dim datos As Array = Nothing
+        Dim arr_cert() As String = Nothing
+        Try
 
-        Dim xlsWB = xlsApp.Workbooks.Add
+        xlsWB = xlsApp.Workbooks.Add
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Dim ruta As String = Form_Produccion.OpenFileDialog1.FileName()
 
         ' Open the Workbook:
         xlsWB = xlsApp.Workbooks.Open(ruta, True, True, , "") 'True en readOnly
-        Dim xlsWS1 = xlsApp.Worksheets("Certificaciones")
+        xlsWS1 = xlsApp.Worksheets("Certificaciones")
 
         ' Last filled row of column A, searching up from row 1000000. Rows below it are not read.
         Dim lastRow As Integer = xlsWS1.Range("A1000000").End(Excel.XlDirection.xlUp).Row
 
         'leemos en un array lo que hay en la hojas excel desde la fila 2
         Dim rgoCert As Excel.Range = xlsWS1.Range(xlsWS1.Cells(2, 1), xlsWS1.Cells(lastRow, 14))
-        Dim datos = CType(rgoCert.Value, Array)
+        datos = CType(rgoCert.Value, Array)
         ' Element k holds column 1 of sheet row k+2. datos is 1-based, so a match at index ind is
         ' read back from datos(ind + 1, ...).
-        Dim arr_cert(lastRow - 1) As String
+        ReDim arr_cert(lastRow - 1)
         For k = 0 To lastRow - 2
-            arr_cert(k) = datos(k + 1, 1).ToString
+            arr_cert(k) = Convert.ToString(datos(k + 1, 1))
         Next
 
+        Finally
         ' Close the Workbook and quit Excel:
-        xlsWB.Close(SaveChanges:=False)
+        If xlsWB IsNot Nothing Then xlsWB.Close(SaveChanges:=False)
         xlsApp.Quit()
+        End Try
 
         Dim consulta As String
         If _conexion.isOpen = False Then
@@ -102,6 +109,7 @@ acta
 FROM gstpr_prod_not
 WHERE id_asunto= " & id_asunto_ & " AND acta IS NULL AND certificacion IS NOT NULL"
 
+        Try
         Dim MySqlDataAdapter1 = New MySqlDataAdapter(consulta, _conexion.conexion)
         tabla01.Clear()
         MySqlDataAdapter1.Fill(tabla01)
@@ -120,7 +128,7 @@ WHERE id_asunto= " & id_asunto_ & " AND acta IS NULL AND certificacion IS NOT NU
                 Dim estado_norravex As String = datos(ind + 1, 8)
                 ' An empty column 12 becomes "0", which is stored as NULL, as is a literal "0" in
                 ' the sheet.
-                Dim acta As String = IIf(datos(ind + 1, 12) = "", "0", datos(ind + 1, 12))
+                Dim acta As String = IIf(Convert.ToString(datos(ind + 1, 12)) = "", "0", datos(ind + 1, 12))
 
                 ' Updates every row that has this full certificacion.
                 consulta = "UPDATE gstpr_prod_not SET estado_norravex= @estado_norravex, acta= @acta WHERE certificacion = @certificacion"
@@ -136,7 +144,9 @@ WHERE id_asunto= " & id_asunto_ & " AND acta IS NULL AND certificacion IS NOT NU
 
         Next
 
+        Finally
         _conexion.cerrarConexion()
+        End Try
 
         ' Release object references.
         xlsWS1 = Nothing
