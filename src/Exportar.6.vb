@@ -12,7 +12,12 @@ Partial Public Class Exportar
         Dim excel As Object = CreateObject("Excel.Application") ' abre el excel
         excel.Workbooks.Add() ' añade un libro al excel
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
+            excel.DisplayAlerts = False
+            excel.Quit()
+            excel = Nothing
+            Exit Sub
+        End If
 
         Dim ruta_archivo = Form_Produccion.OpenFileDialog1.FileName()
         excel.Workbooks.Open(ruta_archivo, True, True, , "")
@@ -29,8 +34,8 @@ Partial Public Class Exportar
         Dim MatrizN_OT(lastRow - 1) As String
 
         For y = 0 To lastRow - 2
-            MatrizCertificaciones(y) = datos(y + 1, lastColum - 1).ToString
-            MatrizN_OT(y) = datos(y + 1, 1).ToString
+            MatrizCertificaciones(y) = Convert.ToString(datos(y + 1, lastColum - 1))
+            MatrizN_OT(y) = Convert.ToString(datos(y + 1, 1))
         Next
 
         If c.isOpen = False Then c.abrirConexion()
@@ -89,7 +94,7 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
         For i As Integer = 0 To lastRow - 2
             ' Keeps sheet rows whose column A value is not yet stored as a certification in this
             ' asunto.
-            If ListaN_OT_.Contains(datos(i + 1, 1).ToString) = False Then
+            If ListaN_OT_.Contains(Convert.ToString(datos(i + 1, 1))) = False Then
                 ListaN_SiNO_existe_C.Add(datos(i + 1, 1))
             End If
         Next
@@ -101,7 +106,7 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
         Dim a = ListaN_SiNO_existe_C.Count
         For Each N_OT In ListaN_SiNO_existe_C
             ' IndexOf returns the first match, so repeated values all show the first row's data.
-            Dim index As Integer = Array.IndexOf(MatrizN_OT, N_OT)
+            Dim index As Integer = Array.IndexOf(MatrizN_OT, Convert.ToString(N_OT))
             Dim N_OT_ As String = datos(index + 1, 1)
             Dim Cert_ As String = datos(index + 1, 13)
 
@@ -126,8 +131,7 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
                 If rowtbl("n_ot") = Cert_ Then
                     Dim chk As New CheckBox
                     ' The name packs id_not and the sheet value around "_"; EventoClick splits on
-                    ' "_" and reads only parts 0 and 1, so any underscore inside N_OT_ cuts the
-                    ' certification short.
+                    ' the first "_" only, so part 1 keeps the whole of N_OT_.
                     chk.Name = rowtbl("id_not") & "_" & N_OT_
                     chk.Text = rowtbl("not_nueva")
                     chk.Location = New Point(y_, x_)
@@ -146,6 +150,8 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
         c.cerrarConexion()
 
         hoja_trabajo = Nothing
+        excel.DisplayAlerts = False
+        excel.Quit()
         excel = Nothing
     End Sub
     Public Sub generar_valoracion_norravex()
@@ -226,6 +232,7 @@ WHERE v.fecha_eliminacion IS NULL AND v.id_not = " & NOT_Cliente.id_not_valoraci
         workbook.Close()
         excel.DisplayAlerts = True
         excel.Quit()
+        c.cerrarConexion()
     End Sub
     ''' <summary>
     ''' Runs on every click, unchecking included, and writes the certification each time.
@@ -237,7 +244,7 @@ WHERE v.fecha_eliminacion IS NULL AND v.id_not = " & NOT_Cliente.id_not_valoraci
 
         ' Part 0 is id_not and part 1 is the certification, the order built when the checkbox was
         ' named.
-        Dim Cert_ As String = x.Name.Split("_")(1)
+        Dim Cert_ As String = x.Name.Split(New Char() {"_"c}, 2)(1)
         Dim id_not As Integer = x.Name.Split("_")(0)
         If c.isOpen = False Then c.abrirConexion()
 
