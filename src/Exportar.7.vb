@@ -19,7 +19,11 @@ Partial Public Class Exportar
 
 
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            libro.Close(SaveChanges:=False)
+            app.Quit()
+            Exit Sub
+        End If
 
         Dim hoja As Object
 
@@ -40,7 +44,7 @@ Partial Public Class Exportar
         ' Index i holds column 28 of array row i + 1, which is why matches read vArray(indice + 1,
         ' ...).
         For i = 0 To filas - 2
-            lista_busqueda_origen(i) = vArray(i + 1, 28).ToString
+            lista_busqueda_origen(i) = Convert.ToString(vArray(i + 1, 28))
         Next
 
         libro.Close(SaveChanges:=False)
@@ -84,7 +88,7 @@ WHERE (descripcion IS NULL OR tipo_actividad IS NULL OR estado_ot <> 'TT') AND i
                 Dim cmd3 As New MySqlDataAdapter(query, conex.conexion)
                 cmd3.SelectCommand.Parameters.AddWithValue("@tipo_actividad", If(tipo_actividad, ""))
                 dr = cmd3.SelectCommand.ExecuteReader()
-                Dim id_ceco As Integer
+                Dim id_ceco As Integer = 0
                 ' If several activity types match, the last one read is kept.
                 While dr.Read = True
                     id_ceco = dr("id_tipo_actividad_cliente")
