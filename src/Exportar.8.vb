@@ -13,9 +13,14 @@ Partial Public Class Exportar
 
         '***********parte excel
         Dim ExcelObj As Object = CreateObject("Excel.Application")
+        Try
         Dim libro = ExcelObj.Workbooks.Add
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            libro.Close(SaveChanges:=False)
+            ExcelObj.Quit()
+            Exit Sub
+        End If
         Dim Ruta_archivo As String = Form_Produccion.OpenFileDialog1.FileName
 
         libro = ExcelObj.Workbooks.Open(Ruta_archivo, True, True, , "")
@@ -24,9 +29,10 @@ Partial Public Class Exportar
         Dim ultimaFila As Integer = hojaActiva.Range("A1000000").End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row
         Dim rng As Microsoft.Office.Interop.Excel.Range = hojaActiva.Range(hojaActiva.Cells(3, 1), hojaActiva.Cells(ultimaFila, 27))
         Dim Fecha_carga As String = InputBox("introduzca fecha de carga en formato yyyy-mm-dd", "N+1 y N+2", Format(Now(), "yyyy-MM-dd"))
-        ' The typed text is stored as-is in fecha_carga. Text that cannot be parsed throws here,
+        ' The parsed date is stored as yyyy-MM-dd in fecha_carga. Text that cannot be parsed throws here,
         ' before any connection is opened.
         Dim d_carga As Date = Date.Parse(Fecha_carga)
+        Fecha_carga = d_carga.ToString("yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture)
 
         ' The last used column is taken from row 2, scanning leftward.
         Dim ult_columna As Integer = hojaActiva.Range("XFD2").End(Microsoft.Office.Interop.Excel.XlDirection.xlToLeft).column
@@ -54,18 +60,19 @@ Partial Public Class Exportar
             Dim vector_n_st(ultimaFila - 3) As String
             Dim list_nst As New ArrayList
             For i = 0 To (ultimaFila - 3)
-                vector_n_st(i) = arr(i + 1, celda_n_st).ToString
+                vector_n_st(i) = If(arr(i + 1, celda_n_st) Is Nothing, Nothing, arr(i + 1, celda_n_st).ToString)
                 ' Only rows whose start date is strictly after the load date and whose description
                 ' contains "SOLVIREL" enter list_nst. Other rows are never looked up in production
                 ' or created.
-                If arr(i + 1, fecha_ini_proyecto) > d_carga And arr(i + 1, celda_des).ToString.Contains("SOLVIREL") Then
-                    list_nst.Add("'" + MySqlHelper.EscapeString(arr(i + 1, celda_n_st).ToString) + "'")
+                If arr(i + 1, fecha_ini_proyecto) > d_carga And Convert.ToString(arr(i + 1, celda_des)).Contains("SOLVIREL") Then
+                    list_nst.Add("'" + MySqlHelper.EscapeString(Convert.ToString(arr(i + 1, celda_n_st))) + "'")
                 End If
             Next
             ' The sheet values are already copied into arr, so Excel can be closed before the
             ' database work starts.
             libro.Close(SaveChanges:=False)
             ExcelObj.Quit()
+            ExcelObj = Nothing
             If c.isOpen = False Then
                 c.abrirConexion()
             End If
@@ -79,7 +86,7 @@ fecha,
 fecha_fin,
 certificacion
 FROM gstpr_prod_not
-WHERE fecha_eliminacion IS NULL AND n_ot IN (" + String.Join(", ", list_nst.ToArray) + ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
+WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", String.Join(", ", list_nst.ToArray)) + ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
 
 
             Dim da As MySqlDataAdapter = New MySqlDataAdapter(sql, c.conexion)
@@ -216,6 +223,11 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + String.Join(", ", list_nst.ToAr
 
 
         End With
+        Catch ex As Exception When ExcelObj IsNot Nothing
+            ExcelObj.DisplayAlerts = False
+            ExcelObj.Quit()
+            Throw
+        End Try
     End Sub
 
 #End Region
