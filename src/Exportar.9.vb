@@ -19,7 +19,10 @@ Partial Public Class Exportar
         'Añadimos el documento con sus propiedades
         dts.Add()
 
-        Form_Produccion.OpenFileDialog1.ShowDialog()
+        If Form_Produccion.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            appWord.Quit(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
+            Exit Sub
+        End If
         file = Form_Produccion.OpenFileDialog1.FileName
 
         ' The chosen file is opened read-only. ConfirmConversions asks the user before Word
@@ -48,6 +51,7 @@ LEFT JOIN gstpr_prod_previsto_a_fin AS pf ON pf.id_not=n.id_not AND pf.fecha_eli
         sel.Close()
 
         conex.cerrarConexion()
+        appWord.Quit(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
 
     End Sub
     Public Sub excel_resumen_t_actividad()
@@ -70,9 +74,10 @@ LEFT JOIN gstpr_prod_previsto_a_fin AS pf ON pf.id_not=n.id_not AND pf.fecha_eli
         Dim i As Integer
         If Not conex.isOpen Then conex.abrirConexion()
         For i = 1 To 3
-            ' The section title goes on the last used row of column A; on an empty sheet that is
-            ' row 1.
+            ' The first section title goes on row 1 of the empty sheet; later ones go two rows
+            ' below the last used row of column A, leaving one blank row.
             nFil = hoja.Range("A1000000").End(Excel.XlDirection.xlUp).Row
+            If i > 1 Then nFil = nFil + 2
             If i = 1 Then
                 hoja.Cells(nFil, "A") = "RESUMEN ORDENES FACTURADAS"
             ElseIf i = 2 Then
@@ -158,7 +163,7 @@ GROUP BY x.PERIODO ORDER BY x._AÑO, x._MES"
             Start_row = ExcelColName(tbl1.Columns.Count)
 
             ' Data starts at nFil + 2, under the header row written at nFil + 1.
-            Dim ran As String = String.Format("A{0}:{1}{2}", nFil + 2, Start_row, tbl1.Rows.Count + 1 + (nFil + 2))
+            Dim ran As String = String.Format("A{0}:{1}{2}", nFil + 2, Start_row, tbl1.Rows.Count + (nFil + 2))
             hoja.Range(ran).Value2 = xx
 
             'excel resumen por partes
@@ -216,11 +221,12 @@ GROUP BY x.PERIODO ORDER BY x._AÑO, x._MES) AS z"
             ' under its headers.
             Start_row1 = ExcelColName(tbl2.Columns.Count + tbl1.Columns.Count + 1)
 
-            Dim ran1 As String = String.Format("E{0}:{1}{2}", nFil + 2, Start_row1, tbl2.Rows.Count + 1 + (nFil + 2))
+            Dim ran1 As String = String.Format("E{0}:{1}{2}", nFil + 2, Start_row1, tbl2.Rows.Count + (nFil + 2))
             hoja.Range(ran1).Value2 = xx1
         Next
         ' One connection serves all three sections and is closed only after the last one.
         conex.cerrarConexion()
+        miapp.DisplayAlerts = True
     End Sub
     Public Function ExcelColName(ByVal Col As Integer) As String
         'Col is the number of the column

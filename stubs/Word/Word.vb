@@ -11,6 +11,10 @@ Namespace Global.Microsoft.Office.Interop.Word
         wdHeaderFooterPrimary = 1
     End Enum
 
+    Public Enum WdSaveOptions
+        wdDoNotSaveChanges = 0
+    End Enum
+
     Public MustInherit Class _Application
 
         Private ReadOnly _documents As New Documents()
@@ -22,7 +26,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         End Property
 
         ''' <summary>Closes every document without saving.</summary>
-        Public Sub Quit()
+        Public Sub Quit(Optional SaveChanges As Object = Nothing)
             _documents.CloseAll()
         End Sub
 
