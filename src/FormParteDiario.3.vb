@@ -29,7 +29,8 @@ Partial Public Class FormParteDiario
     Private Sub Button66_Click(sender As Object, e As EventArgs) Handles Button66.Click
         Dim dt As New System.Data.DataTable
         ' Cancel returns an empty string, which fails the conversion to Integer.
-        Dim codigo_empleado As Integer = InputBox("Introduce tu codigo de empleado", "CAMBIAR RESPONSABLE DE PARTE DIARIO", TextBox94.Text)
+        Dim codigo_empleado As Integer
+        If Not Integer.TryParse(InputBox("Introduce tu codigo de empleado", "CAMBIAR RESPONSABLE DE PARTE DIARIO", TextBox94.Text), codigo_empleado) Then Exit Sub
         Dim db As New Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
         dt = db.GetResponsable_Parte_Diario(codigo_empleado)
 
@@ -285,9 +286,8 @@ Partial Public Class FormParteDiario
 
             db.guardar_parte_de_produccion2(num_parte)
             db.cargar_asuntos_parte(num_parte)
+            MsgBox("Se ha guardado el parte con número " & num_parte)
         End If
-
-        MsgBox("Se ha guardado el parte con número " & num_parte)
 
     End Sub
 
