@@ -66,6 +66,10 @@ Partial Public Class FormParteDiario
                 End If
 
             Next
+            If columna_parte_horas = 0 Then
+                MsgBox("No existe la columna de horas seleccionada")
+                Exit Sub
+            End If
             For Each fila In DataGridView10.SelectedRows
                 'El resto de columnas
                 If CStr(DataGridView10.Rows(fila.index).Cells(0).Value) = "" Then
@@ -260,6 +264,11 @@ Partial Public Class FormParteDiario
             End If
             ' A cancelled InputBox returns an empty string, so valor_horas can be empty.
             valor_horas = InputBox("Introduzca total horas").ToString
+            If valor_horas = "" Then
+                multiempleado = 0
+                Button65.BackColor = Color.SkyBlue
+                Exit Sub
+            End If
             SplitContainer2.Visible = True
             SplitContainer2.BringToFront()
 
@@ -270,7 +279,8 @@ Partial Public Class FormParteDiario
     End Sub
 
     Private Sub DateTimePicker6_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker6.ValueChanged
-        ' TextBox94 must hold a whole number, because the implicit conversion throws otherwise.
+        ' Nothing is looked up unless TextBox94 holds a number.
+        If Not IsNumeric(TextBox94.Text) Then Exit Sub
         Dim valor_obra As Integer = TextBox94.Text
         Dim fecha As String
         Dim id_parte As Integer
@@ -321,9 +331,11 @@ Partial Public Class FormParteDiario
 
         ' Unlike Button49, cancelling also removes the Labels in Panel11 and does not recompute
         ' the totals.
-        For Each ctrl3 As Control In Panel11.Controls
+        For k = Panel11.Controls.Count - 1 To 0 Step -1
+            Dim ctrl3 As Control = Panel11.Controls(k)
             If TypeOf ctrl3 Is Label Then
                 Panel11.Controls.Remove(ctrl3)
+                ctrl3.Dispose()
             End If
         Next
         multiempleado = 0
@@ -490,8 +502,9 @@ Partial Public Class FormParteDiario
     End Sub
 
     ''' <summary>
-    ''' Any header click sets the selection, so the delete and clear buttons assume it points at the
-    ''' first column of an hour block.
+    ''' Any header click sets the selection. The delete and clear buttons act only when it points at
+    ''' the first column of an hour block (4, 16, 28...: the employee, the two totals and the
+    ''' observations come first).
     ''' </summary>
     Private Sub DataGridView10_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView10.ColumnHeaderMouseClick
         'paera borrar columnas de horas
@@ -500,6 +513,7 @@ Partial Public Class FormParteDiario
 
     Private Sub Button80_Click(sender As Object, e As EventArgs) Handles Button80.Click
         'esto es para borrar columnas
+        If columna_Seleccionada < 4 Or (columna_Seleccionada - 4) Mod 12 <> 0 Or columna_Seleccionada + 11 >= DataGridView10.Columns.Count Then Exit Sub
         For i = columna_Seleccionada + 11 To columna_Seleccionada Step -1
             DataGridView10.Columns.RemoveAt(i)
         Next
@@ -508,6 +522,7 @@ Partial Public Class FormParteDiario
 
     Private Sub Button81_Click(sender As Object, e As EventArgs) Handles Button81.Click
         'esto es para borrar las horas
+        If columna_Seleccionada < 4 Or (columna_Seleccionada - 4) Mod 12 <> 0 Or columna_Seleccionada + 11 >= DataGridView10.Columns.Count Then Exit Sub
         For i = columna_Seleccionada To columna_Seleccionada + 11
             For Each fila In DataGridView10.Rows
                 DataGridView10.Rows(fila.index).Cells(i).Value = ""
