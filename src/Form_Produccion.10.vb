@@ -214,6 +214,7 @@ Partial Public Class Form_Produccion
             If IsDBNull(informacion("fecha_fin")) Then
                 MsgBox("No se puede certificar, la OT no tiene fecha de fin")
                 informacion.Close()
+                cnx.cerrarConexion()
                 Return
             End If
         End While
