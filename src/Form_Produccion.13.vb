@@ -11,11 +11,12 @@ Partial Public Class Form_Produccion
     Inherits System.Windows.Forms.Form
 
     Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8.TextChanged
-        ' Only an empty TextBox8 skips the recalculation; any other text is parsed as Decimal.
-        If TextBox8.Text <> "" Then
-            TextBox28.Text = Format(Decimal.Parse(TextBox41.Text) * Decimal.Parse(TextBox8.Text), "N")
-            TextBox39.Text = Format(Decimal.Parse(TextBox45.Text) * Decimal.Parse(TextBox8.Text), "N")
-            TextBox30.Text = Format(Decimal.Parse(TextBox37.Text) + Decimal.Parse(TextBox39.Text), "N")
+        ' The recalculation runs only when TextBox8 and the factor boxes all hold valid Decimal text.
+        Dim f8 As Decimal, f41 As Decimal, f45 As Decimal, f37 As Decimal
+        If Decimal.TryParse(TextBox8.Text, f8) AndAlso Decimal.TryParse(TextBox41.Text, f41) AndAlso Decimal.TryParse(TextBox45.Text, f45) AndAlso Decimal.TryParse(TextBox37.Text, f37) Then
+            TextBox28.Text = Format(f41 * f8, "N")
+            TextBox39.Text = Format(f45 * f8, "N")
+            TextBox30.Text = Format(f37 + Decimal.Parse(TextBox39.Text), "N")
             TextBox25.Text = Format(Decimal.Parse(TextBox28.Text) + Decimal.Parse(TextBox30.Text), "N")
         End If
 
@@ -85,10 +86,14 @@ Partial Public Class Form_Produccion
     End Sub
     Private Sub GroupBox12_DoubleClick(sender As Object, e As EventArgs) Handles GroupBox12.DoubleClick
         ' RunWorkerAsync raises InvalidOperationException if the worker is still busy.
-        BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
+        If Not BackgroundWorker_ActualizarAsunto.IsBusy Then
+            BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
+        End If
     End Sub
     Private Sub GroupBox1_DoubleClick(sender As Object, e As EventArgs) Handles GroupBox1.DoubleClick
-        BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
+        If Not BackgroundWorker_ActualizarAsunto.IsBusy Then
+            BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
+        End If
     End Sub
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
         Dim conex As New Conexion
@@ -331,7 +336,7 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
     End Sub
 
     Private Sub ComboBox12_MouseHover(sender As Object, e As EventArgs) Handles ComboBox12.MouseHover
-        Dim toolTip1 As New ToolTip
+        Static toolTip1 As New ToolTip
         ' SelectedText is the highlighted part of the editable text, not the selected item, so the
         ' tip can be empty.
         toolTip1.SetToolTip(ComboBox12, ComboBox12.SelectedText)
