@@ -154,6 +154,10 @@ Partial Public Class Form_Produccion
         Dim fecha_not_final As String = DateTimePicker2.Value.ToString("yyyy-MM-dd")
         Dim id_not_inicial As Integer = ComboBox5.SelectedValue
         Dim fecha_not_inicial As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
+        If id_not_final = id_not_inicial Then
+            MsgBox("Nada que modificar")
+            Return
+        End If
         If MsgBox("Va a cambiar ejecutado, previsto a fin o certificado de la OT " & ComboBox5.Text & " a la OT " & ComboBox4.Text & ", se mantienen las mismas fechas de ejecutado, previsto a fin y certificado, " & vbCrLf & "¿Es correcto?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             ' Each table is handled in its own Try, so a failure in one does not stop the others.
             ' Each block opens the connection if it is closed and closes it when done.
@@ -214,8 +218,8 @@ Partial Public Class Form_Produccion
             GroupBox1.Visible = False
         Else
             ' RunWorkerAsync throws InvalidOperationException if the worker is still running, so
-            ' the panel should not be reopened while it is busy.
-            BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
+            ' it is only started when the worker is not busy.
+            If Not BackgroundWorker_ActualizarAsunto.IsBusy Then BackgroundWorker_ActualizarAsunto.RunWorkerAsync()
             GroupBox12.Visible = True
             GroupBox1.Visible = True
             GroupBox12.BringToFront()
@@ -348,27 +352,29 @@ Partial Public Class Form_Produccion
         ElseIf e.KeyData = (Keys.G Or Keys.Control) Then
             Dim conex As New Conexion
             If conex.isOpen = False Then conex.abrirConexion()
+            Try
             ' Ctrl+G rewrites every visible row, not only edited ones. Cell indexes 0 to 3 follow
             ' the column order of the SELECT in DataGridView2_CellContentClick.
             For Each row As Object In Me.DataGridView6.Rows
                 Dim id_ejecutado As Integer = DataGridView6.Rows(row.index).Cells(3).Value
                 Dim cantidad_modificada As Decimal = DataGridView6.Rows(row.index).Cells(1).Value
                 Dim fecha_modificada As Date = DataGridView6.Rows(row.index).Cells(0).Value
-                ' An empty observation becomes "x" and is then stored as NULL, so text that is
-                ' exactly "x" is also saved as NULL.
-                Dim observciones As String = IIf(DataGridView6.Rows(row.index).Cells(2).Value.ToString = "", "x", DataGridView6.Rows(row.index).Cells(2).Value.ToString)
+                ' An empty observation is stored as NULL.
+                Dim observciones As String = DataGridView6.Rows(row.index).Cells(2).Value.ToString
                 Dim strSQL As String = "UPDATE gstpr_prod_ejecutado SET fecha_modificacion= Now(), empleado_modificacion= " & _auth_id & ", fecha= @fecha, " & vbCrLf & "cantidad = @cantidad, observaciones= @observaciones WHERE id_ejecutado = @id_ejecutado"
                 Using cmd As New MySqlCommand(strSQL, conex.conexion)
                     ' The date is sent as a yyyy-MM-dd string, so the time part of the edited
                     ' value is dropped.
                     cmd.Parameters.AddWithValue("@fecha", Format(fecha_modificada, "yyyy-MM-dd"))
                     cmd.Parameters.AddWithValue("@cantidad", cantidad_modificada)
-                    cmd.Parameters.AddWithValue("@observaciones", If(observciones = "x", CObj(DBNull.Value), CObj(observciones)))
+                    cmd.Parameters.AddWithValue("@observaciones", If(observciones = "", CObj(DBNull.Value), CObj(observciones)))
                     cmd.Parameters.AddWithValue("@id_ejecutado", id_ejecutado)
                     cmd.ExecuteNonQuery()
                 End Using
             Next
+            Finally
             conex.cerrarConexion()
+            End Try
         End If
     End Sub
 
