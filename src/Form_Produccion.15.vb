@@ -39,12 +39,12 @@ SELECT
 	n.estado_norravex,
 	SUM(p.hr) AS hr,
 	SUM(p.hcl) AS hcl,
-	(c.cantidad * pc.precio_unitario) As Total_c
+	(SELECT SUM(c.cantidad * pc.precio_unitario) FROM gstpr_prod_certificado AS c
+	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
+	WHERE c.id_not = n.id_not AND c.fecha_eliminacion IS NULL) As Total_c
 FROM
 	gstpr_prod_not AS n
 	LEFT JOIN gstpr_prod_produccion AS p ON p.id_not = n.id_not
-	LEFT JOIN gstpr_prod_certificado AS c ON c.id_not = n.id_not AND c.fecha_eliminacion IS NULL
-	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
 	WHERE n.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_eliminacion IS NULL AND n.tag LIKE @tag GROUP BY n.id_not, n.orden) as s
 	GROUP BY s.id_not"
         Dim dbProvider As String = c.conectionString
@@ -145,13 +145,13 @@ SELECT
 	n.estado_norravex,
 	SUM(p.hr) AS hr,
 	SUM(p.hcl) AS hcl,
-	(c.cantidad * pc.precio_unitario) As Total_c,
+	(SELECT SUM(c.cantidad * pc.precio_unitario) FROM gstpr_prod_certificado AS c
+	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
+	WHERE c.id_not = n.id_not AND c.fecha_eliminacion IS NULL) As Total_c,
     n.descripcion
 FROM
 	gstpr_prod_not AS n
 	LEFT JOIN gstpr_prod_produccion AS p ON p.id_not = n.id_not
-	LEFT JOIN gstpr_prod_certificado AS c ON c.id_not = n.id_not AND c.fecha_eliminacion IS NULL
-	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
 	WHERE n.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_eliminacion IS NULL AND n.descripcion LIKE @descripcion GROUP BY n.id_not, n.orden) as s
 	GROUP BY s.id_not"
 
@@ -246,13 +246,13 @@ SELECT
 	n.estado_norravex,
 	SUM(p.hr) AS hr,
 	SUM(p.hcl) AS hcl,
-	(c.cantidad * pc.precio_unitario) As Total_c,
+	(SELECT SUM(c.cantidad * pc.precio_unitario) FROM gstpr_prod_certificado AS c
+	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
+	WHERE c.id_not = n.id_not AND c.fecha_eliminacion IS NULL) As Total_c,
 	n.id_supervisor
 FROM
 	gstpr_prod_not AS n
 	LEFT JOIN gstpr_prod_produccion AS p ON p.id_not = n.id_not
-	LEFT JOIN gstpr_prod_certificado AS c ON c.id_not = n.id_not AND c.fecha_eliminacion IS NULL
-	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
 	WHERE n.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_eliminacion IS NULL GROUP BY n.id_not, n.orden) as s
     LEFT JOIN gstpr_prod_supervisores AS sp ON sp.id_supervisor = s.id_supervisor
     WHERE sp.cod_supervisor= @cod_supervisor GROUP BY s.id_not"
@@ -332,13 +332,13 @@ FROM
 	n.estado_norravex,
 	SUM(p.hr) AS hr,
 	SUM(p.hcl) AS hcl,
-	(c.cantidad * pc.precio_unitario) As Total_c,
+	(SELECT SUM(c.cantidad * pc.precio_unitario) FROM gstpr_prod_certificado AS c
+	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
+	WHERE c.id_not = n.id_not AND c.fecha_eliminacion IS NULL) As Total_c,
 	n.id_supervisor
 FROM
 	gstpr_prod_not AS n
 	LEFT JOIN gstpr_prod_produccion AS p ON p.id_not = n.id_not
-	LEFT JOIN gstpr_prod_certificado AS c ON c.id_not = n.id_not AND c.fecha_eliminacion IS NULL
-	LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_asunto = n.id_asunto And pc.id_preciario = c.linea
 	WHERE n.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_eliminacion IS NULL AND p.id_jefeequipo = @id_jefeequipo GROUP BY n.id_not, n.orden"
         Dim dbProvider As String = c.conectionString
         Dim adapter As New MySqlConnector.MySqlDataAdapter
@@ -484,7 +484,7 @@ GROUP BY n.id_not"
             Next
 
             c.cerrarConexion()
-            MsgBox("Se ha puesto numero de certificacion " & certificacion & " desde la 1 hasta la " & contador)
+            MsgBox("Se ha puesto numero de certificacion " & certificacion & " desde la 1 hasta la " & (contador - 1))
         End If
     End Sub
     Private Sub Button23_Click(sender As Object, e As EventArgs) Handles Button23.Click
