@@ -449,6 +449,7 @@ FROM gstpr_prod_produccion AS p
 
                 MsgBox("No se puede certificar, la OT no tiene fecha de fin")
                 reader.Close()
+                conexionBD.cerrarConexion()
                 Exit Sub
 
             End If
