@@ -238,10 +238,12 @@ Partial Public Class Form_Produccion
             mi_sql = "UPDATE gstpr_prod_descripciones_tipo SET concepto = '" & concepto & "', empleado_modificar = " & _auth_id & ", fecha_modificar = Now() WHERE id_concepto_predefinido = " & id_concepto
         End If
 
+        Dim confirmado As Boolean = False
         Try
             mi_connection.mytrans = mi_connection.conexion.BeginTransaction
             mi_connection.manipuladorDatos(mi_sql)
             mi_connection.mytrans.Commit()
+            confirmado = True
             mi_connection.cerrarConexion()
             Dim Consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
             todosConceptosTipo = Consulta.GetConceptosTipo()
@@ -251,7 +253,9 @@ Partial Public Class Form_Produccion
             ComboBox7.ValueMember = "codigo"
             ComboBox7.ResetText()
         Catch ex As Exception
-            mi_connection.mytrans.Rollback()
+            If Not confirmado Then
+                mi_connection.mytrans.Rollback()
+            End If
             MsgBox("No se ha podido llevar a cabo la acción: " & ex.Message)
             mi_connection.cerrarConexion()
         End Try
@@ -293,8 +297,11 @@ Partial Public Class Form_Produccion
             End If
             Dim mi_sql As String
             mi_sql = "UPDATE gstpr_prod_produccion SET id_jefeequipo = " & jefe & ", fecha_modifica= Now(), empleado_modifica= " & _auth_id & " WHERE fecha_elimina IS NULL AND fecha = '" & user_FECHA & "' AND id_not = " & not_id
-            mi_connection.manipuladorDatos(mi_sql)
-            mi_connection.cerrarConexion()
+            Try
+                mi_connection.manipuladorDatos(mi_sql)
+            Finally
+                mi_connection.cerrarConexion()
+            End Try
             MsgBox("Jefe de equipo modificado")
         End If
 
