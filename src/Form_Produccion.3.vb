@@ -114,6 +114,11 @@ Partial Public Class Form_Produccion
     End Sub
 
     Private Sub BackgroundWorker_ActualizarAsunto_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker_ActualizarAsunto.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            Exit Sub
+        End If
+
         calcular_resumen_asunto()
 
         ' Handlers are detached while the data sources are rebound so that binding does not raise
@@ -178,7 +183,7 @@ Partial Public Class Form_Produccion
         dr = con1.consulta(consulta_asunto_permiso_delegacion)
 
         While dr.Read
-            delegacion_nivel_asunto = dr("nivel")
+            If Not IsDBNull(dr("nivel")) Then delegacion_nivel_asunto = dr("nivel")
         End While
         dr.Close()
 
@@ -256,7 +261,7 @@ WHERE cc.obra_generica = @obra_generica" & permiso_usuario_asunto &
         Label_subasunto.Text = "Subasunto"
         Label_subasunto.Height = 18
         Label_subasunto.Width = 97
-        Label_subasunto.Font = New Font(Me.Font.Size, 11.25)
+        Label_subasunto.Font = New Font(Me.Font.FontFamily, 11.25)
         Label_subasunto.Font = New Font(Label_subasunto.Font, FontStyle.Bold)
         Label_subasunto.Location = New Point(16, 9)
         Label_subasunto.Visible = True
