@@ -215,8 +215,8 @@ Partial Public Class Form_Produccion
         For Each Cliente In TodosHorasEmpleadosDia.Rows
             'nuevo tratamiento para producción
             hr_n_bdd = IIf(IsDBNull(Cliente("hr_N")), 0, Cliente("hr_N"))
-            hr_e_bdd = IIf(IsDBNull(Cliente("hcl_N")), 0, Cliente("hcl_N"))
-            hcl_n_bdd = IIf(IsDBNull(Cliente("hr_E")), 0, Cliente("hr_E"))
+            hr_e_bdd = IIf(IsDBNull(Cliente("hr_E")), 0, Cliente("hr_E"))
+            hcl_n_bdd = IIf(IsDBNull(Cliente("hcl_N")), 0, Cliente("hcl_N"))
             hcl_e_bdd = IIf(IsDBNull(Cliente("hcl_E")), 0, Cliente("hcl_E"))
         Next
         Dim hr_n_acum, hr_e_acum, hcl_n_acum, hcl_e_acum As Double
@@ -298,7 +298,7 @@ hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fec
             introdhoras = 0
         Else
             If hr_e_acum > hora_maxextra Or hcl_e_acum > hora_maxextra_Prod Then
-                If MsgBox(NombreEmpleado & " tiene " & hr_n_bdd & "/" & hcl_n_bdd & " horas  normales en base de datos, si introduce " & hr_n & " horas mas, supera las horas maximas establecidas para la fecha indicada", MsgBoxStyle.YesNo, "Horas Solvirel") = MsgBoxResult.Yes Then 'And hr_e = 0 - cuando trabajen por la noche habrá que indicar la hora de salida
+                If MsgBox(NombreEmpleado & " tiene " & hr_e_bdd & "/" & hcl_e_bdd & " horas  extras en base de datos, si introduce " & hr_e & " horas mas, supera las horas maximas establecidas para la fecha indicada", MsgBoxStyle.YesNo, "Horas Solvirel") = MsgBoxResult.Yes Then 'And hr_e = 0 - cuando trabajen por la noche habrá que indicar la hora de salida
                 Else
                     introdhoras = 0
                 End If
