@@ -348,23 +348,23 @@ WHERE n.fecha_eliminacion IS NULL AND p.fecha= '" & fecha & "' AND p.id_empleado
             If festivo = 0 Then
                 ' On an ordinary day the real day hours are topped up to 8. For example, 5
                 ' recorded gives 3, and anything above 8 gives 0.
-                NumericUpDown1.Value = IIf(Val(TextBox2.Text) > 8, 0, 8 - Val(TextBox2.Text))
+                NumericUpDown1.Value = IIf(CDbl(TextBox2.Text) > 8, 0, 8 - CDbl(TextBox2.Text))
                 NumericUpDown4.Value = 0
                 ' This must come after NumericUpDown1 is set, because NumericUpDown1's
                 ' ValueChanged copies its value into NumericUpDown2. NumericUpDown4 and
                 ' NumericUpDown3 follow the same order.
-                NumericUpDown2.Value = IIf(Val(TextBox3.Text) > 8, 0, 8 - Val(TextBox3.Text))
+                NumericUpDown2.Value = IIf(CDbl(TextBox3.Text) > 8, 0, 8 - CDbl(TextBox3.Text))
                 NumericUpDown3.Value = 0
             ElseIf festivo = 1 Then
                 ' On a holiday the real hours are set to minus what is already recorded, which
                 ' cancels them out. NumericUpDown throws when a value is outside its Minimum and
                 ' Maximum, so these controls must accept negative values.
-                NumericUpDown1.Value = -Val(TextBox2.Text)
-                NumericUpDown4.Value = -Val(TextBox5.Text)
+                NumericUpDown1.Value = -CDbl(TextBox2.Text)
+                NumericUpDown4.Value = -CDbl(TextBox5.Text)
                 ' Client hours are topped up to 12. For example, 7 recorded gives 5, and 14
                 ' recorded gives 0.
-                NumericUpDown2.Value = 12 - IIf(Val(TextBox3.Text) > 12, 12, Val(TextBox3.Text))
-                NumericUpDown3.Value = 12 - IIf(Val(TextBox4.Text) > 12, 12, Val(TextBox4.Text))
+                NumericUpDown2.Value = 12 - IIf(CDbl(TextBox3.Text) > 12, 12, CDbl(TextBox3.Text))
+                NumericUpDown3.Value = 12 - IIf(CDbl(TextBox4.Text) > 12, 12, CDbl(TextBox4.Text))
             End If
         End If
 
