@@ -239,7 +239,7 @@ WHERE p.fecha = '" & DateTimePicker1.Value.ToString("yyyy/MM/dd") & "' AND p.fec
             consulta = "SELECT 
                                 id_hist_picaje
                                 FROM historico_picajes 
-                                WHERE id_empleado = " & cod_empleado & " AND id_subasunto = " & subasunto & " AND f_picaje = '" & fecha & "'"
+                                WHERE id_empleado = " & cod_empleado & " AND id_subasunto " & IIf(subasunto = "", "IS NULL", "= " & subasunto) & " AND f_picaje = '" & fecha & "'"
             cRgtr = cn.consulta(consulta)
             While cRgtr.Read
                 id_hist_picaje = IIf(IsNothing(cRgtr.Item("id_hist_picaje")), 0, cRgtr.Item("id_hist_picaje"))
@@ -249,7 +249,7 @@ WHERE p.fecha = '" & DateTimePicker1.Value.ToString("yyyy/MM/dd") & "' AND p.fec
             consulta = "SELECT 
                                 id_hist_picaje
                                 FROM historico_picajes 
-                                WHERE id_historico_contrato = " & id_contrato & " AND id_subasunto = " & subasunto & " AND f_picaje = '" & fecha & "'"
+                                WHERE id_historico_contrato = " & id_contrato & " AND id_subasunto " & IIf(subasunto = "", "IS NULL", "= " & subasunto) & " AND f_picaje = '" & fecha & "'"
             cRgtr = cn.consulta(consulta)
             While cRgtr.Read
                 id_hist_picaje = IIf(IsNothing(cRgtr.Item("id_hist_picaje")), 0, cRgtr.Item("id_hist_picaje"))
@@ -344,8 +344,8 @@ hora_envio_documento) VALUES (" & _auth_id & ", " & id_produccion & ", " & id_hi
             If id_hist_picaje = "0" Or id_hist_picaje = Nothing Then
                 sql = "INSERT INTO historico_picajes (id_historico_contrato, id_empleado, revision, id_subasunto, f_picaje, observaciones, id_empleado_creacion, fh_creacion_picaje, is_pdte_revisar, origen_picaje, id_parte_hora) VALUES (" & id_hist_contrato & ", " & cod_empl & ", 1, " & IIf(id_subasunto = "", "NULL", id_subasunto) & ", '" & f & "', Null, " & _auth_id & ", NOW(), " & pendiente & ", 'Darwing', " & id_parte_hora & ");"
                 cn.manipuladorDatos(sql)
-                ' The highest id in the table is taken as the id of the record just inserted.
-                rstP = cn.consulta("SELECT Max(s.id_hist_picaje) AS ult FROM historico_picajes AS s")
+                ' The last id generated on this connection is taken as the id of the record just inserted.
+                rstP = cn.consulta("SELECT LAST_INSERT_ID() AS ult")
                 While rstP.Read
                     id_hist_picaje = rstP.Item("ult") & ""
                 End While
@@ -393,7 +393,7 @@ WHERE cc.id_asunto= " & asunto
         ' Client and contract stay empty when the matter has no contract row. With several rows,
         ' the last one read is kept.
         While rsL.Read
-            cliente = rsL.Item("cliente")
+            cliente = rsL.Item("cliente") & ""
             contrato = rsL.Item("contrato")
         End While
 
