@@ -30,7 +30,7 @@ WHERE p.id_preciario= " & IIf(IsNothing(ComboBox12.SelectedValue), -1, ComboBox1
 
         While reader1.Read
             precio_unitario = IIf(IsDBNull(reader1("precio_unitario")), -1, reader1("precio_unitario"))
-            unidad = IIf(IsDBNull(reader1("precio_unitario")), "__", reader1("unidad"))
+            unidad = IIf(IsDBNull(reader1("unidad")), "__", reader1("unidad"))
             cat = IIf(IsDBNull(reader1("m_od")), 0, reader1("m_od"))
             dc = IIf(IsDBNull(reader1("m_oi")), 0, reader1("m_oi"))
         End While
@@ -255,7 +255,8 @@ WHERE p.id_preciario= " & IIf(IsNothing(ComboBox12.SelectedValue), -1, ComboBox1
             If contador <> -1 Then
                 ' The sequence cannot exceed the highest existing orden. For example, with a
                 ' maximum of 3 an entry of 5 is reset to 3.
-                If Int32.Parse(TextBox1.Text) > contador Then
+                Dim orden As Integer
+                If Not Int32.TryParse(TextBox1.Text, orden) OrElse orden > contador Then
                     MsgBox("el orden maximo que puede introducior es " & contador)
 
                     RemoveHandler TextBox1.TextChanged, AddressOf TextBox1_TextChanged
@@ -279,12 +280,15 @@ WHERE p.id_preciario= " & IIf(IsNothing(ComboBox12.SelectedValue), -1, ComboBox1
 
 
                     ComboBox5.SelectedValue = n_ot
+                    p1 = 0
 
                     con.cerrarConexion()
 
                     actualizar_not(n_ot)
 
                 End If
+                con.cerrarConexion()
+            Else
                 con.cerrarConexion()
             End If
 
