@@ -40,6 +40,7 @@ Partial Public Class Form_Produccion
         If c.isOpen() = False Then
             c.abrirConexion()
         End If
+        Try
 
         ' One row per price-list line of the order's asunto, limited to the chosen list version by
         ' the join filter. HAVING drops lines with no executed, forecast or certified record. A
@@ -242,8 +243,8 @@ FROM
             total_hr_pr += (IIf(IsDBNull(fila.Cells(5).Value) Or fila.Cells(9).Value = "N", 0, fila.Cells(5).Value))
             total_hcl_pr += (IIf(IsDBNull(fila.Cells(4).Value), 0, fila.Cells(4).Value))
             total_hcl += (IIf(IsDBNull(fila.Cells(7).Value), 0, fila.Cells(5).Value))
-            hr_directo += (IIf(fila.Cells(8).Value = "Directo", fila.Cells(5).Value, 0))
-            hr_indirecto += (IIf(fila.Cells(8).Value = "Indirecto", fila.Cells(5).Value, 0))
+            hr_directo += (IIf(Convert.ToString(fila.Cells(8).Value) = "Directo", fila.Cells(5).Value, 0))
+            hr_indirecto += (IIf(Convert.ToString(fila.Cells(8).Value) = "Indirecto", fila.Cells(5).Value, 0))
 
             ' Rows feed these two sums only once the running recorded total above is non-zero, so
             ' leading rows whose client hours add up to zero are left out even when Grabar is "S".
@@ -312,9 +313,11 @@ FROM
         da_3.Fill(dt_3)
         bs_3.DataSource = dt_3
         DataGridView4.DataSource = bs_3
+        Finally
         ' The adapters built their own connections from the connection string, so closing c leaves
         ' the filled tables intact.
         c.cerrarConexion()
+        End Try
 
 
         DataGridView4.Columns("id_not").Visible = False
