@@ -63,9 +63,9 @@ Public Class Formulario_Acceso
                     End While
                     'Es imprescindible cerrar el datareader antes de hacer otra consulta aunque sea una insert.
                     lect.Close()
-                    'Registramos la salida con el id que recupera en la consulta anterior
+                    'Registramos la salida de todos los accesos abiertos del usuario
                     Dim cnx As Conexion = New Conexion
-                    consulta = "UPDATE gstpr_acceso SET fecha_salida = Now() WHERE id_acceso = " & id
+                    consulta = "UPDATE gstpr_acceso SET fecha_salida = Now() WHERE fecha_salida IS NULL AND usuario = " & auth.id_empleado_auth
                     cnx.manipuladorDatos(consulta)
                     cnx.cerrarConexion()
                 Else
