@@ -15,7 +15,7 @@ Public Class Funciones
     End Sub
 
     Public Function Redondeo(Numero, Decimales)
-        Redondeo = Math.Round((Numero * (10 ^ Decimales) + 0.5) / (10 ^ Decimales), MidpointRounding.ToEven)
+        Redondeo = Math.Round(Numero, Decimales, MidpointRounding.AwayFromZero)
     End Function
 
     Private Sub crear_directorio()
