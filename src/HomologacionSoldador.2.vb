@@ -58,6 +58,10 @@ Partial Public Class HomologacionSoldador
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e IsNot Nothing AndAlso e.Error IsNot Nothing Then
+            MsgBox("Error al cargar los datos: " & e.Error.Message)
+            Exit Sub
+        End If
         ComboBox4.DataSource = TodosWPS
         ComboBox4.DisplayMember = "nombre"
         ComboBox4.ValueMember = "codigo"
