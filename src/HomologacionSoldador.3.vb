@@ -331,6 +331,7 @@ Partial Public Class HomologacionSoldador
                 ' back to this form.
                 RemoveHandler v.DataBindingComplete, AddressOf configurar_dtg
                 SplitContainer8.Panel1.Controls.Remove(v)
+                v.Dispose()
             End If
         Next r
 
