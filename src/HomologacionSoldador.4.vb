@@ -11,6 +11,7 @@ Partial Public Class HomologacionSoldador
                 Dim existingDtg As DataGridView = CType(ctrl, DataGridView)
                 RemoveHandler existingDtg.DataBindingComplete, AddressOf configurar_dtg
                 SplitContainer8.Panel1.Controls.Remove(existingDtg)
+                existingDtg.Dispose()
             End If
         Next
         ' Crear una instancia de la clase ConsultasHomologacionSoldador
@@ -93,6 +94,7 @@ Partial Public Class HomologacionSoldador
                 Dim existingDtg As DataGridView = CType(ctrl, DataGridView)
                 RemoveHandler existingDtg.DataBindingComplete, AddressOf configurar_dtg_homologaciones_individuales
                 SplitContainer8.Panel2.Controls.Remove(existingDtg)
+                existingDtg.Dispose()
             End If
         Next
 
@@ -124,10 +126,10 @@ Partial Public Class HomologacionSoldador
                 Continue For
             Else
                 ' Coloreando las filas
-                If Date.Parse(row.Cells.Item(6).Value) >= Now.AddDays(11) And Date.Parse(row.Cells.Item(6).Value) <= Now.AddDays(20) Then
+                If Date.Parse(row.Cells.Item(6).Value) >= Now.Date.AddDays(11) And Date.Parse(row.Cells.Item(6).Value) <= Now.Date.AddDays(20) Then
                     row.DefaultCellStyle.BackColor = Color.PaleGoldenrod
                     ' La fecha está en el rango de 11-20 días, realizar las acciones correspondientes aquí
-                ElseIf Date.Parse(row.Cells.Item(6).Value) >= Now.AddDays(1) And Date.Parse(row.Cells.Item(6).Value) <= Now.AddDays(10) Then
+                ElseIf Date.Parse(row.Cells.Item(6).Value) >= Now.Date.AddDays(1) And Date.Parse(row.Cells.Item(6).Value) <= Now.Date.AddDays(10) Then
                     row.DefaultCellStyle.BackColor = Color.OrangeRed
                     ' La fecha está en el rango de 1-10 días, realizar las acciones correspondientes aquí
                 ElseIf Date.Parse(row.Cells.Item(6).Value) <= Now Then
@@ -155,6 +157,7 @@ Partial Public Class HomologacionSoldador
                 RemoveHandler existingDtg.DataBindingComplete, AddressOf configurar_dtg
 
                 SplitContainer8.Panel1.Controls.Remove(existingDtg)
+                existingDtg.Dispose()
             End If
         Next
 
@@ -199,6 +202,7 @@ Partial Public Class HomologacionSoldador
         sender.Columns("Resultado").Visible = True
     End Sub
     Private Sub Consulta_Homologaciones_Soldador(sender As DataGridView, e As DataGridViewCellMouseEventArgs)
+        If e.RowIndex < 0 Then Return
 
         TextBox1.ResetText()
         TextBox2.ResetText()
@@ -226,6 +230,7 @@ Partial Public Class HomologacionSoldador
             Dim ctrl As Control = SplitContainer6.Panel1.Controls(i)
             If TypeOf ctrl Is TableLayoutPanel Then
                 SplitContainer6.Panel1.Controls.Remove(ctrl)
+                ctrl.Dispose()
             End If
         Next
 
