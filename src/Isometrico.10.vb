@@ -109,7 +109,7 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                                     If Not cnx.isOpen() Then
                                         cnx.abrirConexion()
                                     End If
-                                    dt1 = "UPDATE gstpr_iso_produccion SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                    dt1 = "UPDATE gstpr_iso_produccion AS p SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                     cnx.manipuladorDatos(dt1)
                                     cnx.cerrarConexion()
                             End Select
@@ -117,14 +117,14 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                             If Not cnx.isOpen() Then
                                 cnx.abrirConexion()
                             End If
-                            dt1 = "UPDATE gstpr_iso_produccion SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                            dt1 = "UPDATE gstpr_iso_produccion AS p SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                             cnx.manipuladorDatos(dt1)
                             cnx.cerrarConexion()
                         ElseIf falta_soldado = 0 And falta_armado = 0 Then 'BLOQUE QUE GRABA Y SACA MENSAJE
                             If Not cnx.isOpen() Then
                                 cnx.abrirConexion()
                             End If
-                            dt1 = "UPDATE gstpr_iso_produccion SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                            dt1 = "UPDATE gstpr_iso_produccion AS p SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                             cnx.manipuladorDatos(dt1)
                             cnx.cerrarConexion()
                             Dim mensajeBox As Integer
@@ -134,7 +134,7 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                                     If Not cnx.isOpen() Then
                                         cnx.abrirConexion()
                                     End If
-                                    dt1 = "UPDATE gstpr_iso_produccion SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                    dt1 = "UPDATE gstpr_iso_produccion AS p SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                     cnx.manipuladorDatos(dt1)
                                     cnx.cerrarConexion()
                             End Select
@@ -148,7 +148,7 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                                     If Not cnx.isOpen() Then
                                         cnx.abrirConexion()
                                     End If
-                                    dt1 = "UPDATE gstpr_iso_produccion SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                    dt1 = "UPDATE gstpr_iso_produccion AS p SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                     cnx.manipuladorDatos(dt1)
                                     cnx.cerrarConexion()
                             End Select
@@ -156,14 +156,14 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                             If Not cnx.isOpen() Then
                                 cnx.abrirConexion()
                             End If
-                            dt1 = "UPDATE gstpr_iso_produccion SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                            dt1 = "UPDATE gstpr_iso_produccion AS p SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                             cnx.manipuladorDatos(dt1)
                             cnx.cerrarConexion()
                         ElseIf falta_armado = 0 And falta_soldado = 0 Then
                             If Not cnx.isOpen() Then
                                 cnx.abrirConexion()
                             End If
-                            dt1 = "UPDATE gstpr_iso_produccion SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                            dt1 = "UPDATE gstpr_iso_produccion AS p SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                             cnx.manipuladorDatos(dt1)
                             cnx.cerrarConexion()
 
@@ -174,33 +174,37 @@ WHERE p.id_union= " & union_id & filtro_repeticion
                                     If Not cnx.isOpen() Then
                                         cnx.abrirConexion()
                                     End If
-                                    dt1 = "UPDATE gstpr_iso_produccion SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                    dt1 = "UPDATE gstpr_iso_produccion AS p SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                     cnx.manipuladorDatos(dt1)
                                     cnx.cerrarConexion()
                             End Select
                         End If
                     ElseIf fs <> "" And fa <> "" Then
                         Dim mensajeBox As Integer
+                        If falta_soldado = 0 Then
                         mensajeBox = MsgBox("La union " & cod_union & cod_repeticion & " ya está soldada, antes de continuar comprueba que estan rellenos los campos de soldado. ¿desea modificarlo?", vbYesNoCancel, "MODIFICAR PRODUCCION")
                         Select Case mensajeBox
                             Case vbYes
                                 If Not cnx.isOpen() Then
                                     cnx.abrirConexion()
                                 End If
-                                dt1 = "UPDATE gstpr_iso_produccion SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                dt1 = "UPDATE gstpr_iso_produccion AS p SET soldado1 = " & IIf(cod_repeticion_soldado1 = -1, "Null", cod_repeticion_soldado1) & ", soldado2 = " & IIf(cod_repeticion_soldado2 = -1, "Null", cod_repeticion_soldado2) & ", fecha_soldado = " & IIf(fecha_soldado = "2000/01/01", "Null ", "STR_TO_DATE('" & fecha_soldado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                 cnx.manipuladorDatos(dt1)
                                 cnx.cerrarConexion()
                         End Select
+                        End If
+                        If falta_armado = 0 Then
                         mensajeBox = MsgBox("La union " & cod_union & cod_repeticion & " ya está armada, antes de continuar comprueba que estan rellenos los campos de armado. ¿desea modificarlo?", vbYesNoCancel, "MODIFICAR PRODUCCION")
                         Select Case mensajeBox
                             Case vbYes
                                 If Not cnx.isOpen() Then
                                     cnx.abrirConexion()
                                 End If
-                                dt1 = "UPDATE gstpr_iso_produccion SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE id_union= " & union_id
+                                dt1 = "UPDATE gstpr_iso_produccion AS p SET armado1 = " & IIf(cod_repeticion_armado1 = -1, "Null", cod_repeticion_armado1) & ", armado2 = " & IIf(cod_repeticion_armado2 = -1, "Null", cod_repeticion_armado2) & ", fecha_armado = " & IIf(fecha_armado = "2000/01/01", "Null", "STR_TO_DATE('" & fecha_armado.ToShortDateString & "', '%d/%m/%Y')") & " WHERE p.id_union= " & union_id & filtro_repeticion
                                 cnx.manipuladorDatos(dt1)
                                 cnx.cerrarConexion()
                         End Select
+                        End If
                     End If
                     cnx.cerrarConexion()
                     'limpio los datos
