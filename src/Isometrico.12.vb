@@ -39,6 +39,8 @@ Partial Public Class Isometrico
                         iso_id_tipo_union = lect("id_tipo_union")
                     End While
                     lect.Close()
+                    Dim consulta_borrar As String = "DELETE FROM gstpr_calidad_porcentajes_end WHERE id_tipo_union = " & iso_id_tipo_union & " AND id_asunto = " & asunto & " AND id_tipoensayo = " & cod_ensayo
+                    cnx.manipuladorDatos(consulta_borrar)
                     cnx.cerrarConexion()
 
                     For Each Text As Control In tipo_union.Controls
