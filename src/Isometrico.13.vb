@@ -212,6 +212,8 @@ Partial Public Class Isometrico
                                                         Dim cadena_add As String = "INSERT INTO gstpr_calidad_datos_remesa (remesa, id_isometrico, id_union, id_tipo_ensayo, id_usuario_modif, fecha_modificacion, requerida) VALUES (" & id_remesa & ", " & id_isometrico_interno & ", " & id_union & ", " & id_tipo_ensayo & ", " & _auth_id & ", STR_TO_DATE('" & fecha_inserte.ToShortDateString & "', '%d/%m/%Y'),'1')"
                                                         cnx2.manipuladorDatos(cadena_add)
                                                         cnx2.cerrarConexion()
+                                                    Else
+                                                        cnx.cerrarConexion()
                                                     End If
                                                 Else
                                                     Exit For
