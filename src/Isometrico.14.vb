@@ -41,6 +41,9 @@ Partial Public Class Isometrico
         Panel1.VerticalScroll.Visible = True
         ' The panel is emptied before querying, so an empty or rejected search leaves nothing from
         ' the last one.
+        While Panel1.Controls.Count > 0
+            Panel1.Controls(0).Dispose()
+        End While
         Panel1.Controls.Clear()
         'Rellena el panel con los botones
         If Not cnx.isOpen Then
@@ -266,7 +269,7 @@ FROM
 
                                 Dim TBx As TextBox = ctrl2
 
-                                If ctrl2.Name.Contains("AC") And r("material") = 1 Then
+                                If ctrl2.Name.Contains("AC") And IIf(IsDBNull(r("material")), 0, r("material")) = 1 Then
                                     ctrl2.Text = ""
                                     ctrl2.Text = r("cuenta") & " / " & r("realizadas")
 
@@ -279,7 +282,7 @@ FROM
                                     End If
                                 End If
 
-                                If ctrl2.Name.Contains("Inox") And r("material") = 3 Then
+                                If ctrl2.Name.Contains("Inox") And IIf(IsDBNull(r("material")), 0, r("material")) = 3 Then
                                     ctrl2.Text = ""
                                     ctrl2.Text = r("cuenta") & " / " & r("realizadas")
 
@@ -291,7 +294,7 @@ FROM
 
                                 End If
 
-                                If ctrl2.Name.Contains("Aleado") And r("material") = 2 Then
+                                If ctrl2.Name.Contains("Aleado") And IIf(IsDBNull(r("material")), 0, r("material")) = 2 Then
                                     ctrl2.Text = ""
                                     ctrl2.Text = r("cuenta") & " / " & r("realizadas")
 
