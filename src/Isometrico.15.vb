@@ -48,12 +48,15 @@ Partial Public Class Isometrico
                           "agrupacion_01, agrupacion_02, numero_circuito, presion, id_asunto, id_obra_generica, tipo_prueba, fecha_limite, usuario, fecha_crear) VALUES (" & comboboxValue50_1 & ", " & comboboxValue50_2 & ", @numero_circuito, @presion, " & id_asunto & ", " & id_obra & ", " & radioButtonValue & ", STR_TO_DATE('" & fecha_lim.ToShortDateString & "', '%d/%m/%Y'), " & _auth_id & ", STR_TO_DATE('" & fecha_crear.ToShortDateString & "', '%d/%m/%Y'))"
 
 
-        Using comando_insert2 As New MySqlCommand(consulta_insert2, conect_insert2.conexion)
-            comando_insert2.Parameters.AddWithValue("@numero_circuito", id_circuito)
-            comando_insert2.Parameters.AddWithValue("@presion", presion)
-            comando_insert2.ExecuteNonQuery()
-        End Using
-        conect_insert2.cerrarConexion()
+        Try
+            Using comando_insert2 As New MySqlCommand(consulta_insert2, conect_insert2.conexion)
+                comando_insert2.Parameters.AddWithValue("@numero_circuito", id_circuito)
+                comando_insert2.Parameters.AddWithValue("@presion", presion)
+                comando_insert2.ExecuteNonQuery()
+            End Using
+        Finally
+            conect_insert2.cerrarConexion()
+        End Try
 
     End Sub
 
@@ -84,12 +87,15 @@ Partial Public Class Isometrico
         ' Rows are matched by id_circuito; numero_circuito is not changed by an update.
         consulta_update2 = "UPDATE gstpr_calidad_circuitos SET agrupacion_01 = " & comboboxValue50_1 & ", agrupacion_02 = " & comboboxValue50_2 & " , presion = @presion , id_asunto = " & id_asunto & ", id_obra_generica = " & id_obra & " , tipo_prueba = " & radioButtonValue & " , usuario = " & _auth_id & " , fecha_modif = STR_TO_DATE('" & fecha_modif.ToShortDateString & "', '%d/%m/%Y') WHERE id_circuito = @id_circuito"
 
-        Using comando_update2 As New MySqlCommand(consulta_update2, conect_update2.conexion)
-            comando_update2.Parameters.AddWithValue("@presion", presion)
-            comando_update2.Parameters.AddWithValue("@id_circuito", id_circuito)
-            comando_update2.ExecuteNonQuery()
-        End Using
-        conect_update2.cerrarConexion()
+        Try
+            Using comando_update2 As New MySqlCommand(consulta_update2, conect_update2.conexion)
+                comando_update2.Parameters.AddWithValue("@presion", presion)
+                comando_update2.Parameters.AddWithValue("@id_circuito", id_circuito)
+                comando_update2.ExecuteNonQuery()
+            End Using
+        Finally
+            conect_update2.cerrarConexion()
+        End Try
 
         ' The three circuit combos are reloaded so they show the updated row.
         cargar_circuito(ComboBox26, tabla29)
@@ -212,6 +218,9 @@ WHERE u.id_isometrico = " & Me.ComboBox36.SelectedValue & " AND u.fecha_eliminar
     Private Sub dibujar_circuito()
 
         Me.Panel2.VerticalScroll.Visible = True
+        While Me.Panel2.Controls.Count > 0
+            Me.Panel2.Controls(0).Dispose()
+        End While
         Me.Panel2.Controls.Clear()
 
         Dim smb_id As Integer = Me.ComboBox35.SelectedValue
