@@ -40,6 +40,9 @@ Partial Public Class Isometrico
 
 
         Panel3.VerticalScroll.Visible = True
+        While Panel3.Controls.Count > 0
+            Panel3.Controls(0).Dispose()
+        End While
         Panel3.Controls.Clear()
         Dim id_isometrico As Integer = ComboBox1.SelectedValue
         If Not cnx.isOpen() Then cnx.abrirConexion()
@@ -236,7 +239,7 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & id_isometrico & condicio
                     If TypeOf c Is CheckBox Then
                         ' Test boxes sit at 260 + orden*80, so the first is at 340. Union and
                         ' drawing boxes sit at 46 and 16, so X > 325 keeps only ticked tests.
-                        If CType(c, CheckBox).Location.X > 325 And CType(c, CheckBox).Checked = True Then
+                        If CType(c, CheckBox).Location.X > 325 And CType(c, CheckBox).Checked = True And CType(c, CheckBox).Enabled = True Then
                             ' The name splits into remesauni, id_union, union, id_isometrico,
                             ' orden, id_ensayo_union, so index 5 is the test record id. For
                             ' example, "remesauni_8_union_3_2_451" gives 451. A null record id
@@ -274,7 +277,8 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & id_isometrico & condicio
         ' The selection handler is detached while the prompt is open and attached again at the
         ' end.
         RemoveHandler ComboBox22.SelectedIndexChanged, AddressOf ComboBox22_SelectedIndexChanged
-        Dim criterio As Integer = InputBox("Introduce un criterio de busqueda (1)Isométrico, (2)Linea o (3)Cod. Circuito", "BUSCAR REMESA", 1)
+        Dim criterio As Integer
+        Integer.TryParse(InputBox("Introduce un criterio de busqueda (1)Isométrico, (2)Linea o (3)Cod. Circuito", "BUSCAR REMESA", 1), criterio)
         If criterio = 1 Then
 
         ElseIf criterio = 2 Then
