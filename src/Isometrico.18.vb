@@ -7,7 +7,12 @@ Partial Public Class Isometrico
 
         Panel4.VerticalScroll.Visible = True
         ' The whole list is rebuilt on every call, including after each save or delete.
+        Dim controles_anteriores(Panel4.Controls.Count - 1) As Control
+        Panel4.Controls.CopyTo(controles_anteriores, 0)
         Panel4.Controls.Clear()
+        For Each ctl As Control In controles_anteriores
+            ctl.Dispose()
+        Next
 
         ' Names are collected first and removed afterwards, because removing controls while
         ' looping over TabPage8.Controls would change the collection being looped over.
@@ -192,7 +197,8 @@ Partial Public Class Isometrico
                     "r.id_revision_realizacion FROM gstpr_calidad_resultados_ensayos AS r" & vbCrLf &
                     "LEFT JOIN gstpr_iso_informe AS i ON i.id_informe=r.id_informe" & vbCrLf &
                     "LEFT JOIN gstpr_calidad_tipos_ensayos AS e ON e.id_ensayo=r.id_ensayo" & vbCrLf &
-                    "WHERE r.id_union = " & id_union & " AND r.id_ensayo = " & id_ensayo & " AND r.liberado <> 1"
+                    "WHERE r.id_union = " & id_union & " AND r.id_ensayo = " & id_ensayo & " AND r.liberado <> 1" & vbCrLf &
+                    "ORDER BY r.id_revision_realizacion DESC"
                 Dim sqlda3 As New MySqlDataAdapter(consulta3, cnx.conexion)
                 tabla42.Clear()
                 sqlda3.Fill(tabla42)
@@ -217,8 +223,8 @@ Partial Public Class Isometrico
                     cnx2.manipuladorDatos(consultaDML)
                     cnx2.cerrarConexion()
                 Else
-                    ' One row is inserted for each unreleased result already stored. For test ids
-                    ' 1 and 15, placas gets 1 and the revision is the stored revision plus one, so
+                    ' One row is inserted, based on the unreleased result with the highest revision.
+                    ' For test ids 1 and 15, placas gets 1 and the revision is the stored revision plus one, so
                     ' a stored 2 gives 3 and a null gives 1. For other tests, placas is Null and
                     ' the revision is always 1, because p1 stays 0.
                     Dim p0 As Integer
@@ -243,11 +249,13 @@ Partial Public Class Isometrico
                         consultaDML = "UPDATE gstpr_calidad_datos_remesa SET realizado = 1 WHERE id_ensayo_union = " & id_revision_realizacion
                         cnx2.manipuladorDatos(consultaDML)
                         cnx2.cerrarConexion()
+                        Exit For
                     Next
                 End If
             End If
         ElseIf sender.Checked = False Then
-            Dim id_resultado_ensayo As Integer = IIf(IsNothing(Split(sender.Name, "_")(3)), -1, Split(sender.Name, "_")(3))
+            Dim partes() As String = Split(sender.Name, "_")
+            Dim id_resultado_ensayo As Integer = If(partes.Length > 9, CInt(partes(partes.Length - 1)), -1)
             ' Nothing is deleted unless the answer is Yes and the parsed id is not -1.
             Dim result As DialogResult = MsgBox("Va a eliminar un resultado de la base de datos, ¿es correcto?", MsgBoxStyle.YesNoCancel, "ELIMINAR REGISTRO")
             If result = DialogResult.Yes Then
