@@ -297,7 +297,8 @@ Partial Public Class Isometrico
                 cnx.cerrarConexion()
             End If
         ElseIf Not sender.Checked Then
-            Dim id_borrar As Integer = CInt(IIf(IsNothing(Split(sender.Name, "_")(3)), -1, Split(sender.Name, "_")(3)))
+            Dim partes_borrar As String() = Split(sender.Name, "_")
+            Dim id_borrar As Integer = CInt(IIf(partes_borrar.Length > 9, partes_borrar(partes_borrar.Length - 1), -1))
             ' Deletion needs a Yes. Either answer ends with the connection closed and the screen
             ' redrawn.
             If id_borrar <> -1 AndAlso MsgBox("Va a eliminar un resultado de la base de datos, ¿es correcto?", MsgBoxStyle.YesNoCancel, "ELIMINAR REGISTRO") = MsgBoxResult.Yes Then
