@@ -20,6 +20,7 @@ Partial Public Class Isometrico
     ''' </summary>
     Private Sub guardar_rechazos_rx_primeravez()
         Dim contador_resultados As Integer = 0
+        Dim rechazos As New List(Of Tuple(Of Integer, Integer, String))
         Dim lista_resultados As New ArrayList
         '--- repeticion RX
         Dim id_ensayo As Integer
@@ -53,6 +54,7 @@ Partial Public Class Isometrico
                 id_ensayo = Split(gb.Name, "_")(1)
                 id_union = Split(gb.Name, "_")(2)
                 Dim linea_remesa As Integer = Split(gb.Name, "_")(7)
+                If liberado = 0 Then rechazos.Add(Tuple.Create(id_union, id_ensayo, sector))
 
                 '--- vamos a por los tags de la union: inicio y fin
                 For Each ctl As Control In gb.Controls
@@ -88,9 +90,12 @@ Partial Public Class Isometrico
             End If
         Next
 
-        ' From here on id_union, id_ensayo and sector hold the values of the last group box the
-        ' loop visited, so the repeat is recorded for that joint only.
+        ' Each rejected joint gets its own repeat and required batch line.
         If contador_resultados > 0 Then
+            For Each rechazo As Tuple(Of Integer, Integer, String) In rechazos
+            id_union = rechazo.Item1
+            id_ensayo = rechazo.Item2
+            sector = rechazo.Item3
 
             '--- obtenemos el ultimo cod_repeticion
             If Not cnx.isOpen Then
@@ -134,6 +139,7 @@ Partial Public Class Isometrico
 
             cnx.manipuladorDatos(str_rx)
             cnx.cerrarConexion()
+            Next
         End If
         cnx.cerrarConexion()
         dibujar_remesa_resultados_informes()
@@ -145,6 +151,7 @@ Partial Public Class Isometrico
     ''' </summary>
     Private Sub guardar_rechazos_rx_nveces()
         Dim contador_resultados As Integer = 0
+        Dim rechazos As New List(Of Tuple(Of Integer, Integer, String))
         Dim lista_resultados As New ArrayList
         '--- repeticion RX
         Dim id_ensayo As Integer
@@ -170,6 +177,7 @@ Partial Public Class Isometrico
                 id_ensayo = Split(gb.Name, "_")(1)
                 id_union = Split(gb.Name, "_")(2)
                 Dim linea_remesa As Integer = Split(gb.Name, "_")(7)
+                If liberado = 0 Then rechazos.Add(Tuple.Create(id_union, id_ensayo, sector))
                 ' Segment 10 holds the id of the earlier result row for this joint, which is set
                 ' to released below once the new revision is stored.
                 Dim id_primera_vez As Integer = Split(gb.Name, "_")(10)
@@ -218,7 +226,12 @@ Partial Public Class Isometrico
             End If
         Next
 
+        ' Each rejected joint gets its own repeat and required batch line.
         If contador_resultados > 0 Then
+            For Each rechazo As Tuple(Of Integer, Integer, String) In rechazos
+            id_union = rechazo.Item1
+            id_ensayo = rechazo.Item2
+            sector = rechazo.Item3
 
             '--- obtenemos el ultimo cod_repeticion
             If Not cnx.isOpen Then
@@ -259,6 +272,7 @@ Partial Public Class Isometrico
             cnx.manipuladorDatos(str_rx)
 
             cnx.cerrarConexion()
+            Next
         End If
         dibujar_remesa_resultados_informes()
     End Sub
