@@ -144,7 +144,11 @@ Partial Public Class Isometrico
     End Sub
     Private Sub dibujar_informe()
         Panel4.VerticalScroll.Visible = True
+        Dim anteriores As Control() = Panel4.Controls.Cast(Of Control)().ToArray()
         Panel4.Controls.Clear()
+        For Each c As Control In anteriores
+            c.Dispose()
+        Next
         Dim inf As Integer
         ' If no report is selected, Nothing converts to 0, so the query asks for report 0.
         inf = ComboBox54.SelectedValue
@@ -328,8 +332,9 @@ ORDER BY
                         End If
                     Next
 
+                    Dim resultados_sector() As String = Split(dnde_ensayo, ",")
                     For h = 0 To UBound(Split(fila("Sector"), ","))
-                        label_Ensayo.Text += "     " & (Split(fila("Sector"), ",")(h)) & Split(dnde_ensayo, ",")(h)
+                        label_Ensayo.Text += "     " & (Split(fila("Sector"), ",")(h)) & If(h <= UBound(resultados_sector), resultados_sector(h), "")
                     Next
                     label_Ensayo.Location = New Point(545, y)
                     label_Ensayo.Size = New Size(450, 15)
