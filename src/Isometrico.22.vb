@@ -9,6 +9,7 @@ Partial Public Class Isometrico
     ''' the check and once on the one gaining it.
     ''' </summary>
     Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged, RadioButton6.CheckedChanged
+        If Not CType(sender, RadioButton).Checked Then Exit Sub
         If cnx.isOpen = False Then
             cnx.abrirConexion()
         End If
@@ -54,7 +55,7 @@ Partial Public Class Isometrico
             End If
             Exit Sub
         End If
-        Dim ok_mod As MsgBoxResult = MsgBox("El circuito ya esta probado con resultado " & consulta_resultado & ", ¿Quiere modificarlo por " & seleccionado.Text & "?", MsgBoxStyle.YesNo, "Modificar Resultado P.H.")
+        Dim ok_mod As MsgBoxResult = MsgBox("El circuito ya esta probado con resultado " & IIf(circuito_pr = 1, "A", "N/A") & ", ¿Quiere modificarlo por " & seleccionado.Text & "?", MsgBoxStyle.YesNo, "Modificar Resultado P.H.")
         If ok_mod = MsgBoxResult.Yes Then
             If cnx.isOpen = False Then
                 cnx.abrirConexion()
@@ -253,7 +254,7 @@ WHERE i.id_informe= " & informe
                                     consulta_dimsio = "SELECT r.id_resultado_ensayo, r.liberado, i.informe, e.nombre_ensayo, r.placas, r.id_revision_realizacion FROM gstpr_calidad_resultados_ensayos AS r
 LEFT JOIN gstpr_iso_informe AS i ON i.id_informe=r.id_informe
 LEFT JOIN gstpr_calidad_tipos_ensayos AS e ON e.id_ensayo=r.id_ensayo
-WHERE r.id_union = " & union & " AND r.id_ensayo = " & tipo_ensayo & " AND r.liberado <> 1"
+WHERE r.id_union = " & union & " AND r.id_ensayo = " & tipo_ensayo & " AND r.liberado <> 1 ORDER BY r.id_revision_realizacion DESC"
                                     ' The reader on cnx is already closed here. MySqlConnector
                                     ' allows one open reader per connection, so the adapter can
                                     ' run on that connection.
@@ -316,6 +317,7 @@ WHERE r.id_union = " & union & " AND r.id_ensayo = " & tipo_ensayo & " AND r.lib
                                             Call calculo_de_fechas(union, IIf(id_revision_rea = 0, -1, id_revision_rea), tipo_ensayo)   ' variables GLOBALES fecha_ensayo / fecha_soldado
                                             If fecha_soldado > dimision_de_informe Then
                                                 MsgBox("El ensayo está realizando con anterioridad a la fecha de produccion, no se puede grabar este informe para esta union")
+                                                con.cerrarConexion()
                                             Else
                                                 ' The new row's revision is the existing one plus
                                                 ' one. For example, a stored revision of 2 gives 3,
@@ -329,6 +331,9 @@ WHERE r.id_union = " & union & " AND r.id_ensayo = " & tipo_ensayo & " AND r.lib
                                                 con.cerrarConexion()
                                                 decirle_cuantas += 1
                                             End If
+                                            ' One row is inserted, based on the unreleased result
+                                            ' with the highest revision.
+                                            Exit For
                                         Next
                                     End If
                                     lect.Close()
