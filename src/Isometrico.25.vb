@@ -12,12 +12,12 @@ Partial Public Class Isometrico
 
     'crear nuevo material
     Private Sub Button44_Click(sender As Object, e As EventArgs) Handles Button44.Click
-        Dim cod_material_cliente As String = IIf(IsNothing(ComboBox46.Text), "x", ComboBox46.Text)
+        Dim cod_material_cliente As String = IIf(String.IsNullOrEmpty(ComboBox46.Text), "x", ComboBox46.Text)
         If (cod_material_cliente = "x") Then
             MsgBox("Falta codigo de cliente")
             Return
         End If
-        Dim descripcion As String = IIf(IsNothing(TextBox50.Text), "x", TextBox50.Text)
+        Dim descripcion As String = IIf(String.IsNullOrEmpty(TextBox50.Text), "x", TextBox50.Text)
         If (descripcion = "x") Then
             MsgBox("Falta descripción de material")
             Return
@@ -29,7 +29,7 @@ Partial Public Class Isometrico
         Dim id_unidad_medida As Long = IIf(IsNothing(ComboBox60.SelectedValue), -1, ComboBox60.SelectedValue)
         Dim id_limite_aviso As Long = IIf(ComboBox53.Text = "", -1, ComboBox53.SelectedValue)
         Dim id_estandar As Long = IIf(IsNothing(ComboBox52.SelectedValue), -1, ComboBox52.SelectedValue)
-        Dim limite_aviso As Decimal = IIf(IsNothing(TextBox7.Text), "Null", TextBox7.Text.Replace(",", "."))
+        Dim limite_aviso As String = If(String.IsNullOrWhiteSpace(TextBox7.Text), "Null", Decimal.Parse(TextBox7.Text.Replace(",", "."), CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture))
         Dim limite_aviso_material As String = IIf(IsNothing(ComboBox48.SelectedValue), "Null", ComboBox48.SelectedValue)
         Dim estandar As String = Me.GroupBox39.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Text
         If (id_colada = -1 Or id_tipo_pieza = -1 Or id_unidad_medida = -1 Or id_limite_aviso = -1 Or id_estandar = -1) Then
@@ -55,7 +55,9 @@ Partial Public Class Isometrico
             ComboBox46.SelectedValue = id_nuevo_material
             MsgBox("Se ha creado un nuevo material")
         Catch ex As Exception
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            RemoveHandler ComboBox46.SelectedIndexChanged, AddressOf ComboBox46_SelectedIndexChanged
+            AddHandler ComboBox46.SelectedIndexChanged, AddressOf ComboBox46_SelectedIndexChanged
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
         cnx.cerrarConexion()
     End Sub
@@ -69,7 +71,7 @@ Partial Public Class Isometrico
         Dim cantidad As Double = NumericUpDown7.Text
         Dim fecha_limite As Date = DateTimePicker12.Value
         Dim id_material As Integer = ComboBox45.SelectedValue
-        If (fecha_limite < Now()) Then
+        If (fecha_limite.Date < Today) Then
             MsgBox("La fecha limite tiene que ser mayor o igual que la fecha de solicitud")
             Return
         End If
