@@ -167,13 +167,15 @@ WHERE id_elemento= " & cod_elemento
 
             'cambiar la fecha limite del elemento
             If introduciendo_solicitado = 0 Then
+                ' Deadline mode never inserts a state row.
+                q = 1
                 For Each fila In tabla_validaciones.Rows
                     ' The update runs once per state row whose deadline differs. With no state
-                    ' rows nothing is updated and q stays 0, so a state row with id 0 is inserted.
+                    ' rows the loop does nothing, so the update after it runs instead.
                     If fecha <> CDate(fila("fecha_limite")) Then
-                        ' STR_TO_DATE reads day/month/year, so the machine's short date format
-                        ' must produce that order.
-                        Dim sqlcambiofechalim As String = "UPDATE gstpr_prod_list_elementosdelalista SET fecha_limite= STR_TO_DATE('" & fecha.ToShortDateString _
+                        ' STR_TO_DATE reads day/month/year, so the date is written in that order
+                        ' whatever the machine's culture.
+                        Dim sqlcambiofechalim As String = "UPDATE gstpr_prod_list_elementosdelalista SET fecha_limite= STR_TO_DATE('" & fecha.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) _
                             & "', '%d/%m/%Y') WHERE
         id_elementos_lista = " & cod_elemento
                         cnx.manipuladorDatos(sqlcambiofechalim)
@@ -182,13 +184,18 @@ WHERE id_elemento= " & cod_elemento
                         q = 1
                     End If
                 Next
+                If tabla_validaciones.Rows.Count = 0 Then
+                    cnx.manipuladorDatos("UPDATE gstpr_prod_list_elementosdelalista SET fecha_limite= STR_TO_DATE('" & fecha.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) _
+                        & "', '%d/%m/%Y') WHERE id_elementos_lista = " & cod_elemento)
+                    MsgBox("Se ha modificado la fecha límite")
+                End If
 
             End If
             ' Inserts a new row rather than updating, so a state can gather several dates, which
             ' the listing joins with '_'.
             If q = 0 Then 'Si no ha saltado ninguna incompatibilidad
                 Dim sqlinsertestado As String = "INSERT INTO gstpr_prod_list_estadoselementos (id_elemento, id_estado, fecha)
-        VALUES (" & cod_elemento & ", " & introduciendo_solicitado & ", STR_TO_DATE('" & fecha.ToShortDateString & "', '%d/%m/%Y'))"
+        VALUES (" & cod_elemento & ", " & introduciendo_solicitado & ", STR_TO_DATE('" & fecha.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) & "', '%d/%m/%Y'))"
                 cnx.manipuladorDatos(sqlinsertestado)
 
             End If
