@@ -11,6 +11,9 @@ Partial Public Class Isometrico
 
     Private Sub dibujar_materiales()
         Panel13.VerticalScroll.Visible = True
+        For i As Integer = Me.Panel13.Controls.Count - 1 To 0 Step -1
+            Me.Panel13.Controls(i).Dispose()
+        Next
         Me.Panel13.Controls.Clear()
         Dim iso As Integer = Me.ComboBox1.SelectedValue
         Dim spo As Integer = Me.ComboBox49.SelectedValue
