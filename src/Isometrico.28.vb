@@ -27,7 +27,7 @@ Partial Public Class Isometrico
                 ' Welded joints are loaded checked and disabled, so only unchecked joints are
                 ' processed here.
                 If ct_por_struct.Checked = False Then
-                    Dim material1 As Integer
+                    Dim material1 As Integer = -1
                     For Each ctrl2 As Control In Panel13.Controls
                         If TypeOf ctrl2 Is TextBox Then
                             ' Only enabled boxes are read. Boxes for assembled or welded joints
@@ -39,7 +39,7 @@ Partial Public Class Isometrico
                             End If
                         End If
                     Next
-                    Dim material2 As Integer
+                    Dim material2 As Integer = -1
                     For Each ctrl3 As Control In Panel13.Controls
                         If TypeOf ctrl3 Is TextBox Then
                             If ctrl3.Name = id_union & "_mat2_" And ctrl3.Enabled = True Then
@@ -117,7 +117,7 @@ WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
                                             cnx.abrirConexion()
                                         End If
                                         Dim insert As String = "INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2, id_usuario, fecha)
-            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToShortDateString & "', '%d/%m/%Y'))"
+            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) & "', '%d/%m/%Y'))"
                                         cnx.manipuladorDatos(insert)
                                     Else
                                         While lect.Read
@@ -154,7 +154,7 @@ WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
                                             cnx.abrirConexion()
                                         End If
                                         Dim insert As String = "INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2, id_usuario, fecha)
-            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToShortDateString & "', '%d/%m/%Y'))"
+            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) & "', '%d/%m/%Y'))"
                                         cnx.manipuladorDatos(insert)
                                     Else
                                         While lect.Read
@@ -186,7 +186,7 @@ WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
                                         cnx.abrirConexion()
                                     End If
                                     Dim insert As String = "INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2, id_usuario, fecha)
-            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToShortDateString & "', '%d/%m/%Y'))"
+            VALUES (" & id_union & ", " & IIf(material1 = -1, "Null", material1) & ", " & IIf(material2 = -1, "Null", material2) & ", " & _auth_id & ", STR_TO_DATE('" & Now.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) & "', '%d/%m/%Y'))"
                                     cnx.manipuladorDatos(insert)
                                 Else
                                     While lect.Read
@@ -213,9 +213,9 @@ WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
                             rellenar_tabla_lista_materiales_por_desglose()
                             dibujar_estado_proyecto()
                         Catch ex As Exception
-                            ' Every exception from this joint is reported with this single
+                            ' Every exception from this joint is reported with its own
                             ' message. The loop then carries on with the next control.
-                            MsgBox("El material de la union " & nom & " ya está asignado en su totalidad")
+                            MsgBox("Error al asignar el material de la union " & nom & ": " & ex.Message)
                             cnx.cerrarConexion()
                         End Try
                     End If
