@@ -625,7 +625,7 @@ Partial Class Isometrico
         Me.Label51.Name = "Label51"
         Me.Label51.Size = New System.Drawing.Size(68, 15)
         Me.Label51.TabIndex = 3
-        Me.Label51.Text = "L.P. Final"
+        Me.Label51.Text = "L.P. Bisel"
         '
         'Label50
         '
