@@ -171,15 +171,15 @@ Partial Public Class Isometrico
     End Sub
 
     ''' <summary>
-    ''' Lists every drawing of the selected asunto with no other filter. This is the fallback when
-    ''' all filters are empty.
+    ''' Lists every drawing of the selected asunto that has no deletion date, with no other filter.
+    ''' This is the fallback when all filters are empty.
     ''' </summary>
     Private Sub cargar_isometricos(ByVal sender1 As System.Windows.Forms.ComboBox, ByVal tbl As DataTable)
         If Not cnx.isOpen() Then
             cnx.abrirConexion()
         End If
         Dim consulta As String = "SELECT id_isometrico, cod_isometrico FROM gstpr_iso_isometricos WHERE id_asunto= @asunto" & _
-            " ORDER BY cod_isometrico"
+            " AND fecha_eliminar IS NULL ORDER BY cod_isometrico"
         Dim dataAdapter As New MySqlDataAdapter(consulta, cnx.conexion)
         dataAdapter.SelectCommand.Parameters.AddWithValue("@asunto", ComboBox23.SelectedValue)
         tbl.Clear()
@@ -291,8 +291,8 @@ Partial Public Class Isometrico
             sender.DisplayMember = "nombre"
             sender.ValueMember = "codigo"
             sender.ResetText()
-            cnx.cerrarConexion()
         End If
+        cnx.cerrarConexion()
     End Sub
 
     Private Sub cargar_categoria(ByVal sender As System.Windows.Forms.ComboBox, ByVal tbl As DataTable)
