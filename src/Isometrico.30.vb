@@ -67,7 +67,7 @@ Partial Public Class Isometrico
                         ' ToString follows the current culture. Replacing the comma keeps a
                         ' decimal separator from splitting one SQL value into two.
                         Dim acorreo As String = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                "(" & listan & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, " & codigo_despiece & ", " & IIf(id_resto = -1, "Null", id_resto) & ",Null , " & _auth_id & ", Now())"
+                                "(" & listan & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, " & codigo_despiece & ", " & IIf(id_resto = -1, "Null", id_resto) & ", " & _auth_id & ", Now())"
                         cnx.manipuladorDatos(acorreo)
                         ' The same remnant is flagged after each insert below. With id_resto = -1
                         ' the WHERE compares against -1.
@@ -141,7 +141,11 @@ Partial Public Class Isometrico
 
             Next
         Catch ex As Exception
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & ex.Message)
+        Finally
+            If cnx.isOpen Then
+                cnx.cerrarConexion()
+            End If
         End Try
     End Sub
     Private Sub ComboBox46_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox46.SelectedIndexChanged
