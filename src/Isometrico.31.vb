@@ -63,6 +63,8 @@ Partial Public Class Isometrico
             ' Excludes any joint that already has a row in the material assignment table.
             condicion = " AND p.fecha_soldado is null AND u.id_union NOT IN (SELECT id_union FROM gstpr_prod_list_asignacionmateriales)"
             group = " fecha, "
+        Else
+            Exit Sub
         End If
 
         GroupBox41.Text = DataGridView11.Columns(imageColumnIndex).Name.ToString
@@ -218,14 +220,14 @@ WHERE i.id_asunto= " & _asunto & " AND u.fecha_eliminar IS NULL AND i.id_isometr
     End Sub
     ''' <summary>
     ''' Runs on ValueMemberChanged of four combos. It recalculates only when joint type and diameter
-    ''' are filled and either schedule or rating is blank.
+    ''' are filled and exactly one of schedule or rating is blank.
     ''' </summary>
     Private Sub ComboBox19_ValueMemberChanged(sender As Object, e As EventArgs) Handles ComboBox19.ValueMemberChanged, ComboBox16.ValueMemberChanged, ComboBox15.ValueMemberChanged, ComboBox18.ValueMemberChanged
-        If ComboBox18.Text <> "" And ComboBox19.Text <> "" And (ComboBox16.Text = "" Or ComboBox15.Text = "") Then
+        If ComboBox18.Text <> "" And ComboBox19.Text <> "" And (ComboBox16.Text = "" Xor ComboBox15.Text = "") Then
             Dim filtro1 As String
-            ' With schedule blank, this filter uses joint type and rating, without diameter.
+            ' With schedule blank, this filter uses diameter and rating.
             If ComboBox16.Text = "" Then
-                filtro1 = "id_tipo_union= " & ComboBox18.SelectedValue & " AND id_rating= " & ComboBox15.SelectedValue
+                filtro1 = "id_diametro= " & ComboBox19.SelectedValue & " AND id_rating= " & ComboBox15.SelectedValue
             Else
                 filtro1 = "id_diametro= " & ComboBox19.SelectedValue & " AND id_tipo_union= " & ComboBox18.SelectedValue & " AND id_sch=  " & ComboBox16.SelectedValue
             End If
