@@ -7,6 +7,13 @@ Partial Public Class Isometrico
         Panel18.VerticalScroll.Visible = True
         ' Old labels are removed before redrawing, so repeated calls do not stack entries or
         ' duplicate names.
+        For i As Integer = Panel18.Controls.Count - 1 To 0 Step -1
+            Dim viejo As Control = Panel18.Controls(i)
+            Dim fuente As Font = viejo.Font
+            Dim propia As Boolean = fuente IsNot Panel18.Font
+            viejo.Dispose()
+            If propia Then fuente.Dispose()
+        Next
         Panel18.Controls.Clear()
 
         ' The connection is opened only when needed. It is closed at the end whether or not it was
@@ -14,6 +21,7 @@ Partial Public Class Isometrico
         If Not cnx.isOpen Then
             cnx.abrirConexion()
         End If
+        Try
 
         ' Codes of everyone already drawn. Each level checks it first, so a person is shown once,
         ' at the first place the walk reaches them. A loop in the superior links also cannot
@@ -49,8 +57,8 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
             Next
             If aa = 0 Then
                 ' The join to gstpr_cargos is a left join. A row with no matching position gives
-                ' DBNull here, and the conversion to Integer throws.
-                Dim orden As Integer = dtRow("orden")
+                ' DBNull here, which is read as 0.
+                Dim orden As Integer = If(IsDBNull(dtRow("orden")), 0, dtRow("orden"))
                 Dim Label1 As New Label()
                 ' The name carries the employee code. Because of the check against asig, no two
                 ' labels in the panel share a name.
@@ -98,7 +106,7 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                         End If
                     Next
                     If aa1 = 0 Then
-                        Dim orden1 As Integer = dtRow1("orden")
+                        Dim orden1 As Integer = If(IsDBNull(dtRow1("orden")), 0, dtRow1("orden"))
                         Dim Label2 As New Label()
                         Label2.Name = "label_" & dtRow1("cod_empleado") & "_Panel18"
                         Label2.Text = dtRow1("nombre_completo") & " (" & dtRow1("cargo") & ")"
@@ -134,7 +142,7 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                 End If
                             Next
                             If aa11 = 0 Then
-                                Dim orden11 As Integer = dtRow11("orden")
+                                Dim orden11 As Integer = If(IsDBNull(dtRow11("orden")), 0, dtRow11("orden"))
                                 Dim Label3 As New Label()
                                 Label3.Name = "label_" & dtRow11("cod_empleado") & "_Panel18"
                                 Label3.Text = dtRow11("nombre_completo") & " (" & dtRow11("cargo") & ")"
@@ -171,7 +179,7 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                         End If
                                     Next
                                     If aa111 = 0 Then
-                                        Dim orden111 As Integer = dtRow111("orden")
+                                        Dim orden111 As Integer = If(IsDBNull(dtRow111("orden")), 0, dtRow111("orden"))
                                         Dim Label4 As New Label()
                                         Label4.Name = "label_" & dtRow111("cod_empleado") & "_Panel18"
                                         Label4.Text = dtRow111("nombre_completo") & " (" & dtRow111("cargo") & ")"
@@ -206,7 +214,7 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                                 End If
                                             Next
                                             If aa1111 = 0 Then
-                                                Dim orden1111 As Integer = dtRow1111("orden")
+                                                Dim orden1111 As Integer = If(IsDBNull(dtRow1111("orden")), 0, dtRow1111("orden"))
                                                 Dim Label5 As New Label()
                                                 Label5.Name = "label_" & dtRow1111("cod_empleado") & "_Panel18"
                                                 Label5.Text = dtRow1111("nombre_completo") & " (" & dtRow1111("cargo") & ")"
@@ -241,7 +249,7 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                                         End If
                                                     Next
                                                     If aa11111 = 0 Then
-                                                        Dim orden11111 As Integer = dtRow11111("orden")
+                                                        Dim orden11111 As Integer = If(IsDBNull(dtRow11111("orden")), 0, dtRow11111("orden"))
                                                         Dim Label6 As New Label()
                                                         Label6.Name = "label_" & dtRow11111("cod_empleado") & "_Panel18"
                                                         Label6.Text = dtRow11111("nombre_completo") & " (" & dtRow11111("cargo") & ")"
@@ -281,7 +289,9 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
             End If
         Next
 
-        cnx.cerrarConexion()
+        Finally
+            cnx.cerrarConexion()
+        End Try
     End Sub
 
 End Class
