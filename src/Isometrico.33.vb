@@ -16,6 +16,9 @@ Partial Public Class Isometrico
         Panel19.VerticalScroll.Visible = True
         ' The panel is rebuilt from scratch on each call, so labels from an earlier matter or an
         ' earlier draw do not stay behind.
+        While Panel19.Controls.Count > 0
+            Panel19.Controls(0).Dispose()
+        End While
         Panel19.Controls.Clear()
         ' The connection is opened only if it is closed, but it is closed at the end either way. A
         ' caller that had it open will find it closed afterwards.
@@ -59,7 +62,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                 End If
             Next
             If esta = 0 Then
-                orden = fila("orden")
+                If Not IsDBNull(fila("orden")) Then orden = fila("orden")
                 Dim etiqueta As Label = New Label
                 ' The name carries the employee code. Because a code is drawn only once, the name
                 ' is unique within Panel19.
@@ -109,7 +112,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                         End If
                     Next
                     If esta2 = 0 Then
-                        Dim orden2 As Integer = fila2("orden")
+                        Dim orden2 As Integer = If(IsDBNull(fila2("orden")), 0, fila2("orden"))
                         Dim label2 As Label = New Label
                         label2.Name = "label_" & fila2("cod_empleado") & "_panel19"
                         label2.Text = fila2("nombre_completo") & " (" & fila2("cargo") & ")"
@@ -146,7 +149,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                 End If
                             Next
                             If esta3 = 0 Then
-                                Dim orden3 As Integer = fila3("orden")
+                                Dim orden3 As Integer = If(IsDBNull(fila3("orden")), 0, fila3("orden"))
                                 Dim label3 As Label = New Label
                                 label3.Name = "label_" & fila3("cod_empleado") & "_panel19"
                                 label3.Text = fila3("nombre_completo") & " (" & fila3("cargo") & ")"
@@ -179,7 +182,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                         End If
                                     Next
                                     If esta4 = 0 Then
-                                        Dim orden4 As Integer = fila4("orden")
+                                        Dim orden4 As Integer = If(IsDBNull(fila4("orden")), 0, fila4("orden"))
                                         Dim label4 As Label = New Label
                                         label4.Name = "label_" & fila4("cod_empleado") & "_panel19"
                                         label4.Text = fila4("nombre_completo") & " (" & fila4("cargo") & ")"
@@ -212,7 +215,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                                 End If
                                             Next
                                             If esta5 = 0 Then
-                                                Dim orden5 As Integer = fila5("orden")
+                                                Dim orden5 As Integer = If(IsDBNull(fila5("orden")), 0, fila5("orden"))
                                                 Dim label5 As Label = New Label
                                                 label5.Name = "label_" & fila5("cod_empleado") & "_panel19"
                                                 label5.Text = fila5("nombre_completo") & " (" & fila5("cargo") & ")"
@@ -248,7 +251,7 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                                         End If
                                                     Next
                                                     If esta6 = 0 Then
-                                                        Dim orden6 As Integer = fila6("orden")
+                                                        Dim orden6 As Integer = If(IsDBNull(fila6("orden")), 0, fila6("orden"))
                                                         Dim label6 As Label = New Label
                                                         label6.Name = "label_" & fila6("cod_empleado") & "_panel19"
                                                         label6.Text = fila6("nombre_completo") & " (" & fila6("cargo") & ")"
