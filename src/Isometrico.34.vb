@@ -116,6 +116,11 @@ Partial Public Class Isometrico
 
             Loop
             lect.Close()
+            If _id_config = 0 Then
+                MsgBox("El empleado no está generado en este asunto.")
+                cnx.cerrarConexion()
+                Exit Sub
+            End If
 
 
             sql = "UPDATE gstpr_config_organigrama SET id_cargo = " & _id_cargo & ", superior= " & _cod_superior & ", id_departamento = " & _id_departamento & ", empleado_modifica = " & _auth_id & ", fecha_modifica = Now() WHERE id_config = " & _id_config
@@ -371,6 +376,9 @@ WHERE id_asunto = " & _id_asunto
     Private Sub seleccion_cargos(sender As RadioButton, e As EventArgs)
         ' The cargo list is rebuilt for each department, so cargos from a previous department
         ' never remain.
+        For Each old As Control In Panel21.Controls.OfType(Of Control).ToList()
+            old.Dispose()
+        Next
         Panel21.Controls.Clear()
         Dim cnx As New Conexion
         If Not cnx.isOpen Then
