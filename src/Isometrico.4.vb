@@ -243,7 +243,7 @@ Partial Public Class Isometrico
             MsgBox("El isometrico ha sido creado")
         Catch ex As Exception
             cnx.cerrarConexion()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
 
         cnx.cerrarConexion()
@@ -270,32 +270,37 @@ Partial Public Class Isometrico
         ' parts.
         Dim iso As String = ComboBox2.Text & "-" & ComboBox55.Text & "-" & ComboBox7.Text & "-" & ComboBox57.Text & "-" & sold & "-" & ComboBox6.Text
 
-        If cnx.isOpen = False Then cnx.abrirConexion()
+        Try
+            If cnx.isOpen = False Then cnx.abrirConexion()
 
-        ' An isometric must be selected in ComboBox1, because its value ends the WHERE clause.
-        ' id_empleado and fecha_creacion are overwritten with the current user and picker date.
-        Dim consultaSQL As String = "UPDATE gstpr_iso_isometricos SET id_diametro = " & iddiametro & ", id_system = " &
-            IIf(idsystem = -1, "Null", idsystem) & ", id_unidad = " & IIf(idunidad = -1, "Null", idunidad) & ", id_modulo = " & IIf(idmodulo = -1, "Null", idmodulo) & ", id_linea = " & IIf(idlinea = -1, "Null", idlinea) &
-            ", id_hoja = " & IIf(idhoja = -1, "Null", idhoja) & ", id_empleado = " & _auth_id & ", fecha_creacion = STR_TO_DATE('" & fcreacion.ToShortDateString() &
-            "', '%d/%m/%Y'), id_asunto = " & ComboBox23.SelectedValue & ", id_obra_generica = " & ComboBox30.SelectedValue & ", id_categoria = " & IIf(material = -1, "Null", material) &
-            ", id_servicio = " & IIf(categoria = -1, "Null", categoria) & ", cod_isometrico = '" & MySqlHelper.EscapeString(iso) & "', id_especificacion = " & IIf(servicio = -1, "Null", servicio) &
-            ", id_material = " & IIf(especificacion = -1, "Null", especificacion) & " WHERE id_isometrico = " & ComboBox1.SelectedValue
+            ' An isometric must be selected in ComboBox1, because its value ends the WHERE clause.
+            ' id_empleado and fecha_creacion are overwritten with the current user and picker date.
+            Dim consultaSQL As String = "UPDATE gstpr_iso_isometricos SET id_diametro = " & iddiametro & ", id_system = " &
+                IIf(idsystem = -1, "Null", idsystem) & ", id_unidad = " & IIf(idunidad = -1, "Null", idunidad) & ", id_modulo = " & IIf(idmodulo = -1, "Null", idmodulo) & ", id_linea = " & IIf(idlinea = -1, "Null", idlinea) &
+                ", id_hoja = " & IIf(idhoja = -1, "Null", idhoja) & ", id_empleado = " & _auth_id & ", fecha_creacion = STR_TO_DATE('" & fcreacion.ToShortDateString() &
+                "', '%d/%m/%Y'), id_asunto = " & ComboBox23.SelectedValue & ", id_obra_generica = " & ComboBox30.SelectedValue & ", id_categoria = " & IIf(material = -1, "Null", material) &
+                ", id_servicio = " & IIf(categoria = -1, "Null", categoria) & ", cod_isometrico = '" & MySqlHelper.EscapeString(iso) & "', id_especificacion = " & IIf(servicio = -1, "Null", servicio) &
+                ", id_material = " & IIf(especificacion = -1, "Null", especificacion) & " WHERE id_isometrico = " & ComboBox1.SelectedValue
 
-        cnx.manipuladorDatos(consultaSQL)
+            cnx.manipuladorDatos(consultaSQL)
 
-        cnx.cerrarConexion()
+            cnx.cerrarConexion()
+        Catch ex As Exception
+            cnx.cerrarConexion()
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
+        End Try
 
     End Sub
 
     Private Sub ComboBox26_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox26.SelectedIndexChanged
+        ' This local connection hides the form field cnx, so this query never touches the
+        ' shared connection.
+        Dim cnx As New Conexion
         Try
             ' The handlers are detached while ComboBox1 is rebound, so changing its data source
             ' does not run ComboBox1_SelectedIndexChanged for the selections made along the way.
             RemoveHandler Button1.Click, AddressOf Button1_Click
             RemoveHandler ComboBox1.SelectedIndexChanged, AddressOf ComboBox1_SelectedIndexChanged
-            ' This local connection hides the form field cnx, so this query never touches the
-            ' shared connection.
-            Dim cnx As New Conexion
 
             If cnx.isOpen = False Then cnx.abrirConexion()
 
@@ -322,7 +327,10 @@ Partial Public Class Isometrico
             AddHandler Button1.Click, AddressOf Button1_Click
             AddHandler ComboBox1.SelectedIndexChanged, AddressOf ComboBox1_SelectedIndexChanged
         Catch ex As Exception
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            AddHandler Button1.Click, AddressOf Button1_Click
+            AddHandler ComboBox1.SelectedIndexChanged, AddressOf ComboBox1_SelectedIndexChanged
+            cnx.cerrarConexion()
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
     End Sub
 
@@ -356,7 +364,7 @@ Partial Public Class Isometrico
 
         Catch ex As Exception
             cnx.cerrarConexion()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
     End Sub
 End Class
