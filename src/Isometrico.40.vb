@@ -45,7 +45,7 @@ Partial Public Class Isometrico
                 If TB.Text = "" Then sentinel = "xx"
 
                 If TB.Name = id_elemento & "_TB_0_unidades" Then
-                    xunidades = Decimal.Parse(TB.Text)
+                    xunidades = Decimal.Parse(IIf(sentinel = "xx", 0, TB.Text))
                 End If
 
                 ' Box names follow "<element>_TB_<catalogue id>_<field>": part 0 is the element
@@ -59,7 +59,7 @@ Partial Public Class Isometrico
                 End If
 
                 If TB.Name.Split("_"c)(0) = id_elemento And TB.Name.Split("_"c)(3) = "A" Then
-                    xlarguero = Decimal.Parse(TB.Text)
+                    xlarguero = Decimal.Parse(IIf(sentinel = "xx", 0, TB.Text))
                 End If
 
                 If TB.Name.Split("_"c)(0) = id_elemento And TB.Name.Split("_"c)(3) = "B" Then
@@ -231,7 +231,7 @@ Partial Public Class Isometrico
         For Each c As Control In Panel28.Controls
             If (TypeOf c Is PictureBox) Then
                 ' The element type is part 2 of the PictureBox name "<element>_PB_<type>".
-                If c.Name.Contains(id_elemento & "_PB") Then
+                If c.Name.StartsWith(id_elemento & "_PB_") Then
                     xtipo_elemento = c.Name.Split("_"c)(2)
                 End If
             End If
@@ -241,7 +241,7 @@ Partial Public Class Isometrico
         For Each c As Control In Panel28.Controls
             If (TypeOf c Is TextBox) Then
                 Dim TB = CType(c, TextBox)
-                If TB.Name.Contains(id_elemento & "_TB_0_peso_") Then
+                If TB.Name.StartsWith(id_elemento & "_TB_0_peso_") Then
                     ' The element's weight is recomputed first, and then the total (below) picks
                     ' up the new value.
                     TB.Text = GetCalculoPeso(id_elemento, xtipo_elemento)
@@ -280,7 +280,7 @@ Partial Public Class Isometrico
             Orden_prioridad.SelectedIndex = 0
         End If
 
-        If xcurrent < Orden_prioridad.Items.Count - 1 Then
+        If xcurrent > -1 And xcurrent < Orden_prioridad.Items.Count - 1 Then
 
             ' The copy is inserted after the next item and the original is removed. Example: A,B,C
             ' with A selected becomes A,B,A,C and then B,A,C, with index 1 selected.
