@@ -95,7 +95,7 @@ Partial Public Class Isometrico
                         For Each Ctr2 As Control In Panel37.Controls
                             If TypeOf Ctr2 Is TextBox Then
                                 Dim tb As TextBox = Ctr2
-                                If Ctr2.Name.Contains("TB_" & chk.Name.Split("_")(1)) Then
+                                If Ctr2.Name = "TB_" & chk.Name.Split("_")(1) Then
                                     ' The text is parsed with the current culture. Format "N"
                                     ' rounds it to that culture's default number of decimals
                                     ' before it is converted back to Decimal. Non-numeric text
@@ -180,6 +180,10 @@ Partial Public Class Isometrico
                     ' Image.FromFile throws if the file is missing, which aborts the rest of the
                     ' layout. The file also stays locked while the image is alive.
                     newpb.Image = Image.FromFile(imagen)
+                    AddHandler newpb.Disposed, Sub(s As Object, ev As EventArgs)
+                                                   Dim pb As PictureBox = DirectCast(s, PictureBox)
+                                                   If pb.Image IsNot Nothing Then pb.Image.Dispose()
+                                               End Sub
                     Panel42.Controls.Add(newpb)
                     contador_nombre_pb = contador_nombre_pb + 1
 
