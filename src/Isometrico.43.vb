@@ -5,6 +5,7 @@ Partial Public Class Isometrico
     Inherits System.Windows.Forms.Form
 
     Private Sub DataGridView15_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView15.CellDoubleClick
+        If e.RowIndex < 0 Then Return
         Dim idd_variante As Integer = CInt(DataGridView15.Rows(e.RowIndex).Cells(11).Value)
         ' A DBNull diameter in column 12 becomes -1. Column 11 must hold a value, or CInt throws.
         Dim diametro_ppal As Integer = CInt(IIf(IsDBNull(DataGridView15.Rows(e.RowIndex).Cells(12).Value) = True, -1, DataGridView15.Rows(e.RowIndex).Cells(12).Value))
@@ -45,12 +46,14 @@ Partial Public Class Isometrico
 
             doc.DefaultPageSettings = pageSetup
             ' The page handler is attached only when the dialog is accepted. The preview below
-            ' opens either way.
+            ' opens only in that case.
             AddHandler doc.PrintPage, AddressOf planilla
 
             ' This overrides the Landscape = False set above, so the page prints landscape.
             doc.DefaultPageSettings.Landscape = True
 
+        Else
+            Return
         End If
         PrintPreviewDialog1.Document = doc
         PrintPreviewDialog1.ShowDialog()
@@ -173,12 +176,14 @@ Partial Public Class Isometrico
         ' drawn.
         images = Image.FromFile("C://temporal/248783.png")
         e.Graphics.DrawImage(images, imageRect)
+        images.Dispose()
 
         'Image 2
         Dim images2 As Image
         Dim imageRect2 As New RectangleF(10, 100, 200, 200)
         images2 = Image.FromFile("C://temporal/6.png")
         e.Graphics.DrawImage(images2, imageRect2)
+        images2.Dispose()
 
         'Angulo
         Dim angulo As String
@@ -225,6 +230,11 @@ Partial Public Class Isometrico
         peso_text = "2 Kg"
         e.Graphics.DrawRectangle(Pens.Blue, 235, 225, 80, 20)
         e.Graphics.DrawString(peso_text, caracter2, Brushes.Blue, 250, 230)
+
+        caracter.Dispose()
+        caracter2.Dispose()
+        caracter3.Dispose()
+        nada.Dispose()
 
     End Sub
     Private Sub Button98_Click(sender As Object, e As EventArgs) Handles Button98.Click
