@@ -6,6 +6,17 @@ Partial Public Class Isometrico
     Inherits System.Windows.Forms.Form
 
     Private Sub pintar_elemento_en_formulario()
+        For i As Integer = Panel28.Controls.Count - 1 To 0 Step -1
+            Dim ctl As Control = Panel28.Controls(i)
+            Dim fnt As Font = ctl.Font
+            If TypeOf ctl Is PictureBox AndAlso DirectCast(ctl, PictureBox).Image IsNot Nothing Then
+                DirectCast(ctl, PictureBox).Image.Dispose()
+            End If
+            ctl.Dispose()
+            If fnt IsNot Panel28.Font Then
+                fnt.Dispose()
+            End If
+        Next
         Panel28.Controls.Clear()
         Dim hps As Integer = 10
         Dim wds As Integer = 15
@@ -125,12 +136,13 @@ Partial Public Class Isometrico
                 Panel28.Controls.Add(TbPeso)
 
                 id_elemento_previo = row("id_elemento_soporte")
+                id_variable_previa = 0
                 hafter = hafter + 23
 
             End If
 
             ' Only a change of id_variable from the row before draws a new pair.
-            ' id_variable_previa is not reset per element, so consecutive equal ids draw once.
+            ' id_variable_previa is reset per element, so consecutive equal ids within one element draw once.
             If row("id_variable") <> id_variable_previa Then
                 Dim NewTextBox As New Label()
                 NewTextBox.Name = id_elemento & "_LB_" & row("id_variable") & "_" & row("nombre_variable")
