@@ -1565,6 +1565,31 @@ Public Class IsometricoTests
         Assert.Equal(2, f.DataGridView19.Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub J6_1b_revision_de_un_isometrico_con_sus_uniones()
+        Dim iso = NuevoIsometrico()
+        Dim u = NuevaUnion(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET id_revision_creacion = 0 WHERE id_union = @p0", u)
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        For Each ensayo In {1, 2}
+            Ejecutar("INSERT INTO gstpr_calidad_datos_remesa (id_isometrico, id_union, id_tipo_ensayo, requerida, realizado) VALUES (@p0, @p1, @p2, '1', 1)", iso, u, ensayo)
+            Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_union, Resultado, liberado, id_linea_remesa) VALUES (@p0, @p1, 1, 1, (SELECT MAX(id_ensayo_union) FROM gstpr_calidad_datos_remesa WHERE id_union = @p1))", ensayo, u)
+        Next
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage16
+        Esperar()
+        Dim fila = f.DataGridView18.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id_isometrico").Value) = iso)
+        Invocar(f, "DataGridView18_CellDoubleClick", f.DataGridView18, New DataGridViewCellEventArgs(1, fila.Index))
+        Esperar()
+        Assert.Equal({0, 0}, f.DataGridView19.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("ANULADAS").Value)).ToArray())
+        Dim rev1 = f.DataGridView19.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("revision").Value) = 1)
+        Invocar(f, "DataGridView19_CellDoubleClick", f.DataGridView19, New DataGridViewCellEventArgs(1, rev1.Index))
+        Esperar()
+        Dim union = f.DataGridView21.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("cod_union").Value.ToString = "1")
+        Assert.Equal(0, CInt(union.Cells("ANULADAS").Value))
+        Assert.Equal(1, CInt(union.Cells("END_LIBERADAS").Value))
+    End Sub
+
     Friend Function AbrirMateriales(iso As Integer) As Isometrico
         Dim f = Seleccionar(Abrir(), iso)
         f.TabControl1.SelectedTab = f.TabPage12

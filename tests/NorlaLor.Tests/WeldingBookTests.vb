@@ -378,6 +378,9 @@ Public Class WeldingBookTests
     <Fact>
     Public Sub WB20_crear_un_informe_y_anotar_el_resultado()
         Dim iso = Isometrico("ISO-INF")
+        Ejecutar("UPDATE gstpr_iso_revision SET fecha_revision = Now() - INTERVAL 30 DAY WHERE id_isometrico = @p0", iso)
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, Now())", iso)
+        Dim rev1 = CInt(Valor("SELECT MAX(id_revision) FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso))
         Dim u = UnionCompleta(iso, "1")
         Ejecutar("INSERT INTO gstpr_iso_diametros (diametro_pulgadas, placas) VALUES (@p0, 2)", nombreAsunto)
         Ejecutar("UPDATE gstpr_iso_union SET id_diametro = (SELECT MAX(id_diametro) FROM gstpr_iso_diametros WHERE diametro_pulgadas = @p0) WHERE id_union = @p1", nombreAsunto, u)
@@ -395,6 +398,7 @@ Public Class WeldingBookTests
         ClicEnd(f, 2)
         Dim r = Filas("SELECT id_informe, Resultado, liberado, placas FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", u).Rows(0)
         Assert.Equal({informe, 1, 1, 2}, {CInt(r(0)), CInt(r(1)), CInt(r(2)), CInt(r(3))})
+        Assert.Equal(rev1, CInt(Valor("SELECT id_revision_realizacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", u)))
         Assert.Equal(1, CInt(Valor("SELECT realizado FROM gstpr_calidad_datos_remesa WHERE id_union = @p0", u)))
         Assert.Equal("Realizado", Rejilla(f.TableLayoutPanel9).Rows(0).Cells(2).Value.ToString)
     End Sub
