@@ -407,6 +407,63 @@ Public Class ProduccionTests
         End Using
     End Sub
 
+    ''' <summary>A "Certificaciones" sheet as the client's platform gives it: a header row, then one row per certification
+    ''' (column A the certification, H its state, L the acta number, M the OT).</summary>
+    Private Shared Function LibroDeCertificaciones(nombre As String, fila As Object()) As String
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), nombre & ".xlsx")
+        Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        Dim hoja = wb.CreateSheet("Certificaciones")
+        Dim cabecera = hoja.CreateRow(0), datos = hoja.CreateRow(1)
+        For c = 0 To 13
+            cabecera.CreateCell(c).SetCellValue("Col" & (c + 1))
+            If TypeOf fila(c) Is String Then datos.CreateCell(c).SetCellValue(CStr(fila(c)))
+            If TypeOf fila(c) Is Integer Then datos.CreateCell(c).SetCellValue(CDbl(fila(c)))
+        Next
+        Using fs As New IO.FileStream(ruta, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+        Return ruta
+    End Function
+
+    <Fact>
+    Public Sub A19_importa_estado_y_acta_de_las_certificaciones()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET certificacion = @p1 WHERE id_not = @p0", d.Ot, "CE" & d.Id)
+            ' The acta number is a number in the sheet
+            Dim ruta = LibroDeCertificaciones("actas_" & d.Id, {"CE" & d.Id, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "Aceptado", Nothing, Nothing, Nothing, 4711, CStr(d.Ot), Nothing})
+            Try
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button11_Click", fp.Button11, EventArgs.Empty)
+                Dim t = Filas("SELECT estado_norravex, acta FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
+                Assert.Equal("Aceptado", t.Rows(0)("estado_norravex"))
+                Assert.Equal("4711", t.Rows(0)("acta"))
+                Assert.Equal("El proceso ha terminado", Mensajes.Last())
+            Finally
+                IO.File.Delete(ruta)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_casa_una_certificacion_unica()
+        Using d As New ProduccionDatos
+            ' A certification with an underscore, for the OT in column M
+            Dim cert = "CE_" & d.Id
+            Dim ruta = LibroDeCertificaciones("unicas_" & d.Id, {cert, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, CStr(d.Ot), "x"})
+            Try
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button17_Click", fp.Button17, EventArgs.Empty)
+                Dim casilla = fp.Panel7.Controls.OfType(Of CheckBox)().Single(Function(x) x.Name.StartsWith(d.Ot & "_"))
+                Invocar(casilla, "OnClick", EventArgs.Empty)
+                Assert.Equal(cert, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
+            Finally
+                IO.File.Delete(ruta)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub A17_genera_la_certificacion_de_una_OT()
         Using d As New ProduccionDatos

@@ -293,6 +293,8 @@ Public Class ResumenAsuntoTests
 
     <Fact>
     Public Sub T12_horas_fichadas_contra_grabadas()
+        ' November of the year before: not in the month of the date chosen
+        Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion, Nocturno, festiva) VALUES (913004, '2025-11-10', @p1, @p0, 913001, 913001, 1, 5, 5, 'S', 0, 0, 0)", A, OT1)
         Dim r = Abrir()
         Pestaña(r, 12)
         r.DateTimePicker17.Value = New Date(2026, 11, 10)
@@ -300,6 +302,7 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView17.Rows.Count)
+        Assert.Equal(18D, CDec(r.TextBox292.Text)) ' hr of November 2026 ("Mes Fecha Seleccionada")
     End Sub
 
     <Fact>
