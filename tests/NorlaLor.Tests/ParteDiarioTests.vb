@@ -163,6 +163,21 @@ Public Class ParteDiarioTests
     End Sub
 
     <Fact>
+    Public Sub B7_2_borrar_con_la_cabecera_de_un_total_no_toca_el_bloque()
+        Using d As New ProduccionDatos
+            Dim f = AbrirParte(d)
+            RellenarParte(d, f)
+            Invocar(f, "DataGridView10_ColumnHeaderMouseClick", f.DataGridView10, New DataGridViewCellMouseEventArgs(1, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            f.Button81.PerformClick()
+            f.Button80.PerformClick()
+            Assert.Equal(16, f.DataGridView10.Columns.Count)
+            Assert.Equal("total_n", f.DataGridView10.Columns(1).Name)
+            Assert.Equal("8", f.DataGridView10.Rows(0).Cells(4).Value)
+            Assert.Equal(8.0, CDbl(f.DataGridView10.Rows(0).Cells(1).Value))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub B8_envia_el_parte_para_conformar()
         Using d As New ProduccionDatos
             Dim f = AbrirParte(d)

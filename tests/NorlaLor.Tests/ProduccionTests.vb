@@ -359,21 +359,6 @@ Public Class ProduccionTests
         End Using
     End Sub
 
-    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
-    Private Shared Function CerrarDialogoDeFicheros() As Timer
-        Dim reloj As New Timer With {.Interval = 100}
-        AddHandler reloj.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                                           f.DialogResult = DialogResult.Cancel
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        reloj.Start()
-        Return reloj
-    End Function
-
     <Fact>
     Public Sub A19_importa_la_carga_de_trabajo_del_cliente()
         Using d As New ProduccionDatos
@@ -391,10 +376,8 @@ Public Class ProduccionTests
                 app.ActiveWorkbook.SaveAs(ruta)
                 app.Quit()
                 Dim fp = d.AbrirProduccion()
-                fp.OpenFileDialog1.FileName = ruta
-                Dim reloj = CerrarDialogoDeFicheros()
+                WeldingBookTests.ElegirFichero(ruta)
                 Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
-                reloj.Stop()
                 Dim t = Filas("SELECT descripcion, tipo_actividad, estado_ot FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
                 Assert.Equal("Cambio de junta", t.Rows(0)("descripcion"))
                 Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_actividad")))
@@ -460,6 +443,42 @@ Public Class ProduccionTests
                 Assert.Equal(cert, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
             Finally
                 IO.File.Delete(ruta)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_2_la_carga_de_trabajo_salta_la_fila_sin_OT_y_no_arrastra_el_tipo_de_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, @p1, 1)", d.Id, "ACT" & d.Id)
+            ' a second OT of the asunto (a later id_not), whose activity type is in no row of the table
+            Ejecutar("INSERT INTO gstpr_prod_not (id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, id_supervisor) VALUES (@p0, @p0, @p1, 0, @p2, CURDATE(), 0)", d.Id, "B" & d.Id, "B" & d.Id & "-0")
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "carga_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                hoja.Cells(1, 1).Value = "Cabecera"
+                Dim datos = {New Object() {"1", "Cambio de junta", "TT", CStr(d.Ot), "ACT" & d.Id}, New Object() {"2", "Sin OT", "TT", Nothing, "ACT" & d.Id},
+                             New Object() {"3", "Revisión", "TT", "B" & d.Id, "OTRA" & d.Id}}
+                For r = 0 To 2
+                    hoja.Cells(r + 2, 1).Value = datos(r)(0)
+                    hoja.Cells(r + 2, 9).Value = datos(r)(1)
+                    hoja.Cells(r + 2, 19).Value = datos(r)(2)
+                    If datos(r)(3) IsNot Nothing Then hoja.Cells(r + 2, 28).Value = datos(r)(3)
+                    hoja.Cells(r + 2, 30).Value = datos(r)(4)
+                Next
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
+                Assert.Equal(d.Id, CInt(Valor("SELECT tipo_actividad FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)))
+                Dim t = Filas("SELECT descripcion, tipo_actividad FROM gstpr_prod_not WHERE n_ot = @p0", "B" & d.Id)
+                Assert.Equal("Revisión", t.Rows(0)("descripcion"))
+                Assert.True(IsDBNull(t.Rows(0)("tipo_actividad")))
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE FROM gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente = @p0", d.Id)
             End Try
         End Using
     End Sub
@@ -555,11 +574,9 @@ Public Class ProduccionTests
                 app.ActiveWorkbook.SaveAs(ruta)
                 app.Quit()
                 Dim fp = d.AbrirProduccion()
-                fp.OpenFileDialog1.FileName = ruta
-                Dim reloj = CerrarDialogoDeFicheros()
+                WeldingBookTests.ElegirFichero(ruta)
                 ParteDiarioTests.ResponderInputBox(Format(carga, "yyyy-MM-dd"))
                 Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
-                reloj.Stop()
                 Dim t = Filas("SELECT n.not_nueva, n.id_supervisor, n.tag, p.fecha_n1, p.unidad FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
                 Assert.Equal(1, t.Rows.Count)
                 Assert.Equal("ST" & d.Id & "-1", t.Rows(0)("not_nueva"))
@@ -570,6 +587,39 @@ Public Class ProduccionTests
                 IO.File.Delete(ruta)
                 Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_3_la_fecha_de_carga_tecleada_dia_mes_anno_se_guarda_como_fecha()
+        Using d As New ProduccionDatos
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
+                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
+                For c = 0 To 6
+                    hoja.Cells(2, c + 1).Value = cabeceras(c)
+                    hoja.Cells(3, c + 1).Value = fila(c)
+                Next
+                hoja.Cells(1, 1).Value = "Programación"
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                ParteDiarioTests.ResponderInputBox(Format(carga, "dd/MM/yyyy"))
+                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                Dim t = Filas("SELECT CAST(p.fecha_carga AS CHAR) AS fecha_carga, p.fecha_n1 FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal(Format(carga, "yyyy-MM-dd"), t.Rows(0)("fecha_carga"))
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
             End Try
         End Using
     End Sub
