@@ -144,6 +144,18 @@ Public Class ProduccionTests
     End Sub
 
     <Fact>
+    Public Sub A3_ve_las_horas_de_un_empleado_sin_categoria_de_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET Categoria_zalreto = NULL WHERE obra_generica = @p0", d.Obra)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Assert.Equal(1, fp.DataGridView1.Rows.Count)
+            Assert.Equal("4 / 4", fp.TextBox9.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A8_elimina_las_horas_de_un_empleado_y_dia()
         Using d As New ProduccionDatos
             Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
@@ -196,6 +208,26 @@ Public Class ProduccionTests
             Invocar(fp, "Label54_DoubleClick", fp.Label54, EventArgs.Empty)
             Assert.Equal(1, fp.DataGridView4.Rows.Count)
             Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A12_busca_por_tag_una_OT_con_dos_lineas_certificadas()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET tag = @p1 WHERE id_not = @p0", d.Ot, "TAG" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 1, CURDATE(), @p0), (@p0, @p0, 2, CURDATE(), @p0)", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.TextBox74.Text = "TAG" & d.Id
+                Invocar(fp, "Label54_DoubleClick", fp.Label54, EventArgs.Empty)
+                Assert.Equal(4D, CDec(fp.DataGridView4.Rows(0).Cells("hr").Value))
+                Assert.Equal(30D, CDec(fp.DataGridView4.Rows(0).Cells("Total_c").Value))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_certificado WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+            End Try
         End Using
     End Sub
 
@@ -294,6 +326,23 @@ Public Class ProduccionTests
             fp.DateTimePicker2.Value = Date.Today.AddDays(-1)
             fp.Button16.PerformClick()
             Assert.Equal(Date.Today.AddDays(-1), CDate(Valor("SELECT fecha FROM gstpr_prod_produccion WHERE id_empleado = @p0", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A9_pasar_la_valoracion_a_la_misma_OT_no_la_borra()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_ejecutado (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 3, CURDATE(), @p0)", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+                Elegir(fp.ComboBox5, d.Ot)
+                Elegir(fp.ComboBox4, d.Ot)
+                fp.CheckBox19.Checked = True
+                Invocar(fp, "Button52_Click", fp.Button52, EventArgs.Empty)
+                Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_ejecutado WHERE id_not = @p0 AND fecha_eliminacion IS NULL", d.Ot)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE id_not = @p0", d.Id)
+            End Try
         End Using
     End Sub
     <Fact>
