@@ -636,6 +636,12 @@ Public Class IsometricoTests
         Esperar()
         Assert.Contains("Se han guardado los porcentajes indicados", Mensajes)
         Assert.Equal(10, CInt(Valor("SELECT porcentaje FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
+        ' saving again for the same test replaces the shares instead of adding rows
+        f.AC_1.Value = 20
+        f.Button19.PerformClick()
+        Esperar()
+        Assert.Equal(20, CInt(Valor("SELECT porcentaje FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_porcentajes_end WHERE id_asunto = @p0 AND id_tipo_union = 1 AND id_material_porcentaje_end = 1 AND id_tipoensayo = 1", asunto)))
     End Sub
 
     ''' <summary>
@@ -765,6 +771,29 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T3l_aceptar_una_union_con_dos_resultados_no_liberados_anade_un_solo_resultado()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, union, 1)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1)", "INF" & marca, asunto)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        ' two earlier RX ATT results of the joint, rejected (revisions 1 and 2)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_informe, id_union, Resultado, liberado, id_revision_realizacion) VALUES (1, @p0, @p1, 0, 0, 1), (1, @p0, @p1, 0, 0, 2)",
+                 informe, union)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        Invocar(CasillaDe(f.Panel4, "aceptado_1_" & union & "_"), "OnClick", EventArgs.Empty)
+        Esperar()
+        Dim nuevos = Filas("SELECT id_revision_realizacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 1", union)
+        Assert.Equal(1, nuevos.Rows.Count)
+        Assert.Equal(3, CInt(nuevos.Rows(0)("id_revision_realizacion")))
+    End Sub
+
+    <Fact>
     Public Sub J1_1_consultar_las_uniones_de_una_remesa()
         Dim iso = NuevoIsometrico()
         Dim u1 = NuevaUnion(iso, "1")
@@ -882,6 +911,27 @@ Public Class IsometricoTests
         Assert.Equal(empleado, CInt(fila("armado1")))
         Assert.Equal(New Date(2026, 4, 7), CDate(fila("fecha_armado")))
         Assert.True(IsDBNull(fila("fecha_soldado")))
+    End Sub
+
+    <Fact>
+    Public Sub T2c_guardar_el_armado_de_una_repeticion_no_toca_el_de_la_union_original()
+        Dim iso = NuevoIsometrico()
+        Dim union = NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_iso_repeticion_ensayos (id_union, cod_repeticion) VALUES (@p0, 1)", union)
+        Dim repeticion = CInt(Valor("SELECT MAX(id_repeticion) FROM gstpr_iso_repeticion_ensayos WHERE id_union = @p0", union))
+        ' the original joint fitted and welded, its repetition fitted only
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado, soldado1, fecha_soldado, id_cod_repeticion) VALUES (@p0, @p1, '2026-01-10', @p1, '2026-01-11', NULL), (@p0, @p1, '2026-03-02', NULL, NULL, @p2)",
+                 union, empleado, repeticion)
+        Dim f = AbrirProduccion(iso)
+        CasillaDe(f.Panel5, "remesauni_" & union & "_union_").Checked = True
+        f.ComboBox61.SelectedValue = empleado
+        f.DateTimePicker24.Value = New Date(2026, 4, 7)
+        f.Button30.PerformClick()
+        Esperar()
+        f.Button31.PerformClick()
+        Esperar()
+        Assert.Equal(New Date(2026, 4, 7), CDate(Valor("SELECT fecha_armado FROM gstpr_iso_produccion WHERE id_union = @p0 AND id_cod_repeticion = @p1", union, repeticion)))
+        Assert.Equal(New Date(2026, 1, 10), CDate(Valor("SELECT fecha_armado FROM gstpr_iso_produccion WHERE id_union = @p0 AND id_cod_repeticion IS NULL", union)))
     End Sub
 
     <Fact>
