@@ -119,7 +119,17 @@ Public Class ProduccionTests
                 Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
                 sm.Button4.PerformClick()
                 Assert.Empty(Mensajes)
+                ' a line with two increments is still counted once
+                Ejecutar("INSERT INTO gstpr_prod_subc_incrementos (nombre, valor) VALUES (@p0, 2), (@p0, 3)", "INC" & d.Id)
+                Ejecutar("INSERT INTO gstpr_prod_subc_incr_aplicados (id_incremento, id_articulo, cantidad) SELECT i.id_incr, m.id_articulo_albaran, 1 FROM gstpr_prod_subc_incrementos AS i, gstpr_prod_subc_mant AS m WHERE i.nombre = @p0 AND m.id_not = @p1", "INC" & d.Id, d.Ot)
+                sm.Button3.PerformClick()
+                Assert.Equal(1, sm.DataGridView1.Rows.Count)
+                Assert.Equal(3D, CDec(sm.DataGridView1.Rows(0).Cells("cantidad").Value))
+                Assert.Equal(30D, CDec(sm.DataGridView1.Rows(0).Cells("total").Value))
+                Assert.Equal(5D, CDec(sm.DataGridView1.Rows(0).Cells("total_incr").Value))
             Finally
+                Ejecutar("DELETE a FROM gstpr_prod_subc_incr_aplicados AS a INNER JOIN gstpr_prod_subc_incrementos AS i ON i.id_incr = a.id_incremento WHERE i.nombre = @p0", "INC" & d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_subc_incrementos WHERE nombre = @p0", "INC" & d.Id)
                 Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
                 Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
             End Try
@@ -257,10 +267,15 @@ Public Class ProduccionTests
     Public Sub A13_lista_las_OTs_sin_actividad()
         Using d As New ProduccionDatos
             Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            ' a second OT with an old entry and one from yesterday is active, not idle
+            Ejecutar("INSERT INTO gstpr_prod_not (id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, descripcion, id_supervisor) VALUES (@p0, @p0, @p1, 0, @p1, CURDATE(), 'Activa', 0)", d.Id, d.Id & "A")
+            Dim activa = CInt(Valor("SELECT id_not FROM gstpr_prod_not WHERE id_asunto = @p0 AND n_ot = @p1", d.Id, d.Id & "A"))
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p1, @p1, @p1, 1, 4, 4, 'S'), (DATE_SUB(CURDATE(), INTERVAL 1 DAY), @p0, @p1, @p1, @p1, 1, 4, 4, 'S')", activa, d.Id)
             Dim fp = d.AbrirProduccion()
             Invocar(fp, "Label17_DoubleClick", fp.Label17, EventArgs.Empty)
             Assert.True(fp.Panel5.Visible)
             Assert.Contains(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = d.Ot)
+            Assert.DoesNotContain(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = activa)
         End Using
     End Sub
 
