@@ -177,4 +177,14 @@ Public Class CheckListTests
         Assert.Equal("U-CHK", g.Rows(0).Cells(1).Value)
         Assert.Equal("SIN ASIGNAR", g.Rows(0).Cells(2).Value)
     End Sub
+
+    <Fact>
+    Public Sub K7_sin_filtro_inferior_elegido_no_se_pinta_resumen()
+        Ejecutar("INSERT INTO gstpr_chkl_filtro_superior (concepto, id_tablas_referencia_chkl, tabla_referencia, campo_id_tabla, campo_nombre_id) VALUES ('Isométrico', @p0, 'gstpr_iso_isometricos', 'id_isometrico', 'cod_isometrico')", R)
+        Ejecutar("INSERT INTO gstpr_chkl_filtro_inferior (concepto, id_tablas_referencia_chkl, campo_seleccionar, tabla_campo_original, campo_definicion_original) VALUES ('Diámetro', @p0, 'id_diametro', 'gstpr_iso_diametros', 'diametro_pulgadas')", R)
+        Dim f = Abrir()
+        Assert.False(f.SplitContainer8.Panel1.Controls.OfType(Of RadioButton)().Single().Checked)
+        Invocar(f, "ComboBox2_SelectedIndexChanged", f.ComboBox2, EventArgs.Empty)
+        Assert.Empty(f.SplitContainer5.Panel2.Controls.OfType(Of DataGridView)())
+    End Sub
 End Class

@@ -583,6 +583,35 @@ Public Class ProduccionTests
     End Sub
 
     <Fact>
+    Public Sub A17_certifica_una_OT_sin_supervisor_ni_tipo_de_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (id_certificado, asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p0, @p0, @p0, 3, CURDATE())", d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = NULL, tipo_actividad = NULL, id_tipo_not = 1, tag = 'TAG', fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CERTIFICACIONES/C1/"
+            Dim libro = carpeta & "C1_" & d.Ot & "_.xls"
+            Dim listado = carpeta & Format(Date.Today, "yyyy-MM-dd") & ".xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox4.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Nº OT").Checked = True
+                fp.Button10.PerformClick()
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("Imputaciones")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("O9").Value))
+                Assert.Equal("", CStr(hoja.Range("O8").Value))
+                app.Quit()
+            Finally
+                IO.File.Delete(libro)
+                IO.File.Delete(listado)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_certificado WHERE id_certificado = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A18_genera_el_parte_diario_del_cliente()
         Using d As New ProduccionDatos
             Ejecutar("UPDATE gstpr_prod_contrato_cliente SET cod_contratista = '1001', id_contrato = @p0 WHERE id_asunto = @p0", d.Id)
