@@ -22,7 +22,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -42,7 +42,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -61,7 +61,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -80,7 +80,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -97,7 +97,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -116,7 +116,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -152,7 +152,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
@@ -171,7 +171,7 @@ Partial Public Class Form_Produccion
             Dim numStrings As Integer = sender.Text.ToString().Split(" ").Count()
             Dim Filter As String = ""
             For i = 0 To numStrings - 1
-                Dim miString As String = sender.Text.ToString().Split(" ")(i)
+                Dim miString As String = sender.Text.ToString().Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     Filter = "nombre like '%" & miString & "%'"
                 Else
