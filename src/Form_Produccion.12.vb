@@ -90,15 +90,15 @@ Partial Public Class Form_Produccion
             TextBox25.Text = Format(Decimal.Parse(TextBox28.Text) + Decimal.Parse(TextBox30.Text), "N")
         ElseIf checkedButton.Text = "Definir" Then
 
-            ' With no rate entered, the four amount boxes keep whatever they showed before.
-            If TextBox8.Text = "" Then
+            ' With no numeric rate entered, the four amount boxes keep whatever they showed before.
+            Dim tasa As Decimal
+            If Not Decimal.TryParse(TextBox8.Text, tasa) Then
 
             Else
                 ' Hours times the user's rate, read from the hours boxes filled above. For
-                ' example, 120.00 hours at a rate of 35 gives 4,200.00. A rate that is not numeric
-                ' throws here.
-                TextBox28.Text = Format(Decimal.Parse(TextBox41.Text) * Decimal.Parse(TextBox8.Text), "N")
-                TextBox39.Text = Format(Decimal.Parse(TextBox45.Text) * Decimal.Parse(TextBox8.Text), "N")
+                ' example, 120.00 hours at a rate of 35 gives 4,200.00.
+                TextBox28.Text = Format(Decimal.Parse(TextBox41.Text) * tasa, "N")
+                TextBox39.Text = Format(Decimal.Parse(TextBox45.Text) * tasa, "N")
                 TextBox30.Text = Format(Decimal.Parse(TextBox37.Text) + Decimal.Parse(TextBox39.Text), "N")
                 TextBox25.Text = Format(Decimal.Parse(TextBox28.Text) + Decimal.Parse(TextBox30.Text), "N")
             End If
