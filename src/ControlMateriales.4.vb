@@ -26,11 +26,12 @@ Partial Public Class ControlMateriales
         End If
     End Sub
     Private Sub TextBox69_TextChanged(sender As TextBox, e As EventArgs) Handles TextBox69.TextChanged
-        If Not TextBox69.Text = "" And Not TextBox5.Text = "" Then
+        Dim cantidad, pulgadas As Decimal
+        If Decimal.TryParse(TextBox69.Text, cantidad) And Decimal.TryParse(TextBox5.Text, pulgadas) Then
             ' Both values are rounded to two places before multiplying, and Decimal rounding goes
             ' to the even digit: 1.236 and 2.005 give 1.24 * 2.00 = 2.4800. The product itself is
             ' not rounded.
-            TextBox1.Text = Math.Round(Decimal.Parse(TextBox5.Text), 2) * Math.Round(Decimal.Parse(TextBox69.Text), 2)
+            TextBox1.Text = Math.Round(pulgadas, 2) * Math.Round(cantidad, 2)
         End If
 
     End Sub
