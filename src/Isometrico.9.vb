@@ -81,7 +81,7 @@ Partial Public Class Isometrico
 
             Next
         Catch ex As Exception
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
     End Sub
 
@@ -146,7 +146,7 @@ WHERE re.id_union= " & id_union & " AND re.id_repeticion = ( SELECT max( s.id_re
                 End If
             Next
         Catch ex As Exception
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
 
         End Try
     End Sub
@@ -241,7 +241,7 @@ WHERE re.id_union= " & id_union & " AND re.id_repeticion = ( SELECT max( s.id_re
         Catch ex As Exception
             ' This closes the connection left open when a query fails partway through the loop.
             cnx.cerrarConexion()
-            MsgBox("Error numero: ", Err.Number, Err.Description)
+            MsgBox("Error numero: " & Err.Number & " " & Err.Description)
         End Try
     End Sub
 End Class
