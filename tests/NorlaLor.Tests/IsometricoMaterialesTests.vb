@@ -182,6 +182,24 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J3_6_nueva_fecha_limite_de_un_elemento_sin_estados()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Ejecutar("DELETE FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0", elemento)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton46)
+        Dim fila = f.DataGridView9.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = elemento)
+        f.DataGridView9.ClearSelection()
+        fila.Selected = True
+        f.RadioButton33.Checked = True
+        f.DateTimePicker13.Value = Date.Today.AddDays(20)
+        f.Button45.PerformClick()
+        Esperar()
+        Assert.Equal(Date.Today.AddDays(20), CDate(Valor("SELECT fecha_limite FROM gstpr_prod_list_elementosdelalista WHERE id_elementos_lista = @p0", elemento)))
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_estadoselementos WHERE id_elemento = @p0", elemento)))
+    End Sub
+
+    <Fact>
     Public Sub J3_7_vista_Despiece_lista_los_elementos_por_pieza()
         Dim iso = k.NuevoIsometrico()
         Dim lista, colada As Integer
@@ -235,6 +253,25 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J3_10_un_plan_de_corte_de_mas_de_una_barra()
+        Dim iso = k.NuevoIsometrico()
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Ejecutar("UPDATE gstpr_prod_list_despiece SET cantidad = 2 WHERE id_despiece = @p0", pz)
+        Dim f = AbrirLista(iso, lista, Function(x) x.RadioButton47)
+        k.Elegir(f, f.ComboBox45, elemento, "ComboBox45_SelectedIndexChanged")
+        ' 4 pieces of 2 from bars of 6: one bar gives 3, so two bars are cut
+        f.DataGridView12.Rows(0).Cells("Nueva_pieza").Value = "4"
+        f.DataGridView12.Rows(0).Cells("largo").Value = "2"
+        Mensajes.Clear()
+        f.Button57.PerformClick()
+        Esperar()
+        Assert.Equal("", String.Join("|", Mensajes))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_despiece WHERE id_elementos_lista = @p0 AND largo = 2 AND cantidad = 4", elemento)))
+    End Sub
+
+    <Fact>
     Public Sub J3_11_J3_13_panel_de_uniones_y_avance_del_isometrico()
         Dim iso = k.NuevoIsometrico()
         Dim u1 = k.NuevaUnion(iso, "1")
@@ -268,6 +305,32 @@ Public Class IsometricoMaterialesTests
         Esperar()
         Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)))
         Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
+    End Sub
+
+    <Fact>
+    Public Sub J3_12_una_union_solo_armada_no_toma_las_piezas_de_la_anterior()
+        Dim iso = k.NuevoIsometrico()
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Dim u2 = k.NuevaUnion(iso, "2")
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, armado1, fecha_armado) VALUES (@p0, @p1, '2026-01-10')", u2, k.empleado)
+        Dim lista, colada As Integer
+        Dim elemento = ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(elemento)
+        Ejecutar("UPDATE gstpr_prod_list_despiece SET cantidad = 2 WHERE id_despiece = @p0", pz)
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        f.Panel13.Controls(u1 & "_mat1_").Text = CStr(pz)
+        Respuesta = MsgBoxResult.Yes
+        f.Button46.PerformClick()
+        Esperar()
+        Try
+            Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)))
+            Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u2)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union IN (@p0, @p1)", u1, u2)
+        End Try
     End Sub
 
     <Fact>
