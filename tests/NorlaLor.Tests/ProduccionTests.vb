@@ -119,7 +119,17 @@ Public Class ProduccionTests
                 Assert.Equal("ALB" & d.Id, sm.DataGridView1.Rows(0).Cells("albaran").Value)
                 sm.Button4.PerformClick()
                 Assert.Empty(Mensajes)
+                ' a line with two increments is still counted once
+                Ejecutar("INSERT INTO gstpr_prod_subc_incrementos (nombre, valor) VALUES (@p0, 2), (@p0, 3)", "INC" & d.Id)
+                Ejecutar("INSERT INTO gstpr_prod_subc_incr_aplicados (id_incremento, id_articulo, cantidad) SELECT i.id_incr, m.id_articulo_albaran, 1 FROM gstpr_prod_subc_incrementos AS i, gstpr_prod_subc_mant AS m WHERE i.nombre = @p0 AND m.id_not = @p1", "INC" & d.Id, d.Ot)
+                sm.Button3.PerformClick()
+                Assert.Equal(1, sm.DataGridView1.Rows.Count)
+                Assert.Equal(3D, CDec(sm.DataGridView1.Rows(0).Cells("cantidad").Value))
+                Assert.Equal(30D, CDec(sm.DataGridView1.Rows(0).Cells("total").Value))
+                Assert.Equal(5D, CDec(sm.DataGridView1.Rows(0).Cells("total_incr").Value))
             Finally
+                Ejecutar("DELETE a FROM gstpr_prod_subc_incr_aplicados AS a INNER JOIN gstpr_prod_subc_incrementos AS i ON i.id_incr = a.id_incremento WHERE i.nombre = @p0", "INC" & d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_subc_incrementos WHERE nombre = @p0", "INC" & d.Id)
                 Ejecutar("DELETE FROM murano.murano_agrupaciones WHERE id_agrupacion = @p0", d.Id)
                 Ejecutar("DELETE FROM murano.murano_Proveedores WHERE CodigoProveedor = @p0", prov)
             End Try
@@ -140,6 +150,18 @@ Public Class ProduccionTests
             Dim fp = d.AbrirProduccion()
             Elegir(fp.ComboBox5, d.Ot)
             Assert.Equal(d.Ot, CInt(fp.DataGridView4.Rows(0).Cells("id_not").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A3_ve_las_horas_de_un_empleado_sin_categoria_de_cliente()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET Categoria_zalreto = NULL WHERE obra_generica = @p0", d.Obra)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Assert.Equal(1, fp.DataGridView1.Rows.Count)
+            Assert.Equal("4 / 4", fp.TextBox9.Text)
         End Using
     End Sub
 
@@ -200,6 +222,26 @@ Public Class ProduccionTests
     End Sub
 
     <Fact>
+    Public Sub A12_busca_por_tag_una_OT_con_dos_lineas_certificadas()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET tag = @p1 WHERE id_not = @p0", d.Ot, "TAG" & d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 1, CURDATE(), @p0), (@p0, @p0, 2, CURDATE(), @p0)", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.TextBox74.Text = "TAG" & d.Id
+                Invocar(fp, "Label54_DoubleClick", fp.Label54, EventArgs.Empty)
+                Assert.Equal(4D, CDec(fp.DataGridView4.Rows(0).Cells("hr").Value))
+                Assert.Equal(30D, CDec(fp.DataGridView4.Rows(0).Cells("Total_c").Value))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_certificado WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A14_anade_una_descripcion_predefinida()
         Using d As New ProduccionDatos
             Dim fp = d.AbrirProduccion()
@@ -225,10 +267,15 @@ Public Class ProduccionTests
     Public Sub A13_lista_las_OTs_sin_actividad()
         Using d As New ProduccionDatos
             Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p0, @p0, @p0, 1, 4, 4, 'S')", d.Id)
+            ' a second OT with an old entry and one from yesterday is active, not idle
+            Ejecutar("INSERT INTO gstpr_prod_not (id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, descripcion, id_supervisor) VALUES (@p0, @p0, @p1, 0, @p1, CURDATE(), 'Activa', 0)", d.Id, d.Id & "A")
+            Dim activa = CInt(Valor("SELECT id_not FROM gstpr_prod_not WHERE id_asunto = @p0 AND n_ot = @p1", d.Id, d.Id & "A"))
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente) VALUES (DATE_SUB(CURDATE(), INTERVAL 20 DAY), @p0, @p1, @p1, @p1, 1, 4, 4, 'S'), (DATE_SUB(CURDATE(), INTERVAL 1 DAY), @p0, @p1, @p1, @p1, 1, 4, 4, 'S')", activa, d.Id)
             Dim fp = d.AbrirProduccion()
             Invocar(fp, "Label17_DoubleClick", fp.Label17, EventArgs.Empty)
             Assert.True(fp.Panel5.Visible)
             Assert.Contains(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = d.Ot)
+            Assert.DoesNotContain(fp.DataGridView7.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("id_not").Value) = activa)
         End Using
     End Sub
 
@@ -296,6 +343,23 @@ Public Class ProduccionTests
             Assert.Equal(Date.Today.AddDays(-1), CDate(Valor("SELECT fecha FROM gstpr_prod_produccion WHERE id_empleado = @p0", d.Empleado)))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub A9_pasar_la_valoracion_a_la_misma_OT_no_la_borra()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_ejecutado (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 3, CURDATE(), @p0)", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion(New ArrayList From {"accesos_datos_restringidos_produccion"})
+                Elegir(fp.ComboBox5, d.Ot)
+                Elegir(fp.ComboBox4, d.Ot)
+                fp.CheckBox19.Checked = True
+                Invocar(fp, "Button52_Click", fp.Button52, EventArgs.Empty)
+                Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_ejecutado WHERE id_not = @p0 AND fecha_eliminacion IS NULL", d.Ot)))
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE id_not = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
     <Fact>
     Public Sub A20_pide_y_retira_un_documento_de_la_OT()
         Using d As New ProduccionDatos
@@ -359,21 +423,6 @@ Public Class ProduccionTests
         End Using
     End Sub
 
-    ''' <summary>Closes the open-file dialog as soon as it shows, leaving the file name set before it.</summary>
-    Private Shared Function CerrarDialogoDeFicheros() As Timer
-        Dim reloj As New Timer With {.Interval = 100}
-        AddHandler reloj.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                                           f.DialogResult = DialogResult.Cancel
-                                           f.Close()
-                                       End If
-                                   Next
-                               End Sub
-        reloj.Start()
-        Return reloj
-    End Function
-
     <Fact>
     Public Sub A19_importa_la_carga_de_trabajo_del_cliente()
         Using d As New ProduccionDatos
@@ -391,15 +440,106 @@ Public Class ProduccionTests
                 app.ActiveWorkbook.SaveAs(ruta)
                 app.Quit()
                 Dim fp = d.AbrirProduccion()
-                fp.OpenFileDialog1.FileName = ruta
-                Dim reloj = CerrarDialogoDeFicheros()
+                WeldingBookTests.ElegirFichero(ruta)
                 Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
-                reloj.Stop()
                 Dim t = Filas("SELECT descripcion, tipo_actividad, estado_ot FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
                 Assert.Equal("Cambio de junta", t.Rows(0)("descripcion"))
                 Assert.Equal(d.Id, CInt(t.Rows(0)("tipo_actividad")))
                 Assert.Equal("TT", t.Rows(0)("estado_ot"))
                 Assert.Contains("El proceso ha terminado", Mensajes)
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE FROM gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>A "Certificaciones" sheet as the client's platform gives it: a header row, then one row per certification
+    ''' (column A the certification, H its state, L the acta number, M the OT).</summary>
+    Private Shared Function LibroDeCertificaciones(nombre As String, fila As Object()) As String
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), nombre & ".xlsx")
+        Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        Dim hoja = wb.CreateSheet("Certificaciones")
+        Dim cabecera = hoja.CreateRow(0), datos = hoja.CreateRow(1)
+        For c = 0 To 13
+            cabecera.CreateCell(c).SetCellValue("Col" & (c + 1))
+            If TypeOf fila(c) Is String Then datos.CreateCell(c).SetCellValue(CStr(fila(c)))
+            If TypeOf fila(c) Is Integer Then datos.CreateCell(c).SetCellValue(CDbl(fila(c)))
+        Next
+        Using fs As New IO.FileStream(ruta, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+        Return ruta
+    End Function
+
+    <Fact>
+    Public Sub A19_importa_estado_y_acta_de_las_certificaciones()
+        Using d As New ProduccionDatos
+            Ejecutar("UPDATE gstpr_prod_not SET certificacion = @p1 WHERE id_not = @p0", d.Ot, "CE" & d.Id)
+            ' The acta number is a number in the sheet
+            Dim ruta = LibroDeCertificaciones("actas_" & d.Id, {"CE" & d.Id, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "Aceptado", Nothing, Nothing, Nothing, 4711, CStr(d.Ot), Nothing})
+            Try
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button11_Click", fp.Button11, EventArgs.Empty)
+                Dim t = Filas("SELECT estado_norravex, acta FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)
+                Assert.Equal("Aceptado", t.Rows(0)("estado_norravex"))
+                Assert.Equal("4711", t.Rows(0)("acta"))
+                Assert.Equal("El proceso ha terminado", Mensajes.Last())
+            Finally
+                IO.File.Delete(ruta)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_casa_una_certificacion_unica()
+        Using d As New ProduccionDatos
+            ' A certification with an underscore, for the OT in column M
+            Dim cert = "CE_" & d.Id
+            Dim ruta = LibroDeCertificaciones("unicas_" & d.Id, {cert, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, CStr(d.Ot), "x"})
+            Try
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button17_Click", fp.Button17, EventArgs.Empty)
+                Dim casilla = fp.Panel7.Controls.OfType(Of CheckBox)().Single(Function(x) x.Name.StartsWith(d.Ot & "_"))
+                Invocar(casilla, "OnClick", EventArgs.Empty)
+                Assert.Equal(cert, Valor("SELECT certificacion FROM gstpr_prod_not WHERE id_not = @p0", d.Ot))
+            Finally
+                IO.File.Delete(ruta)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_2_la_carga_de_trabajo_salta_la_fila_sin_OT_y_no_arrastra_el_tipo_de_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_tipo_actividad_cliente (id_tipo_actividad_cliente, tipo_Actividad_cliente, id_cliente) VALUES (@p0, @p1, 1)", d.Id, "ACT" & d.Id)
+            ' a second OT of the asunto (a later id_not), whose activity type is in no row of the table
+            Ejecutar("INSERT INTO gstpr_prod_not (id_asunto, id_subasunto, n_ot, orden, not_nueva, fecha, id_supervisor) VALUES (@p0, @p0, @p1, 0, @p2, CURDATE(), 0)", d.Id, "B" & d.Id, "B" & d.Id & "-0")
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "carga_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                hoja.Cells(1, 1).Value = "Cabecera"
+                Dim datos = {New Object() {"1", "Cambio de junta", "TT", CStr(d.Ot), "ACT" & d.Id}, New Object() {"2", "Sin OT", "TT", Nothing, "ACT" & d.Id},
+                             New Object() {"3", "Revisión", "TT", "B" & d.Id, "OTRA" & d.Id}}
+                For r = 0 To 2
+                    hoja.Cells(r + 2, 1).Value = datos(r)(0)
+                    hoja.Cells(r + 2, 9).Value = datos(r)(1)
+                    hoja.Cells(r + 2, 19).Value = datos(r)(2)
+                    If datos(r)(3) IsNot Nothing Then hoja.Cells(r + 2, 28).Value = datos(r)(3)
+                    hoja.Cells(r + 2, 30).Value = datos(r)(4)
+                Next
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                Invocar(fp, "Button18_Click", fp.Button18, EventArgs.Empty)
+                Assert.Equal(d.Id, CInt(Valor("SELECT tipo_actividad FROM gstpr_prod_not WHERE id_not = @p0", d.Ot)))
+                Dim t = Filas("SELECT descripcion, tipo_actividad FROM gstpr_prod_not WHERE n_ot = @p0", "B" & d.Id)
+                Assert.Equal("Revisión", t.Rows(0)("descripcion"))
+                Assert.True(IsDBNull(t.Rows(0)("tipo_actividad")))
             Finally
                 IO.File.Delete(ruta)
                 Ejecutar("DELETE FROM gstpr_prod_tipo_actividad_cliente WHERE id_tipo_actividad_cliente = @p0", d.Id)
@@ -438,6 +578,35 @@ Public Class ProduccionTests
                                "gstpr_prod_preciario WHERE id_preciario", "gstpr_prod_certificado WHERE id_certificado"}
                     Ejecutar("DELETE FROM " & t & " = @p0", d.Id)
                 Next
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A17_certifica_una_OT_sin_supervisor_ni_tipo_de_actividad()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_preciario (id_preciario, id_asunto, linea, descripcion, precio_unitario, unidad) VALUES (@p0, @p0, 'L1', 'Soldadura', 10, 'ud')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_certificado (id_certificado, asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p0, @p0, @p0, 3, CURDATE())", d.Id)
+            Ejecutar("UPDATE gstpr_prod_not SET id_supervisor = NULL, tipo_actividad = NULL, id_tipo_not = 1, tag = 'TAG', fecha_fin = CURDATE() WHERE id_not = @p0", d.Id)
+            Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/CERTIFICACIONES/C1/"
+            Dim libro = carpeta & "C1_" & d.Ot & "_.xls"
+            Dim listado = carpeta & Format(Date.Today, "yyyy-MM-dd") & ".xls"
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                fp.DateTimePicker1.Value = Date.Today
+                fp.GroupBox4.Controls.OfType(Of RadioButton)().Single(Function(r) r.Text = "Nº OT").Checked = True
+                fp.Button10.PerformClick()
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Open(IO.Path.GetFullPath(libro)).Sheets("Imputaciones")
+                Assert.Equal(CStr(d.Ot), CStr(hoja.Range("O9").Value))
+                Assert.Equal("", CStr(hoja.Range("O8").Value))
+                app.Quit()
+            Finally
+                IO.File.Delete(libro)
+                IO.File.Delete(listado)
+                Ejecutar("DELETE FROM gstpr_prod_preciario WHERE id_preciario = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_certificado WHERE id_certificado = @p0", d.Id)
             End Try
         End Using
     End Sub
@@ -498,11 +667,9 @@ Public Class ProduccionTests
                 app.ActiveWorkbook.SaveAs(ruta)
                 app.Quit()
                 Dim fp = d.AbrirProduccion()
-                fp.OpenFileDialog1.FileName = ruta
-                Dim reloj = CerrarDialogoDeFicheros()
+                WeldingBookTests.ElegirFichero(ruta)
                 ParteDiarioTests.ResponderInputBox(Format(carga, "yyyy-MM-dd"))
                 Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
-                reloj.Stop()
                 Dim t = Filas("SELECT n.not_nueva, n.id_supervisor, n.tag, p.fecha_n1, p.unidad FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
                 Assert.Equal(1, t.Rows.Count)
                 Assert.Equal("ST" & d.Id & "-1", t.Rows(0)("not_nueva"))
@@ -513,6 +680,39 @@ Public Class ProduccionTests
                 IO.File.Delete(ruta)
                 Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_3_la_fecha_de_carga_tecleada_dia_mes_anno_se_guarda_como_fecha()
+        Using d As New ProduccionDatos
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                Dim app = CreateObject("Excel.Application")
+                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
+                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
+                For c = 0 To 6
+                    hoja.Cells(2, c + 1).Value = cabeceras(c)
+                    hoja.Cells(3, c + 1).Value = fila(c)
+                Next
+                hoja.Cells(1, 1).Value = "Programación"
+                app.ActiveWorkbook.SaveAs(ruta)
+                app.Quit()
+                Dim fp = d.AbrirProduccion()
+                WeldingBookTests.ElegirFichero(ruta)
+                ParteDiarioTests.ResponderInputBox(Format(carga, "dd/MM/yyyy"))
+                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                Dim t = Filas("SELECT CAST(p.fecha_carga AS CHAR) AS fecha_carga, p.fecha_n1 FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
+                Assert.Equal(1, t.Rows.Count)
+                Assert.Equal(Format(carga, "yyyy-MM-dd"), t.Rows(0)("fecha_carga"))
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
             End Try
         End Using
     End Sub
