@@ -55,6 +55,8 @@ Public Class LoginTests
         Ejecutar("INSERT INTO empleados (cod_empleado, email) VALUES (@p0, 'luis.perez@empresa.example')", emp)
         Permitir(emp, "acceso_produccion")
         Permitir(emp, "acceso_check_list")
+        ' two sessions left open by earlier runs of the program: the login closes them too
+        Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, NOW() - INTERVAL 2 DAY), (@p0, NOW() - INTERVAL 1 DAY)", emp)
         Try
             Dim login = Formularios.Formulario_Acceso
             login.Show()
@@ -72,28 +74,6 @@ Public Class LoginTests
             Assert.False(login.Visible)
         Finally
             Ejecutar("DELETE FROM permission_user WHERE user_id = @p0", emp)
-            Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", emp)
-            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", emp)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub L2_el_login_cierra_todas_las_sesiones_que_quedaron_abiertas()
-        Dim emp = Unico()
-        Ejecutar("INSERT INTO empleados (cod_empleado, email) VALUES (@p0, 'luis.perez@empresa.example')", emp)
-        Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, NOW() - INTERVAL 2 DAY), (@p0, NOW() - INTERVAL 1 DAY)", emp)
-        Try
-            Dim login = Formularios.Formulario_Acceso
-            login.Show()
-            login.email.Text = "luis.perez@empresa.example"
-            login.password.Text = "Clave.Prueba2"
-            login.btn_autenticar.PerformClick()
-            Esperar()
-            Dim panel = Application.OpenForms.OfType(Of Form_Accesos_Directos)().Single()
-            Dim abiertas = Filas("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0 AND fecha_salida IS NULL", emp)
-            Assert.Equal(1, abiertas.Rows.Count)
-            Assert.Equal(CInt(abiertas.Rows(0)(0)), panel.id_acceso)
-        Finally
             Ejecutar("DELETE FROM gstpr_acceso WHERE usuario = @p0", emp)
             Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", emp)
         End Try

@@ -647,6 +647,28 @@ Public Class ProduccionTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Writes the client's programming workbook of one OT (ST&lt;id&gt;, supervisor SUP&lt;id&gt;, start n1) to ruta and
+    ''' imports it with Button27, answering the load-date prompt with fechaTecleada.
+    ''' </summary>
+    Private Shared Sub ImportarProgramacion(d As ProduccionDatos, ruta As String, n1 As Date, fechaTecleada As String)
+        Dim app = CreateObject("Excel.Application")
+        Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
+        Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
+        Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
+        For c = 0 To 6
+            hoja.Cells(2, c + 1).Value = cabeceras(c)
+            hoja.Cells(3, c + 1).Value = fila(c)
+        Next
+        hoja.Cells(1, 1).Value = "Programación"
+        app.ActiveWorkbook.SaveAs(ruta)
+        app.Quit()
+        Dim fp = d.AbrirProduccion()
+        WeldingBookTests.ElegirFichero(ruta)
+        ParteDiarioTests.ResponderInputBox(fechaTecleada)
+        Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+    End Sub
+
     <Fact>
     Public Sub A19_importa_la_programacion_y_crea_la_OT_que_falta()
         Using d As New ProduccionDatos
@@ -655,21 +677,7 @@ Public Class ProduccionTests
             Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
             Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
             Try
-                Dim app = CreateObject("Excel.Application")
-                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
-                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
-                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
-                For c = 0 To 6
-                    hoja.Cells(2, c + 1).Value = cabeceras(c)
-                    hoja.Cells(3, c + 1).Value = fila(c)
-                Next
-                hoja.Cells(1, 1).Value = "Programación"
-                app.ActiveWorkbook.SaveAs(ruta)
-                app.Quit()
-                Dim fp = d.AbrirProduccion()
-                WeldingBookTests.ElegirFichero(ruta)
-                ParteDiarioTests.ResponderInputBox(Format(carga, "yyyy-MM-dd"))
-                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                ImportarProgramacion(d, ruta, n1, Format(carga, "yyyy-MM-dd"))
                 Dim t = Filas("SELECT n.not_nueva, n.id_supervisor, n.tag, p.fecha_n1, p.unidad FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
                 Assert.Equal(1, t.Rows.Count)
                 Assert.Equal("ST" & d.Id & "-1", t.Rows(0)("not_nueva"))
@@ -691,21 +699,7 @@ Public Class ProduccionTests
             Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
             Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
             Try
-                Dim app = CreateObject("Excel.Application")
-                Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
-                Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
-                Dim fila As Object() = {"SUP" & d.Id, "ST" & d.Id, "Cambio de bomba SOLVIREL", "P-101", n1, "Correctivo", "U1"}
-                For c = 0 To 6
-                    hoja.Cells(2, c + 1).Value = cabeceras(c)
-                    hoja.Cells(3, c + 1).Value = fila(c)
-                Next
-                hoja.Cells(1, 1).Value = "Programación"
-                app.ActiveWorkbook.SaveAs(ruta)
-                app.Quit()
-                Dim fp = d.AbrirProduccion()
-                WeldingBookTests.ElegirFichero(ruta)
-                ParteDiarioTests.ResponderInputBox(Format(carga, "dd/MM/yyyy"))
-                Invocar(fp, "Button27_Click", fp.Button27, EventArgs.Empty)
+                ImportarProgramacion(d, ruta, n1, Format(carga, "dd/MM/yyyy"))
                 Dim t = Filas("SELECT CAST(p.fecha_carga AS CHAR) AS fecha_carga, p.fecha_n1 FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 AND n.n_ot = @p1", d.Id, "ST" & d.Id)
                 Assert.Equal(1, t.Rows.Count)
                 Assert.Equal(Format(carga, "yyyy-MM-dd"), t.Rows(0)("fecha_carga"))
