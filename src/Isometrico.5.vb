@@ -168,10 +168,15 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
             lect = cnx.consulta(sql_1)
 
             While lect.Read()
-                TextBox1.Text = lect("revis")
-                ' TextBox4 proposes the next revision number, one above the highest stored, e.g. 3
-                ' becomes 4.
-                TextBox4.Text = lect("revis") + 1
+                If IsDBNull(lect("revis")) Then
+                    TextBox1.Text = "0"
+                    TextBox4.Text = "1"
+                Else
+                    TextBox1.Text = lect("revis")
+                    ' TextBox4 proposes the next revision number, one above the highest stored, e.g. 3
+                    ' becomes 4.
+                    TextBox4.Text = lect("revis") + 1
+                End If
             End While
 
             lect.Close()
@@ -254,7 +259,7 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
                 cnx.abrirConexion()
             End If
             Dim sql As String = "SELECT id_isometrico, cod_isometrico FROM gstpr_iso_isometricos
-            WHERE id_asunto = " & ComboBox23.SelectedValue & where_cod
+            WHERE fecha_eliminar IS NULL AND id_asunto = " & ComboBox23.SelectedValue & where_cod
             Dim da As New MySqlDataAdapter(sql, cnx.conexion)
             For p As Integer = 0 To cod_params.Count - 1
                 ' The words go in as parameters, so characters typed in the search box cannot
@@ -329,7 +334,7 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
                     lect_1 = cnx.consulta(sql_1)
 
                     While lect_1.Read()
-                        TextBox1.Text = lect_1("revis")
+                        TextBox1.Text = IIf(IsDBNull(lect_1("revis")), "0", lect_1("revis"))
                     End While
                     lect_1.Close()
                     cnx.cerrarConexion()
@@ -525,14 +530,14 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
         tabla59.Columns.Add("id_spool")
         tabla59.Columns.Add("id_union")
 
-        ' The columns just added are discarded here. tabla59 now points at the table behind
-        ' bindingsource_6, so the copy goes into the table loaded for the drawing.
-        tabla59 = bindingsource_6.DataSource
-        ' A current row is required; this handler has no error handling.
+        ' The copy goes into the table behind bindingsource_6, the one loaded for the drawing.
+        Dim tabla_copia As DataTable = bindingsource_6.DataSource
+        ' Without a current row there is nothing to copy.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim index As Integer = DataGridView1.CurrentRow.Index
         ' Only the size, type, material and related fields are copied. cod_union and id_union stay
         ' empty, so the copy has no code of its own.
-        Dim rowsCopiar As DataRow = tabla59.NewRow
+        Dim rowsCopiar As DataRow = tabla_copia.NewRow
         rowsCopiar("diametro_pulgadas") = DataGridView1.CurrentRow.Cells("diametro_pulgadas").Value
         rowsCopiar("tipo_union") = DataGridView1.CurrentRow.Cells("tipo_union").Value
         rowsCopiar("zona_trabajo") = DataGridView1.CurrentRow.Cells("zona_trabajo").Value
@@ -551,7 +556,7 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
         rowsCopiar("id_spool") = DataGridView1.CurrentRow.Cells("id_spool").Value
 
         ' The copy is placed directly below the row it was taken from.
-        tabla59.Rows.InsertAt(rowsCopiar, index + 1)
+        tabla_copia.Rows.InsertAt(rowsCopiar, index + 1)
     End Sub
 
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
