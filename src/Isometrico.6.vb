@@ -75,7 +75,7 @@ Partial Public Class Isometrico
                         ' An empty text blanks the value cell too, even when SelectedValue still
                         ' holds something. IIf evaluates both branches before choosing, so
                         ' SelectedValue is read either way.
-                        DataGridView1.Item(column + 9, row).Value = IIf(ComboBox19.Text = "", DBNull.Value, IIf(IsDBNull(ComboBox19.SelectedValue), DBNull.Value, ComboBox19.SelectedValue))
+                        DataGridView1.Item(column + 9, row).Value = IIf(ComboBox19.Text = "", DBNull.Value, IIf(IsNothing(ComboBox19.SelectedValue), DBNull.Value, ComboBox19.SelectedValue))
                     End If
                 ElseIf column = 1 Then
                     If (codigos(column) = 1) Then
