@@ -105,6 +105,11 @@ Partial Public Class NOT_Cliente
 
     Private Sub BackgroundWorkerNOTCliente_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerNOTCliente.RunWorkerCompleted
 
+        If e.Error IsNot Nothing Then
+            MsgBox("Error: " & e.Error.Message)
+            Return
+        End If
+
         ComboBox3.DataSource = todossupervisores
         ComboBox3.DisplayMember = "nombre"
         ComboBox3.ValueMember = "codigo"
@@ -119,8 +124,7 @@ Partial Public Class NOT_Cliente
 
     ''' <summary>
     ''' Returns id_tipo_not of the last row read for the matter, and -1 when that column is NULL.
-    ''' With no row it returns Nothing, which becomes 0 in the Integer tipo_not, so Load then
-    ''' selects the value 0.
+    ''' With no row it also returns -1, so Load keeps the row that binding selected.
     ''' </summary>
     Public Function GetTipoOTCliente()
 
@@ -129,7 +133,7 @@ Partial Public Class NOT_Cliente
         Dim Datareader As MySqlDataReader
         Dim consultaMostrarAsunto As String
         Dim dataadapter2 As MySqlDataAdapter
-        Dim resultado As String = Nothing
+        Dim resultado As String = "-1"
 
         If conn.isOpen = False Then
             conn.abrirConexion()
@@ -332,6 +336,8 @@ Partial Public Class NOT_Cliente
                 ComboBox6.ValueMember = "id_preciario"
                 ComboBox6.ResetText()
 
+            Else
+                conn.cerrarConexion()
             End If
 
         Catch ex As Exception
