@@ -53,6 +53,8 @@ Partial Public Class NOT_Cliente
         ComboBox6.DisplayMember = "linea"
         ComboBox6.ValueMember = "id_preciario"
         ComboBox6.ResetText()
+      Else
+        c.cerrarConexion()
       End If
     Catch ex As Exception
       c.cerrarConexion()
@@ -127,6 +129,9 @@ Partial Public Class NOT_Cliente
 
                 End If
             Next
+            If c.isOpen() Then
+                c.cerrarConexion()
+            End If
             ' Runs after the loop, even when no row was selected.
             actualizar_previsto_a_fin()
         Catch ex As Exception
@@ -157,6 +162,7 @@ Partial Public Class NOT_Cliente
 
                 End If
             Next
+            c.cerrarConexion()
             actualizar_previsto_a_fin()
         Catch ex As Exception
             c.cerrarConexion()
