@@ -43,7 +43,7 @@ Partial Public Class NOT_Cliente
 
             fecha_ = IIf(_año & "-" & _mes & "-" & _dia = "2000-01-01", "Null", "'" & _año & "-" & _mes & "-" & _dia & "'")
 
-            importe_previsto = Format(Decimal.Parse(IIf(TextBox12.Text = "", "0", TextBox12.Text)), "N").Replace(",", ".")
+            importe_previsto = Math.Round(Decimal.Parse(IIf(TextBox12.Text = "", "0", TextBox12.Text)), 2, MidpointRounding.AwayFromZero)
 
             numero_ot = MySqlHelper.EscapeString(ComboBox5_1.Text)
             orden = Integer.Parse(TextBox1.Text)
@@ -116,11 +116,13 @@ Partial Public Class NOT_Cliente
 
                 If supervisor = -1 Or supervisor = 0 Then
                     MsgBox("No ha introducido supervisor")
+                    c.cerrarConexion()
                     Exit Sub
                 End If
 
                 If subasunto = -1 Or subasunto = 0 Then
                     MsgBox("No ha introducido subasunto")
+                    c.cerrarConexion()
                     Exit Sub
                 End If
 
@@ -243,7 +245,7 @@ Partial Public Class NOT_Cliente
                 "', STR_TO_DATE('" & fecha.ToShortDateString & "', '%d/%m/%Y'), " & f_fin & ", '" & tag_ & "', " & index_asunto & ", '" & contrato & "', " & supervisor & ", '" & cliente_mantenimiento_solvirel &
                 "', " & subasunto & ", " &
                 IIf(id_proyecto = -1, "Null", id_proyecto) & ", " & descripcion & ", " & descripcion_trabajos & ", " & tipo_actividad & ", '" & vario & "', " & IIf(certificacion = "x", "Null", "'" & certificacion & "'") & ", '" & id_planificacion & "', " & id_tipo_not &
-                ", '" & instalacion & "', " & puesto_trabajo & ", '" & cl_orden & "', Now(), " & _auth_id & ", " & horas_previstas & ", " & fecha_ & ", " & importe_previsto & ", " & IIf(acta = "x", "Null", "'" & acta & "'") & ", " & IIf(estado = "x", "Null", "'" & estado & "'") & ", " & observaciones & ")"
+                ", '" & instalacion & "', " & puesto_trabajo & ", '" & cl_orden & "', Now(), " & _auth_id & ", " & horas_previstas & ", " & fecha_ & ", " & importe_previsto.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", " & IIf(acta = "x", "Null", "'" & acta & "'") & ", " & IIf(estado = "x", "Null", "'" & estado & "'") & ", " & observaciones & ")"
 
                 c.manipuladorDatos(insert_not)
 
