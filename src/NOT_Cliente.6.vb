@@ -23,7 +23,7 @@ Partial Public Class NOT_Cliente
 
             'LIMPIAR COSTE
             Dim coste As Decimal
-            coste = Format(Decimal.Parse(IIf(IsNothing(TextBox12.Text), "0", TextBox12.Text)), "N").Replace(",", ".")
+            coste = Decimal.Parse(IIf(IsNothing(TextBox12.Text), "0", TextBox12.Text))
 
             'DATOS LINEALES DEL PRODUCTO
             Dim proveedor As String = ComboBox5_1.Text
@@ -38,24 +38,24 @@ Partial Public Class NOT_Cliente
             Dim Clas_Solvirel As Integer = IIf(ComboBox1.Text = "", 14, ComboBox1.SelectedValue)
             Dim id_proyecto As String = TextBox3.Text
 
-            Dim Contrato As String = TextBox2.Text
+            Dim Contrato As String = MySqlHelper.EscapeString(TextBox2.Text)
 
             Dim descripcion As String
             If TextBox8.Visible Then
-                descripcion = IIf(TextBox8.Text = "", "Null", "'" & TextBox8.Text & "'")
+                descripcion = IIf(TextBox8.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox8.Text) & "'")
             ElseIf ComboBox21.Visible Then
-                descripcion = IIf(ComboBox21.Text = "", "Null", "'" & ComboBox21.Text & "'")
+                descripcion = IIf(ComboBox21.Text = "", "Null", "'" & MySqlHelper.EscapeString(ComboBox21.Text) & "'")
             End If
 
-            Dim descripcio_trabajos As String = IIf(TextBox9.Text = "", "Null", "'" & TextBox9.Text & "'")
+            Dim descripcio_trabajos As String = IIf(TextBox9.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox9.Text) & "'")
 
-            Dim obervaciones As String = IIf(TextBox13.Text = "", "Null", "'" & TextBox13.Text & "'")
+            Dim obervaciones As String = IIf(TextBox13.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox13.Text) & "'")
 
-            Dim certificacion As String = IIf(TextBox10.Text = "", "x", TextBox10.Text)
+            Dim certificacion As String = IIf(TextBox10.Text = "", "x", MySqlHelper.EscapeString(TextBox10.Text))
 
-            Dim norravex_aprueba As String = IIf(TextBox15.Text = "", "x", TextBox15.Text)
+            Dim norravex_aprueba As String = IIf(TextBox15.Text = "", "x", MySqlHelper.EscapeString(TextBox15.Text))
 
-            Dim id_acta As String = IIf(TextBox14.Text = "", "x", TextBox14.Text)
+            Dim id_acta As String = IIf(TextBox14.Text = "", "x", MySqlHelper.EscapeString(TextBox14.Text))
 
             Dim id_tipo_not As Integer = ComboBox16.SelectedValue
 
@@ -72,12 +72,12 @@ Partial Public Class NOT_Cliente
             Dim id_aplicacion As Integer = 0
 
             If TabPage1.Enabled = True Then
-                Au_Documental = TextBox4.Text
+                Au_Documental = MySqlHelper.EscapeString(TextBox4.Text)
                 Key_documental = ComboBox7.SelectedValue
                 Puesto_responsable_trabajo = IIf(IsDBNull(ComboBox3.SelectedValue), 0, ComboBox3.SelectedValue)
                 planificacion_dorranix = IIf(ComboBox4.Text = "", -1, ComboBox4.SelectedValue)
                 gr_planifcacion_dorranix = TextBox6.Text
-                tipo_act_dorranix = TextBox7.Text
+                tipo_act_dorranix = MySqlHelper.EscapeString(TextBox7.Text)
                 servicio_dorranix = Nothing
                 id_puesto_trabajo = 0
                 id_planificacion_dorranix = 0
@@ -135,7 +135,7 @@ Partial Public Class NOT_Cliente
                                                     ", fecha_fin = " & fecha_fin_oculta &
                                                     ", tag = '" & Au_Documental &
                                                     "', fecha_finalizacion = " & fecha_fin_prod &
-                                                    ", importe_previsto = " & coste &
+                                                    ", importe_previsto = " & coste.ToString(System.Globalization.CultureInfo.InvariantCulture) &
                                                     ", id_asunto = " & id_asunto &
                                                     ", contrato = '" & Contrato &
                                                     "', id_supervisor = " & Puesto_responsable_trabajo &
@@ -178,8 +178,8 @@ Partial Public Class NOT_Cliente
 
             Dim eliminar_producto As String
             eliminar_producto = "UPDATE gstpr_prod_not SET fecha_eliminacion = Now(), id_empleado_elimina = " & _auth_id & " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
-            MsgBox("OT " & ComboBox5_1.Text & " Eliminada.")
             c.manipuladorDatos(eliminar_producto)
+            MsgBox("OT " & ComboBox5_1.Text & " Eliminada.")
             c.cerrarConexion()
         Catch ex As Exception
             c.cerrarConexion()
@@ -210,29 +210,34 @@ Partial Public Class NOT_Cliente
 
         If TextBox22.Text = "" Then
             MsgBox("Falta introducir asunto")
+            c.cerrarConexion()
             Exit Sub
         End If
         If ComboBox17.Text = "" Then
             MsgBox("Falta introducir linea de contrato")
+            c.cerrarConexion()
             Exit Sub
         End If
         If TextBox11.Text = "" Then
             MsgBox("Falta introducir cantidad")
+            c.cerrarConexion()
             Exit Sub
         End If
         If DateTimePicker1.Text = "" Then
             MsgBox("seleccione una fecha")
+            c.cerrarConexion()
             Exit Sub
         End If
         If ComboBox5_1.Text = "" Then
             MsgBox("Falta introducir n_ot")
+            c.cerrarConexion()
             Exit Sub
         End If
 
         Try
             Dim sql As String
             sql = "INSERT INTO gstpr_prod_previsto_a_fin (asunto, linea, cantidad, fecha, id_not)
-        VALUES (" & asunto & ", " & linea & ", " & cantidad.Replace(",", ".") & ", STR_TO_DATE('" & fecha.ToShortDateString & "', '%d/%m/%Y'), " & n_ot & ")"
+        VALUES (" & asunto & ", " & linea & ", " & Decimal.Parse(cantidad.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture) & ", STR_TO_DATE('" & fecha.ToShortDateString & "', '%d/%m/%Y'), " & n_ot & ")"
             c.manipuladorDatos(sql)
             c.cerrarConexion()
         Catch ex As MySqlException
@@ -250,9 +255,13 @@ Partial Public Class NOT_Cliente
                 update = "UPDATE gstpr_prod_previsto_a_fin SET cantidad= " & Replace(cantidad, ",", ".") & " WHERE id_previsto_a_fin = " & id_previsto
                 c.manipuladorDatos(update)
                 c.cerrarConexion()
+            Else
+                c.cerrarConexion()
+                MsgBox("Error numero: " & ex.Number & " - " & ex.Message)
             End If
         Catch ex As Exception
             c.cerrarConexion()
+            MsgBox("Error numero: " & Err.Number & " - " & Err.Description)
         End Try
         actualizar_previsto_a_fin()
     End Sub
