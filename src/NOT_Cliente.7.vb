@@ -180,6 +180,8 @@ WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
                     ComboBox5_1.SelectedValue = n_ot
                     actualizar_previsto_a_fin()
                 End If
+            Else
+                cls1.cerrarConexion()
             End If
         Catch ex As Exception
             cls1.cerrarConexion()
@@ -229,6 +231,7 @@ WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
     End Sub
     'FUNCION DE VARIAR EL GRID SEGUN CAMBIAS "ID NOT"
     Private Sub ComboBox5_1_LostFocus(sender As Object, e As EventArgs) Handles ComboBox5_1.LostFocus
+        Dim cls1 As Conexion = Nothing
         Try
             ' Read before any reload so it can be restored at the end. With no selection it
             ' converts to 0.
@@ -253,14 +256,14 @@ WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
                 TextBox13.ResetText()
 
             Else
-                Dim cls1 As New Conexion
+                cls1 = New Conexion
                 If Not cls1.isOpen Then cls1.abrirConexion()
                 ' An aggregate without GROUP BY returns exactly one row, so the loop body runs
                 ' once.
                 Dim sql As String = "SELECT id_not, MAX(orden) as orden FROM gstpr_prod_not WHERE fecha_eliminacion IS NULL AND n_ot= " & CLng(ComboBox5_1.Text) & " AND id_asunto = " & id_asunto_
                 Dim cmd = New MySqlDataAdapter(sql, cls1.conexion)
                 Dim reader As MySqlDataReader
-                Dim orden As String
+                Dim orden As Object
                 reader = cls1.consulta(sql)
                 While reader.Read()
                     orden = reader.Item("orden")
@@ -290,6 +293,7 @@ WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
                 ComboBox5_1.SelectedValue = id_not
             End If
         Catch ex As Exception
+            If cls1 IsNot Nothing Then cls1.cerrarConexion()
             MsgBox("Error numero: " & Err.Number, , Err.Description)
         End Try
     End Sub
