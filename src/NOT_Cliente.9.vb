@@ -128,6 +128,7 @@ Partial Public Class NOT_Cliente
 
             If reader.HasRows = False Then
                 reader.Close()
+                conexion.cerrarConexion()
                 MsgBox("no hay datos que mostrar")
                 Exit Sub
             End If
@@ -144,14 +145,15 @@ Partial Public Class NOT_Cliente
             ' row's values reach the export.
             While reader.Read()
                 nombre_ = reader.Item("nombre")
-                fecha_ = Format(reader.Item("fecha"), "dd-MM-yyyy")
+                fecha_ = If(IsDBNull(reader.Item("fecha")), "", Format(reader.Item("fecha"), "dd-MM-yyyy"))
                 contrato_ = reader.Item("contrato")
                 n_ot_ = reader.Item("n_ot")
                 id_not_ = reader.Item("id_not")
-                texto_ = reader.Item("texto")
-                revision_ = reader.Item("revision")
+                texto_ = reader.Item("texto").ToString()
+                revision_ = reader.Item("revision").ToString()
             End While
             reader.Close()
+            conexion.cerrarConexion()
 
             Dim g As New Exportar(id_asunto_, _auth_id, id_cliente_)
 
@@ -207,6 +209,7 @@ Partial Public Class NOT_Cliente
 
         ' CARGA EN TEXBOXES LAS LINEAS DE PI
         Dim fila As Integer = e.RowIndex
+        If fila < 0 Then Exit Sub
         ' Grid cells are read by fixed position: 7 tnp, 2 description, 4 hours, 5 total, 6
         ' classification. Reordering the grid's columns changes what lands in each field.
         Dim tnp_ As Integer = DataGridView3.Rows(fila).Cells(7).Value
