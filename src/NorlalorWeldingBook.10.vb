@@ -18,7 +18,7 @@ Partial Public Class NorlalorWeldingBook
         ' shows empty.
         Select Case btn_seleccionado
             Case 1
-                test = itemizado_norlalor_welding.isometrico(3, CInt(TextBox4.Text), TextBox5.Text, CInt(IIf(TextBox8.Text = "", "Null", TextBox8.Text)), IIf(TextBox7.Text = "", "Null", TextBox7.Text), ComboBox2.SelectedValue, ComboBox3.SelectedValue, ComboBox4.SelectedValue, ComboBox5.SelectedValue, ComboBox6.SelectedValue, ComboBox7.SelectedValue, ComboBox8.SelectedValue, ComboBox12.SelectedValue, ComboBox10.SelectedValue, ComboBox11.SelectedValue, ComboBox12.SelectedValue, TextBox5.Text, -1, "#")
+                test = itemizado_norlalor_welding.isometrico(3, CInt(TextBox4.Text), TextBox5.Text, CInt(IIf(TextBox8.Text = "", -1, TextBox8.Text)), IIf(TextBox7.Text = "", "Null", TextBox7.Text), ComboBox2.SelectedValue, ComboBox3.SelectedValue, ComboBox4.SelectedValue, ComboBox5.SelectedValue, ComboBox6.SelectedValue, ComboBox7.SelectedValue, ComboBox8.SelectedValue, ComboBox12.SelectedValue, ComboBox10.SelectedValue, ComboBox11.SelectedValue, ComboBox12.SelectedValue, TextBox5.Text, -1, "#")
                 ' The refresh runs after the call so the summary grid reflects the record just
                 ' written.
                 dtg_resumen_iso_por_asunto(TableLayoutPanel7, 0, 0, 1, 1)
@@ -47,7 +47,7 @@ Partial Public Class NorlalorWeldingBook
                 test = itemizado_norlalor_welding.circuito(3, IIf(Val(TextBox6.Text) > 0, TextBox6.Text, -1), TextBox5.Text, IIf(ComboBox3.Text = "", -1, ComboBox3.SelectedValue), IIf(ComboBox7.Text = "", -1, ComboBox7.SelectedValue), TextBox7.Text, IIf(TextBox9.Text = "", "#", TextBox9.Text), IIf(ComboBox2.Text = "", -1, ComboBox2.SelectedValue), DateTimePicker3.Value.ToString("yyyy-MM-dd"), resultado_prueba_circuito, -1, "#")
                 ' After saving, the circuit's own data is reloaded. The update handler does not do
                 ' this.
-                datos_individuales_circuito(CInt(TextBox6.Text))
+                If Val(TextBox6.Text) > 0 Then datos_individuales_circuito(CInt(TextBox6.Text))
         End Select
         MsgBox(test)
 
@@ -60,7 +60,7 @@ Partial Public Class NorlalorWeldingBook
         Dim consultas_norlalor_welding As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
         Select Case btn_seleccionado
             Case 1
-                test = itemizado_norlalor_welding.isometrico(4, CInt(TextBox4.Text), TextBox5.Text, CInt(IIf(TextBox8.Text = "", "Null", TextBox8.Text)), IIf(TextBox7.Text = "", "Null", TextBox7.Text), ComboBox2.SelectedValue, ComboBox3.SelectedValue, ComboBox4.SelectedValue, ComboBox5.SelectedValue, ComboBox6.SelectedValue, ComboBox7.SelectedValue, ComboBox8.SelectedValue, ComboBox12.SelectedValue, ComboBox10.SelectedValue, ComboBox11.SelectedValue, ComboBox12.SelectedValue, TextBox5.Text, -1, "#")
+                test = itemizado_norlalor_welding.isometrico(4, CInt(TextBox4.Text), TextBox5.Text, CInt(IIf(TextBox8.Text = "", -1, TextBox8.Text)), IIf(TextBox7.Text = "", "Null", TextBox7.Text), ComboBox2.SelectedValue, ComboBox3.SelectedValue, ComboBox4.SelectedValue, ComboBox5.SelectedValue, ComboBox6.SelectedValue, ComboBox7.SelectedValue, ComboBox8.SelectedValue, ComboBox12.SelectedValue, ComboBox10.SelectedValue, ComboBox11.SelectedValue, ComboBox12.SelectedValue, TextBox5.Text, -1, "#")
                 dtg_resumen_iso_por_asunto(TableLayoutPanel7, 0, 0, 1, 1)
             Case 2
                 Dim num As Integer
