@@ -71,6 +71,7 @@ Partial Public Class NorlalorWeldingBook
 
     End Sub
     Private Sub Button39_Click(sender As Object, e As EventArgs) Handles Button39.Click
+        If btn_seleccionado <> 1 Then Exit Sub
         Dim ConsultasBBDD = New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
         Dim InsertNorlalor = New InsertNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
 
@@ -236,9 +237,8 @@ Partial Public Class NorlalorWeldingBook
                 cb_p_Coladamaporte.SelectedValue = pr_id_NuevaColada
             End If
 
+            MsgBox("la colada se ha añadido")
         End If
-
-        MsgBox("la colada se ha añadido")
 salir_sin_crear_colada:
     End Sub
 
@@ -257,6 +257,7 @@ salir_sin_crear_colada:
             ' panel is removed as is.
             If TypeOf ctrl Is DataGridView Then CType(ctrl, DataGridView).Columns.Clear()
             TableLayoutPanel9.Controls.Remove(ctrl)
+            If TypeOf ctrl Is DataGridView Then ctrl.Dispose()
         Next
         'Creo el nuevo dgv para las uniones y lo configuro
         Dim dtg_uniones As New DataGridView
@@ -350,7 +351,7 @@ salir_sin_crear_colada:
         ' Cell styles set above take precedence over the row default, so coloured status cells
         ' keep their own colour.
         For Each row As DataGridViewRow In sndr.Rows
-            If row.Cells(47).Value = "Anulada" Then
+            If Not IsDBNull(row.Cells(47).Value) AndAlso row.Cells(47).Value = "Anulada" Then
                 row.DefaultCellStyle.BackColor = Color.PaleVioletRed
             End If
         Next
