@@ -19,7 +19,12 @@ Partial Public Class NorlalorWeldingBook
         For Each Ctrl As Control In TableLayoutPanel2.Controls
             Ctrl.Visible = False
             If TypeOf Ctrl Is SplitContainer Then
+                Dim quitados(CType(Ctrl, SplitContainer).Panel2.Controls.Count - 1) As Control
+                CType(Ctrl, SplitContainer).Panel2.Controls.CopyTo(quitados, 0)
                 CType(Ctrl, SplitContainer).Panel2.Controls.Clear()
+                For Each quitado As Control In quitados
+                    quitado.Dispose()
+                Next
             End If
             ' Only the text of TextBox and ComboBox controls is reset. Item lists stay until
             ' cargar_combobox reloads them, and DateTimePicker3 keeps its earlier value.
@@ -33,6 +38,7 @@ Partial Public Class NorlalorWeldingBook
         For num_control = TableLayoutPanel11.Controls.Count - 1 To 0 Step -1
             Dim ctrol = TableLayoutPanel11.Controls(num_control)
             TableLayoutPanel11.Controls.Remove(ctrol)
+            ctrol.Dispose()
         Next
 
         ' One query object per rebuild, built from the current subject, user, client and site ids.
@@ -346,11 +352,15 @@ Partial Public Class NorlalorWeldingBook
                 }
                 AddHandler Configurar_Uniones_spool_0.Click, AddressOf Me.Botones_crear_uniones_Click
                 SplitContainer19.Panel2.Controls.Add(Configurar_Uniones_spool_0)
-                ' CInt throws InvalidCastException when TextBox4 is empty or not numeric. The
-                ' exception leaves this case half built: the fields before Spool are shown and
-                ' those after it stay hidden.
-                todosSpool = c.GetSpool(CInt(TextBox4.Text))
-                c.cargar_combobox(ComboBox6, todosSpool)
+                ' The spool list is loaded only when TextBox4 holds a number. Otherwise ComboBox6
+                ' is left empty and the fields after Spool are still built.
+                If IsNumeric(TextBox4.Text) Then
+                    todosSpool = c.GetSpool(CInt(TextBox4.Text))
+                    c.cargar_combobox(ComboBox6, todosSpool)
+                Else
+                    ComboBox6.DataSource = Nothing
+                    ComboBox6.Items.Clear()
+                End If
                 ComboBox6.Visible = True
 
                 SplitContainer20.Visible = True
