@@ -28,6 +28,7 @@ Partial Public Class NorlalorWeldingBook
             ' Every child of TableLayoutPanel5 is removed, so each call rebuilds the quality panel
             ' from scratch for the current AccionesEND.
             TableLayoutPanel5.Controls.Remove(control)
+            control.Dispose()
         Next
         Dim tlp_crear_remesas As New TableLayoutPanel
         tlp_crear_remesas.Name = "tlp_crear_remesas"
