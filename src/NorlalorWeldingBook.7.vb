@@ -69,6 +69,7 @@ Partial Public Class NorlalorWeldingBook
 
             ' Elimina el control del TableLayoutPanel
             Me.TableLayoutPanel5.Controls.Remove(control)
+            control.Dispose()
         Next
 
         'creando botonera para la descripción (PDF, DOC) del apartado
@@ -369,6 +370,7 @@ Partial Public Class NorlalorWeldingBook
         cb1_produccion_orden.AutoCompleteMode = AutoCompleteMode.SuggestAppend
         cb1_produccion_orden.AutoCompleteSource = AutoCompleteSource.ListItems
         cb1_produccion_orden.ResetText()
+        cb1_produccion_orden.BindingContext = New BindingContext()
         cb1_produccion_orden.DataSource = todosColadas1
         cb1_produccion_orden.DisplayMember = "nombre"
         cb1_produccion_orden.ValueMember = "codigo"
