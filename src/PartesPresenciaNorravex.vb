@@ -44,6 +44,7 @@ Public Class PartesPresenciaNorravex
         If Not conexionBd.isOpen Then
             conexionBd.abrirConexion()
         End If
+        Try
         For Each parte As String In datos_parte
             id_not = parte.ToString.Split("_")(0)
             ' "#" becomes the marker "Null". ConsultarExisteParte and the @linea parameter both
@@ -80,7 +81,9 @@ Public Class PartesPresenciaNorravex
             id_parte = conexionBd.ultimo_id("gstpr_prod_partes_presencia_norravex")
 
         Next
+        Finally
         conexionBd.cerrarConexion()
+        End Try
         Return id_parte
     End Function
     ''' <summary>
@@ -304,6 +307,7 @@ GROUP BY p.parte_presencia_norravex) as z"
 
         Dim excelapp, tablas As Object
         excelapp = CreateObject("Excel.Application") 'Crea la instancia del libro
+        Try
         excelapp.Workbooks.Add() 'Añade un libro
 
         Resumen_Asunto.OpenFileDialog1.ShowDialog()
@@ -318,9 +322,9 @@ GROUP BY p.parte_presencia_norravex) as z"
 
         Dim arraydata As System.Array
         ' Range.Value returns a 1-based array, so sheet entry i is read at arraydata(i + 1, …).
-        arraydata = tablas.Range(tablas.Cells(2, 1), tablas.Cells(numero_filas, 9)).Value()
+        arraydata = tablas.Range(tablas.Cells(2, 1), tablas.Cells(numero_filas + 1, 9)).Value()
         Dim fechas(numero_filas - 1), lineas(numero_filas - 1), partes(numero_filas - 1), Nots(numero_filas - 1) As String
-        For i As Integer = 0 To numero_filas - 2
+        For i As Integer = 0 To numero_filas - 1
             fechas(i) = arraydata(i + 1, 8).ToString
             lineas(i) = arraydata(i + 1, 9).ToString
             partes(i) = arraydata(i + 1, 1).ToString
@@ -391,8 +395,12 @@ WHERE fecha_eliminar IS NULL AND id_parte_presencia_norravex= " & fila("id_parte
         Next
 
         conexiones.cerrarConexion()
+        Finally
+        excelapp.DisplayAlerts = False
+        excelapp.Quit()
         tablas = Nothing
         excelapp = Nothing
+        End Try
     End Sub
     Public Function partes_presencia_para_certificar() As DataTable
         Dim tabla As New DataTable
