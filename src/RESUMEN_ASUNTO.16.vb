@@ -186,8 +186,8 @@ LEFT JOIN gstpr_prod_produccion as p on p.id_not=n.id_not " & sentencia3 & " GRO
         ' Ratios come from the summed counts, not from averaging the monthly percentages. For
         ' example, 8/10 and 1/2 give 9/12 = 75.00%, not 65%. The "00.00%" format multiplies by
         ' 100, so 0.05 shows as "05.00%".
-        TextBox65.Text = Format(Decimal.Parse(c4 / c1), "00.00%")
-        TextBox67.Text = Format(Decimal.Parse(c5 / c2), "00.00%")
+        TextBox65.Text = Format(Decimal.Parse(If(c1 = 0, 0, c4 / c1)), "00.00%")
+        TextBox67.Text = Format(Decimal.Parse(If(c2 = 0, 0, c5 / c2)), "00.00%")
         ' The combined rate divides n1 plus n2 by the total order count, not by the scheduled
         ' totals.
         TextBox73.Text = Format(Decimal.Parse((c4 + c5) / c3), "00.00%")
