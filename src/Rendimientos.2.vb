@@ -15,8 +15,8 @@ Partial Public Class Rendimientos
     End Sub
 
     ''' <summary>
-    ''' Keeps the last row's code when several rows match. With no row, the field keeps its previous
-    ''' value, which starts at 0. A NULL obra_generica makes CInt throw.
+    ''' Keeps the last row's code when several rows match. With no row, it returns 0. A NULL
+    ''' obra_generica makes CInt throw.
     ''' </summary>
     Private Function GetObraGenerica(ByVal id_asunto As Integer) As Integer
         Dim conBBDD As New Conexion
@@ -28,13 +28,16 @@ Partial Public Class Rendimientos
         Dim Rs As MySqlDataReader
         Rs = conBBDD.consulta(sql)
 
-        While Rs.Read()
-            obragenerica = CInt(Rs.Item("codigo"))
-        End While
-
-        ' Closes the reader before the connection it reads from.
-        Rs.Close()
-        conBBDD.cerrarConexion()
+        obragenerica = 0
+        Try
+            While Rs.Read()
+                obragenerica = CInt(Rs.Item("codigo"))
+            End While
+        Finally
+            ' Closes the reader before the connection it reads from.
+            Rs.Close()
+            conBBDD.cerrarConexion()
+        End Try
         Return obragenerica
     End Function
 
