@@ -112,9 +112,9 @@ Partial Public Class Rendimientos
             sender.ForeColor = SystemColors.ControlText
             comp_btn_empleado = 1
             comp_btn_seleccionado = 1
-            cnslt_filtro = "id_empleado"
-            cnslt_filtro2 = "nombre_completo"
-            cnslt_filtro3 = " empleados as e on e.cod_empleado "
+            cnslt_comparar = "id_empleado"
+            cnslt_comparar2 = "e.nombre_completo as empleado"
+            cnslt_comparar3 = " empleados as e on e.cod_empleado "
         End If
         dt1 = New DataTable
         dt1.Columns.Clear()
@@ -405,7 +405,7 @@ LEFT JOIN gstpr_prod_not as n on n.id_supervisor=e.id_supervisor "
         'seleccion de ot consulta
         If ot_consulta = 0 Then
             Dim lista As String = listar_registros_unicos(ConsultaEconomica, 0)
-            v = " AND p.id_not IN (" & lista & ") "
+            v = " AND p.id_not IN (" & If(lista, "NULL") & ") "
         End If
 
         Dim conex As New Conexion
@@ -440,6 +440,7 @@ GROUP BY z.codigo HAVING hr>0 or hcl>0"
         ' queries the database.
         If ver_sql = 0 Then
             texto_sql_consulta_seleccionada = consDatos
+            conex.cerrarConexion()
             Return Nothing
         ElseIf ver_sql = 1 Then
             Dim consulta As New MySqlDataAdapter(consDatos, conex.conexion)
@@ -485,7 +486,7 @@ GROUP BY z.codigo HAVING hr>0 or hcl>0"
         'seleccion de ot consulta
         If ot_consulta = 0 Then
             Dim lista As String = listar_registros_unicos(ConsultaEconomica, 0)
-            v = " AND n.id_not IN (" & lista & ") "
+            v = " AND n.id_not IN (" & If(lista, "NULL") & ") "
         End If
 
         Dim conex As New Conexion
@@ -519,6 +520,7 @@ WHERE p.fecha_elimina is null and n.id_asunto= " & id_asunto_ & periodo & v & " 
 
         If ver_sql = 0 Then
             texto_sql_datos_ot_intervenida = consDatos
+            conex.cerrarConexion()
             Return Nothing
         ElseIf ver_sql = 1 Then
 
@@ -602,19 +604,19 @@ WHERE p.fecha_elimina is null and n.id_asunto= " & id_asunto_ & periodo & v & " 
         If conex.isOpen = False Then
             conex.abrirConexion()
         End If
-        ' Each COUNT(DISTINCT if(cond, fecha, 0)) folds every non-matching row into a single 0
-        ' value, and the trailing -1 removes that value. For example, matching rows on two dates
-        ' plus one non-matching row on a third give {d1, d2, 0}, which counts 3, minus 1 = 2 days.
+        ' Each COUNT(DISTINCT if(cond, fecha, NULL)) turns every non-matching row into NULL, which
+        ' COUNT ignores. For example, matching rows on two dates plus one non-matching row on a
+        ' third give {d1, d2, NULL}, which counts 2 days.
         consDatos = "
 SELECT
 COUNT(DISTINCT z.fecha) as dias_trabajados,
-COUNT(DISTINCT if(z.id_tipohora IN (1, 2, 4, 5, 6, 9, 17) and (WEEKDAY(z.fecha) + 1) <= 5, z.fecha, 0))-1 AS dias_normales,
-COUNT(DISTINCT if(z.id_tipohora IN (2, 4) and (WEEKDAY(z.fecha) + 1) <= 5, z.fecha, 0)) -1 AS dias_con_extras,
-COUNT(DISTINCT if(z.Nocturno = 1, z.fecha, 0)) -1 as dias_nocturno,
-COUNT(DISTINCT if(z.festiva = 1 or (WEEKDAY(z.fecha) + 1) >= 6, z.fecha, 0)) -1 AS dias_festiva,
-COUNT(DISTINCT if(z.id_tipohora = 7, z.fecha, 0)) -1 AS dias_IT,
-COUNT(DISTINCT if(z.id_tipohora = 9, z.fecha, 0)) -1 AS dias_DC,
-COUNT(DISTINCT if(z.id_tipohora IN(8, 14, 15), z.fecha, 0)) -1 AS dias_V
+COUNT(DISTINCT if(z.id_tipohora IN (1, 2, 4, 5, 6, 9, 17) and (WEEKDAY(z.fecha) + 1) <= 5, z.fecha, NULL)) AS dias_normales,
+COUNT(DISTINCT if(z.id_tipohora IN (2, 4) and (WEEKDAY(z.fecha) + 1) <= 5, z.fecha, NULL)) AS dias_con_extras,
+COUNT(DISTINCT if(z.Nocturno = 1, z.fecha, NULL)) as dias_nocturno,
+COUNT(DISTINCT if(z.festiva = 1 or (WEEKDAY(z.fecha) + 1) >= 6, z.fecha, NULL)) AS dias_festiva,
+COUNT(DISTINCT if(z.id_tipohora = 7, z.fecha, NULL)) AS dias_IT,
+COUNT(DISTINCT if(z.id_tipohora = 9, z.fecha, NULL)) AS dias_DC,
+COUNT(DISTINCT if(z.id_tipohora IN(8, 14, 15), z.fecha, NULL)) AS dias_V
 FROM
 (SELECT
 p.fecha,
@@ -731,7 +733,7 @@ WHERE p.fecha_elimina is NULL and p.id_asunto = @id_asunto and " & vfiltro & per
             ElseIf c.HasChildren Then
                 For Each cc As Control In c.Controls
                     If IsNothing(rc) Then
-                        rc = BuscaControl(Nombre, cc)
+                        rc = If(cc.Name = Nombre, cc, BuscaControl(Nombre, cc))
                     End If
                 Next
             End If
@@ -834,7 +836,7 @@ WHERE p.fecha_elimina is NULL and p.id_asunto = @id_asunto and " & vfiltro & per
         End If
         Dim periodo As String = ""
         If rdto_btn_periodo = 1 Then periodo = " AND p.fecha >= @f_inicio AND p.fecha <= @f_fin"
-        If ot_consulta = 0 Then v = " AND p.id_not IN (" & listar_registros_unicos(ConsultaEconomica, 0) & ") "
+        If ot_consulta = 0 Then v = " AND p.id_not IN (" & If(listar_registros_unicos(ConsultaEconomica, 0), "NULL") & ") "
 
         Dim consDatos As String = "SELECT x.codigo,
 COUNT(*) AS ot_intervenidas,
