@@ -165,8 +165,8 @@ sum(w.certif_je)/SUM(w.horas_f) as precio_medio
 FROM(
 SELECT
 y.*,
-sum(p1." & column_horas & ") as horas_f,
-y.certificado*(sum(p1." & column_horas & ")/y.horas) as certif_je
+SUM(IF(p1.id_tipohora IN (1,2,3,4,5,6,9,16,17), p1." & column_horas & ", NULL)) as horas_f,
+y.certificado*(SUM(IF(p1.id_tipohora IN (1,2,3,4,5,6,9,16,17), p1." & column_horas & ", NULL))/y.horas) as certif_je
 " & column_secundary & "
 FROM(
 SELECT
@@ -202,11 +202,14 @@ GROUP BY y.id_not " & column_grup_by & ") as w " & group_by & order_sel
         ' Cleared before each fill so running it again replaces the rows instead of adding to
         ' them.
         table04.Clear()
-        MyAdapter.Fill(table04)
+        Try
+            MyAdapter.Fill(table04)
+        Finally
+            con.cerrarConexion()
+        End Try
         bSource.DataSource = table04
 
         DataGridView4.DataSource = bSource
-        con.cerrarConexion()
         If table04.Rows.Count = 0 Then
             MsgBox("No hay datos que mostrar")
         Else
@@ -235,7 +238,7 @@ GROUP BY y.id_not " & column_grup_by & ") as w " & group_by & order_sel
             TextBox51.Text = Format(Decimal.Parse(tot1), "N") & " €"
             TextBox52.Text = Format(Decimal.Parse(tot2), "N")
             ' Weighted average, not a mean of the monthly prices: 1500 over 30 hours gives 50 €.
-            TextBox56.Text = Format(Decimal.Parse(tot1 / tot2), "N") & " €"
+            TextBox56.Text = If(tot2 <> 0, Format(Decimal.Parse(tot1 / tot2), "N") & " €", "")
         End If
 
 
