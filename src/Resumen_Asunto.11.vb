@@ -152,12 +152,18 @@ GROUP BY x.id_not) as y " & labor_0 & " GROUP BY y.id_not) as z " & subasuntos
 
         ' The table is cleared before Fill so rows from the previous run do not pile up.
         tabla05.Clear()
-        da3.Fill(tabla05)
-        c.cerrarConexion()
+        Try
+            da3.Fill(tabla05)
+        Finally
+            c.cerrarConexion()
+        End Try
 
         Dim right_1 As New Integer
         right_1 = 10
         ' Earlier columns are removed so each run draws only the current rows.
+        For Each ctl As Control In Panel3.Controls.OfType(Of Control)().ToList()
+            ctl.Dispose()
+        Next
         Panel3.Controls.Clear()
         ' Each result row becomes one column 100 px wide. Columns step 110 px from x = 10, so they
         ' sit at 10, 120, 230 and so on.
@@ -280,7 +286,7 @@ GROUP BY x.id_not) as y " & labor_0 & " GROUP BY y.id_not) as z " & subasuntos
         If Not c.isOpen Then c.abrirConexion()
 
 
-        Dim id_empleado As Integer
+        Dim id_empleado As Integer = CInt(ComboBox1.SelectedValue)
 
         Dim consulta3 As String = "SELECT
 z.PERIODO,
@@ -322,8 +328,11 @@ GROUP BY z.id_supervisor ORDER BY z._AÑO, z._MES"
 
         ' The table is cleared before Fill so earlier rows are not kept.
         tabla04.Clear()
-        da3.Fill(tabla04)
-        c.cerrarConexion()
+        Try
+            da3.Fill(tabla04)
+        Finally
+            c.cerrarConexion()
+        End Try
         Chart1.DataSource = tabla04
 
         Chart1.Series(0).Points.Clear()
