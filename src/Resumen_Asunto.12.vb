@@ -7,15 +7,20 @@ Partial Public Class Resumen_Asunto
         Dim c As New Conexion
         Dim cn As MySqlDataReader
         Dim consulta_string As String
+        If Not IsNumeric(TextBox13.Text) Then
+            MsgBox("Número de meses no válido")
+            Exit Sub
+        End If
         Dim numero_meses As Integer = Int(TextBox13.Text)
 
         If c.isOpen = False Then
             c.abrirConexion()
         End If
+        Try
 
         consulta_string = "SELECT
 SUM( z.cantidad * z.precio_unitario ) AS importe,
-SUM( z.cantidad * z.precio_unitario )/ " & Int(TextBox14.Text.Replace(".", ",")) & " AS Hcl
+SUM( z.cantidad * z.precio_unitario )/ " & Decimal.Parse(TextBox14.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture).ToString(System.Globalization.CultureInfo.InvariantCulture) & " AS Hcl
 FROM
 (SELECT
 p.cantidad,
@@ -25,7 +30,7 @@ WHERE p.id_asunto= " & id_asunto_ & ") AS z"
         cn = c.consulta(consulta_string)
 
         Dim importe, hcl As Decimal
-        Dim fecha_inicio, fecha_fin As Date
+        Dim fecha_inicio As Date = Now.Date, fecha_fin As Date = Now.Date
 
         ' The aggregate has no GROUP BY, so it returns exactly one row. With no price lines,
         ' importe and Hcl come back NULL and are read as 0.
@@ -222,6 +227,10 @@ GROUP BY PERIODO) as z GROUP BY _AÑO, _MES ORDER BY _AÑO, _MES) as y GROUP BY 
         Chart7.Series("TT_no_certif").XValueMember = "PERIODO"
         Chart7.Series("TT_no_certif").YValueMembers = "TT_no_certif"
 
+        Finally
+            If cn IsNot Nothing AndAlso Not cn.IsClosed Then cn.Close()
+            If c.isOpen Then c.cerrarConexion()
+        End Try
     End Sub
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         consulta_evolucion_mensual()
@@ -375,7 +384,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         Chart9.Series("hr").YAxisType = DataVisualization.Charting.AxisType.Secondary
         ' Labels every period.
         Chart9.ChartAreas(0).AxisX.Interval = 1
-        Chart9.ChartAreas(0).AxisX.Enabled = True
+        Chart9.ChartAreas(0).AxisX.Enabled = DataVisualization.Charting.AxisEnabled.True
         Chart9.ChartAreas(0).AxisY.Enabled = DataVisualization.Charting.AxisEnabled.Auto
 
         Chart9.Series("hcl").ChartType = DataVisualization.Charting.SeriesChartType.Line
@@ -414,6 +423,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         Dim columnsIndex As Integer = e.ColumnIndex
 
         ' Column 0 is PERIODO, the period the running totals below stop at.
+        If rowIndex < 0 Then Exit Sub
         TextBox23.Text = DataGridView6(0, rowIndex).Value
         Dim total_cc As Decimal = 0
         Dim total_pa As Decimal = 0
@@ -426,11 +436,11 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         ' period. Clicking row 2 adds rows 0, 1 and 2. Indexes 2 to 6 follow the SELECT column
         ' order, so reordering the query changes what is summed here.
         While i <= rowIndex
-            total_cc += Decimal.Parse(DataGridView6(2, i).Value)
+            total_cc += Decimal.Parse(If(IsDBNull(DataGridView6(2, i).Value), 0, DataGridView6(2, i).Value))
             total_pa += Decimal.Parse(DataGridView6(3, i).Value)
             total_a += Decimal.Parse(DataGridView6(4, i).Value)
-            total_hcl += Decimal.Parse(DataGridView6(5, i).Value)
-            total_hr += Decimal.Parse(DataGridView6(6, i).Value)
+            total_hcl += Decimal.Parse(If(IsDBNull(DataGridView6(5, i).Value), 0, DataGridView6(5, i).Value))
+            total_hr += Decimal.Parse(If(IsDBNull(DataGridView6(6, i).Value), 0, DataGridView6(6, i).Value))
             i = i + 1
         End While
 
