@@ -91,12 +91,15 @@ WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIO
         Dim commandBuilder As MySqlCommandBuilder = New MySqlCommandBuilder(adaptador)
         Dim table As DataTable = New DataTable()
         table.Locale = CultureInfo.InvariantCulture
-        adaptador.Fill(table)
-        source.DataSource = table
-        DataGridView9.DataSource = source
         ' The adapter uses its own connection built from the connection string, and Fill opens and
         ' closes that connection itself.
-        c.cerrarConexion()
+        Try
+            adaptador.Fill(table)
+        Finally
+            c.cerrarConexion()
+        End Try
+        source.DataSource = table
+        DataGridView9.DataSource = source
         ' The grid is bound before this check, so an empty result clears it, while the total boxes
         ' keep their earlier values.
         If table.Rows.Count = 0 Then
@@ -205,10 +208,13 @@ WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIO
         Dim commandBuilder As MySqlCommandBuilder = New MySqlCommandBuilder(adaptador)
         Dim table As DataTable = New DataTable()
         table.Locale = CultureInfo.InvariantCulture
-        adaptador.Fill(table)
+        Try
+            adaptador.Fill(table)
+        Finally
+            c.cerrarConexion()
+        End Try
         source.DataSource = table
         DataGridView9.DataSource = source
-        c.cerrarConexion()
         If table.Rows.Count = 0 Then
             MsgBox("No hay datos que mostrar")
             Exit Sub
