@@ -280,10 +280,10 @@ ORDER BY " & periodo_gb
             TextBox60.Text = Format(Decimal.Parse(total_horas_imrpoduct), "N")
             ' This is amount over hours, given what the variables hold. For example, 1100 over 40
             ' h shows 27.50 €/h.
-            TextBox61.Text = Format(Decimal.Parse(total_horas / Total_import_certificado), "N") & " €/h"
+            TextBox61.Text = Format(Decimal.Parse(If(Total_import_certificado = 0, 0, total_horas / Total_import_certificado)), "N") & " €/h"
             ' This is unproductive hours over total hours. It is multiplied by 100 because "N",
             ' unlike the grid's "P", does not scale.
-            TextBox62.Text = Format(Decimal.Parse(total_horas_imrpoduct / Total_import_certificado) * 100, "N") & " %"
+            TextBox62.Text = Format(Decimal.Parse(If(Total_import_certificado = 0, 0, total_horas_imrpoduct / Total_import_certificado)) * 100, "N") & " %"
 
             Chart11.DataSource = table09
             Chart11.Series.Clear()
