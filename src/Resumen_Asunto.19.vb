@@ -65,18 +65,18 @@ Partial Public Class Resumen_Asunto
 
         TextBox8.Text = Format(Decimal.Parse(facturado_imp), "N") & " €"
         ' These ratios need nonzero totals. If total_lab_dia, total_lab or total_horas sums to
-        ' zero, Decimal.Divide throws, and the boxes further down and Button11 are left untouched.
+        ' zero, the boxes that divide by it are left empty.
         ' Example: 12000 billed over 40 working days shows 300.00 €.
-        TextBox9.Text = Format(Decimal.Divide(Decimal.Parse(facturado_imp), Decimal.Parse(total_lab_dia)), "N") & " €"
-        TextBox10.Text = Format(Decimal.Divide(Decimal.Parse(facturado_imp), Decimal.Parse(total_lab)), "N") & " €"
+        TextBox9.Text = If(total_lab_dia = 0, "", Format(Decimal.Divide(Decimal.Parse(facturado_imp), Decimal.Parse(total_lab_dia)), "N") & " €")
+        TextBox10.Text = If(total_lab = 0, "", Format(Decimal.Divide(Decimal.Parse(facturado_imp), Decimal.Parse(total_lab)), "N") & " €")
 
         TextBox17.Text = Format(Decimal.Parse(precioFacMedio_hr_fac), "N") & " €"
-        TextBox18.Text = Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_lab_dia)), "N") & " €"
-        TextBox19.Text = Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_lab)), "N") & " €"
+        TextBox18.Text = If(total_lab_dia = 0, "", Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_lab_dia)), "N") & " €")
+        TextBox19.Text = If(total_lab = 0, "", Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_lab)), "N") & " €")
 
-        TextBox77.Text = Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_horas)), "N") & " €"
+        TextBox77.Text = If(total_horas = 0, "", Format(Decimal.Divide(Decimal.Parse(precioFacMedio_hr_fac), Decimal.Parse(total_horas)), "N") & " €")
 
-        ' This line is reached only when every division above succeeded.
+        ' This line is reached once all the boxes above are filled.
         Button11.Enabled = True
 
     End Sub
@@ -227,10 +227,12 @@ Partial Public Class Resumen_Asunto
         ' one on clears the other two and resets their buttons' colors. Turning it off only
         ' restores this button's color. The grids were already emptied above, so the screen stays
         ' blank.
-        If fijar_empleado = 0 Then
+        If fijar_empleado = 0 OrElse Button48.BackColor = Color.BlueViolet Then
             sender.BackColor = Color.BlueViolet
             sender.ForeColor = Color.White
             fijar_empleado = 1
+            Button48.BackColor = Color.Transparent
+            Button48.ForeColor = SystemColors.ControlText
 
             fijar_subasunto = 0
             Button31.BackColor = Color.Transparent
@@ -388,6 +390,8 @@ Partial Public Class Resumen_Asunto
             fijar_empleado = 0
             Button30.BackColor = Color.Transparent
             Button30.ForeColor = SystemColors.ControlText
+            Button48.BackColor = Color.Transparent
+            Button48.ForeColor = SystemColors.ControlText
 
 
             fijar_ot = 0
