@@ -268,7 +268,7 @@ Partial Public Class Resumen_Asunto
             sumatotal_desc_comp_acum_JR = Format(Decimal.Parse(Decimal.Parse(TextBox250.Text) + Decimal.Parse(TextBox252.Text) + Decimal.Parse(TextBox247.Text) + Decimal.Parse(TextBox249.Text) + Decimal.Parse(TextBox243.Text) + Decimal.Parse(TextBox244.Text) + Decimal.Parse(TextBox253.Text) + Decimal.Parse(TextBox251.Text) + Decimal.Parse(TextBox245.Text)), "N")
             ' This overwrites the box-based sum on the line above, so the total kept is the six
             ' columns of the row. The three zero boxes never count toward it.
-            sumatotal_desc_comp_acum_JR = Format(Decimal.Parse((fila("HE")) + fila("HN_nocturnas") + fila("HE_festivas") + fila("HERT") + fila("HRT_nocturnas") + fila("HERT_festivas")), "N")
+            sumatotal_desc_comp_acum_JR = Format(Decimal.Parse(IIf(IsDBNull(fila("HE")), 0, fila("HE")) + IIf(IsDBNull(fila("HN_nocturnas")), 0, fila("HN_nocturnas")) + IIf(IsDBNull(fila("HE_festivas")), 0, fila("HE_festivas")) + IIf(IsDBNull(fila("HERT")), 0, fila("HERT")) + IIf(IsDBNull(fila("HRT_nocturnas")), 0, fila("HRT_nocturnas")) + IIf(IsDBNull(fila("HERT_festivas")), 0, fila("HERT_festivas"))), "N")
         Next
         Dim dias_retraso_JR As Decimal
 
@@ -285,8 +285,8 @@ Partial Public Class Resumen_Asunto
         TextBox206.Text = Format(Decimal.Parse(Decimal.Parse(TextBox203.Text) + Decimal.Parse(TextBox204.Text)), "N")
         ' The percentage is taken over direct-labour hours only, not direct plus indirect. For
         ' example, 4 over 40 gives 10.00 %.
-        TextBox257.Text = Format(Decimal.Parse(Decimal.Parse(TextBox186.Text) * 100 / Decimal.Parse(TextBox187.Text)), "N") + " %"
-        TextBox256.Text = Format(Decimal.Parse(Decimal.Parse(TextBox216.Text) * 100 / Decimal.Parse(TextBox189.Text)), "N") + " %"
+        TextBox257.Text = Format(If(Decimal.Parse(TextBox187.Text) = 0, 0D, Decimal.Parse(Decimal.Parse(TextBox186.Text) * 100 / Decimal.Parse(TextBox187.Text))), "N") + " %"
+        TextBox256.Text = Format(If(Decimal.Parse(TextBox189.Text) = 0, 0D, Decimal.Parse(Decimal.Parse(TextBox216.Text) * 100 / Decimal.Parse(TextBox189.Text))), "N") + " %"
 
         If CheckBox6.Checked = True Then
             'genera informe en Excel
