@@ -203,6 +203,10 @@ Partial Public Class Resumen_Asunto
             fecha_estacion = fecha.Replace("/", "-")
         Next
 
+        If InformeDiarioNot.Rows.Count = 0 Then
+            Exit Function
+        End If
+
         '-----si no existen las carpetas las creamos
         Dim informe_html As String = My.Resources.informe_tarragona.Trim
 
@@ -253,37 +257,42 @@ Partial Public Class Resumen_Asunto
 
         'translada todo el informe a word
         Dim app_word As Word._Application = New Word.Application
-        Dim doc_word = app_word.Documents
-        ' The third argument is ReadOnly = False, so the document can be saved under new names.
-        Dim documento_word As Word._Document = doc_word.Open(ruta_html, , False)
+        Dim documento_word As Word._Document = Nothing
+        Try
+            Dim doc_word = app_word.Documents
+            ' The third argument is ReadOnly = False, so the document can be saved under new names.
+            documento_word = doc_word.Open(ruta_html, , False)
 
-        'SAVEAs word
-        documento_word.SaveAs2(ruta_docx)
+            'SAVEAs word
+            documento_word.SaveAs2(ruta_docx)
 
-        '----borramos el html y la carpeta de archivos (la carpeta solo la crea Word para Windows)
-        If System.IO.Directory.Exists(datos_not_pdf) Then System.IO.Directory.Delete(datos_not_pdf, True)
-        ' After SaveAs2 the open document is bound to ruta_docx, so the source HTML can be deleted
-        ' while Word still holds the document.
-        System.IO.File.Delete(ruta_html)
+            '----borramos el html y la carpeta de archivos (la carpeta solo la crea Word para Windows)
+            If System.IO.Directory.Exists(datos_not_pdf) Then System.IO.Directory.Delete(datos_not_pdf, True)
+            ' After SaveAs2 the open document is bound to ruta_docx, so the source HTML can be deleted
+            ' while Word still holds the document.
+            System.IO.File.Delete(ruta_html)
 
-        'insertamos el logo en la cabecera
-        My.Resources.Solvirel_solo.Save(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Solvirel-solo.png", System.Drawing.Imaging.ImageFormat.Png)
-        documento_word.Sections(1).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Shapes.AddPicture(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Solvirel-solo.png", False, True, 0, 0, 100, 50)
-        ' Margins are in points: 60 is about 2.1 cm.
-        documento_word.Sections(1).PageSetup.LeftMargin = 60
+            'insertamos el logo en la cabecera
+            My.Resources.Solvirel_solo.Save(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Solvirel-solo.png", System.Drawing.Imaging.ImageFormat.Png)
+            documento_word.Sections(1).Headers(Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Shapes.AddPicture(My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\Solvirel-solo.png", False, True, 0, 0, 100, 50)
+            ' Margins are in points: 60 is about 2.1 cm.
+            documento_word.Sections(1).PageSetup.LeftMargin = 60
 
-        ' The document is saved again so the header logo and margin are kept in the .doc.
-        documento_word.SaveAs2(ruta_docx)
+            ' The document is saved again so the header logo and margin are kept in the .doc.
+            documento_word.SaveAs2(ruta_docx)
 
-        'SAVE as pdf
-        documento_word.ExportAsFixedFormat(ruta_pdf, 17, , 1, 0, 0, 0, 0, True, True, 0, True, True, False)
+            'SAVE as pdf
+            documento_word.ExportAsFixedFormat(ruta_pdf, 17, , 1, 0, 0, 0, 0, True, True, 0, True, True, False)
 
 
-        'Cerramos la hoja de word
-        documento_word.Close()
-        ' Each call starts its own Word instance. An exception before this point leaves that
-        ' process running, because there is no Try/Finally around the Word work.
-        app_word.Quit()
+        Finally
+            'Cerramos la hoja de word
+            If documento_word IsNot Nothing Then
+                documento_word.Close(False)
+            End If
+            ' Each call starts its own Word instance. It is quit here even if the Word work fails.
+            app_word.Quit()
+        End Try
     End Function
 
     Private Sub Button68_Click(sender As Object, e As EventArgs) Handles Button68.Click

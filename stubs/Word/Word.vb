@@ -133,7 +133,7 @@ Namespace Global.Microsoft.Office.Interop.Word
         End Sub
 
         ''' <summary>Closes the document without saving.</summary>
-        Public Sub Close()
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
             _owner.Forget(Me)
         End Sub
 
