@@ -66,6 +66,10 @@ Partial Public Class Resumen_Asunto
 
     End Sub
     Private Sub BackgroundWorker_cargarDatos_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker_cargarDatos.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show(e.Error.Message)
+            Exit Sub
+        End If
         ' Setting DataSource changes the selection, so the handler is detached to keep it from
         ' firing during binding and reattached afterwards.
         RemoveHandler ComboBox2.SelectedIndexChanged, AddressOf ComboBox2_SelectedIndexChanged
