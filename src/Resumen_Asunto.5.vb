@@ -96,12 +96,13 @@ WHERE c.fecha_eliminacion IS NULL AND c.asunto= " & id_asunto_ & ")"
         ' The adapter builds its own connection from conectionString. It does not use the
         ' connection opened here.
         If Not clases_conexion.isOpen() Then clases_conexion.abrirConexion()
+        Try
 
-        ' Each level sums one detail table and groups by id_not before the next join. If the joins
-        ' were all at one level, each line would be multiplied by the others. For example, 3
-        ' ejecutado lines and 2 certificado lines would give 6 joined rows, so each amount would
-        ' be counted twice or three times.
-        Dim sql As String = "SELECT
+            ' Each level sums one detail table and groups by id_not before the next join. If the joins
+            ' were all at one level, each line would be multiplied by the others. For example, 3
+            ' ejecutado lines and 2 certificado lines would give 6 joined rows, so each amount would
+            ' be counted twice or three times.
+            Dim sql As String = "SELECT
 r.*,
 SUM(c1.cantidad*p1.precio_unitario) AS certificado
 FROM
@@ -141,24 +142,26 @@ GROUP BY r.id_not
 ORDER BY dias_sin_actividad DESC"
 
 
-        Dim source2 As String = clases_conexion.conectionString 'Devuelve la cadena de conexión
-        Dim dataadapter = New MySqlDataAdapter()
-        Dim bsource = New BindingSource()
+            Dim source2 As String = clases_conexion.conectionString 'Devuelve la cadena de conexión
+            Dim dataadapter = New MySqlDataAdapter()
+            Dim bsource = New BindingSource()
 
-        dataadapter = New MySqlDataAdapter(sql, source2)
-        Dim commandbuilder = New MySqlCommandBuilder(dataadapter)
-        ' Clear removes rows but keeps columns. Once descripcion, tag and estado_ot have been
-        ' loaded, they stay in the table as empty columns on later fills without description. The
-        ' table is refilled in place, not replaced, so any holder of this reference sees the
-        ' latest result. It must already exist before consulta runs.
-        table_desglose_ot.Clear()
-        table_desglose_ot.Locale = Globalization.CultureInfo.InvariantCulture
-        dataadapter.Fill(table_desglose_ot)
-        bsource.DataSource = table_desglose_ot
-        DataGridView1.DataSource = bsource
+            dataadapter = New MySqlDataAdapter(sql, source2)
+            Dim commandbuilder = New MySqlCommandBuilder(dataadapter)
+            ' Clear removes rows but keeps columns. Once descripcion, tag and estado_ot have been
+            ' loaded, they stay in the table as empty columns on later fills without description. The
+            ' table is refilled in place, not replaced, so any holder of this reference sees the
+            ' latest result. It must already exist before consulta runs.
+            table_desglose_ot.Clear()
+            table_desglose_ot.Locale = Globalization.CultureInfo.InvariantCulture
+            dataadapter.Fill(table_desglose_ot)
+            bsource.DataSource = table_desglose_ot
+            DataGridView1.DataSource = bsource
 
-        'se cierra la conexión con la BBDD
-        clases_conexion.cerrarConexion()
+        Finally
+            'se cierra la conexión con la BBDD
+            clases_conexion.cerrarConexion()
+        End Try
 
         'FORMATO CELDAS
         'DIA DE ULTIMO ACTIVADAD = CUANDO SE ACTUALIZO DE ULTIMO LA LINEA REFERENTE
@@ -271,8 +274,9 @@ ORDER BY dias_sin_actividad DESC"
         Dim clases_conexion As Conexion = New Conexion()
 
         If Not clases_conexion.isOpen() Then clases_conexion.abrirConexion()
+        Try
 
-        Dim sql As String = "SELECT
+            Dim sql As String = "SELECT
 r.*,
 SUM(c1.cantidad*p1.precio_unitario) AS certificado
 FROM
@@ -310,22 +314,24 @@ LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea
 GROUP BY r.id_not
 ORDER BY dias_sin_actividad DESC"
 
-        Dim source2 As String = clases_conexion.conectionString
-        Dim dataadapter = New MySqlDataAdapter()
-        Dim bsource = New BindingSource()
+            Dim source2 As String = clases_conexion.conectionString
+            Dim dataadapter = New MySqlDataAdapter()
+            Dim bsource = New BindingSource()
 
-        dataadapter = New MySqlDataAdapter(sql, source2)
-        Dim commandbuilder = New MySqlCommandBuilder(dataadapter)
-        ' This uses a local table, so table_desglose_ot keeps the last result from consulta.
-        Dim table As New DataTable
-        'ESTA linea sirve para solucionar el problema de al introducir coma en vez de punto
-        table.Locale = Globalization.CultureInfo.InvariantCulture
-        dataadapter.Fill(table)
-        bsource.DataSource = table
-        DataGridView1.DataSource = bsource
+            dataadapter = New MySqlDataAdapter(sql, source2)
+            Dim commandbuilder = New MySqlCommandBuilder(dataadapter)
+            ' This uses a local table, so table_desglose_ot keeps the last result from consulta.
+            Dim table As New DataTable
+            'ESTA linea sirve para solucionar el problema de al introducir coma en vez de punto
+            table.Locale = Globalization.CultureInfo.InvariantCulture
+            dataadapter.Fill(table)
+            bsource.DataSource = table
+            DataGridView1.DataSource = bsource
 
-        'se cierra la conexión con la BBDD
-        clases_conexion.cerrarConexion()
+        Finally
+            'se cierra la conexión con la BBDD
+            clases_conexion.cerrarConexion()
+        End Try
 
         'DIA DE ULTIMO ACTIVADAD = CUANDO SE ACTUALIZO DE ULTIMO LA LINEA REFERENTE
         'NUMERO DE DIAS SIN ACTIVIDAD = FECHA ACTUAL - DIA DE ULTIMO ACTIVIDAD
