@@ -25,9 +25,13 @@ Partial Public Class Resumen_Asunto
         bs.DataSource = todosInfProduccion
         DataGridView2.DataSource = bs
 
-        ' When there are no rows, only the message appears. The total boxes, TextBox5 and Button11
-        ' keep whatever state they had before.
+        ' When there are no rows, the total boxes and TextBox5 are emptied, Button11 is disabled
+        ' and the message appears.
         If todosInfProduccion.Rows.Count = 0 Then
+            For Each tb As Control In New Control() {TextBox5, TextBox105, TextBox6, TextBox7, TextBox92, TextBox8, TextBox9, TextBox10, TextBox17, TextBox18, TextBox19, TextBox77, TextBox280, TextBox281}
+                tb.Text = ""
+            Next
+            Button11.Enabled = False
             MsgBox("No hay datos que mostrar")
         Else
             DataGridView2.Columns("id_not").Visible = False
@@ -154,20 +158,19 @@ Partial Public Class Resumen_Asunto
             TextBox92.Text = Format(Decimal.Parse(suma_horas_MO_IP), "N")
             TextBox8.Text = Format(Decimal.Parse(suma_importe_H_HR), "N") + " €"
             ' Average executed price per hr hour. For example, 1200 executed over 40 hours gives
-            ' 30.00 €. Decimal division throws when the hour total is zero, so a range with rows
-            ' but no hr hours fails here.
-            TextBox9.Text = Format(Decimal.Parse(suma_importe_H_HR) / Decimal.Parse(suma_horas_HR), "N") + " €"
-            TextBox10.Text = Format(Decimal.Parse(suma_importe_H_HR) / Decimal.Parse(suma_horas_HCL), "N") + " €"
+            ' 30.00 €. When the hour total is zero the box is left empty.
+            TextBox9.Text = If(suma_horas_HR = 0, "", Format(Decimal.Parse(suma_importe_H_HR) / Decimal.Parse(suma_horas_HR), "N") + " €")
+            TextBox10.Text = If(suma_horas_HCL = 0, "", Format(Decimal.Parse(suma_importe_H_HR) / Decimal.Parse(suma_horas_HCL), "N") + " €")
 
             ' Despite its name, suma_horas_HR_certif holds the summed certificado amount, not
             ' hours, which is why it is shown with a euro sign.
             TextBox17.Text = Format(Decimal.Parse(suma_horas_HR_certif), "N") + " €"
-            TextBox18.Text = Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_HR), "N") + " €"
-            TextBox19.Text = Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_HCL), "N") + " €"
+            TextBox18.Text = If(suma_horas_HR = 0, "", Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_HR), "N") + " €")
+            TextBox19.Text = If(suma_horas_HCL = 0, "", Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_HCL), "N") + " €")
 
-            ' Certified amount divided by the hr_directos_solvirel hours. It also throws when
+            ' Certified amount divided by the hr_directos_solvirel hours. It is left empty when
             ' those hours total zero.
-            TextBox77.Text = Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_MO_IP), "N") + " €"
+            TextBox77.Text = If(suma_horas_MO_IP = 0, "", Format(Decimal.Parse(suma_horas_HR_certif) / Decimal.Parse(suma_horas_MO_IP), "N") + " €")
 
             TextBox280.Text = Format(Decimal.Parse(suma_precio_mod_ejec), "N") + " €"
             TextBox281.Text = Format(Decimal.Parse(suma_precio_sub_contr_ejec), "N") + " €"
