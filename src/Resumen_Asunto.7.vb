@@ -145,16 +145,16 @@ Partial Public Class Resumen_Asunto
         TextBox92.Text = Format(Decimal.Parse(precio), "N")
         TextBox8.Text = Format(Decimal.Parse(ejecucion_hr), "N") + " €"
         ' This ratio is executed amount per hour, e.g. 1200 over 40 gives 30.00 €. When the summed
-        ' hours are 0, Decimal division throws DivideByZeroException. The same applies to certif
+        ' hours are 0, the box is left empty. The same applies to certif
         ' and precio below.
-        TextBox9.Text = Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(hr), "N") + " €"
-        TextBox10.Text = Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(certif), "N") + " €"
+        TextBox9.Text = If(hr = 0, "", Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(hr), "N") + " €")
+        TextBox10.Text = If(certif = 0, "", Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(certif), "N") + " €")
         'certificacion
 
         TextBox17.Text = Format(Decimal.Parse(certif_hr), "N") + " €"
-        TextBox18.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(hr), "N") + " €"
-        TextBox19.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(certif), "N") + " €"
-        TextBox77.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(precio), "N") + " €"
+        TextBox18.Text = If(hr = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(hr), "N") + " €")
+        TextBox19.Text = If(certif = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(certif), "N") + " €")
+        TextBox77.Text = If(precio = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(precio), "N") + " €")
         ' Enabled only after a non-empty load has filled every total.
         Button11.Enabled = True
     End Sub
