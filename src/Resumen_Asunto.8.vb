@@ -26,12 +26,19 @@ WHERE c.fecha_eliminacion IS NULL AND c.asunto= @id_asunto)"
         End If
 
         ' Rows from a previous run are cleared so the new rows don't stack on the old ones.
+        Dim filas_previas(Panel2.Controls.Count - 1) As Control
+        Panel2.Controls.CopyTo(filas_previas, 0)
         Panel2.Controls.Clear()
+        For Each c1 As Control In filas_previas
+            c1.Dispose()
+        Next
 
         'Eliminamos los label de la pestana facturado para que no se superpongan
-        For Each c2 As Control In TabPage3.Controls
-            If TypeOf c2 Is Label Then
-                Me.Controls.Remove(c2)
+        For i As Integer = TabPage3.Controls.Count - 1 To 0 Step -1
+            Dim c2 As Control = TabPage3.Controls(i)
+            If TypeOf c2 Is Label AndAlso c2 IsNot Label4 Then
+                TabPage3.Controls.Remove(c2)
+                c2.Dispose()
             End If
         Next
 
@@ -173,7 +180,7 @@ MONTH(n.fecha) AS _MES,
 CONCAT(YEAR(n.fecha), '-', MONTH(n.fecha)) as PERIODO,
 COUNT(n.id_not) AS total_ot,
 n.id_not,
-c1.cantidad,
+SUM(c1.cantidad) AS cantidad,
 p1.precio_unitario
 FROM
 gstpr_prod_not AS n
@@ -346,7 +353,7 @@ MONTH(n.fecha) AS _MES,
 CONCAT(YEAR(n.fecha), '-', MONTH(n.fecha)) as PERIODO,
 COUNT(n.id_not) AS total_ot,
 n.id_not,
-c1.cantidad,
+SUM(c1.cantidad) AS cantidad,
 p1.precio_unitario,
 ta.id_tipo_actividad_cliente AS t_act
 FROM
