@@ -57,8 +57,8 @@ Partial Public Class Resumen_Asunto
 		n.fecha,
 		n.fecha_fin,
 		n.certificacion,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ), r." + t_hrmo + ", 0 )) AS HN_directos,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ), r." + t_hrmo + ", 0 )) AS HN_indirectos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + t_hrmo + ", 0 )) AS HN_directos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + t_hrmo + ", 0 )) AS HN_indirectos,
 		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + t_hrmo + ", 0 )) AS HE_directos, 
 		sum( r." + t_hrmo + " ) AS hr_reten 
 		FROM gstpr_prod_produccion AS p1 
@@ -86,9 +86,19 @@ Partial Public Class Resumen_Asunto
         DataGridView3.DataSource = bindingsource
         conect.cerrarConexion()
 
-        ' On an empty result the totals boxes keep their earlier values, and the monthly query
-        ' does not run.
+        ' On an empty result the count, totals, monthly grid and monthly totals are cleared, and
+        ' the monthly query does not run.
         If table.Rows.Count = 0 Then
+            TextBox12.Text = "0"
+            TextBox29.Text = ""
+            TextBox20.Text = ""
+            TextBox21.Text = ""
+            TextBox22.Text = ""
+            DataGridView7.DataSource = Nothing
+            TextBox33.Text = ""
+            TextBox30.Text = ""
+            TextBox31.Text = ""
+            TextBox32.Text = ""
             MsgBox("No hay datos que mostrar")
             Return
         End If
@@ -144,8 +154,8 @@ Partial Public Class Resumen_Asunto
         ' sorts before "year-2".
         consulta = "SELECT
 		CONCAT(YEAR(p1.fecha), '-', MONTH(p1.fecha)) as PERIODO,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ), r." + t_hrmo + ", 0 )) AS HN_directos,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ), r." + t_hrmo + ", 0 )) AS HN_indirectos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + t_hrmo + ", 0 )) AS HN_directos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + t_hrmo + ", 0 )) AS HN_indirectos,
 		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + t_hrmo + ", 0 )) AS HE_directos, 
 		sum( r." + t_hrmo + " ) AS hr_reten 
 		FROM gstpr_prod_produccion AS p1 
