@@ -16,6 +16,9 @@ Public Module VisorPdf
 
     Public Sub MostrarEnPanel(contenedor As Control, rutaPdf As String)
         ' Cleared before the path check, so an empty or "none" path still leaves the panel blank.
+        For i As Integer = contenedor.Controls.Count - 1 To 0 Step -1
+            contenedor.Controls(i).Dispose()
+        Next
         contenedor.Controls.Clear()
         If String.IsNullOrWhiteSpace(rutaPdf) OrElse rutaPdf = "none" Then Return
         Dim lbl As New Label With {
