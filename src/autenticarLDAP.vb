@@ -18,6 +18,9 @@ Public Class autenticarLDAP
         If email.Contains("@") Then
             Dim vEmail As String() = Split(email, "@")
             Dim vDominio As String() = Split(vEmail(1), ".")
+            If vDominio.Length < 2 Then
+                Return False
+            End If
             dc = "dc=" & EscaparValorDN(vDominio(0)) & ",dc=" & EscaparValorDN(vDominio(1))
             email1 = vEmail(0)
             dominio1 = vDominio(0) & "." & vDominio(1)
@@ -36,13 +39,22 @@ Public Class autenticarLDAP
             validado = True
 
             lect = cnx.consulta("SELECT cod_empleado FROM empleados WHERE email LIKE '" & MySqlConnector.MySqlHelper.EscapeString(email1 & "@" & dominio1) & "'")
+            Dim encontrado As Boolean = False
             While lect.Read
                 id_empleado_auth = Long.Parse(lect.Item("cod_empleado"))
+                encontrado = True
             End While
             lect.Close()
             cnx.cerrarConexion()
+            If Not encontrado Then
+                validado = False
+                Return False
+            End If
         Catch e As Exception
+            validado = False
             Return False
+        Finally
+            oRoot.Dispose()
         End Try
 
         Return True
