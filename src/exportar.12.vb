@@ -107,44 +107,54 @@ Partial Public Class Exportar
         ' Each chart goes through the clipboard. It is rendered to a BMP in memory and put on the
         ' clipboard while the stream is still open, because a Bitmap read from a stream needs it
         ' open. Windows Forms clipboard access needs an STA thread, and this replaces whatever the
-        ' user had copied.
+        ' user had copied. Each bitmap but the last is disposed once pasted.
+        Dim bmp As System.Drawing.Bitmap
         Using img As New IO.MemoryStream
             Resumen_Asunto.Chart11.SaveImage(img, DataVisualization.Charting.ChartImageFormat.Bmp)
-            Windows.Forms.Clipboard.SetImage(New System.Drawing.Bitmap(img))
+            bmp = New System.Drawing.Bitmap(img)
+            Windows.Forms.Clipboard.SetImage(bmp)
         End Using
         ' PasteSpecial pastes at the active cell, so the Select decides where the picture lands.
         ' Each SetImage overwrites the previous chart, so every SetImage must stay directly paired
         ' with its paste.
         hoja.Range("L1").Select()
         hoja.PasteSpecial()
+        bmp.Dispose()
 
         Using img As New IO.MemoryStream
             Resumen_Asunto.Chart14.SaveImage(img, DataVisualization.Charting.ChartImageFormat.Bmp)
-            Windows.Forms.Clipboard.SetImage(New System.Drawing.Bitmap(img))
+            bmp = New System.Drawing.Bitmap(img)
+            Windows.Forms.Clipboard.SetImage(bmp)
         End Using
         ' The charts sit ten rows apart: L1, L11 and L21 in one column, R11 and R21 beside them.
         ' Pictures float over the cells, so any data reaching these columns stays underneath.
         hoja.Range("L11").Select()
         hoja.PasteSpecial()
+        bmp.Dispose()
 
         Using img As New IO.MemoryStream
             Resumen_Asunto.Chart12.SaveImage(img, DataVisualization.Charting.ChartImageFormat.Bmp)
-            Windows.Forms.Clipboard.SetImage(New System.Drawing.Bitmap(img))
+            bmp = New System.Drawing.Bitmap(img)
+            Windows.Forms.Clipboard.SetImage(bmp)
         End Using
         hoja.Range("L21").Select()
         hoja.PasteSpecial()
+        bmp.Dispose()
 
 
         Using img As New IO.MemoryStream
             Resumen_Asunto.Chart13.SaveImage(img, DataVisualization.Charting.ChartImageFormat.Bmp)
-            Windows.Forms.Clipboard.SetImage(New System.Drawing.Bitmap(img))
+            bmp = New System.Drawing.Bitmap(img)
+            Windows.Forms.Clipboard.SetImage(bmp)
         End Using
         hoja.Range("R11").Select()
         hoja.PasteSpecial()
+        bmp.Dispose()
 
 
         Using img As New IO.MemoryStream
             Resumen_Asunto.Chart16.SaveImage(img, DataVisualization.Charting.ChartImageFormat.Bmp)
+            ' This last picture stays on the clipboard, where Mono still reads it, so it is not disposed.
             Windows.Forms.Clipboard.SetImage(New System.Drawing.Bitmap(img))
         End Using
         hoja.Range("R21").Select()
