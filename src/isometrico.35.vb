@@ -127,6 +127,9 @@ Partial Public Class Isometrico
                         id_asignacion = lect("id_asignar_circuito")
                     End While
                     lect.Close()
+                    If cnx_.isOpen = False Then
+                        cnx_.abrirConexion()
+                    End If
                     ' Any answer other than Yes stops the loop. Circuits handled earlier keep
                     ' their changes, and the closing message is still shown.
                     If MsgBox("el circuito ya estaba asignado, desea cambiarlo", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
@@ -160,6 +163,12 @@ Partial Public Class Isometrico
 
 
         cnx_.cerrarConexion()
+        For Each Label As Label In Panel18.Controls
+            Label.BackColor = SystemColors.Control
+        Next
+        For Each Label As Label In Panel19.Controls
+            Label.BackColor = SystemColors.Control
+        Next
         ' With no assignment rows, every label in both panels goes back to the default colour.
         If tabla74.Rows.Count = 0 Then
             For Each Label As Label In Panel18.Controls
@@ -439,6 +448,7 @@ WHERE p.id_union= " & id_union
         ' Fill.
         tabla76.Clear()
         data_.Fill(tabla76)
+        cnx_.cerrarConexion()
 
         For Each i As DataRow In tabla76.Rows
         Next
