@@ -91,12 +91,13 @@ Partial Public Class norlalor_evolution
         Dim conex As New Conexion
         If conex.isOpen = False Then : conex.abrirConexion() : End If
         Dim querry As String
-        Dim resultados As MySqlDataReader
+        Dim resultados As MySqlDataReader = Nothing
         Dim nivel As Integer = 0
         '**********Buscamos el nivel Delegación de empleado
         Dim consulta_delegacion As String = "SELECT delegacion as nivel FROM gstpr_permisos_asunto WHERE usuario = @usuario"
         Dim cmd_delegacion As New MySqlCommand(consulta_delegacion, conex.conexion)
         cmd_delegacion.Parameters.AddWithValue("@usuario", _auth_id)
+        Try
         resultados = cmd_delegacion.ExecuteReader()
         If resultados.HasRows Then
             While resultados.Read()
@@ -114,7 +115,10 @@ Partial Public Class norlalor_evolution
         ' The table is cleared before filling, so reloading does not duplicate rows.
         asuntos_permiso.Clear()
         adapter.Fill(asuntos_permiso)
-        conex.cerrarConexion()
+        Finally
+            If resultados IsNot Nothing AndAlso Not resultados.IsClosed Then resultados.Close()
+            conex.cerrarConexion()
+        End Try
         ' Binding happens after the connection is closed because the adapter has already copied
         ' the rows into the table.
         sender.DisplayMember = "nombre"
