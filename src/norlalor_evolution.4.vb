@@ -89,7 +89,7 @@ Partial Public Class norlalor_evolution
         Else
 
 
-            sql = " WHERE x.id_asunto = " & id_asunto
+            sql = IIf(sql3 = "", " WHERE ", " AND ") & "x.id_asunto = " & id_asunto
             campo_nombre = IIf(campo_nombre.Contains("x"), campo_nombre, "x." + campo_nombre)
 
         End If
@@ -98,14 +98,17 @@ Partial Public Class norlalor_evolution
         ' Query shape, e.g. "SELECT DISTINCT x.nombre as nombre, x.id AS codigo FROM tabla as x
         ' WHERE x.id_asunto = 7". The nombre and codigo aliases must match the members set in
         ' cargar_combobox.
-        Dim sql2 As String = "SELECT DISTINCT " + campo_nombre + " as nombre, x." + campo_id + " AS codigo FROM " + tabla + " as x" + sql + sql3
+        Dim sql2 As String = "SELECT DISTINCT " + campo_nombre + " as nombre, x." + campo_id + " AS codigo FROM " + tabla + " as x" + sql3 + sql
 
-        Dim da As New MySqlConnector.MySqlDataAdapter(sql2, cn.conexion)
-        da.Fill(tabla_dat)
+        Try
+            Dim da As New MySqlConnector.MySqlDataAdapter(sql2, cn.conexion)
+            da.Fill(tabla_dat)
 
 
-        ' Each call opens and closes its own connection, so nothing stays open between lookups.
-        cn.cerrarConexion()
+            ' Each call opens and closes its own connection, so nothing stays open between lookups.
+        Finally
+            cn.cerrarConexion()
+        End Try
 
         Return tabla_dat
 
@@ -135,13 +138,13 @@ Partial Public Class norlalor_evolution
                     row.DefaultCellStyle.BackColor = Color.WhiteSmoke
                 End If
 
-                ' Converting a null cell to String throws here, and the Catch then stops colouring
-                ' this row and every later row.
-                Dim est_fab As String = row.Cells("est_fabricacion").Value
+                ' A null cell reads as an empty string, so no status matches and the cell keeps
+                ' the row colour.
+                Dim est_fab As String = Convert.ToString(row.Cells("est_fabricacion").Value)
 
-                Dim est_act As String = row.Cells("est_activo").Value
+                Dim est_act As String = Convert.ToString(row.Cells("est_activo").Value)
 
-                Dim est_ensa As String = row.Cells("est_ensayo").Value
+                Dim est_ensa As String = Convert.ToString(row.Cells("est_ensayo").Value)
 
                 If est_fab = "prefabricacion" Then
                     row.Cells("est_fabricacion").Style.BackColor = Color.Gray
@@ -153,7 +156,7 @@ Partial Public Class norlalor_evolution
                         row.Cells("est_fabricacion").Style.BackColor = Color.Red
                     ElseIf est_fab = "trat_term" Then
                         row.Cells("est_fabricacion").Style.BackColor = Color.Salmon
-                    ElseIf "pendiente pintura, enviado a pintura, en pintura, recogido de pintura, pintar en campo, pintad@".Contains(est_fab) Then
+                    ElseIf Array.IndexOf(New String() {"pendiente pintura", "enviado a pintura", "en pintura", "recogido de pintura", "pintar en campo", "pintad@"}, est_fab) >= 0 Then
                         row.Cells("est_fabricacion").Style.BackColor = Color.Aqua
                 ElseIf est_fab = "liberad@" Then
                     row.Cells("est_fabricacion").Style.BackColor = Color.PaleGreen
@@ -205,7 +208,7 @@ Partial Public Class norlalor_evolution
                     row.DefaultCellStyle.BackColor = Color.WhiteSmoke
                 End If
 
-                Dim est_ddcc As String = row.Cells("est_ddcc").Value
+                Dim est_ddcc As String = Convert.ToString(row.Cells("est_ddcc").Value)
 
                 If est_ddcc = "pendiente" Then
                     row.Cells("est_ddcc").Style.BackColor = Color.Gray
