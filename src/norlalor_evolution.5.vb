@@ -71,6 +71,11 @@ Partial Public Class norlalor_evolution
                 If pestaña.Text = nombre_pestaña & " " & tag Then
                     Dim cod As String = CStr(pestaña.TabIndex)
                     Me.TCInicio.SelectedIndex = cod
+                    For Each ctrl_pestaña As Control In pestaña.Controls
+                        If TypeOf ctrl_pestaña Is SplitContainer Then
+                            sc1 = ctrl_pestaña
+                        End If
+                    Next
                     If sc1.Panel1Collapsed = True Then
                         Exit Sub
                     End If
@@ -104,6 +109,7 @@ Partial Public Class norlalor_evolution
         For i As Integer = sc1.Panel1.Controls.Count - 1 To 0 Step -1
             Dim sc2_ctrl As Control = sc1.Panel1.Controls(i)
             sc1.Panel1.Controls.Remove(sc2_ctrl)
+            sc2_ctrl.Dispose()
         Next
         Dim sc2 As New SplitContainer
 
