@@ -66,6 +66,7 @@ Partial Public Class norlalor_evolution
             For i = sc.Panel1.Controls.Count - 1 To 0 Step -1
                 control_a_eliminar = sc.Panel1.Controls(i)
                 sc.Panel1.Controls.Remove(control_a_eliminar)
+                control_a_eliminar.Dispose()
             Next
 
             Dim sc_crear_panel As New SplitContainer
@@ -257,7 +258,7 @@ Partial Public Class norlalor_evolution
             If nombre_cb.Name.Contains("Nombre") Then
                 current_cb = nombre_cb
                 text_soldadura = current_cb.Text
-                If current_cb.SelectedText = "0" Then
+                If current_cb.Text = "0" Or current_cb.Text = "" Then
                     MsgBox("Seleccione Nombre. Proceso cancelado")
                     Exit Sub
                 Else
@@ -304,7 +305,7 @@ Partial Public Class norlalor_evolution
             If nombre_cb.Name.Contains("Nombre") Then
                 current_cb = nombre_cb
                 text_soldadura = current_cb.Text
-                If current_cb.SelectedText = "0" Or current_cb.Text = "" Then
+                If current_cb.Text = "0" Or current_cb.Text = "" Then
                     MsgBox("Seleccione Nombre. Proceso cancelado")
                     Exit Sub
                 Else
