@@ -43,6 +43,7 @@ Partial Public Class Resumen_Asunto
             If Conex.isOpen = False Then
                 Conex.abrirConexion()
             End If
+            Try
             Using cmd As New MySqlCommand(SQL_act, Conex.conexion)
                 cmd.Parameters.AddWithValue("@auth_id", _auth_id)
                 cmd.Parameters.AddWithValue("@id_produccion", dtg_lineas_modificar.Rows(FilaSelec.Index).Cells("id_produccion").Value)
@@ -50,7 +51,9 @@ Partial Public Class Resumen_Asunto
                 If jefe <> -1 Then cmd.Parameters.AddWithValue("@jefe", jefe)
                 cmd.ExecuteNonQuery()
             End Using
-            Conex.cerrarConexion()
+            Finally
+                Conex.cerrarConexion()
+            End Try
         Next
         ' The supervisor belongs to the OT (gstpr_prod_not.id_supervisor), not to its lines.
         If asunto <> -1 Then
@@ -74,10 +77,14 @@ Partial Public Class Resumen_Asunto
         If conexion_sql.isOpen = False Then
             conexion_sql.abrirConexion()
         End If
-        Dim _mysqldata As New MySqlDataAdapter(sql, conexion_sql.conexion)
-        _tabla.Clear()
-        _mysqldata.Fill(_tabla)
-        conexion_sql.cerrarConexion()
+        Try
+            Using _mysqldata As New MySqlDataAdapter(sql, conexion_sql.conexion)
+                _tabla.Clear()
+                _mysqldata.Fill(_tabla)
+            End Using
+        Finally
+            conexion_sql.cerrarConexion()
+        End Try
         Return _tabla
     End Function
 
