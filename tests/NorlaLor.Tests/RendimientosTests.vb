@@ -96,6 +96,15 @@ Public Class RendimientosTests
     End Sub
 
     <Fact>
+    Public Sub R5_2_cuenta_los_dias_cuando_todas_las_filas_cumplen()
+        Dim rd = Abrir()
+        rd.Button2.PerformClick()
+        ' Ana (913001) has a single row, a normal hour on a weekday: one normal day
+        Invocar(rd, "DataGridView1_CellDoubleClick", rd.DataGridView1, New DataGridViewCellEventArgs(0, Fila(rd.DataGridView1, 913001).Index))
+        Assert.Equal({"1", "1", "0"}, {rd.TextBox1.Text, rd.TextBox2.Text, rd.TextBox3.Text})
+    End Sub
+
+    <Fact>
     Public Sub R6_exporta_SELECCIONA_a_un_libro()
         Dim rd = Abrir()
         rd.Button5.PerformClick()

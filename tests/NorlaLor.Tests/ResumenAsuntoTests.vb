@@ -169,6 +169,17 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T3_1_el_resumen_de_contrato_reparte_solo_horas_productivas()
+        ' An IT hour (type 7) on OT1 is not productive: it takes no share of OT1's 100 € executed
+        Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion, Nocturno, festiva) VALUES (913005, '2026-11-12', @p1, @p0, 913001, 913001, 7, 7, 7, 'S', 0, 0, 0)", A, OT1)
+        Dim r = Abrir()
+        Pestaña(r, 3)
+        r.Button9.PerformClick()
+        Esperar()
+        Assert.Equal({"100,00 €", "14,00"}, {r.TextBox51.Text, r.TextBox52.Text})
+    End Sub
+
+    <Fact>
     Public Sub T4_horas_directas_e_indirectas()
         Dim r = Abrir()
         Pestaña(r, 4)
@@ -246,6 +257,21 @@ Public Class ResumenAsuntoTests
             Assert.NotEqual(0, r.DataGridView13.Rows.Count)
         Finally
             Ejecutar("DELETE FROM gstpr_prod_programacion_n1_n2 WHERE id_not IN (@p0, @p1)", OT1, OT2)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T10_2_cumplimiento_sin_fechas_n1_ni_n2()
+        Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, unidad) VALUES (@p0, '2026-11-01', 'T01')", OT1)
+        Try
+            Dim r = Abrir()
+            Pestaña(r, 10)
+            Noviembre(r.DateTimePicker14, r.DateTimePicker13)
+            r.Button20.PerformClick()
+            Esperar()
+            Assert.Equal({"00,00%", "00,00%"}, {r.TextBox65.Text, r.TextBox67.Text})
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_programacion_n1_n2 WHERE id_not = @p0", OT1)
         End Try
     End Sub
 
