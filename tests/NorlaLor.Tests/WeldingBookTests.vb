@@ -195,6 +195,18 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB9b_anular_un_isometrico_sin_revision()
+        Ejecutar("INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_asunto, id_obra_generica, plano, fecha_creacion) VALUES ('ISO-SR', @p0, 1, 'P-1', Now())", idAsunto)
+        Dim f = Abrir()
+        DobleClic(f, "desplegar_datos_zona2", Rejilla(f.TableLayoutPanel7), 0)
+        Assert.Equal("", f.TextBox8.Text)
+        f.Button19.PerformClick()
+        Esperar()
+        Assert.Equal({"El isometrico ISO-SR ha sido anulado"}, Mensajes.ToArray())
+        Assert.False(IsDBNull(Valor("SELECT fecha_anular FROM gstpr_iso_isometricos WHERE cod_isometrico = 'ISO-SR' AND id_asunto = @p0", idAsunto)))
+    End Sub
+
+    <Fact>
     Public Sub WB10_eliminar_un_isometrico()
         Dim iso = Isometrico("ISO-EL")
         Dim f = Abrir()
@@ -229,6 +241,22 @@ Public Class WeldingBookTests
             Assert.Equal(CInt(id), CInt(f.ComboBox1.SelectedValue))
         Finally
             Ejecutar("DELETE FROM gstpr_iso_tipo_aislamiento WHERE tipo_aislamiento = @p0", nombreAsunto)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB12b_en_la_vista_union_la_pieza_2_no_se_anade_como_material()
+        Isometrico("ISO-PZ")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        f.ComboBox11.Text = nombreAsunto & "-PZ"
+        f.Button39.PerformClick()
+        Esperar()
+        Try
+            Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_iso_material WHERE material = @p0", nombreAsunto & "-PZ")))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_material WHERE material = @p0", nombreAsunto & "-PZ")
         End Try
     End Sub
 
@@ -302,6 +330,19 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB17b_una_colada_que_ya_existe_no_se_da_por_anadida()
+        Dim iso = Isometrico("ISO-COL2")
+        Union(iso, "1")
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('COLADA-78', 0, @p0)", idAsunto)
+        Dim f = AbrirFabricacion(iso)
+        Respuesta = DialogResult.Yes
+        Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Colada1").Text = "COLADA-78"
+        Boton(f.TableLayoutPanel5, "btn_crear_colada").PerformClick()
+        Esperar()
+        Assert.Equal({"Va a crear una remesa de materiales para soldar, continuar?"}, Mensajes.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub WB16_fabricacion_guarda_la_colada_de_la_union()
         Dim iso = Isometrico("ISO-FAB")
         Dim u = UnionCompleta(iso, "1")
@@ -314,6 +355,22 @@ Public Class WeldingBookTests
         Esperar()
         Assert.Equal(colada, CInt(Valor("SELECT id_colada1 FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u)))
         Assert.Equal("COL-F", Rejilla(f.TableLayoutPanel9).Rows(0).Cells("colada1").Value.ToString)
+    End Sub
+
+    <Fact>
+    Public Sub WB16d_la_orden_de_fabricacion_no_cambia_la_colada_1()
+        Dim iso = Isometrico("ISO-ORD")
+        Dim u = UnionCompleta(iso, "1")
+        Ejecutar("INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('COL-O1', 0, @p0), ('COL-O2', 0, @p0)", idAsunto)
+        Dim colada = CInt(Valor("SELECT id_colada FROM gstpr_calidad_coladas WHERE colada = 'COL-O1' AND asunto = @p0", idAsunto))
+        Dim otra = CInt(Valor("SELECT id_colada FROM gstpr_calidad_coladas WHERE colada = 'COL-O2' AND asunto = @p0", idAsunto))
+        Dim f = AbrirFabricacion(iso)
+        Control(Of ComboBox)(f.TableLayoutPanel5, "cb_produccion_Colada1").SelectedValue = colada
+        Boton(f.TableLayoutPanel5, "btn_Colada1_0").PerformClick()
+        Control(Of ComboBox)(f.TableLayoutPanel5, "cb1_produccion_orden").SelectedValue = otra
+        Invocar(f, "guardar_produccion_union", Rejilla(f.TableLayoutPanel9), New DataGridViewCellEventArgs(1, 0))
+        Esperar()
+        Assert.Equal(colada, CInt(Valor("SELECT id_colada1 FROM gstpr_iso_produccion WHERE id_union = @p0 AND fecha_eliminar IS NULL", u)))
     End Sub
 
     Private Function AbrirCalidad(iso As Integer, nombre As String) As NorlalorWeldingBook
