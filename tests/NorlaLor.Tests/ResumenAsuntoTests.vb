@@ -143,6 +143,21 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T1_2_solo_TT_sin_horas_improductivas()
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        r.RadioButton66.Checked = True
+        Esperar()
+        Assert.Equal("1", r.TextBox5.Text)
+        Assert.Equal("", r.TextBox9.Text) ' no unproductive hours to divide by
+        Assert.EndsWith(" €", r.TextBox10.Text)
+        Assert.EndsWith(" €", r.TextBox77.Text)
+    End Sub
+
+    <Fact>
     Public Sub T2_tipos_de_actividad_facturados()
         Dim r = Abrir()
         Pestaña(r, 2)
@@ -201,6 +216,20 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T5_2_avance_mensual_con_precio_hora_decimal_y_sin_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 5)
+        r.TextBox14.Text = "12,5"
+        r.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(Format(400D, "N") & " €", r.TextBox15.Text) ' 5000 € / 12,5 €/h
+        Ejecutar("DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0", A)
+        r.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(Now.Date, r.DateTimePicker5.Value.Date)
+    End Sub
+
+    <Fact>
     Public Sub T6_previsto_a_fin_de_contrato()
         Dim r = Abrir()
         Pestaña(r, 6)
@@ -208,6 +237,20 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView6.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T6_2_acumulado_hasta_un_periodo_sin_horas_de_cliente()
+        Ejecutar("UPDATE gstpr_prod_produccion SET grabar_cliente = 'N' WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 6)
+        r.Button10.PerformClick()
+        Esperar()
+        Assert.Equal(DataVisualization.Charting.AxisEnabled.True, r.Chart9.ChartAreas(0).AxisX.Enabled)
+        Invocar(r, "DataGridView6_CellContentClick", r.DataGridView6, New DataGridViewCellEventArgs(0, -1))
+        Invocar(r, "DataGridView6_CellContentClick", r.DataGridView6, New DataGridViewCellEventArgs(0, 0))
+        Assert.Equal(Format(0D, "N"), r.TextBox27.Text)
+        Assert.Equal(Format(18D, "N"), r.TextBox28.Text)
     End Sub
 
     <Fact>
@@ -242,6 +285,19 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView11.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T9_3_evolucion_mensual_sin_horas()
+        Ejecutar("UPDATE gstpr_prod_produccion SET hr = 0, hcl = 0 WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        Noviembre(r.DateTimePicker12, r.DateTimePicker11)
+        r.Button18.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(0D, "N") & " €/h", r.TextBox61.Text)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox62.Text)
     End Sub
 
     <Fact>
@@ -355,6 +411,25 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T13_3_de_incidencias_a_empleados_y_subasuntos()
+        Dim r = Abrir()
+        Pestaña(r, 13)
+        r.DateTimePicker18.Value = New Date(2026, 11, 10)
+        r.RadioButton74.Checked = True
+        r.Button48.PerformClick()
+        r.Button30.PerformClick()
+        Esperar()
+        Assert.NotEqual(0, r.DataGridView18.Rows.Count)
+        Assert.Equal(Color.BlueViolet, r.Button30.BackColor)
+        Assert.Equal(Color.Transparent, r.Button48.BackColor)
+        r.Button30.PerformClick()
+        r.Button48.PerformClick()
+        r.Button31.PerformClick()
+        Esperar()
+        Assert.Equal(Color.Transparent, r.Button48.BackColor)
+    End Sub
+
+    <Fact>
     Public Sub T14_resumen_de_mantenimiento()
         Dim r = Abrir()
         Pestaña(r, 14)
@@ -362,6 +437,19 @@ Public Class ResumenAsuntoTests
         r.Button35.PerformClick()
         Esperar()
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T14_3_dia_sin_horas_directas()
+        Ejecutar("UPDATE gstpr_prod_tipo_mano_obra_solvirel SET mod_moi = 'MOI' WHERE id_tipo_mo_solvirel = 913001")
+        Dim r = Abrir()
+        Pestaña(r, 14)
+        r.DateTimePicker19.Value = New Date(2026, 11, 10)
+        r.Button35.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox257.Text)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox256.Text)
     End Sub
 
     <Fact>
