@@ -530,13 +530,13 @@ FROM gstpr_prod_clasificaciones_basicas WHERE id_cliente= " & id_cliente & " OR 
 
     ''' <summary>
     ''' No As clause, so the result is an Object. -1 assigned to the String gives "-1", and a
-    ''' missing contract row returns Nothing.
+    ''' missing contract row returns "-1" too.
     ''' </summary>
     Public Function GetClasificacionSolvirel()
 
         Dim conn As New Conexion
         Dim datareader As MySqlConnector.MySqlDataReader
-        Dim clasificacion_solvirel As String = Nothing
+        Dim clasificacion_solvirel As String = "-1"
 
         If Not conn.isOpen() Then conn.abrirConexion()
 
