@@ -82,6 +82,7 @@ Public Class NOTClienteTests
         f.TextBox1.Text = "1"
         f.ComboBox3.SelectedValue = A
         f.TextBox8.Text = "Cambio de bomba"
+        f.TextBox12.Text = "12,5"
         f.Button5.PerformClick()
         Esperar()
         Assert.Contains("Va a crear la revision 1 , es correcto?", Mensajes)
@@ -90,6 +91,7 @@ Public Class NOTClienteTests
         Assert.Equal(A & "-1", ot.Rows(0)("not_nueva"))
         Assert.Equal(A, CInt(ot.Rows(0)("id_supervisor")))
         Assert.Equal("Cambio de bomba", ot.Rows(0)("descripcion"))
+        Assert.Equal(12.5D, CDec(Valor("SELECT importe_previsto FROM gstpr_prod_not WHERE id_asunto = @p0", A)))
         Assert.Equal(1, f.actualizar_not_form_produccion)
     End Sub
 
@@ -121,6 +123,20 @@ Public Class NOTClienteTests
     End Sub
 
     <Fact>
+    Public Sub N4_modifica_la_OT_con_comilla_e_importe_con_decimales()
+        Dim id = NuevaOT()
+        Ejecutar("INSERT INTO gstpr_prod_previsto_a_fin (asunto, linea, cantidad, fecha, id_not) VALUES (@p0, @p0, 1.25, CURDATE(), @p1)", A, id)
+        Dim f = Abrir(id)
+        Elegir(f, id)
+        f.TextBox8.Text = "Valvula 'B'"
+        f.Button6.PerformClick()
+        Esperar()
+        Dim ot = Filas("SELECT descripcion, importe_previsto FROM gstpr_prod_not WHERE id_not = @p0", id)
+        Assert.Equal("Valvula 'B'", ot.Rows(0)("descripcion"))
+        Assert.Equal(12.5D, CDec(ot.Rows(0)("importe_previsto")))
+    End Sub
+
+    <Fact>
     Public Sub N5_elimina_la_OT()
         Dim id = NuevaOT()
         Dim f = Abrir(id)
@@ -128,6 +144,12 @@ Public Class NOTClienteTests
         f.Button4.PerformClick()
         Esperar()
         Assert.False(IsDBNull(Valor("SELECT fecha_eliminacion FROM gstpr_prod_not WHERE id_not = @p0", id)))
+        ' Leaving the box: the OT has no live revision left, so orden goes back to 1 without an error.
+        Mensajes.Clear()
+        Invocar(f, "ComboBox5_1_LostFocus", f.ComboBox5_1, EventArgs.Empty)
+        Esperar()
+        Assert.Equal("1", f.TextBox1.Text)
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact>
@@ -244,6 +266,8 @@ Public Class NOTClienteTests
         Assert.Equal(1.5D, CDec(l.Rows(0)("horas")))
         Assert.Equal(1, f.DataGridView3.Rows.Count)
         Assert.Equal("1,5", f.TextBox23.Text)
+        ' A click on a column header (row -1) loads nothing.
+        Invocar(f, "DataGridView3_CellClick", f.DataGridView3, New DataGridViewCellEventArgs(0, -1))
     End Sub
 
     <Fact>
