@@ -190,7 +190,7 @@ WHERE re.id_union= " & id_union & " AND re.id_repeticion = ( SELECT max( s.id_re
                             ' connection allows one open reader at a time.
                             lect.Close()
 
-                            Dim str As String = "SELECT re.id_repeticion FROM gstpr_iso_repeticion_ensayos AS re WHERE re.id_union= " & id_union
+                            Dim str As String = "SELECT re.id_repeticion FROM gstpr_iso_repeticion_ensayos AS re WHERE re.id_union= " & id_union & " ORDER BY re.id_repeticion"
                             lect = cnx.consulta(str)
                             Dim id_repeticion As Integer
 
