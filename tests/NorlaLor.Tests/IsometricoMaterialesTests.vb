@@ -117,6 +117,19 @@ Public Class IsometricoMaterialesTests
         Assert.Equal(Color.Yellow, f.Panel18.Controls("label_" & jefe & "_Panel18").BackColor)
     End Sub
 
+    <Fact>
+    Public Sub J4_8_otro_isometrico_sin_calidad_quita_el_resalte_de_calidad()
+        Organigrama()
+        Dim iso1 = k.NuevoIsometrico("A-" & k.marca)
+        Dim iso2 = k.NuevoIsometrico("B-" & k.marca)
+        Ejecutar("INSERT INTO gstpr_config_asignar_isometrico (id_isometrico, cod_empleado, id_departamento) VALUES (@p0, @p1, 2), (@p2, @p3, 1)", iso1, k.empleado, iso2, jefe)
+        Dim f = k.AbrirConfiguracion()
+        Invocar(f.Panel23.Controls("iso_" & iso1), "OnClick", EventArgs.Empty)
+        Assert.Equal(Color.Yellow, f.Panel19.Controls("label_" & k.empleado & "_panel19").BackColor)
+        Invocar(f.Panel23.Controls("iso_" & iso2), "OnClick", EventArgs.Empty)
+        Assert.Equal(SystemColors.Control, f.Panel19.Controls("label_" & k.empleado & "_panel19").BackColor)
+    End Sub
+
     ''' <summary>A list of the isometric with one element (material of 6 Mts, a colada, 1 unit, requested) and its piece.</summary>
     Private Function ListaConElemento(iso As Integer, ByRef lista As Integer, ByRef colada As Integer) As Integer
         Ejecutar("INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_isometrico) VALUES (@p0, @p1, @p2), (@p3, @p1, @p2)", "LISTA0" & k.marca, k.asunto, iso, "LISTA" & k.marca)

@@ -162,6 +162,8 @@ Public Class IsometricoTests
     Public Sub H3_buscar_isometricos_por_palabras()
         Dim iso = NuevoIsometrico("AB-100-" & marca)
         NuevoIsometrico("CD-200-" & marca)
+        ' a deleted drawing with the same words is not listed
+        Ejecutar("UPDATE gstpr_iso_isometricos SET fecha_eliminar = CURDATE() WHERE id_isometrico = @p0", NuevoIsometrico("AB-300-" & marca))
         Dim f = Abrir()
         f.ComboBox1.Text = "AB " & marca
         f.Button52.PerformClick()
@@ -197,6 +199,16 @@ Public Class IsometricoTests
         NuevaUnion(iso, "2")
         Dim f = Seleccionar(Abrir(), iso)
         Assert.Equal(2, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("0", f.TextBox1.Text)
+        Assert.Equal("1", f.TextBox4.Text)
+    End Sub
+
+    <Fact>
+    Public Sub H5_un_isometrico_sin_revisiones_muestra_0_y_propone_1()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("DELETE FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso)
+        Dim f = Seleccionar(Abrir(), iso)
+        Assert.Empty(Mensajes)
         Assert.Equal("0", f.TextBox1.Text)
         Assert.Equal("1", f.TextBox4.Text)
     End Sub
@@ -358,6 +370,38 @@ Public Class IsometricoTests
         Assert.Equal({"1", ""}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) If(TryCast(r.Cells("cod_union").Value, String), "")).ToArray())
         Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0 AND fecha_eliminar IS NULL", iso)))
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T1g_copiar_sin_filas_y_copiar_dos_veces()
+        Dim vacio = NuevoIsometrico("VACIO-" & marca)
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        NuevaUnion(iso, "2")
+        Dim f = Seleccionar(Abrir(), vacio)
+        f.Button11.PerformClick()
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+        Elegir(f, f.ComboBox1, iso, "ComboBox1_SelectedIndexChanged")
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        f.Button11.PerformClick()
+        Assert.Equal({"1", "", "", "2"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) If(TryCast(r.Cells("cod_union").Value, String), "")).ToArray())
+        Assert.Equal(diametro, CInt(f.DataGridView1.Rows(2).Cells("id_diametro").Value))
+    End Sub
+
+    <Fact>
+    Public Sub T1g_cambiar_a_un_diametro_que_no_esta_en_la_lista()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.ComboBox19.SelectedIndex = -1
+        f.ComboBox19.Text = "9" & marca
+        Invocar(f, "Label23_Click", f.Label23, EventArgs.Empty)
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(0).Selected = True
+        f.Button10.PerformClick()
+        Assert.Equal("9" & marca, CStr(f.DataGridView1.Rows(0).Cells("diametro_pulgadas").Value))
+        Assert.True(IsDBNull(f.DataGridView1.Rows(0).Cells("id_diametro").Value))
     End Sub
 
     <Fact>
@@ -1596,6 +1640,30 @@ Public Class IsometricoTests
         Dim fila = Filas("SELECT cod_empleado, id_departamento, empleado_crear FROM gstpr_config_asignar_isometrico WHERE id_isometrico = @p0", iso).Rows(0)
         Assert.Equal(empleado, CInt(fila("cod_empleado")))
         Assert.Equal(1, CInt(fila("id_departamento")))
+    End Sub
+
+    <Fact>
+    Public Sub J4_7_reasignar_dos_circuitos_ya_asignados()
+        Dim circuitos As New List(Of Integer)
+        For Each n In {"C1", "C2"}
+            Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, id_asunto) VALUES (@p0, @p1)", n & marca, asunto)
+            circuitos.Add(CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", asunto)))
+            Ejecutar("INSERT INTO gstpr_config_asignar_circuito (id_circuito, cod_empleado, id_departamento) VALUES (@p0, @p1 - 400000, 1)", circuitos.Last, empleado)
+        Next
+        Try
+            Dim f = AbrirConfiguracion()
+            Elegir(f, f.ComboBox69, empleado, "ComboBox69_SelectedIndexChanged")
+            Invocar(f.Panel20.Controls("rbut_1_Panel20"), "OnClick", EventArgs.Empty)
+            For Each c In circuitos
+                CType(f.Panel24.Controls("circ_" & c), CheckBox).Checked = True
+            Next
+            f.Button68.PerformClick()
+            Esperar()
+            Assert.Contains("Los circutos seleccionados se han asignado", Mensajes)
+            Assert.Equal(2L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_config_asignar_circuito WHERE id_circuito IN (@p0, @p1) AND cod_empleado = @p2", circuitos(0), circuitos(1), empleado)))
+        Finally
+            Ejecutar("DELETE FROM gstpr_config_asignar_circuito WHERE id_circuito IN (SELECT id_circuito FROM gstpr_calidad_circuitos WHERE id_asunto = @p0)", asunto)
+        End Try
     End Sub
 
     <Fact>
