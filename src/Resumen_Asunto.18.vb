@@ -269,12 +269,12 @@ Partial Public Class Resumen_Asunto
         TextBox7.Text = Format(decimal.Parse(suma_tot_hpresu), "N")
         TextBox92.Text = Format(decimal.Parse(suma_tot_hcert), "N")
         TextBox8.Text = Format(decimal.Parse(suma_tot_hejec), "N") & " €"
-        TextBox9.Text = Format(decimal.Parse(suma_tot_hejec) / decimal.Parse(suma_tot_cert), "N") & " €"
-        TextBox10.Text = Format(decimal.Parse(suma_tot_hejec) / decimal.Parse(suma_tot_hpresu), "N") & " €"
+        TextBox9.Text = If(suma_tot_cert = 0, "", Format(decimal.Parse(suma_tot_hejec) / decimal.Parse(suma_tot_cert), "N") & " €")
+        TextBox10.Text = If(suma_tot_hpresu = 0, "", Format(decimal.Parse(suma_tot_hejec) / decimal.Parse(suma_tot_hpresu), "N") & " €")
         TextBox17.Text = Format(decimal.Parse(suma_tot_pvp_hprev), "N") & " €"
-        TextBox18.Text = Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_cert), "N") & " €"
-        TextBox19.Text = Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_hpresu), "N") & " €"
-        TextBox77.Text = Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_hcert), "N") & " €"
+        TextBox18.Text = If(suma_tot_cert = 0, "", Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_cert), "N") & " €")
+        TextBox19.Text = If(suma_tot_hpresu = 0, "", Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_hpresu), "N") & " €")
+        TextBox77.Text = If(suma_tot_hcert = 0, "", Format(decimal.Parse(suma_tot_pvp_hprev) / decimal.Parse(suma_tot_hcert), "N") & " €")
         Button11.Enabled = True
 
     End Sub
