@@ -140,6 +140,33 @@ Public Class ResumenAsuntoTests
         Assert.Empty(Mensajes)
         Assert.Equal(2, r.DataGridView2.Rows.Count)
         Assert.True(r.Button11.Enabled)
+        ' a range with no rows afterwards shows no totals of the earlier one
+        r.DateTimePicker1.Value = New Date(2025, 1, 1) : r.DateTimePicker2.Value = New Date(2025, 1, 31)
+        r.Button1.PerformClick()
+        Esperar()
+        Assert.Equal({"No hay datos que mostrar"}, Mensajes.ToArray())
+        Assert.Equal({"", ""}, {r.TextBox5.Text, r.TextBox8.Text})
+        Assert.False(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T1_2_informe_de_produccion_sin_horas_hr()
+        Ejecutar("UPDATE gstpr_prod_produccion SET hr = 0 WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal("", r.TextBox9.Text) ' no hr hours: no price per hr hour
+        Assert.NotEqual("", r.TextBox10.Text)
+        Assert.True(r.Button11.Enabled)
+        r.RadioButton67.Checked = True ' open orders only
+        Assert.Equal("", r.TextBox10.Text)
+        r.Button52.PerformClick() ' day by day
+        Esperar()
+        Assert.Equal("", r.TextBox9.Text)
+        Assert.True(r.Button11.Enabled)
     End Sub
 
     <Fact>
@@ -650,5 +677,17 @@ Public Class ResumenAsuntoTests
         Finally
             If IO.Directory.Exists(carpeta) Then IO.Directory.Delete("C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1", True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub T16_9_informe_de_OT_sin_OT_elegida()
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 16
+        Esperar()
+        r.Button77.PerformClick() ' "Imprimir Por OT"
+        r.ComboBox12.SelectedIndex = -1
+        r.Button78.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
     End Sub
 End Class
