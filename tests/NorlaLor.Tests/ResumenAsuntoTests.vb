@@ -44,6 +44,7 @@ Public Class ResumenAsuntoTests
 
     Friend Shared Sub Borrar()
         Ejecutar("DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0 OR id_produccion BETWEEN 913000 AND 913999", A)
+        Ejecutar("DELETE FROM gstpr_prod_reten WHERE id_produccion BETWEEN 913000 AND 913999")
         Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_certificado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_not WHERE id_asunto = @p0", A)
@@ -195,6 +196,21 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T2_1_suma_las_lineas_de_certificado_de_una_misma_linea_de_preciario()
+        Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 2, '2026-11-26')", A, OT2)
+        Dim r = Abrir()
+        Pestaña(r, 2)
+        r.Button2.PerformClick()
+        r.Button2.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        ' (4 + 2) x 50; the headers are placed once, beside the designer's price label
+        Assert.Contains(r.Panel2.Controls.OfType(Of TextBox)(), Function(x) x.Text = Format(300D, "N") & " €")
+        Assert.Equal(1, r.TabPage3.Controls.OfType(Of Label)().Count(Function(x) x.Name = "periodo"))
+        Assert.Contains(r.Label4, r.TabPage3.Controls.OfType(Of Label)())
+    End Sub
+
+    <Fact>
     Public Sub T3_resumen_de_contrato_y_busqueda_de_empleado()
         Dim r = Abrir()
         Pestaña(r, 3)
@@ -230,6 +246,21 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView3.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T4_1_horas_retenidas_solo_restan_de_su_tipo_de_mano_de_obra()
+        ' 2 of Ana's 8 normal hours (a MOD employee) are retained
+        Ejecutar("INSERT INTO gstpr_prod_reten (id_not, id_produccion, id_tipohora, hr, hcl, fecha_reten) VALUES (@p0, 913001, 1, 2, 2, '2026-11-10')", OT1)
+        Dim r = Abrir()
+        Pestaña(r, 4)
+        Noviembre(r.DateTimePicker3, r.DateTimePicker4)
+        r.Button6.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(12D, "N"), r.TextBox29.Text) ' HN directos: 8 + 6 - 2
+        Assert.Equal(Format(0D, "N"), r.TextBox20.Text) ' HN indirectos
+        Assert.Equal(Format(0D, "N"), r.TextBox30.Text) ' HN indirectos of the months
     End Sub
 
     <Fact>
