@@ -97,6 +97,10 @@ Public Class EvolutionTests
         Dim dgv = Rejilla(f)
         Assert.Equal("ISO-" & emp, CStr(dgv.Rows(0).Cells("cod_isometrico").Value))
         Assert.Equal("P-100", CStr(dgv.Rows(0).Cells("Plano").Value))
+        ' the grid's colouring, run as a rebinding runs it: an isometric not yet tested (no test state) still
+        ' gets its fabrication state's colour
+        Invocar(f, "dgv_DataBindingComplete", dgv, New DataGridViewBindingCompleteEventArgs(System.ComponentModel.ListChangedType.Reset))
+        Assert.Equal(Color.Gray, dgv.Rows(0).Cells("est_fabricacion").Style.BackColor)
         ' S4: back to the start page, then the same button reselects the open tab instead of adding one
         f.TCInicio.SelectedIndex = 0
         f.Button2.PerformClick()
@@ -145,6 +149,9 @@ Public Class EvolutionTests
         Esperar()
         Invocar(f, "asignar_evento_dinamico_submenu_sin_tabpage", Ribbon(f, "Pintura"), EventArgs.Empty)
         Esperar()
+        ' without a name the batch is not made
+        f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Name = "bt_remesa_pintura").PerformClick()
+        Assert.Equal({"Seleccione Nombre. Proceso cancelado"}, Mensajes.ToArray())
         Dim nombre = f.ObtenerControles(Of ComboBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbNombre")
         nombre.Text = "PINT-" & emp
         Dim sistema = f.ObtenerControles(Of TextBox)(f.TCInicio.SelectedTab).First(Function(c) c.Name = "cbSistema")

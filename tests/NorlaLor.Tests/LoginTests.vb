@@ -93,6 +93,18 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub L3_un_dominio_sin_punto_avisa_y_no_entra()
+        Dim login = Formularios.Formulario_Acceso
+        login.Show()
+        login.email.Text = "ana.garcia@empresa"
+        login.password.Text = "Clave.Prueba1"
+        login.btn_autenticar.PerformClick()
+        Esperar()
+        Assert.Equal({"Error de autenticación, compruebe los datos."}, Mensajes.ToArray())
+        Assert.True(login.Visible)
+    End Sub
+
+    <Fact>
     Public Sub L4_el_usuario_de_prueba_llega_al_panel()
         Permitir(5647, "acceso_isometrico")
         Try
