@@ -668,7 +668,6 @@ Public Class ResumenAsuntoTests
         hoja.CreateRow(0).CreateCell(0).SetCellValue("Parte")
         Dim fila = hoja.CreateRow(1)
         fila.CreateCell(0).SetCellValue("PP-913001") : fila.CreateCell(6).SetCellValue("Aceptado") : fila.CreateCell(7).SetCellValue("10/11/2026") : fila.CreateCell(8).SetCellValue("SUP1")
-        hoja.CreateRow(2).CreateCell(0).SetCellValue("fin")
         Using fs As New IO.FileStream(libro, IO.FileMode.Create)
             wb.Write(fs)
         End Using
