@@ -37,8 +37,12 @@ Partial Public Class Resumen_Asunto
         DataGridView2.DataSource = bs
 
         ' The grid is bound before this check, so an empty result still clears what was shown
-        ' before.
+        ' before. The total boxes and TextBox5 are emptied too, and Button11 is disabled.
         If todosInfProduccionDiaDia.Rows.Count = 0 Then
+            For Each tb As Control In New Control() {TextBox5, TextBox105, TextBox6, TextBox7, TextBox92, TextBox8, TextBox9, TextBox10, TextBox17, TextBox18, TextBox19, TextBox77, TextBox280, TextBox281}
+                tb.Text = ""
+            Next
+            Button11.Enabled = False
             MsgBox("No hay datos que mostrar")
             Exit Sub
         End If
@@ -145,16 +149,16 @@ Partial Public Class Resumen_Asunto
         TextBox92.Text = Format(Decimal.Parse(precio), "N")
         TextBox8.Text = Format(Decimal.Parse(ejecucion_hr), "N") + " €"
         ' This ratio is executed amount per hour, e.g. 1200 over 40 gives 30.00 €. When the summed
-        ' hours are 0, Decimal division throws DivideByZeroException. The same applies to certif
+        ' hours are 0, the box is left empty. The same applies to certif
         ' and precio below.
-        TextBox9.Text = Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(hr), "N") + " €"
-        TextBox10.Text = Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(certif), "N") + " €"
+        TextBox9.Text = If(hr = 0, "", Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(hr), "N") + " €")
+        TextBox10.Text = If(certif = 0, "", Format(Decimal.Parse(ejecucion_hr) / Decimal.Parse(certif), "N") + " €")
         'certificacion
 
         TextBox17.Text = Format(Decimal.Parse(certif_hr), "N") + " €"
-        TextBox18.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(hr), "N") + " €"
-        TextBox19.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(certif), "N") + " €"
-        TextBox77.Text = Format(Decimal.Parse(certif_hr) / Decimal.Parse(precio), "N") + " €"
+        TextBox18.Text = If(hr = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(hr), "N") + " €")
+        TextBox19.Text = If(certif = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(certif), "N") + " €")
+        TextBox77.Text = If(precio = 0, "", Format(Decimal.Parse(certif_hr) / Decimal.Parse(precio), "N") + " €")
         ' Enabled only after a non-empty load has filled every total.
         Button11.Enabled = True
     End Sub

@@ -44,6 +44,7 @@ Public Class ResumenAsuntoTests
 
     Friend Shared Sub Borrar()
         Ejecutar("DELETE FROM gstpr_prod_produccion WHERE id_asunto = @p0 OR id_produccion BETWEEN 913000 AND 913999", A)
+        Ejecutar("DELETE FROM gstpr_prod_reten WHERE id_produccion BETWEEN 913000 AND 913999")
         Ejecutar("DELETE FROM gstpr_prod_ejecutado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_certificado WHERE asunto = @p0", A)
         Ejecutar("DELETE FROM gstpr_prod_not WHERE id_asunto = @p0", A)
@@ -140,6 +141,48 @@ Public Class ResumenAsuntoTests
         Assert.Empty(Mensajes)
         Assert.Equal(2, r.DataGridView2.Rows.Count)
         Assert.True(r.Button11.Enabled)
+        ' a range with no rows afterwards shows no totals of the earlier one
+        r.DateTimePicker1.Value = New Date(2025, 1, 1) : r.DateTimePicker2.Value = New Date(2025, 1, 31)
+        r.Button1.PerformClick()
+        Esperar()
+        Assert.Equal({"No hay datos que mostrar"}, Mensajes.ToArray())
+        Assert.Equal({"", ""}, {r.TextBox5.Text, r.TextBox8.Text})
+        Assert.False(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T1_2_informe_de_produccion_sin_horas_hr()
+        Ejecutar("UPDATE gstpr_prod_produccion SET hr = 0 WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal("", r.TextBox9.Text) ' no hr hours: no price per hr hour
+        Assert.NotEqual("", r.TextBox10.Text)
+        Assert.True(r.Button11.Enabled)
+        r.RadioButton67.Checked = True ' open orders only
+        Assert.Equal("", r.TextBox10.Text)
+        r.Button52.PerformClick() ' day by day
+        Esperar()
+        Assert.Equal("", r.TextBox9.Text)
+        Assert.True(r.Button11.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub T1_2_solo_TT_sin_horas_improductivas()
+        Dim r = Abrir()
+        Pestaña(r, 1)
+        Noviembre(r.DateTimePicker1, r.DateTimePicker2)
+        r.Button1.PerformClick()
+        Esperar()
+        r.RadioButton66.Checked = True
+        Esperar()
+        Assert.Equal("1", r.TextBox5.Text)
+        Assert.Equal("", r.TextBox9.Text) ' no unproductive hours to divide by
+        Assert.EndsWith(" €", r.TextBox10.Text)
+        Assert.EndsWith(" €", r.TextBox77.Text)
     End Sub
 
     <Fact>
@@ -150,6 +193,21 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEmpty(r.Panel2.Controls)
+    End Sub
+
+    <Fact>
+    Public Sub T2_1_suma_las_lineas_de_certificado_de_una_misma_linea_de_preciario()
+        Ejecutar("INSERT INTO gstpr_prod_certificado (asunto, id_not, linea, cantidad, fecha) VALUES (@p0, @p1, 913001, 2, '2026-11-26')", A, OT2)
+        Dim r = Abrir()
+        Pestaña(r, 2)
+        r.Button2.PerformClick()
+        r.Button2.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        ' (4 + 2) x 50; the headers are placed once, beside the designer's price label
+        Assert.Contains(r.Panel2.Controls.OfType(Of TextBox)(), Function(x) x.Text = Format(300D, "N") & " €")
+        Assert.Equal(1, r.TabPage3.Controls.OfType(Of Label)().Count(Function(x) x.Name = "periodo"))
+        Assert.Contains(r.Label4, r.TabPage3.Controls.OfType(Of Label)())
     End Sub
 
     <Fact>
@@ -169,6 +227,17 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T3_1_el_resumen_de_contrato_reparte_solo_horas_productivas()
+        ' An IT hour (type 7) on OT1 is not productive: it takes no share of OT1's 100 € executed
+        Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion, Nocturno, festiva) VALUES (913005, '2026-11-12', @p1, @p0, 913001, 913001, 7, 7, 7, 'S', 0, 0, 0)", A, OT1)
+        Dim r = Abrir()
+        Pestaña(r, 3)
+        r.Button9.PerformClick()
+        Esperar()
+        Assert.Equal({"100,00 €", "14,00"}, {r.TextBox51.Text, r.TextBox52.Text})
+    End Sub
+
+    <Fact>
     Public Sub T4_horas_directas_e_indirectas()
         Dim r = Abrir()
         Pestaña(r, 4)
@@ -177,6 +246,21 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView3.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T4_1_horas_retenidas_solo_restan_de_su_tipo_de_mano_de_obra()
+        ' 2 of Ana's 8 normal hours (a MOD employee) are retained
+        Ejecutar("INSERT INTO gstpr_prod_reten (id_not, id_produccion, id_tipohora, hr, hcl, fecha_reten) VALUES (@p0, 913001, 1, 2, 2, '2026-11-10')", OT1)
+        Dim r = Abrir()
+        Pestaña(r, 4)
+        Noviembre(r.DateTimePicker3, r.DateTimePicker4)
+        r.Button6.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(12D, "N"), r.TextBox29.Text) ' HN directos: 8 + 6 - 2
+        Assert.Equal(Format(0D, "N"), r.TextBox20.Text) ' HN indirectos
+        Assert.Equal(Format(0D, "N"), r.TextBox30.Text) ' HN indirectos of the months
     End Sub
 
     <Fact>
@@ -190,6 +274,20 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T5_2_avance_mensual_con_precio_hora_decimal_y_sin_contrato()
+        Dim r = Abrir()
+        Pestaña(r, 5)
+        r.TextBox14.Text = "12,5"
+        r.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(Format(400D, "N") & " €", r.TextBox15.Text) ' 5000 € / 12,5 €/h
+        Ejecutar("DELETE FROM gstpr_prod_contrato_cliente WHERE id_asunto = @p0", A)
+        r.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(Now.Date, r.DateTimePicker5.Value.Date)
+    End Sub
+
+    <Fact>
     Public Sub T6_previsto_a_fin_de_contrato()
         Dim r = Abrir()
         Pestaña(r, 6)
@@ -197,6 +295,20 @@ Public Class ResumenAsuntoTests
         Esperar()
         Assert.Empty(Mensajes)
         Assert.NotEqual(0, r.DataGridView6.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub T6_2_acumulado_hasta_un_periodo_sin_horas_de_cliente()
+        Ejecutar("UPDATE gstpr_prod_produccion SET grabar_cliente = 'N' WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 6)
+        r.Button10.PerformClick()
+        Esperar()
+        Assert.Equal(DataVisualization.Charting.AxisEnabled.True, r.Chart9.ChartAreas(0).AxisX.Enabled)
+        Invocar(r, "DataGridView6_CellContentClick", r.DataGridView6, New DataGridViewCellEventArgs(0, -1))
+        Invocar(r, "DataGridView6_CellContentClick", r.DataGridView6, New DataGridViewCellEventArgs(0, 0))
+        Assert.Equal(Format(0D, "N"), r.TextBox27.Text)
+        Assert.Equal(Format(18D, "N"), r.TextBox28.Text)
     End Sub
 
     <Fact>
@@ -234,6 +346,19 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T9_3_evolucion_mensual_sin_horas()
+        Ejecutar("UPDATE gstpr_prod_produccion SET hr = 0, hcl = 0 WHERE id_asunto = @p0", A)
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        Noviembre(r.DateTimePicker12, r.DateTimePicker11)
+        r.Button18.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(0D, "N") & " €/h", r.TextBox61.Text)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox62.Text)
+    End Sub
+
+    <Fact>
     Public Sub T10_cumplimiento_de_carga_de_trabajo()
         Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, unidad) VALUES (@p0, '2026-11-01', '2026-11-10', '2026-11-20', 'T01'), (@p1, '2026-11-01', '2026-11-10', '2026-11-20', 'T02')", OT1, OT2)
         Try
@@ -246,6 +371,21 @@ Public Class ResumenAsuntoTests
             Assert.NotEqual(0, r.DataGridView13.Rows.Count)
         Finally
             Ejecutar("DELETE FROM gstpr_prod_programacion_n1_n2 WHERE id_not IN (@p0, @p1)", OT1, OT2)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub T10_2_cumplimiento_sin_fechas_n1_ni_n2()
+        Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, unidad) VALUES (@p0, '2026-11-01', 'T01')", OT1)
+        Try
+            Dim r = Abrir()
+            Pestaña(r, 10)
+            Noviembre(r.DateTimePicker14, r.DateTimePicker13)
+            r.Button20.PerformClick()
+            Esperar()
+            Assert.Equal({"00,00%", "00,00%"}, {r.TextBox65.Text, r.TextBox67.Text})
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_programacion_n1_n2 WHERE id_not = @p0", OT1)
         End Try
     End Sub
 
@@ -329,6 +469,25 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T13_3_de_incidencias_a_empleados_y_subasuntos()
+        Dim r = Abrir()
+        Pestaña(r, 13)
+        r.DateTimePicker18.Value = New Date(2026, 11, 10)
+        r.RadioButton74.Checked = True
+        r.Button48.PerformClick()
+        r.Button30.PerformClick()
+        Esperar()
+        Assert.NotEqual(0, r.DataGridView18.Rows.Count)
+        Assert.Equal(Color.BlueViolet, r.Button30.BackColor)
+        Assert.Equal(Color.Transparent, r.Button48.BackColor)
+        r.Button30.PerformClick()
+        r.Button48.PerformClick()
+        r.Button31.PerformClick()
+        Esperar()
+        Assert.Equal(Color.Transparent, r.Button48.BackColor)
+    End Sub
+
+    <Fact>
     Public Sub T14_resumen_de_mantenimiento()
         Dim r = Abrir()
         Pestaña(r, 14)
@@ -336,6 +495,19 @@ Public Class ResumenAsuntoTests
         r.Button35.PerformClick()
         Esperar()
         Assert.Empty(Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub T14_3_dia_sin_horas_directas()
+        Ejecutar("UPDATE gstpr_prod_tipo_mano_obra_solvirel SET mod_moi = 'MOI' WHERE id_tipo_mo_solvirel = 913001")
+        Dim r = Abrir()
+        Pestaña(r, 14)
+        r.DateTimePicker19.Value = New Date(2026, 11, 10)
+        r.Button35.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox257.Text)
+        Assert.Equal(Format(0D, "N") & " %", r.TextBox256.Text)
     End Sub
 
     <Fact>
@@ -496,7 +668,6 @@ Public Class ResumenAsuntoTests
         hoja.CreateRow(0).CreateCell(0).SetCellValue("Parte")
         Dim fila = hoja.CreateRow(1)
         fila.CreateCell(0).SetCellValue("PP-913001") : fila.CreateCell(6).SetCellValue("Aceptado") : fila.CreateCell(7).SetCellValue("10/11/2026") : fila.CreateCell(8).SetCellValue("SUP1")
-        hoja.CreateRow(2).CreateCell(0).SetCellValue("fin")
         Using fs As New IO.FileStream(libro, IO.FileMode.Create)
             wb.Write(fs)
         End Using
@@ -536,5 +707,17 @@ Public Class ResumenAsuntoTests
         Finally
             If IO.Directory.Exists(carpeta) Then IO.Directory.Delete("C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1", True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub T16_9_informe_de_OT_sin_OT_elegida()
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 16
+        Esperar()
+        r.Button77.PerformClick() ' "Imprimir Por OT"
+        r.ComboBox12.SelectedIndex = -1
+        r.Button78.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
     End Sub
 End Class
