@@ -129,9 +129,7 @@ Partial Public Class NOT_Cliente
 
                 End If
             Next
-            If c.isOpen() Then
-                c.cerrarConexion()
-            End If
+            c.cerrarConexion()
             ' Runs after the loop, even when no row was selected.
             actualizar_previsto_a_fin()
         Catch ex As Exception

@@ -28,10 +28,7 @@ Partial Public Class Resumen_Asunto
         ' When there are no rows, the total boxes and TextBox5 are emptied, Button11 is disabled
         ' and the message appears.
         If todosInfProduccion.Rows.Count = 0 Then
-            For Each tb As Control In New Control() {TextBox5, TextBox105, TextBox6, TextBox7, TextBox92, TextBox8, TextBox9, TextBox10, TextBox17, TextBox18, TextBox19, TextBox77, TextBox280, TextBox281}
-                tb.Text = ""
-            Next
-            Button11.Enabled = False
+            vaciar_totales_informe()
             MsgBox("No hay datos que mostrar")
         Else
             DataGridView2.Columns("id_not").Visible = False
@@ -179,6 +176,16 @@ Partial Public Class Resumen_Asunto
             Button11.Enabled = True
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Empties the total boxes and TextBox5 and disables Button11, for a range with no rows.
+    ''' </summary>
+    Private Sub vaciar_totales_informe()
+        For Each tb As Control In New Control() {TextBox5, TextBox105, TextBox6, TextBox7, TextBox92, TextBox8, TextBox9, TextBox10, TextBox17, TextBox18, TextBox19, TextBox77, TextBox280, TextBox281}
+            tb.Text = ""
+        Next
+        Button11.Enabled = False
     End Sub
 
 

@@ -39,10 +39,7 @@ Partial Public Class Resumen_Asunto
         ' The grid is bound before this check, so an empty result still clears what was shown
         ' before. The total boxes and TextBox5 are emptied too, and Button11 is disabled.
         If todosInfProduccionDiaDia.Rows.Count = 0 Then
-            For Each tb As Control In New Control() {TextBox5, TextBox105, TextBox6, TextBox7, TextBox92, TextBox8, TextBox9, TextBox10, TextBox17, TextBox18, TextBox19, TextBox77, TextBox280, TextBox281}
-                tb.Text = ""
-            Next
-            Button11.Enabled = False
+            vaciar_totales_informe()
             MsgBox("No hay datos que mostrar")
             Exit Sub
         End If
