@@ -78,7 +78,7 @@ Public Class PanelTests
 
     <Fact>
     Public Sub P4_isometricos_abre_con_los_catalogos_que_trae_la_base()
-        ' No diameters of the test's own: Isometrico's Load needs one of those db/intranet.sql ships (issue 26 item 7).
+        ' No diameters of the test's own: Isometrico's Load needs one of those db/intranet.sql ships.
         Dim panel = AbrirPanel(0)
         panel.ComboBox23.SelectedValue = asunto
         panel.Button2.PerformClick()
