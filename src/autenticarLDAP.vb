@@ -12,8 +12,8 @@ Public Class autenticarLDAP
         End If
 
         Dim dc = "dc=empresa,dc=example"
-        Dim email1 = ""
-        Dim dominio1 = ""
+        Dim usuario = ""
+        Dim dominio_correo = ""
 
         If email.Contains("@") Then
             Dim vEmail As String() = Split(email, "@")
@@ -22,23 +22,23 @@ Public Class autenticarLDAP
                 Return False
             End If
             dc = "dc=" & EscaparValorDN(vDominio(0)) & ",dc=" & EscaparValorDN(vDominio(1))
-            email1 = vEmail(0)
-            dominio1 = vDominio(0) & "." & vDominio(1)
+            usuario = vEmail(0)
+            dominio_correo = vDominio(0) & "." & vDominio(1)
         Else
-            email1 = email
-            dominio1 = "empresa.example"
+            usuario = email
+            dominio_correo = "empresa.example"
         End If
 
-        Dim srng = "uid=" & EscaparValorDN(email1) & ",ou=people," & dc
+        Dim dn_usuario = "uid=" & EscaparValorDN(usuario) & ",ou=people," & dc
 
-        Dim oRoot = New System.DirectoryServices.DirectoryEntry("LDAP://" & dominio, srng, contrasena, System.DirectoryServices.AuthenticationTypes.None)
+        Dim oRoot = New System.DirectoryServices.DirectoryEntry("LDAP://" & dominio, dn_usuario, contrasena, System.DirectoryServices.AuthenticationTypes.None)
 
         Try
             Dim null1 = oRoot.Name
 
             validado = True
 
-            lect = cnx.consulta("SELECT cod_empleado FROM empleados WHERE email LIKE '" & MySqlConnector.MySqlHelper.EscapeString(email1 & "@" & dominio1) & "'")
+            lect = cnx.consulta("SELECT cod_empleado FROM empleados WHERE email LIKE '" & MySqlConnector.MySqlHelper.EscapeString(usuario & "@" & dominio_correo) & "'")
             Dim encontrado As Boolean = False
             While lect.Read
                 id_empleado_auth = Long.Parse(lect.Item("cod_empleado"))
