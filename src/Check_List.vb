@@ -510,7 +510,7 @@ Public Class Check_List
 
         ' With nothing checked, lista stays Nothing and Len gives 0, so "-1" is sent instead of an
         ' empty list.
-        If CStr(Len(lista)) = 0 Then
+        If Len(lista) = 0 Then
             lista = "-1"
         End If
 
@@ -550,7 +550,7 @@ Public Class Check_List
 
         Next
         ' Follows the same rule as listado_filtro: when no codes match, "-1" is sent.
-        If CStr(Len(lista)) = 0 Then
+        If Len(lista) = 0 Then
             lista = "-1"
         End If
 
