@@ -31,14 +31,13 @@ Public Class Conexion
 
     Private Function montadorSentencia(sentenciaSql As String) As MySqlCommand
         ' Preparamos una sentencia sql que no se va a repetir...
-        Dim command = New MySqlCommand() With {    ' Preparamos el comando
+        Return New MySqlCommand() With {    ' Preparamos el comando
             .CommandText = sentenciaSql,
             .CommandType = CommandType.Text,
             .Connection = conexion,
             .Transaction = mytrans,
             .CommandTimeout = 0
         }
-        Return command
     End Function
 
     Public Function ultimo_id(tabla As String) As Long
