@@ -202,10 +202,10 @@ Partial Public Class Isometrico
         Dim revision As Long = TextBox1.Text
         Dim fcreacion As Date = DateTimePicker26.Value
         Dim fisometrico As Date = DateTimePicker2.Value
-        Dim material As Long = IIf(IsNothing(ComboBox58.SelectedValue), -1, ComboBox58.SelectedValue)
-        Dim servicio As Long = IIf(IsNothing(ComboBox57.SelectedValue), -1, ComboBox57.SelectedValue)
-        Dim especificacion As Long = IIf(IsNothing(ComboBox56.SelectedValue), -1, ComboBox56.SelectedValue)
-        Dim categoria As Long = IIf(IsNothing(ComboBox55.SelectedValue), -1, ComboBox55.SelectedValue)
+        Dim categoria As Long = IIf(IsNothing(ComboBox58.SelectedValue), -1, ComboBox58.SelectedValue)
+        Dim especificacion As Long = IIf(IsNothing(ComboBox57.SelectedValue), -1, ComboBox57.SelectedValue)
+        Dim material As Long = IIf(IsNothing(ComboBox56.SelectedValue), -1, ComboBox56.SelectedValue)
+        Dim servicio As Long = IIf(IsNothing(ComboBox55.SelectedValue), -1, ComboBox55.SelectedValue)
         ' The dash is added here so the code has the same layout as the one built in
         ' Button54_Click. For example, with diameter "4", category "A", line "101", service "W",
         ' text "S" and sheet "1", both give "4-A-101-W-S-1".
@@ -220,8 +220,8 @@ Partial Public Class Isometrico
             ' the right date when the current culture's short date is day/month/year.
             Dim consultaSQL As String = "INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_system, id_unidad, id_modulo, id_linea, id_hoja, id_empleado, fecha_creacion, id_asunto, id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material) VALUES ('" &
                 MySqlHelper.EscapeString(descripcion) & "', " & iddiametro & ", " & IIf(idsystem = -1, "Null", idsystem) & ", " & IIf(idunidad = -1, "Null", idunidad) & ", " & IIf(idmodulo = -1, "Null", idmodulo) & ", " & IIf(idlinea = -1, "Null", idlinea) & ", " &
-                IIf(idhoja = -1, "Null", idhoja) & ", " & _auth_id & ", STR_TO_DATE('" & fcreacion.ToShortDateString() & "', '%d/%m/%Y'), " & ComboBox23.SelectedValue & ", " & ComboBox30.SelectedValue & ", " & IIf(material = -1, "Null", material) &
-                ", " & IIf(categoria = -1, "Null", categoria) & ", " & IIf(servicio = -1, "Null", servicio) & ", " & IIf(especificacion = -1, "Null", especificacion) & ")"
+                IIf(idhoja = -1, "Null", idhoja) & ", " & _auth_id & ", STR_TO_DATE('" & fcreacion.ToShortDateString() & "', '%d/%m/%Y'), " & ComboBox23.SelectedValue & ", " & ComboBox30.SelectedValue & ", " & IIf(categoria = -1, "Null", categoria) &
+                ", " & IIf(servicio = -1, "Null", servicio) & ", " & IIf(especificacion = -1, "Null", especificacion) & ", " & IIf(material = -1, "Null", material) & ")"
 
             cnx.manipuladorDatos(consultaSQL)
 
@@ -261,10 +261,10 @@ Partial Public Class Isometrico
         Dim revision As Long = TextBox1.Text
         Dim fcreacion As Date = DateTimePicker26.Value
         Dim fisometrico As Date = DateTimePicker2.Value
-        Dim material As Long = IIf(IsNothing(ComboBox58.SelectedValue), -1, ComboBox58.SelectedValue)
-        Dim servicio As Long = IIf(IsNothing(ComboBox57.SelectedValue), -1, ComboBox57.SelectedValue)
-        Dim especificacion As Long = IIf(IsNothing(ComboBox56.SelectedValue), -1, ComboBox56.SelectedValue)
-        Dim categoria As Long = IIf(IsNothing(ComboBox55.SelectedValue), -1, ComboBox55.SelectedValue)
+        Dim categoria As Long = IIf(IsNothing(ComboBox58.SelectedValue), -1, ComboBox58.SelectedValue)
+        Dim especificacion As Long = IIf(IsNothing(ComboBox57.SelectedValue), -1, ComboBox57.SelectedValue)
+        Dim material As Long = IIf(IsNothing(ComboBox56.SelectedValue), -1, ComboBox56.SelectedValue)
+        Dim servicio As Long = IIf(IsNothing(ComboBox55.SelectedValue), -1, ComboBox55.SelectedValue)
         Dim sold As String = TextBox19.Text
         ' The code is rebuilt from the current picks, so cod_isometrico follows any change to its
         ' parts.
@@ -278,9 +278,9 @@ Partial Public Class Isometrico
             Dim consultaSQL As String = "UPDATE gstpr_iso_isometricos SET id_diametro = " & iddiametro & ", id_system = " &
                 IIf(idsystem = -1, "Null", idsystem) & ", id_unidad = " & IIf(idunidad = -1, "Null", idunidad) & ", id_modulo = " & IIf(idmodulo = -1, "Null", idmodulo) & ", id_linea = " & IIf(idlinea = -1, "Null", idlinea) &
                 ", id_hoja = " & IIf(idhoja = -1, "Null", idhoja) & ", id_empleado = " & _auth_id & ", fecha_creacion = STR_TO_DATE('" & fcreacion.ToShortDateString() &
-                "', '%d/%m/%Y'), id_asunto = " & ComboBox23.SelectedValue & ", id_obra_generica = " & ComboBox30.SelectedValue & ", id_categoria = " & IIf(material = -1, "Null", material) &
-                ", id_servicio = " & IIf(categoria = -1, "Null", categoria) & ", cod_isometrico = '" & MySqlHelper.EscapeString(iso) & "', id_especificacion = " & IIf(servicio = -1, "Null", servicio) &
-                ", id_material = " & IIf(especificacion = -1, "Null", especificacion) & " WHERE id_isometrico = " & ComboBox1.SelectedValue
+                "', '%d/%m/%Y'), id_asunto = " & ComboBox23.SelectedValue & ", id_obra_generica = " & ComboBox30.SelectedValue & ", id_categoria = " & IIf(categoria = -1, "Null", categoria) &
+                ", id_servicio = " & IIf(servicio = -1, "Null", servicio) & ", cod_isometrico = '" & MySqlHelper.EscapeString(iso) & "', id_especificacion = " & IIf(especificacion = -1, "Null", especificacion) &
+                ", id_material = " & IIf(material = -1, "Null", material) & " WHERE id_isometrico = " & ComboBox1.SelectedValue
 
             cnx.manipuladorDatos(consultaSQL)
 
