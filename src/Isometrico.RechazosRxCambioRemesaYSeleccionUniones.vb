@@ -63,9 +63,9 @@ Partial Public Class Isometrico
                         ' With ElseIf, a name that contains both "inicio" and "fin" counts as
                         ' inicio. Val turns non-numeric text into 0.
                         If tb.Name.Contains("inicio") Then
-                            inicio = Val(tb.Text.ToString)
+                            inicio = Val(tb.Text)
                         ElseIf tb.Name.Contains("fin") Then
-                            fin = Val(tb.Text.ToString)
+                            fin = Val(tb.Text)
                         End If
                     End If
                 Next
@@ -187,9 +187,9 @@ Partial Public Class Isometrico
                     If TypeOf (ctl) Is TextBox Then
                         Dim tb As TextBox = CType(ctl, TextBox)
                         If tb.Name.Contains("inicio") Then
-                            inicio = Val(tb.Text.ToString)
+                            inicio = Val(tb.Text)
                         ElseIf tb.Name.Contains("fin") Then
-                            fin = Val(tb.Text.ToString)
+                            fin = Val(tb.Text)
                         End If
                     End If
                 Next
@@ -330,14 +330,14 @@ Partial Public Class Isometrico
     ''' copying the sender's state. Setting Checked raises each box's CheckedChanged.
     ''' </summary>
     Private Sub seleccionar_uniones_del_isometrico_panel4(sender As CheckBox, e As EventArgs)
-        Dim uniones As Integer = Split(sender.Name, "_")(1)
+        Dim id_isometrico As Integer = Split(sender.Name, "_")(1)
         For Each c1 As Control In Panel4.Controls
             If TypeOf (c1) Is CheckBox Then
                 Dim cb As CheckBox = CType(c1, CheckBox)
                 ' AndAlso reads segment 4 only for joint boxes, but every check box in the panel
                 ' needs at least three segments or Split(...)(2) throws. In this panel the drawing
                 ' id is segment 4, not 3.
-                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(4) = uniones Then
+                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(4) = id_isometrico Then
                     If sender.Checked = True Then
                         cb.Checked = True
                     ElseIf sender.Checked = False Then
@@ -349,7 +349,7 @@ Partial Public Class Isometrico
     End Sub
 
     Private Sub seleccionar_uniones_del_isometrico_panel5(sender As CheckBox, e As EventArgs)
-        Dim uniones As Integer = Split(sender.Name, "_")(1)
+        Dim id_isometrico As Integer = Split(sender.Name, "_")(1)
         For Each c2 As Control In Panel5.Controls
             If TypeOf (c2) Is CheckBox Then
                 Dim cb As CheckBox = CType(c2, CheckBox)
@@ -357,7 +357,7 @@ Partial Public Class Isometrico
                     ' Only boxes left of x = 260 are touched, so boxes further right keep their
                     ' state even for the same drawing. And evaluates both sides, so segment 3 must
                     ' exist on every joint box.
-                    If Split(cb.Name, "_")(3) = uniones And cb.Location.X < 260 Then
+                    If Split(cb.Name, "_")(3) = id_isometrico And cb.Location.X < 260 Then
                         If sender.Checked = True Then
                             cb.Checked = True
                         ElseIf sender.Checked = False Then
@@ -370,14 +370,14 @@ Partial Public Class Isometrico
     End Sub
 
     Private Sub seleccionar_uniones_del_isometrico_panel3(sender As CheckBox, e As EventArgs)
-        Dim uniones As Integer = Split(sender.Name, "_")(1)
+        Dim id_isometrico As Integer = Split(sender.Name, "_")(1)
         For Each c2 As Control In Panel3.Controls
             If TypeOf (c2) Is CheckBox Then
                 Dim cb As CheckBox = CType(c2, CheckBox)
                 If Split(cb.Name, "_")(2) = "union" Then
                     ' Only boxes left of x = 260 are touched, so boxes further right keep their
                     ' state even for the same drawing.
-                    If Split(cb.Name, "_")(3) = uniones And cb.Location.X < 260 Then
+                    If Split(cb.Name, "_")(3) = id_isometrico And cb.Location.X < 260 Then
                         If sender.Checked = True Then
                             cb.Checked = True
                         ElseIf sender.Checked = False Then
@@ -390,13 +390,13 @@ Partial Public Class Isometrico
     End Sub
 
     Private Sub seleccionar_uniones_del_isometrico_panel2(sender As CheckBox, e As EventArgs)
-        Dim uniones As Integer = Split(sender.Name, "_")(1)
+        Dim id_isometrico As Integer = Split(sender.Name, "_")(1)
         For Each c2 As Control In Panel2.Controls
             If TypeOf (c2) Is CheckBox Then
                 Dim cb As CheckBox = CType(c2, CheckBox)
                 ' Here the drawing id is segment 3, and it is compared as a number, so it must be
                 ' numeric.
-                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(3) = uniones Then
+                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(3) = id_isometrico Then
                     If sender.Checked = True Then
                         cb.Checked = True
                     ElseIf sender.Checked = False Then
@@ -408,11 +408,11 @@ Partial Public Class Isometrico
     End Sub
 
     Private Sub seleccionar_uniones_del_isometrico_panel1(sender As CheckBox, e As EventArgs)
-        Dim uniones As Integer = Split(sender.Name, "_")(1)
+        Dim id_isometrico As Integer = Split(sender.Name, "_")(1)
         For Each c As Control In Panel1.Controls
             If TypeOf (c) Is CheckBox Then
                 Dim cb As CheckBox = CType(c, CheckBox)
-                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(3) = uniones Then
+                If Split(cb.Name, "_")(2) = "union" AndAlso Split(cb.Name, "_")(3) = id_isometrico Then
                     If sender.Checked = True Then
                         cb.Checked = True
                     ElseIf sender.Checked = False Then
