@@ -15,7 +15,7 @@ Partial Public Class Isometrico
         Dim id_remesa As Integer
         ' The batch is matched by this exact name, built from the visible text of ComboBox23,
         ' while the project id comes from its SelectedValue.
-        Dim socket As String = "requerido " & ComboBox23.Text()
+        Dim nombre_remesa As String = "requerido " & ComboBox23.Text()
         Dim fecha_aviso As Date = DateTimePicker26.Value()
         If Not cnx.isOpen Then
             cnx.abrirConexion()
@@ -23,7 +23,7 @@ Partial Public Class Isometrico
         '-1) Miramos si existe o no la remesa
         Dim cadena_existe = "SELECT id_remesa FROM gstpr_calidad_remesas WHERE remesa= @remesa"
         Dim cmd_existe As New MySqlCommand(cadena_existe, cnx.conexion)
-        cmd_existe.Parameters.AddWithValue("@remesa", socket)
+        cmd_existe.Parameters.AddWithValue("@remesa", nombre_remesa)
         lect = cmd_existe.ExecuteReader()
         ' If no batch has this name, one is inserted. Otherwise the existing id is read from the
         ' reader.
@@ -41,7 +41,7 @@ Partial Public Class Isometrico
                                             & "(@remesa, STR_TO_DATE('" & fecha_aviso.toShortDateString() & "', '%d/%m/%Y'), STR_TO_DATE('" & fecha_aviso.toShortDateString() & "', '%d/%m/%Y'), " & _auth_id & ", STR_TO_DATE('" & fecha_aviso.toShortDateString() & "', '%d/%m/%Y'), " _
                                             & "@id_asunto, @id_obra_generica)"
             Dim cmd_remesa As New MySqlCommand(consulta_remesa, cnx3.conexion)
-            cmd_remesa.Parameters.AddWithValue("@remesa", socket)
+            cmd_remesa.Parameters.AddWithValue("@remesa", nombre_remesa)
             cmd_remesa.Parameters.AddWithValue("@id_asunto", ComboBox23.SelectedValue)
             cmd_remesa.Parameters.AddWithValue("@id_obra_generica", ComboBox30.SelectedValue)
             cmd_remesa.ExecuteNonQuery()
