@@ -12,7 +12,7 @@ Partial Public Class Isometrico
 
 
     Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
-        Dim id_circuito As String = Me.ComboBox35.Text
+        Dim numero_circuito As String = Me.ComboBox35.Text
 
         ' Only radio buttons placed directly on TabPage5 are searched.
         Dim selectedRadio As RadioButton = Me.TabPage5.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
@@ -28,8 +28,8 @@ Partial Public Class Isometrico
         ' (RadioButton29_0 gives 0, RadioButton30_1 gives 1), so renaming either button changes
         ' the value stored in tipo_prueba.
         Dim radioButtonValue As Integer = Val(Split(selectedRadio.Name, "_")(1))
-        Dim comboboxValue50_1 As Integer = Me.ComboBox40.SelectedValue
-        Dim comboboxValue50_2 As Integer = Me.ComboBox41.SelectedValue
+        Dim agrupacion_01 As Integer = Me.ComboBox40.SelectedValue
+        Dim agrupacion_02 As Integer = Me.ComboBox41.SelectedValue
         Dim presion As String = Me.TextBox42.Text
         Dim id_asunto As Integer = Me.ComboBox23.SelectedValue 'asunto
         Dim id_obra As Integer = Me.ComboBox30.SelectedValue 'obra
@@ -45,12 +45,12 @@ Partial Public Class Isometrico
         ' Dates go in as the machine's short date text and are parsed back with '%d/%m/%Y', so
         ' this only works while the current culture's short date pattern is day/month/year.
         consulta_insert2 = "INSERT INTO gstpr_calidad_circuitos (" &
-                          "agrupacion_01, agrupacion_02, numero_circuito, presion, id_asunto, id_obra_generica, tipo_prueba, fecha_limite, usuario, fecha_crear) VALUES (" & comboboxValue50_1 & ", " & comboboxValue50_2 & ", @numero_circuito, @presion, " & id_asunto & ", " & id_obra & ", " & radioButtonValue & ", STR_TO_DATE('" & fecha_lim.ToShortDateString & "', '%d/%m/%Y'), " & _auth_id & ", STR_TO_DATE('" & fecha_crear.ToShortDateString & "', '%d/%m/%Y'))"
+                          "agrupacion_01, agrupacion_02, numero_circuito, presion, id_asunto, id_obra_generica, tipo_prueba, fecha_limite, usuario, fecha_crear) VALUES (" & agrupacion_01 & ", " & agrupacion_02 & ", @numero_circuito, @presion, " & id_asunto & ", " & id_obra & ", " & radioButtonValue & ", STR_TO_DATE('" & fecha_lim.ToShortDateString & "', '%d/%m/%Y'), " & _auth_id & ", STR_TO_DATE('" & fecha_crear.ToShortDateString & "', '%d/%m/%Y'))"
 
 
         Try
             Using comando_insert2 As New MySqlCommand(consulta_insert2, conect_insert2.conexion)
-                comando_insert2.Parameters.AddWithValue("@numero_circuito", id_circuito)
+                comando_insert2.Parameters.AddWithValue("@numero_circuito", numero_circuito)
                 comando_insert2.Parameters.AddWithValue("@presion", presion)
                 comando_insert2.ExecuteNonQuery()
             End Using
@@ -71,8 +71,8 @@ Partial Public Class Isometrico
         End If
 
         Dim radioButtonValue As Integer = Val(Split(selectedRadio.Name, "_")(1))
-        Dim comboboxValue50_1 As Integer = Me.ComboBox40.SelectedValue
-        Dim comboboxValue50_2 As Integer = Me.ComboBox41.SelectedValue
+        Dim agrupacion_01 As Integer = Me.ComboBox40.SelectedValue
+        Dim agrupacion_02 As Integer = Me.ComboBox41.SelectedValue
         Dim presion As String = Me.TextBox42.Text
         Dim id_asunto As Integer = Me.ComboBox23.SelectedValue 'asunto
         Dim id_obra As Integer = Me.ComboBox30.SelectedValue 'obra
@@ -85,7 +85,7 @@ Partial Public Class Isometrico
 
         Dim consulta_update2 As String
         ' Rows are matched by id_circuito; numero_circuito is not changed by an update.
-        consulta_update2 = "UPDATE gstpr_calidad_circuitos SET agrupacion_01 = " & comboboxValue50_1 & ", agrupacion_02 = " & comboboxValue50_2 & " , presion = @presion , id_asunto = " & id_asunto & ", id_obra_generica = " & id_obra & " , tipo_prueba = " & radioButtonValue & " , usuario = " & _auth_id & " , fecha_modif = STR_TO_DATE('" & fecha_modif.ToShortDateString & "', '%d/%m/%Y') WHERE id_circuito = @id_circuito"
+        consulta_update2 = "UPDATE gstpr_calidad_circuitos SET agrupacion_01 = " & agrupacion_01 & ", agrupacion_02 = " & agrupacion_02 & " , presion = @presion , id_asunto = " & id_asunto & ", id_obra_generica = " & id_obra & " , tipo_prueba = " & radioButtonValue & " , usuario = " & _auth_id & " , fecha_modif = STR_TO_DATE('" & fecha_modif.ToShortDateString & "', '%d/%m/%Y') WHERE id_circuito = @id_circuito"
 
         Try
             Using comando_update2 As New MySqlCommand(consulta_update2, conect_update2.conexion)
@@ -223,7 +223,7 @@ WHERE u.id_isometrico = " & Me.ComboBox36.SelectedValue & " AND u.fecha_eliminar
         End While
         Me.Panel2.Controls.Clear()
 
-        Dim smb_id As Integer = Me.ComboBox35.SelectedValue
+        Dim id_circuito As Integer = Me.ComboBox35.SelectedValue
 
 
         If (Me.cnx.isOpen()) = False Then
@@ -238,7 +238,7 @@ LEFT JOIN gstpr_iso_union AS u ON u.id_isometrico=i.id_isometrico
 LEFT JOIN gstpr_iso_tipo_union AS t ON t.id_tipo_union=u.id_tipo_union
 LEFT JOIN gstpr_iso_diametros AS d ON d.id_diametro=u.id_diametro
 LEFT JOIN gstpr_iso_repeticion_ensayos AS rr ON rr.id_union=u.id_union
-WHERE u.id_circuito= " & smb_id & " ORDER BY i.id_isometrico, u.id_union"
+WHERE u.id_circuito= " & id_circuito & " ORDER BY i.id_isometrico, u.id_union"
 
         Dim poblar As New MySqlDataAdapter(consulta, cnx.conexion)
         Me.tabla37.Clear()
@@ -323,9 +323,9 @@ WHERE u.id_circuito= " & smb_id & " ORDER BY i.id_isometrico, u.id_union"
         WHERE d.id_union = " & union_id & " GROUP BY d.id_union, d.id_tipo_ensayo"
 
 
-        Dim poblar10 As New MySqlDataAdapter(consulta, cnx.conexion)
+        Dim adaptador As New MySqlDataAdapter(consulta, cnx.conexion)
         Me.tabla38.Clear()
-        poblar10.Fill(Me.tabla38)
+        adaptador.Fill(Me.tabla38)
         cnx.cerrarConexion()
 
 
