@@ -209,7 +209,7 @@ WHERE " & cadena_isolin & " AND i.id_asunto = " & cod_asunto & " AND p.id_tipoen
 
             'PRODUCTO END//////////////////////////////////////
             For Each row In tabla32.Rows
-                Dim nombreSala As String = row.Item("nombre_union")
+                Dim nombre_union As String = row.Item("nombre_union")
                 For Each tipo_union As Control In GroupBox37.Controls
                     If TypeOf tipo_union Is GroupBox Then
                         Dim pu_gb As GroupBox = tipo_union
