@@ -197,9 +197,9 @@ WHERE u.fecha_eliminar IS NULL AND u.id_isometrico= " & c & " ORDER BY CAST(orde
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Try
-            Dim MsgBoxResult As MsgBoxResult = MsgBox("Va a eliminar un isometrico, desea continuar", MsgBoxStyle.OkCancel, "Eliminar Isometrico")
+            Dim respuesta As MsgBoxResult = MsgBox("Va a eliminar un isometrico, desea continuar", MsgBoxStyle.OkCancel, "Eliminar Isometrico")
 
-            If MsgBoxResult = MsgBoxResult.Ok Then
+            If respuesta = MsgBoxResult.Ok Then
 
                 If Not cnx.isOpen Then
                     cnx.abrirConexion()
