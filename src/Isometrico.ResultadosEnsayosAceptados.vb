@@ -67,15 +67,15 @@ Partial Public Class Isometrico
             Dim orden As Integer = fila("orden")
             ' A blue header is drawn each time the test type changes.
             If orden <> orden_anterior Then
-                Dim label10 As New Label()
-                label10.Name = "ensayo_resultado_" & fila("orden")
-                label10.Text = nombre_ensayo
-                label10.Height = 20
-                label10.BackColor = System.Drawing.Color.Blue
-                label10.ForeColor = System.Drawing.Color.White
-                label10.Location = New System.Drawing.Point(16, posicion_y)
-                label10.Visible = True
-                Panel4.Controls.Add(label10)
+                Dim label_ensayo As New Label()
+                label_ensayo.Name = "ensayo_resultado_" & fila("orden")
+                label_ensayo.Text = nombre_ensayo
+                label_ensayo.Height = 20
+                label_ensayo.BackColor = System.Drawing.Color.Blue
+                label_ensayo.ForeColor = System.Drawing.Color.White
+                label_ensayo.Location = New System.Drawing.Point(16, posicion_y)
+                label_ensayo.Visible = True
+                Panel4.Controls.Add(label_ensayo)
                 posicion_y += 30
             End If
 
@@ -141,15 +141,15 @@ Partial Public Class Isometrico
                 Panel4.Controls.Add(check5)
 
                 If orden = 3 Or orden = 5 Then
-                    Dim textbox4 As New TextBox()
-                    textbox4.Name = "placas_" & fila("id_union")
-                    textbox4.Height = 20
-                    textbox4.Width = 60
+                    Dim textbox_placas As New TextBox()
+                    textbox_placas.Name = "placas_" & fila("id_union")
+                    textbox_placas.Height = 20
+                    textbox_placas.Width = 60
                     ' A null placas value shows as 0.
-                    textbox4.Text = IIf(IsDBNull(fila("placas")), 0, fila("placas"))
-                    textbox4.Location = New System.Drawing.Point(505, posicion_y)
-                    textbox4.Visible = True
-                    Panel4.Controls.Add(textbox4)
+                    textbox_placas.Text = IIf(IsDBNull(fila("placas")), 0, fila("placas"))
+                    textbox_placas.Location = New System.Drawing.Point(505, posicion_y)
+                    textbox_placas.Visible = True
+                    Panel4.Controls.Add(textbox_placas)
                 End If
                 posicion_y += 30
 
