@@ -37,12 +37,12 @@ FROM gstpr_config_organigrama AS o
 LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
 LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
 WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
-        Dim daaa As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+        Dim da_nivel1 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
         ' DataAdapter.Fill appends to rows already in the table, so each table is cleared before
         ' it is filled again.
         tabla64.Clear()
 
-        daaa.Fill(tabla64)
+        da_nivel1.Fill(tabla64)
 
         ' Vertical position of the next label. It starts at 11 and grows by 23 for each label at
         ' any level. Example: the fifth label drawn sits at 11 + 4 * 23 = 103.
@@ -95,15 +95,15 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                     LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                     LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                     WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 AND o.superior= @superior ORDER BY c.orden"
-                Dim daaa2 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
-                daaa2.SelectCommand.Parameters.AddWithValue("@superior", fila("cod_empleado"))
+                Dim da_nivel2 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+                da_nivel2.SelectCommand.Parameters.AddWithValue("@superior", fila("cod_empleado"))
                 ' Each level fills its own table, tabla65 to tabla69. Refilling the table the
                 ' enclosing loop is iterating would clear its rows during enumeration. Reusing one
                 ' table per level works because an inner loop always finishes before its parent
                 ' moves to the next row.
                 tabla65.Clear()
 
-                daaa2.Fill(tabla65)
+                da_nivel2.Fill(tabla65)
                 For Each fila2 In tabla65.Rows
                     Dim esta2 As Integer = 0
                     For Each item2 In cod_empleado
@@ -136,11 +136,11 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                 WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 AND o.superior= @superior ORDER BY c.orden"
                         ' Every label at levels one to five runs one more query, so the number of
                         ' round trips grows with the number of people drawn.
-                        Dim daaa3 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
-                        daaa3.SelectCommand.Parameters.AddWithValue("@superior", fila2("cod_empleado"))
+                        Dim da_nivel3 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+                        da_nivel3.SelectCommand.Parameters.AddWithValue("@superior", fila2("cod_empleado"))
                         tabla66.Clear()
 
-                        daaa3.Fill(tabla66)
+                        da_nivel3.Fill(tabla66)
                         For Each fila3 In tabla66.Rows
                             Dim esta3 As Integer = 0
                             For Each item3 In cod_empleado
@@ -169,11 +169,11 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                             LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                                             LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                             WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 AND o.superior= @superior ORDER BY c.orden"
-                                Dim daaa4 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
-                                daaa4.SelectCommand.Parameters.AddWithValue("@superior", fila3("cod_empleado"))
+                                Dim da_nivel4 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+                                da_nivel4.SelectCommand.Parameters.AddWithValue("@superior", fila3("cod_empleado"))
                                 tabla67.Clear()
 
-                                daaa4.Fill(tabla67)
+                                da_nivel4.Fill(tabla67)
                                 For Each fila4 In tabla67.Rows
                                     Dim esta4 As Integer = 0
                                     For Each item4 In cod_empleado
@@ -202,11 +202,11 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                                         LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                                                         LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                                         WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 AND o.superior= @superior ORDER BY c.orden"
-                                        Dim daaa5 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
-                                        daaa5.SelectCommand.Parameters.AddWithValue("@superior", fila4("cod_empleado"))
+                                        Dim da_nivel5 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+                                        da_nivel5.SelectCommand.Parameters.AddWithValue("@superior", fila4("cod_empleado"))
                                         tabla68.Clear()
 
-                                        daaa5.Fill(tabla68)
+                                        da_nivel5.Fill(tabla68)
                                         For Each fila5 In tabla68.Rows
                                             Dim esta5 As Integer = 0
                                             For Each item5 In cod_empleado
@@ -235,11 +235,11 @@ WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 ORDER BY c.orden"
                                                                     LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                                                                     LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                                                     WHERE o.id_asunto = " & _asunto & " AND o.id_departamento = 2 AND o.superior= @superior ORDER BY c.orden"
-                                                Dim daaa6 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
-                                                daaa6.SelectCommand.Parameters.AddWithValue("@superior", fila5("cod_empleado"))
+                                                Dim da_nivel6 As MySqlDataAdapter = New MySqlDataAdapter(sql, cnx.conexion)
+                                                da_nivel6.SelectCommand.Parameters.AddWithValue("@superior", fila5("cod_empleado"))
                                                 tabla69.Clear()
 
-                                                daaa6.Fill(tabla69)
+                                                da_nivel6.Fill(tabla69)
                                                 ' This is the deepest level. No query is made for
                                                 ' children of these rows, so their reports can only
                                                 ' appear as roots in the outer loop.

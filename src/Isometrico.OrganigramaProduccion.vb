@@ -37,25 +37,25 @@ FROM gstpr_config_organigrama AS o
 LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
 LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
 WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
-        Dim daTotNew1 As New MySqlDataAdapter(strSql, cnx.conexion)
+        Dim da_nivel1 As New MySqlDataAdapter(strSql, cnx.conexion)
         ' The matter is bound as a parameter rather than concatenated into the SQL.
-        daTotNew1.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+        da_nivel1.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
 
         tabla64.Clear()
-        daTotNew1.Fill(tabla64)
+        da_nivel1.Fill(tabla64)
         ' Vertical position of the next label. It starts at 11 and moves 23 px per label drawn, at
         ' every level. For example, the fourth label drawn sits at y = 11 + 3 × 23 = 80.
         Dim desplazamiento As Integer = 11
         For Each dtRow In tabla64.Rows
-            Dim aa As Integer = 0
+            Dim ya_dibujado As Integer = 0
             For Each lista In asig
                 ' The row value is compared with the stored codes as objects. A match means the
                 ' person is already on the chart and is skipped with their whole branch.
                 If lista = dtRow("cod_empleado") Then
-                    aa = 1
+                    ya_dibujado = 1
                 End If
             Next
-            If aa = 0 Then
+            If ya_dibujado = 0 Then
                 ' The join to gstpr_cargos is a left join. A row with no matching position gives
                 ' DBNull here, which is read as 0.
                 Dim orden As Integer = If(IsDBNull(dtRow("orden")), 0, dtRow("orden"))
@@ -91,21 +91,21 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                     LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                     WHERE o.id_asunto = @asunto AND o.id_departamento = 1 AND o.superior= @superior ORDER BY c.orden"
 
-                Dim daTotNew11 As New MySqlDataAdapter(strSql, cnx.conexion)
-                daTotNew11.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+                Dim da_nivel2 As New MySqlDataAdapter(strSql, cnx.conexion)
+                da_nivel2.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
                 ' The superior is the code of the row drawn at this level.
-                daTotNew11.SelectCommand.Parameters.AddWithValue("@superior", dtRow("cod_empleado"))
+                da_nivel2.SelectCommand.Parameters.AddWithValue("@superior", dtRow("cod_empleado"))
 
                 tabla65.Clear()
-                daTotNew11.Fill(tabla65)
+                da_nivel2.Fill(tabla65)
                 For Each dtRow1 In tabla65.Rows
-                    Dim aa1 As Integer = 0
+                    Dim ya_dibujado1 As Integer = 0
                     For Each lista1 In asig
                         If lista1 = dtRow1("cod_empleado") Then
-                            aa1 = 1
+                            ya_dibujado1 = 1
                         End If
                     Next
-                    If aa1 = 0 Then
+                    If ya_dibujado1 = 0 Then
                         Dim orden1 As Integer = If(IsDBNull(dtRow1("orden")), 0, dtRow1("orden"))
                         Dim Label2 As New Label()
                         Label2.Name = "label_" & dtRow1("cod_empleado") & "_Panel18"
@@ -128,20 +128,20 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                 LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                 WHERE o.id_asunto = @asunto AND o.id_departamento = 1 AND o.superior= @superior ORDER BY c.orden"
 
-                        Dim daTotNew111 As New MySqlDataAdapter(strSql, cnx.conexion)
-                        daTotNew111.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
-                        daTotNew111.SelectCommand.Parameters.AddWithValue("@superior", dtRow1("cod_empleado"))
+                        Dim da_nivel3 As New MySqlDataAdapter(strSql, cnx.conexion)
+                        da_nivel3.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+                        da_nivel3.SelectCommand.Parameters.AddWithValue("@superior", dtRow1("cod_empleado"))
 
                         tabla66.Clear()
-                        daTotNew111.Fill(tabla66)
+                        da_nivel3.Fill(tabla66)
                         For Each dtRow11 In tabla66.Rows
-                            Dim aa11 As Integer = 0
+                            Dim ya_dibujado11 As Integer = 0
                             For Each lista11 In asig
                                 If lista11 = dtRow11("cod_empleado") Then
-                                    aa11 = 1
+                                    ya_dibujado11 = 1
                                 End If
                             Next
-                            If aa11 = 0 Then
+                            If ya_dibujado11 = 0 Then
                                 Dim orden11 As Integer = If(IsDBNull(dtRow11("orden")), 0, dtRow11("orden"))
                                 Dim Label3 As New Label()
                                 Label3.Name = "label_" & dtRow11("cod_empleado") & "_Panel18"
@@ -164,21 +164,21 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                             LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                             WHERE o.id_asunto = @asunto AND o.id_departamento = 1 AND o.superior= @superior ORDER BY c.orden"
 
-                                Dim daTotNew1111 As New MySqlDataAdapter(strSql, cnx.conexion)
-                                daTotNew1111.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
-                                daTotNew1111.SelectCommand.Parameters.AddWithValue("@superior", dtRow11("cod_empleado"))
+                                Dim da_nivel4 As New MySqlDataAdapter(strSql, cnx.conexion)
+                                da_nivel4.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+                                da_nivel4.SelectCommand.Parameters.AddWithValue("@superior", dtRow11("cod_empleado"))
 
                                 tabla67.Clear()
-                                daTotNew1111.Fill(tabla67)
+                                da_nivel4.Fill(tabla67)
 
                                 For Each dtRow111 In tabla67.Rows
-                                    Dim aa111 As Integer = 0
+                                    Dim ya_dibujado111 As Integer = 0
                                     For Each lista111 In asig
                                         If lista111 = dtRow111("cod_empleado") Then
-                                            aa111 = 1
+                                            ya_dibujado111 = 1
                                         End If
                                     Next
-                                    If aa111 = 0 Then
+                                    If ya_dibujado111 = 0 Then
                                         Dim orden111 As Integer = If(IsDBNull(dtRow111("orden")), 0, dtRow111("orden"))
                                         Dim Label4 As New Label()
                                         Label4.Name = "label_" & dtRow111("cod_empleado") & "_Panel18"
@@ -200,20 +200,20 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                                         LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                                                         LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                                         WHERE o.id_asunto = @asunto AND o.id_departamento = 1 AND o.superior= @superior ORDER BY c.orden"
-                                        Dim daTotNew11111 As New MySqlDataAdapter(strSql, cnx.conexion)
-                                        daTotNew11111.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
-                                        daTotNew11111.SelectCommand.Parameters.AddWithValue("@superior", dtRow111("cod_empleado"))
+                                        Dim da_nivel5 As New MySqlDataAdapter(strSql, cnx.conexion)
+                                        da_nivel5.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+                                        da_nivel5.SelectCommand.Parameters.AddWithValue("@superior", dtRow111("cod_empleado"))
 
                                         tabla68.Clear()
-                                        daTotNew11111.Fill(tabla68)
+                                        da_nivel5.Fill(tabla68)
                                         For Each dtRow1111 In tabla68.Rows
-                                            Dim aa1111 = 0
+                                            Dim ya_dibujado1111 = 0
                                             For Each lista1111 In asig
                                                 If lista1111 = dtRow1111("cod_empleado") Then
-                                                    aa1111 = 1
+                                                    ya_dibujado1111 = 1
                                                 End If
                                             Next
-                                            If aa1111 = 0 Then
+                                            If ya_dibujado1111 = 0 Then
                                                 Dim orden1111 As Integer = If(IsDBNull(dtRow1111("orden")), 0, dtRow1111("orden"))
                                                 Dim Label5 As New Label()
                                                 Label5.Name = "label_" & dtRow1111("cod_empleado") & "_Panel18"
@@ -235,20 +235,20 @@ WHERE o.id_asunto = @asunto AND o.id_departamento = 1 ORDER BY c.orden"
                                                                     LEFT JOIN gstpr_cargos AS c ON c.id_cargos=o.id_cargo
                                                                     LEFT JOIN empleados AS e ON e.cod_empleado=o.cod_empleado
                                                                     WHERE o.id_asunto = @asunto AND o.id_departamento = 1 AND o.superior= @superior ORDER BY c.orden"
-                                                Dim daTotNew111111 As New MySqlDataAdapter(strSql, cnx.conexion)
-                                                daTotNew111111.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
-                                                daTotNew111111.SelectCommand.Parameters.AddWithValue("@superior", dtRow1111("cod_empleado"))
+                                                Dim da_nivel6 As New MySqlDataAdapter(strSql, cnx.conexion)
+                                                da_nivel6.SelectCommand.Parameters.AddWithValue("@asunto", _asunto)
+                                                da_nivel6.SelectCommand.Parameters.AddWithValue("@superior", dtRow1111("cod_empleado"))
                                                 tabla69.Clear()
-                                                daTotNew111111.Fill(tabla69)
+                                                da_nivel6.Fill(tabla69)
 
                                                 For Each dtRow11111 In tabla69.Rows
-                                                    Dim aa11111 = 0
+                                                    Dim ya_dibujado11111 = 0
                                                     For Each lista11111 In asig
                                                         If lista11111 = dtRow11111("cod_empleado") Then
-                                                            aa11111 = 1
+                                                            ya_dibujado11111 = 1
                                                         End If
                                                     Next
-                                                    If aa11111 = 0 Then
+                                                    If ya_dibujado11111 = 0 Then
                                                         Dim orden11111 As Integer = If(IsDBNull(dtRow11111("orden")), 0, dtRow11111("orden"))
                                                         Dim Label6 As New Label()
                                                         Label6.Name = "label_" & dtRow11111("cod_empleado") & "_Panel18"
