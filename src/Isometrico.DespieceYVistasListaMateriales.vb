@@ -5,7 +5,7 @@ Partial Public Class Isometrico
 
     Private Sub guardar_despiece()
         ' Read once, so every grid row is saved against the same selected list element.
-        Dim listan As Integer = ComboBox45.SelectedValue 'lista numero x, componente numero y
+        Dim id_elemento_lista As Integer = ComboBox45.SelectedValue 'lista numero x, componente numero y
         Try
             For Each row2 In DataGridView12.Rows
                 ' Nothing compares equal to "" in VB, so cells never filled are skipped along with
@@ -18,7 +18,7 @@ Partial Public Class Isometrico
                     ' Pieces of length largo that fit in one standard bar, floored. For example,
                     ' 6000 / 1400 = 4.28, which gives 4. A zero largo throws here and lands in the
                     ' Catch.
-                    Dim resulto As Integer = Int(longitud_estandar / largo)
+                    Dim piezas_por_barra As Integer = Int(longitud_estandar / largo)
                     Dim id_resto As Integer
                     ' An empty id_despiece cell means the row does not come from a stored remnant.
                     ' -1 marks that case, and the inserts below write Null instead.
@@ -30,7 +30,7 @@ Partial Public Class Isometrico
                     ' Stops the whole save when the bars on hand cannot yield the requested
                     ' pieces. For example, 5 bars × 4 pieces per bar = 20, so asking for 21 exits
                     ' here. Rows already written for earlier grid rows stay written.
-                    If resulto * pz_disp < disponible Then
+                    If piezas_por_barra * pz_disp < disponible Then
                         MsgBox("no se puede establecer la combinación seleccionada")
                         Exit Sub
                     End If
@@ -42,61 +42,61 @@ Partial Public Class Isometrico
                             cnx.abrirConexion()
                         End If
 
-                        Dim acorreo As String = "UPDATE gstpr_prod_list_despiece SET id_resto= Null WHERE id_despiece=" & id_resto
-                        cnx.manipuladorDatos(acorreo)
+                        Dim sql_despiece As String = "UPDATE gstpr_prod_list_despiece SET id_resto= Null WHERE id_despiece=" & id_resto
+                        cnx.manipuladorDatos(sql_despiece)
 
                         cnx.cerrarConexion()
                     End If
                     ' More pieces than one bar holds means several bars are consumed. Otherwise
                     ' all pieces come from a single bar.
-                    If disponible > resulto Then
+                    If disponible > piezas_por_barra Then
                         ' Math.Round on Decimal sends midpoints to the even value. For example, 10
                         ' pieces at 4 per bar gives 2.5, which rounds to 2, so 5 bars on hand
                         ' leave entero = 3.
-                        Dim entero As Integer = pz_disp - Math.Round(disponible / resulto, 0)
-                        ' Offcut left on every bar cut to resulto pieces. For example, 6000 - 4 ×
+                        Dim entero As Integer = pz_disp - Math.Round(disponible / piezas_por_barra, 0)
+                        ' Offcut left on every bar cut to piezas_por_barra pieces. For example, 6000 - 4 ×
                         ' 1400 = 400, and 6000 with 1500 pieces leaves 0.
-                        Dim resto As Decimal = longitud_estandar - (resulto * largo)
+                        Dim resto As Decimal = longitud_estandar - (piezas_por_barra * largo)
                         ' For example, 10 pieces of 1400 from 6000 bars gives 2 × 4 × 1400 + 400 =
                         ' 11600.
-                        Dim cantidad_piezas_resto As Decimal = (Math.Round(disponible / resulto, 0) * resulto * largo) + resto
+                        Dim cantidad_piezas_resto As Decimal = (Math.Round(disponible / piezas_por_barra, 0) * piezas_por_barra * largo) + resto
 
                         If cnx.isOpen = False Then
                             cnx.abrirConexion()
                         End If
                         ' ToString follows the current culture. Replacing the comma keeps a
                         ' decimal separator from splitting one SQL value into two.
-                        Dim acorreo As String = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                "(" & listan & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, " & codigo_despiece & ", " & IIf(id_resto = -1, "Null", id_resto) & ", " & _auth_id & ", Now())"
-                        cnx.manipuladorDatos(acorreo)
+                        Dim sql_despiece As String = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
+                                "(" & id_elemento_lista & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, " & codigo_despiece & ", " & IIf(id_resto = -1, "Null", id_resto) & ", " & _auth_id & ", Now())"
+                        cnx.manipuladorDatos(sql_despiece)
                         ' The same remnant is flagged after each insert below. With id_resto = -1
                         ' the WHERE compares against -1.
-                        acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                        cnx.manipuladorDatos(acorreo)
+                        sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                        cnx.manipuladorDatos(sql_despiece)
                         cnx.cerrarConexion()
                         If entero > 0 Then
                             If cnx.isOpen = False Then
                                 cnx.abrirConexion()
                             End If
-                            acorreo = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                "(" & listan & ", " & entero.ToString.Replace(",", ".") & ", " & longitud_estandar.ToString.Replace(",", ".") & ", Null," & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
-                            cnx.manipuladorDatos(acorreo)
-                            acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                            cnx.manipuladorDatos(acorreo)
+                            sql_despiece = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
+                                "(" & id_elemento_lista & ", " & entero.ToString.Replace(",", ".") & ", " & longitud_estandar.ToString.Replace(",", ".") & ", Null," & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
+                            cnx.manipuladorDatos(sql_despiece)
+                            sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                            cnx.manipuladorDatos(sql_despiece)
                             cnx.cerrarConexion()
                         End If
                         If resto <> 0 Then
                             ' Int truncates where the lines above round. For example, 11 / 4 is 2
                             ' here but 3 above.
-                            Dim piezas_resto As Integer = System.Convert.ToInt32(Int(disponible / resulto))
+                            Dim piezas_resto As Integer = System.Convert.ToInt32(Int(disponible / piezas_por_barra))
                             If cnx.isOpen = False Then
                                 cnx.abrirConexion()
                             End If
-                            acorreo = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                        "(" & listan & ", " & piezas_resto.ToString.Replace(",", ".") & ", " & resto.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
-                            cnx.manipuladorDatos(acorreo)
-                            acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                            cnx.manipuladorDatos(acorreo)
+                            sql_despiece = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
+                                        "(" & id_elemento_lista & ", " & piezas_resto.ToString.Replace(",", ".") & ", " & resto.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
+                            cnx.manipuladorDatos(sql_despiece)
+                            sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                            cnx.manipuladorDatos(sql_despiece)
                             cnx.cerrarConexion()
                         End If
 
@@ -104,11 +104,11 @@ Partial Public Class Isometrico
                             If cnx.isOpen = False Then
                                 cnx.abrirConexion()
                             End If
-                            acorreo = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, origen, id_resto, usuario, pz_enteras, fecha_alta) VALUES" & vbCrLf &
-                                "(" & listan & ", 1, " & cantidad_piezas_resto.ToString.Replace(",", ".") & ", Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Null, Now())"
-                            cnx.manipuladorDatos(acorreo)
-                            acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                            cnx.manipuladorDatos(acorreo)
+                            sql_despiece = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, origen, id_resto, usuario, pz_enteras, fecha_alta) VALUES" & vbCrLf &
+                                "(" & id_elemento_lista & ", 1, " & cantidad_piezas_resto.ToString.Replace(",", ".") & ", Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Null, Now())"
+                            cnx.manipuladorDatos(sql_despiece)
+                            sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                            cnx.manipuladorDatos(sql_despiece)
                             cnx.cerrarConexion()
                         End If
 
@@ -123,17 +123,17 @@ Partial Public Class Isometrico
                         If cnx.isOpen = False Then
                             cnx.abrirConexion()
                         End If
-                        Dim acorreo As String = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                    "(" & listan & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
-                        cnx.manipuladorDatos(acorreo)
-                        acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                        cnx.manipuladorDatos(acorreo)
+                        Dim sql_despiece As String = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
+                                    "(" & id_elemento_lista & ", " & disponible.ToString.Replace(",", ".") & ", " & largo.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
+                        cnx.manipuladorDatos(sql_despiece)
+                        sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                        cnx.manipuladorDatos(sql_despiece)
                         If resto2 = 1 Then
-                            acorreo = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
-                                "(" & listan & ", " & resto2.ToString.Replace(",", ".") & ", " & resto.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
-                            cnx.manipuladorDatos(acorreo)
-                            acorreo = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
-                            cnx.manipuladorDatos(acorreo)
+                            sql_despiece = "INSERT INTO gstpr_prod_list_despiece (id_elementos_lista, cantidad, largo, pz_resto, pz_enteras, origen, id_resto, usuario, fecha_alta) VALUES" & vbCrLf &
+                                "(" & id_elemento_lista & ", " & resto2.ToString.Replace(",", ".") & ", " & resto.ToString.Replace(",", ".") & ", Null, Null, " & IIf(id_resto = -1, "Null", id_resto) & ", Null, " & _auth_id & ", Now())"
+                            cnx.manipuladorDatos(sql_despiece)
+                            sql_despiece = "UPDATE gstpr_prod_list_despiece SET pasa_a_despiece= 1 WHERE id_despiece=" & id_resto
+                            cnx.manipuladorDatos(sql_despiece)
                         End If
                         cnx.cerrarConexion()
                     End If
