@@ -18,10 +18,10 @@ Partial Public Class Isometrico
             End If
         Next
         Panel28.Controls.Clear()
-        Dim hps As Integer = 10
-        Dim wds As Integer = 15
+        Dim altura_px As Integer = 10
+        Dim pos_ancho_elemento As Integer = 15
         Dim ftsz As Double = 9.75
-        Dim hafter As Integer = 0
+        Dim altura_pixel_dentro_elemento As Integer = 0
         Dim consultas_soportes As New Consultas_soportes(_asunto, _auth_id, id_cliente)
         Dim id_elemento_previo As Integer = 0
         Dim id_variable_previa As Integer = 0
@@ -37,12 +37,12 @@ Partial Public Class Isometrico
             ' the id differs from the row before. An element whose rows are split up gets drawn
             ' twice.
             If row("id_elemento_soporte") <> id_elemento_previo Then
-                ' hps is the top of the current element and hafter is the next free line, 23 px
-                ' apart. If the last element ran below hps, one blank line is left. For example, a
-                ' first element at 10 with two variables ends with hafter 125, so the next one
+                ' altura_px is the top of the current element and altura_pixel_dentro_elemento is the next free line, 23 px
+                ' apart. If the last element ran below altura_px, one blank line is left. For example, a
+                ' first element at 10 with two variables ends with altura_pixel_dentro_elemento 125, so the next one
                 ' starts at 148.
-                If hps < hafter Then
-                    hps = hafter + 23
+                If altura_px < altura_pixel_dentro_elemento Then
+                    altura_px = altura_pixel_dentro_elemento + 23
                 End If
                 ' Each element is weighed once, however many rows it has.
                 If Not elemento_a_pesar.Contains(id_elemento & "_" & tipo_elemento) Then
@@ -52,7 +52,7 @@ Partial Public Class Isometrico
                 NewpictureBox.Name = id_elemento & "_PB_" & row("id_tipo") & "_imagen"
                 NewpictureBox.Height = 120
                 NewpictureBox.Width = 140
-                NewpictureBox.Location = New System.Drawing.Point(wds, hps)
+                NewpictureBox.Location = New System.Drawing.Point(pos_ancho_elemento, altura_px)
                 NewpictureBox.Visible = True
                 NewpictureBox.SizeMode = PictureBoxSizeMode.StretchImage
                 ' Throws if the file does not exist. The file stays locked while the image is in
@@ -66,7 +66,7 @@ Partial Public Class Isometrico
                 NewLabel.Name = id_elemento & "_LB_" & row("id_tipo") & "_etiqueta"
                 NewLabel.Height = 24
                 NewLabel.Width = 90
-                NewLabel.Location = New System.Drawing.Point(wds + 150, hps)
+                NewLabel.Location = New System.Drawing.Point(pos_ancho_elemento + 150, altura_px)
                 NewLabel.Visible = True
                 NewLabel.Text = row("tipo_elemento")
                 Panel28.Controls.Add(NewLabel)
@@ -75,7 +75,7 @@ Partial Public Class Isometrico
                 NewTextBox.Name = id_elemento & "_TB_" & row("id_prontuario") & "_elemento"
                 NewTextBox.Height = 24
                 NewTextBox.Width = 60
-                NewTextBox.Location = New System.Drawing.Point(wds + 240, hps)
+                NewTextBox.Location = New System.Drawing.Point(pos_ancho_elemento + 240, altura_px)
                 NewTextBox.Visible = True
                 ' Boxes start disabled. The labels' DoubleClick handler and the LostFocus handler
                 ' below are the only entry points wired here.
@@ -85,12 +85,12 @@ Partial Public Class Isometrico
                 Panel28.Controls.Add(NewTextBox)
 
                 'unidades
-                hafter = hps + 23
+                altura_pixel_dentro_elemento = altura_px + 23
                 Dim LbUnds As New Label()
                 LbUnds.Name = id_elemento & "_LB_0_unidades"
                 LbUnds.Height = 24
                 LbUnds.Width = 50
-                LbUnds.Location = New System.Drawing.Point(wds + 150, hafter)
+                LbUnds.Location = New System.Drawing.Point(pos_ancho_elemento + 150, altura_pixel_dentro_elemento)
                 LbUnds.Visible = True
                 LbUnds.Text = "unidades"
                 LbUnds.TextAlign = ContentAlignment.TopRight
@@ -102,7 +102,7 @@ Partial Public Class Isometrico
                 TbUnds.Name = id_elemento & "_TB_0_unidades"
                 TbUnds.Height = 24
                 TbUnds.Width = 60
-                TbUnds.Location = New System.Drawing.Point(wds + 240, hafter)
+                TbUnds.Location = New System.Drawing.Point(pos_ancho_elemento + 240, altura_pixel_dentro_elemento)
                 TbUnds.Visible = True
                 TbUnds.Text = Format((row("unidades")), "N2")
                 TbUnds.Font = New Font(False, ftsz, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -111,12 +111,12 @@ Partial Public Class Isometrico
                 Panel28.Controls.Add(TbUnds)
 
                 'Peso
-                hafter = hafter + 23
+                altura_pixel_dentro_elemento = altura_pixel_dentro_elemento + 23
                 Dim LbPeso As New Label()
                 LbPeso.Name = id_elemento & "_LB_0_peso_"
                 LbPeso.Height = 24
                 LbPeso.Width = 50
-                LbPeso.Location = New System.Drawing.Point(wds + 150, hafter)
+                LbPeso.Location = New System.Drawing.Point(pos_ancho_elemento + 150, altura_pixel_dentro_elemento)
                 LbPeso.Visible = True
                 LbPeso.TextAlign = ContentAlignment.TopRight
                 LbPeso.Font = New Font(False, ftsz, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -128,7 +128,7 @@ Partial Public Class Isometrico
                 TbPeso.Name = id_elemento & "_TB_0_peso_" & row("peso")
                 TbPeso.Height = 24
                 TbPeso.Width = 60
-                TbPeso.Location = New System.Drawing.Point(wds + 240, hafter)
+                TbPeso.Location = New System.Drawing.Point(pos_ancho_elemento + 240, altura_pixel_dentro_elemento)
                 TbPeso.Visible = True
                 TbPeso.Font = New Font(False, ftsz, FontStyle.Regular, GraphicsUnit.Pixel)
                 TbPeso.Enabled = False
@@ -137,7 +137,7 @@ Partial Public Class Isometrico
 
                 id_elemento_previo = row("id_elemento_soporte")
                 id_variable_previa = 0
-                hafter = hafter + 23
+                altura_pixel_dentro_elemento = altura_pixel_dentro_elemento + 23
 
             End If
 
@@ -148,7 +148,7 @@ Partial Public Class Isometrico
                 NewTextBox.Name = id_elemento & "_LB_" & row("id_variable") & "_" & row("nombre_variable")
                 NewTextBox.Height = 24
                 NewTextBox.Width = 50
-                NewTextBox.Location = New System.Drawing.Point(wds + 150, hafter)
+                NewTextBox.Location = New System.Drawing.Point(pos_ancho_elemento + 150, altura_pixel_dentro_elemento)
                 NewTextBox.Visible = True
                 NewTextBox.Text = row("nombre_variable")
                 NewTextBox.TextAlign = ContentAlignment.TopRight
@@ -160,7 +160,7 @@ Partial Public Class Isometrico
                 NewTextBox2.Name = id_elemento & "_TB_" & row("id_variable") & "_" & row("nombre_variable")
                 NewTextBox2.Height = 24
                 NewTextBox2.Width = 60
-                NewTextBox2.Location = New System.Drawing.Point(wds + 240, hafter)
+                NewTextBox2.Location = New System.Drawing.Point(pos_ancho_elemento + 240, altura_pixel_dentro_elemento)
                 NewTextBox2.Visible = True
                 NewTextBox2.Enabled = False
 
@@ -176,7 +176,7 @@ Partial Public Class Isometrico
                 AddHandler NewTextBox2.LostFocus, AddressOf TextBox_Valor_Variable_Change
                 NewTextBox2.Font = New Font(False, ftsz, FontStyle.Regular, GraphicsUnit.Pixel)
                 Panel28.Controls.Add(NewTextBox2)
-                hafter += 23
+                altura_pixel_dentro_elemento += 23
 
                 id_variable_previa = row("id_variable")
 
