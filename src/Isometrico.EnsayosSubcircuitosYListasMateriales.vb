@@ -224,16 +224,16 @@ WHERE dr.remesa= " & remesa
             orden = fila("orden")
 
             If orden <> nensayo Then
-                Dim lens As New Label
+                Dim etiqueta_ensayo As New Label
 
-                lens.Name = "ensayo_resultado_" & fila("orden")
-                lens.Text = nombre_ensayo
-                lens.Height = 20
-                lens.BackColor = Color.Blue
-                lens.ForeColor = Color.White
-                lens.Location = New Point(16, altura)
-                lens.Visible = True
-                Panel4.Controls.Add(lens)
+                etiqueta_ensayo.Name = "ensayo_resultado_" & fila("orden")
+                etiqueta_ensayo.Text = nombre_ensayo
+                etiqueta_ensayo.Height = 20
+                etiqueta_ensayo.BackColor = Color.Blue
+                etiqueta_ensayo.ForeColor = Color.White
+                etiqueta_ensayo.Location = New Point(16, altura)
+                etiqueta_ensayo.Visible = True
+                Panel4.Controls.Add(etiqueta_ensayo)
 
                 altura = altura + 30
             End If

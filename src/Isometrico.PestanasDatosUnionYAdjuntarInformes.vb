@@ -402,7 +402,7 @@ Out:
             cnx.mytrans = cnx.conexion.BeginTransaction()
             ' SelectedValue is the id_informe of the chosen report. It is used as the WHERE key of
             ' the report update.
-            Dim iisometrico As Integer = CInt(ComboBox54.SelectedValue)
+            Dim id_informe As Integer = CInt(ComboBox54.SelectedValue)
 
 
             For Each nombre In Me.ListBox1.Items
@@ -450,7 +450,7 @@ Out:
 
                 ' Every file in the loop sets id_upload on the same report, so after the loop the
                 ' report points to the last file uploaded.
-                Dim query_up_actu As String = "UPDATE gstpr_iso_informe SET id_upload = " & id_fichero & " WHERE id_informe = " & iisometrico
+                Dim query_up_actu As String = "UPDATE gstpr_iso_informe SET id_upload = " & id_fichero & " WHERE id_informe = " & id_informe
                 cnx.manipuladorDatos(query_up_actu)
 
                 ' This message appears once per file, not once per batch.
@@ -487,7 +487,7 @@ Out:
             cnx.mytrans = cnx.conexion.BeginTransaction()
             ' The id is read before the file name is parsed. Both the INSERT and the UPDATE below
             ' run inside the same transaction.
-            Dim iisometrico As Integer = CInt(ComboBox54.SelectedValue)
+            Dim id_informe As Integer = CInt(ComboBox54.SelectedValue)
             Dim nombre_completo As String = nombre.ToString
             Dim guion As Integer = nombre_completo.Split("\"c).Count() - 1
             Dim punto As Integer = nombre_completo.Split("."c).Count() - 1
@@ -517,7 +517,7 @@ Out:
             fileStream.Close()
             SftpClient.Disconnect()
 
-            Dim query_up_actu As String = "UPDATE gstpr_iso_informe SET id_upload = " & id_fichero & " WHERE id_informe = " & iisometrico
+            Dim query_up_actu As String = "UPDATE gstpr_iso_informe SET id_upload = " & id_fichero & " WHERE id_informe = " & id_informe
             cnx.manipuladorDatos(query_up_actu)
 
             MsgBox("Los archivos seleccionados han sido subidos")
