@@ -6,19 +6,19 @@ Partial Public Class Isometrico
 
     Private Sub DataGridView15_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView15.CellDoubleClick
         If e.RowIndex < 0 Then Return
-        Dim idd_variante As Integer = CInt(DataGridView15.Rows(e.RowIndex).Cells(11).Value)
-        ' A DBNull diameter in column 12 becomes -1. Column 11 must hold a value, or CInt throws.
-        Dim diametro_ppal As Integer = CInt(IIf(IsDBNull(DataGridView15.Rows(e.RowIndex).Cells(12).Value) = True, -1, DataGridView15.Rows(e.RowIndex).Cells(12).Value))
+        Dim id_soporte As Integer = CInt(DataGridView15.Rows(e.RowIndex).Cells(11).Value)
+        ' A DBNull fabrication order in column 12 becomes -1. Column 11 must hold a value, or CInt throws.
+        Dim id_orden_fabricacion As Integer = CInt(IIf(IsDBNull(DataGridView15.Rows(e.RowIndex).Cells(12).Value) = True, -1, DataGridView15.Rows(e.RowIndex).Cells(12).Value))
         Dim id_elemento_controles As Integer = CInt(ComboBox92.SelectedValue)
 
-        ' A row with a diameter selects only that diameter and leaves the variant untouched.
-        If diametro_ppal <> -1 Then
-            ComboBox94.SelectedValue = diametro_ppal
+        ' A row with a fabrication order selects only that order and leaves the support untouched.
+        If id_orden_fabricacion <> -1 Then
+            ComboBox94.SelectedValue = id_orden_fabricacion
             ComboBox94.Refresh()
             Return
         End If
 
-        ComboBox92.SelectedValue = idd_variante
+        ComboBox92.SelectedValue = id_soporte
         ComboBox92.Refresh()
 
     End Sub
@@ -105,10 +105,10 @@ Partial Public Class Isometrico
 
 
         'diametro_ppal_text
-        Dim delegacion_text As String
-        delegacion_text = "14''"
+        Dim diametro_ppal_text As String
+        diametro_ppal_text = "14''"
         e.Graphics.DrawRectangle(Pens.Blue, 280, 60, 50, 30)
-        e.Graphics.DrawString(delegacion_text, caracter2, Brushes.Blue, 285, 65)
+        e.Graphics.DrawString(diametro_ppal_text, caracter2, Brushes.Blue, 285, 65)
 
         '___Union__
         'union
@@ -116,11 +116,11 @@ Partial Public Class Isometrico
         union = "Union WM"
         e.Graphics.DrawString(union, caracter3, Brushes.Blue, 340, 65)
 
-        'delegacion
-        Dim delegacion As String
-        delegacion = "01"
+        'union_text
+        Dim union_text As String
+        union_text = "01"
         e.Graphics.DrawRectangle(Pens.Blue, 410, 60, 50, 30)
-        e.Graphics.DrawString(delegacion, caracter2, Brushes.Blue, 415, 65)
+        e.Graphics.DrawString(union_text, caracter2, Brushes.Blue, 415, 65)
 
         '___Fecha Impresión____
         'Fecha
@@ -159,15 +159,15 @@ Partial Public Class Isometrico
         e.Graphics.DrawString(asunto_text, caracter2, Brushes.Blue, 810, 25)
 
         'Delegacion
-        Dim delegacio_text As String
-        delegacio_text = "Delegación"
-        e.Graphics.DrawString(delegacio_text, caracter3, Brushes.Blue, 900, 25)
+        Dim delegacion As String
+        delegacion = "Delegación"
+        e.Graphics.DrawString(delegacion, caracter3, Brushes.Blue, 900, 25)
 
         'Delegacion Text
-        Dim delegacion_textt As String
-        delegacion_textt = "Puertollano"
+        Dim delegacion_text As String
+        delegacion_text = "Puertollano"
         e.Graphics.DrawRectangle(Pens.Blue, 995, 15, 100, 30)
-        e.Graphics.DrawString(delegacion_textt, caracter2, Brushes.Blue, 1020, 25)
+        e.Graphics.DrawString(delegacion_text, caracter2, Brushes.Blue, 1020, 25)
 
         'Image 1
         Dim images As Image
