@@ -125,24 +125,24 @@ WHERE subcircuito = '" & MySqlHelper.EscapeString(subcircuito) & "' AND id_circu
     Private Sub RB_isometrico_CheckedChanged(sender As Object, e As EventArgs) Handles RB_asunto.CheckedChanged, RB_circuito.CheckedChanged, RB_isometrico.CheckedChanged, RB_general.CheckedChanged
         ' This handler runs for the button being unchecked as well as for the one being checked.
         ' The query below depends on the button text matching one of the listed words exactly.
-        Dim asunto = GroupBox19.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Text
+        Dim alcance = GroupBox19.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Text
         Dim consulta As String
 
         If Not cnx.isOpen() Then cnx.abrirConexion()
 
-        If asunto = "Isometrico" Then
+        If alcance = "Isometrico" Then
             consulta = "SELECT id_isometrico AS codigo, cod_isometrico AS nombre FROM gstpr_iso_isometricos
 WHERE id_asunto = " & ComboBox23.SelectedValue
-        ElseIf asunto = "Circuito" Then
+        ElseIf alcance = "Circuito" Then
             consulta = "SELECT id_circuito AS codigo, numero_circuito AS nombre FROM gstpr_calidad_circuitos
 WHERE id_asunto = " & ComboBox23.SelectedValue
-        ElseIf asunto = "Asunto" Then
+        ElseIf alcance = "Asunto" Then
             consulta = "SELECT o.id_asunto AS codigo, a.asunto AS nombre FROM gstpr_prod_contrato_cliente AS o
 LEFT JOIN asuntos AS a ON a.id_asunto=o.id_asunto
 WHERE o.obra_generica = " & ComboBox30.SelectedValue
-        ElseIf asunto = "Obra" Then
+        ElseIf alcance = "Obra" Then
             consulta = "SELECT id_obra_generica AS codigo, obra_generica AS nombre FROM gstpr_prod_obra_generica"
-        ElseIf asunto = "General" Then
+        ElseIf alcance = "General" Then
             consulta = "SELECT o.id_asunto AS codigo, a.asunto AS nombre FROM gstpr_prod_contrato_cliente AS o
 LEFT JOIN asuntos AS a ON a.id_asunto=o.id_asunto"
         End If
