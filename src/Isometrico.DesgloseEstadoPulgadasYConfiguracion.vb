@@ -67,7 +67,7 @@ Partial Public Class Isometrico
             Exit Sub
         End If
 
-        GroupBox41.Text = DataGridView11.Columns(imageColumnIndex).Name.ToString
+        GroupBox41.Text = DataGridView11.Columns(imageColumnIndex).Name
 
         Button57.Enabled = False
         Button61.Enabled = False

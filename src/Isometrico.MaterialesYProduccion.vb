@@ -240,7 +240,7 @@ Partial Public Class Isometrico
         ' Joins the parent ids with spaces. For example, visible rows with ids 4, 9 and 12 give "4
         ' 9 12", and the "or" filter keeps first-level rows whose codigo matches any of them.
         For Each lista As String In id_lista2nivel
-            _parentIds = (_parentIds & " " & lista).ToString().Trim()
+            _parentIds = (_parentIds & " " & lista).Trim()
         Next
         ' With no visible second-level rows the ids string stays Nothing, and the first-level grid
         ' keeps its current data.

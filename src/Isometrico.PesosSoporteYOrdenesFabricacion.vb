@@ -91,53 +91,53 @@ Partial Public Class Isometrico
             Case 1
                 ' Types 1 to 8 and 11 weigh a bar: catalogue weight per metre × units × (L + H) in
                 ' mm / 1000. Example: 2.5 × 2 × (600 + 400) / 1000 = 5.00.
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 2
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 3
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 4
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 5
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 6
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 7
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 8
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 9
                 ' For types 9 and 10, the three plate sizes in mm multiply to mm³, and dividing by
                 ' 1e9 gives m³. Example: 200 × 100 × 10 = 200000 mm³ = 0.0002 m³; with a catalogue
                 ' value of 5000 and 1 unit, that is 1.00.
-                xpeso = CDec(xTB_peso_prontuario * xunidades * (xlarguero * xancho * xespesor) / 1000000000)
+                xpeso = xTB_peso_prontuario * xunidades * (xlarguero * xancho * xespesor) / 1000000000
                 Exit Select
             Case 10
-                xpeso = CDec(xTB_peso_prontuario * xunidades * (xlarguero * xancho * xespesor) / 1000000000)
+                xpeso = xTB_peso_prontuario * xunidades * (xlarguero * xancho * xespesor) / 1000000000
                 Exit Select
             Case 11
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000)
                 Exit Select
             Case 12
                 ' Types 12 and 13 take only the arc fraction alfa/360 of that length, so an empty
                 ' alfa (180) gives half.
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000) * (xángulo / 360))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000) * (xángulo / 360)
                 Exit Select
             Case 13
-                xpeso = CDec(xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000) * (xángulo / 360))
+                xpeso = xTB_peso_prontuario * xunidades * ((xlargo + xhorizon) / 1000) * (xángulo / 360)
                 Exit Select
             Case 14
                 ' Type 14 uses only catalogue weight × units, with no dimensions. A tipo_elemento
                 ' outside 1 to 14 leaves xpeso at 0.
-                xpeso = CDec(xTB_peso_prontuario * xunidades)
+                xpeso = xTB_peso_prontuario * xunidades
                 Exit Select
         End Select
 

@@ -488,7 +488,7 @@ Out:
             ' The id is read before the file name is parsed. Both the INSERT and the UPDATE below
             ' run inside the same transaction.
             Dim id_informe As Integer = CInt(ComboBox54.SelectedValue)
-            Dim nombre_completo As String = nombre.ToString
+            Dim nombre_completo As String = nombre
             Dim guion As Integer = nombre_completo.Split("\"c).Count() - 1
             Dim punto As Integer = nombre_completo.Split("."c).Count() - 1
             Dim nombre_fichero As String = nombre_completo.Split("\"c)(guion).Split("."c)(0)
