@@ -18,15 +18,15 @@ Partial Public Class Isometrico
                 cnx.abrirConexion()
             End If
             If TypeOf ctrl Is CheckBox Then
-                Dim ct_por_struct As CheckBox = ctrl
-                Dim y_val As Integer = Integer.Parse(ct_por_struct.[Location].Y)
+                Dim casilla_union As CheckBox = ctrl
+                Dim y_val As Integer = Integer.Parse(casilla_union.[Location].Y)
                 ' Checkbox names have the form "<id_union>_union_", and the matching text boxes
                 ' are "<id_union>_mat1_" and "<id_union>_mat2_".
-                Dim id_union As Integer = ct_por_struct.Name.Split("_")(0)
-                Dim nom As String = ct_por_struct.Text
+                Dim id_union As Integer = casilla_union.Name.Split("_")(0)
+                Dim nom As String = casilla_union.Text
                 ' Welded joints are loaded checked and disabled, so only unchecked joints are
                 ' processed here.
-                If ct_por_struct.Checked = False Then
+                If casilla_union.Checked = False Then
                     Dim material1 As Integer = -1
                     For Each ctrl2 As Control In Panel13.Controls
                         If TypeOf ctrl2 Is TextBox Then

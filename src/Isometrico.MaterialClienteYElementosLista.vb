@@ -187,13 +187,13 @@ FROM gstpr_prod_list_elementosdelalista as l
 LEFT JOIN gstpr_prod_list_estadoselementos as e on e.id_elemento=l.id_elementos_lista
 LEFT JOIN gstpr_prod_list_material_cliente as mc on mc.id_material=l.id_material
 WHERE l.id_lista = " & IIf(IsNothing(ComboBox44.SelectedValue), -1, ComboBox44.SelectedValue) & " GROUP BY l.id_elementos_lista"
-        Dim chain = cnx.conectionString
+        Dim cadena_conexion = cnx.conectionString
 
         Dim dataAdapter As New MySqlDataAdapter
         Dim bSource As New BindingSource
 
         ' conjunto de resultados que devuelve la consulta SQL
-        dataAdapter = New MySqlDataAdapter(sql, chain)
+        dataAdapter = New MySqlDataAdapter(sql, cadena_conexion)
 
         ' construir objeto commandBuilder que automáticamente genera las consultas
         Dim commandBuilder As New MySqlCommandBuilder(dataAdapter)

@@ -29,10 +29,10 @@ Partial Public Class Isometrico
         ' extension without a dot.
         Dim arraydatos As Array = xSheet.Range(xSheet.Cells(2, 1), xSheet.Cells(_lastRow, 8)).Value
         ' With only the header row, _lastRow is 1, this array is empty and nothing is uploaded.
-        Dim oidprod_cli(_lastRow - 2) As String
+        Dim ids_soporte(_lastRow - 2) As String
         For i As Integer = 0 To _lastRow - 2
             ' A blank id cell throws here, before the transaction and outside the Try.
-            oidprod_cli(i) = arraydatos(i + 1, 2).ToString
+            ids_soporte(i) = arraydatos(i + 1, 2).ToString
 
         Next
         If cnx.isOpen = False Then
@@ -42,9 +42,9 @@ Partial Public Class Isometrico
         ' Files already sent over SFTP stay on the server.
         cnx.mytrans = cnx.conexion.BeginTransaction()
         Try
-            For i As Integer = 0 To oidprod_cli.Length - 1
+            For i As Integer = 0 To ids_soporte.Length - 1
                 ' This shadows the form-level id_soporte_ingenieria, which is left untouched.
-                Dim id_soporte_ingenieria As Integer = CInt(oidprod_cli(i).ToString)
+                Dim id_soporte_ingenieria As Integer = CInt(ids_soporte(i))
                 Dim hora As String = Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
                 Dim insertarIma As String
                 Dim path_Imagen As String = "C:\Users\usuario\Documents\NorlaLor\soportes2\"
