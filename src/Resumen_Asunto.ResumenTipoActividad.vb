@@ -5,24 +5,24 @@ Partial Public Class Resumen_Asunto
 
     Private Sub resumen_periodo_t_actividad()
         Dim cone1 As New Conexion
-        Dim where3 As String
+        Dim filtro_ots As String
         ' Rate for client hours, used when t_consulta is not 1. It is read once, so every column
         ' uses the same value. TextBox11 must hold a number in the current culture or
         ' Decimal.Parse throws.
-        Dim h2 As Decimal = Decimal.Parse(TextBox11.Text)
+        Dim precio_hora_cliente As Decimal = Decimal.Parse(TextBox11.Text)
 
         ' t_consulta picks the set of orders. Value 1 takes finished, certified orders with live
         ' certificate lines for this matter, 2 takes finished orders with no certification, and 3
         ' takes unfinished ones. The same clause goes into both queries.
         If t_consulta = 1 Then
-            where3 = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NOT NULL AND n.certificacion IS NOT NULL AND n.id_not IN " +
+            filtro_ots = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NOT NULL AND n.certificacion IS NOT NULL AND n.id_not IN " +
                 "(SELECT
 c.id_not FROM gstpr_prod_certificado AS c
 WHERE c.fecha_eliminacion IS NULL AND c.asunto= @id_asunto)"
         ElseIf t_consulta = 2 Then
-            where3 = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NOT NULL AND n.certificacion IS NULL AND n.id_asunto= @id_asunto"
+            filtro_ots = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NOT NULL AND n.certificacion IS NULL AND n.id_asunto= @id_asunto"
         ElseIf t_consulta = 3 Then
-            where3 = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NULL AND n.id_asunto= @id_asunto"
+            filtro_ots = " WHERE n.fecha_eliminacion IS NULL AND n.fecha_fin IS NULL AND n.id_asunto= @id_asunto"
         End If
 
         ' Rows from a previous run are cleared so the new rows don't stack on the old ones.
@@ -185,7 +185,7 @@ p1.precio_unitario
 FROM
 gstpr_prod_not AS n
 LEFT JOIN gstpr_prod_certificado AS c1 ON c1.id_not=n.id_not AND c1.fecha_eliminacion IS NULL
-LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea AND c1.asunto= @id_asunto" & where3 & " 
+LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea AND c1.asunto= @id_asunto" & filtro_ots & " 
 GROUP BY n.id_not, p1.id_preciario) AS x
 GROUP BY x.PERIODO, x.id_not ORDER BY x._AÑO, x._MES) as z
 LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=z.id_not AND p.fecha_elimina IS NULL
@@ -195,7 +195,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         ' price is NULL and SUM skips them: lines of 2 × 10 for this matter and 1 × 5 for another
         ' give 20.
         Dim adaptador1 As New MySqlDataAdapter(mostrar1, cone1.conexion)
-        ' This one @id_asunto value fills every occurrence in the query, both in where3 and in the
+        ' This one @id_asunto value fills every occurrence in the query, both in filtro_ots and in the
         ' price-list join.
         adaptador1.SelectCommand.Parameters.AddWithValue("@id_asunto", id_asunto_)
         tabla01.Clear()
@@ -244,10 +244,10 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
             Dim fila_importe As New TextBox
             fila_importe.Name = "importe_" & row("certificado")
             ' For t_consulta 1 this shows the certified amount; otherwise it shows client hours
-            ' times h2, with NULL hours taken as 0: 12.5 h × 40 = 500.00 €. IIf is a function, so
+            ' times precio_hora_cliente, with NULL hours taken as 0: 12.5 h × 40 = 500.00 €. IIf is a function, so
             ' both arms are evaluated whatever t_consulta is. "N" uses the current culture's
             ' separators and two decimals.
-            fila_importe.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl")), 0, row("hcl")) * h2), row("certificado"))), "N") & " €"
+            fila_importe.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl")), 0, row("hcl")) * precio_hora_cliente), row("certificado"))), "N") & " €"
             fila_importe.Height = 20
             fila_importe.Width = 75
             fila_importe.Location = New Point(125, contador_pos1)
@@ -361,7 +361,7 @@ gstpr_prod_not AS n
 LEFT JOIN gstpr_prod_certificado AS c1 ON c1.id_not=n.id_not AND c1.fecha_eliminacion IS NULL 
 LEFT JOIN gstpr_prod_preciario AS p1 ON p1.id_preciario=c1.linea AND c1.asunto= @id_asunto
 LEFT JOIN gstpr_prod_tipo_actividad_cliente as ta ON ta.id_tipo_actividad_cliente=n.tipo_actividad
-" & where3 & "
+" & filtro_ots & "
 GROUP BY n.id_not, p1.id_preciario) AS x
 GROUP BY x.PERIODO, x.id_not ORDER BY x._AÑO, x._MES) AS z
 LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=z.id_not AND p.fecha_elimina IS NULL
@@ -377,14 +377,14 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
         Dim contador_color3 = 2
 
         ' This loop must yield the same periods in the same order as the first one, since both
-        ' place row k at y = 3 + 26·k in the same panel. Both queries share where3, the period
+        ' place row k at y = 3 + 26·k in the same panel. Both queries share filtro_ots, the period
         ' grouping and the year-month order to keep that true.
         For Each row In tabla02.Rows
             Dim fila_ordinario_R_M As New TextBox
             fila_ordinario_R_M.Name = "Ordinario_(R-M)"
             ' Each partial follows the same rule as the total column: the certified amount for
-            ' t_consulta 1, otherwise its own client hours times h2.
-            fila_ordinario_R_M.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Ordinario (R-M)")), 0, row("hcl Ordinario (R-M)")) * h2), row("Ordinario (R-M)"))), "N") & " €"
+            ' t_consulta 1, otherwise its own client hours times precio_hora_cliente.
+            fila_ordinario_R_M.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Ordinario (R-M)")), 0, row("hcl Ordinario (R-M)")) * precio_hora_cliente), row("Ordinario (R-M)"))), "N") & " €"
             fila_ordinario_R_M.Height = 20
             fila_ordinario_R_M.Width = 75
             fila_ordinario_R_M.Location = New Point(205, contador_pos3)
@@ -400,7 +400,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
 
             Dim fila_servicios_SV As New TextBox
             fila_servicios_SV.Name = "Servicios_(SV)"
-            fila_servicios_SV.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Servicios (SV)")), 0, row("hcl Servicios (SV)")) * h2), row("Servicios (SV)"))), "N") & " €"
+            fila_servicios_SV.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Servicios (SV)")), 0, row("hcl Servicios (SV)")) * precio_hora_cliente), row("Servicios (SV)"))), "N") & " €"
             fila_servicios_SV.Height = 20
             fila_servicios_SV.Width = 75
             fila_servicios_SV.Location = New Point(290, contador_pos3)
@@ -414,25 +414,25 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
             End If
             Panel2.Controls.Add(fila_servicios_SV)
 
-            Dim fila_auxilios_1O_DO1 As New TextBox
-            fila_auxilios_1O_DO1.Name = "Auxilios_(1O-1I)"
-            fila_auxilios_1O_DO1.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Auxilios (1O-1I)")), 0, row("hcl Auxilios (1O-1I)") * h2)), row("Auxilios (1O-1I)"))), "N") & " €"
-            fila_auxilios_1O_DO1.Height = 20
-            fila_auxilios_1O_DO1.Width = 75
-            fila_auxilios_1O_DO1.Location = New Point(375, contador_pos3)
-            fila_auxilios_1O_DO1.Visible = True
-            fila_auxilios_1O_DO1.ReadOnly = True
-            fila_auxilios_1O_DO1.TextAlign = HorizontalAlignment.Right
+            Dim fila_auxilios_1O_1I As New TextBox
+            fila_auxilios_1O_1I.Name = "Auxilios_(1O-1I)"
+            fila_auxilios_1O_1I.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Auxilios (1O-1I)")), 0, row("hcl Auxilios (1O-1I)") * precio_hora_cliente)), row("Auxilios (1O-1I)"))), "N") & " €"
+            fila_auxilios_1O_1I.Height = 20
+            fila_auxilios_1O_1I.Width = 75
+            fila_auxilios_1O_1I.Location = New Point(375, contador_pos3)
+            fila_auxilios_1O_1I.Visible = True
+            fila_auxilios_1O_1I.ReadOnly = True
+            fila_auxilios_1O_1I.TextAlign = HorizontalAlignment.Right
             If contador_color3 Mod 2 = 0 Then
-                fila_auxilios_1O_DO1.BackColor = Color.Aquamarine
+                fila_auxilios_1O_1I.BackColor = Color.Aquamarine
             Else
-                fila_auxilios_1O_DO1.BackColor = Color.White
+                fila_auxilios_1O_1I.BackColor = Color.White
             End If
-            Panel2.Controls.Add(fila_auxilios_1O_DO1)
+            Panel2.Controls.Add(fila_auxilios_1O_1I)
 
             Dim fila_paradas_P_D As New TextBox
             fila_paradas_P_D.Name = "Paradas_(P-D)"
-            fila_paradas_P_D.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Paradas (P-D)")), 0, row("hcl Paradas (P-D)") * h2)), row("Paradas (P-D)"))), "N") & " €"
+            fila_paradas_P_D.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Paradas (P-D)")), 0, row("hcl Paradas (P-D)") * precio_hora_cliente)), row("Paradas (P-D)"))), "N") & " €"
             fila_paradas_P_D.Height = 20
             fila_paradas_P_D.Width = 75
             fila_paradas_P_D.Location = New Point(460, contador_pos3)
@@ -448,7 +448,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
 
             Dim fila_grandes_reparaciones_BB As New TextBox
             fila_grandes_reparaciones_BB.Name = "Grandes_Reparaciones_(BB)"
-            fila_grandes_reparaciones_BB.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Grandes Reparaciones (BB)")), 0, row("hcl Grandes Reparaciones (BB)") * h2)), row("Grandes Reparaciones (BB)"))), "N") & " €"
+            fila_grandes_reparaciones_BB.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Grandes Reparaciones (BB)")), 0, row("hcl Grandes Reparaciones (BB)") * precio_hora_cliente)), row("Grandes Reparaciones (BB)"))), "N") & " €"
             fila_grandes_reparaciones_BB.Height = 20
             fila_grandes_reparaciones_BB.Width = 75
             fila_grandes_reparaciones_BB.Location = New Point(545, contador_pos3)
@@ -464,7 +464,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
 
             Dim fila_siniestros_6S As New TextBox
             fila_siniestros_6S.Name = "Siniestros_(6S)"
-            fila_siniestros_6S.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Siniestros (6S)")), 0, row("hcl Siniestros (6S)") * h2)), row("Siniestros (6S)"))), "N") & " €"
+            fila_siniestros_6S.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Siniestros (6S)")), 0, row("hcl Siniestros (6S)") * precio_hora_cliente)), row("Siniestros (6S)"))), "N") & " €"
             fila_siniestros_6S.Height = 20
             fila_siniestros_6S.Width = 75
             fila_siniestros_6S.Location = New Point(630, contador_pos3)
@@ -480,7 +480,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
 
             Dim fila_inversiones_I As New TextBox
             fila_inversiones_I.Name = "Inversiones_(I)"
-            fila_inversiones_I.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Inversiones (I)")), 0, row("hcl Inversiones (I)")) * h2), row("Inversiones (I)"))), "N") & " €"
+            fila_inversiones_I.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl Inversiones (I)")), 0, row("hcl Inversiones (I)")) * precio_hora_cliente), row("Inversiones (I)"))), "N") & " €"
             fila_inversiones_I.Height = 20
             fila_inversiones_I.Width = 75
             fila_inversiones_I.Location = New Point(715, contador_pos3)
@@ -498,7 +498,7 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES) as u
             fila_suma_parciales.Name = "suma_parciales"
             ' Total Parciales comes from the query's sum of the seven partials, not from the cells
             ' to its left.
-            fila_suma_parciales.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl_Suma_parciales")), 0, row("hcl_Suma_parciales")) * h2), row("Suma_parciales"))), "N") & " €"
+            fila_suma_parciales.Text = Format(Decimal.Parse(IIf(t_consulta <> 1, (If(IsDBNull(row("hcl_Suma_parciales")), 0, row("hcl_Suma_parciales")) * precio_hora_cliente), row("Suma_parciales"))), "N") & " €"
             fila_suma_parciales.Height = 20
             fila_suma_parciales.Width = 75
             fila_suma_parciales.Location = New Point(800, contador_pos3)
