@@ -29,18 +29,18 @@ Partial Public Class Resumen_Asunto
         ' ends in "0305", so text comparison on fecha follows date order.
         Dim fecha1 As String = DateTimePicker3.Value.Year & Format(DateTimePicker3.Value.Month, "00") & Format(DateTimePicker3.Value.Day, "00")
         Dim fecha2 As String = DateTimePicker4.Value.Year & Format(DateTimePicker4.Value.Month, "00") & Format(DateTimePicker4.Value.Day, "00")
-        Dim radioButton = Panel5.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim rb_tipo_horas = Panel5.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
         Dim rb = Panel6.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
         ' Both ends of the range are inclusive.
         Dim filtroFechas As String = " AND p1.fecha >= @fecha1 AND p1.fecha <= @fecha2"
-        Dim t_hrmo As String
-        ' One radio button in Panel5 must be checked, or radioButton is Nothing here. Only the
+        Dim columna_horas As String
+        ' One radio button in Panel5 must be checked, or rb_tipo_horas is Nothing here. Only the
         ' fixed names hr and hcl reach the SQL text. They are concatenated because a column name
         ' cannot be passed as a parameter.
-        If radioButton.Text = "Hr" Then
-            t_hrmo = "hr"
+        If rb_tipo_horas.Text = "Hr" Then
+            columna_horas = "hr"
         Else
-            t_hrmo = "hcl"
+            columna_horas = "hcl"
         End If
 
 
@@ -57,10 +57,10 @@ Partial Public Class Resumen_Asunto
 		n.fecha,
 		n.fecha_fin,
 		n.certificacion,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + t_hrmo + ", 0 )) AS HN_directos,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + t_hrmo + ", 0 )) AS HN_indirectos,
-		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + t_hrmo + ", 0 )) AS HE_directos, 
-		sum( r." + t_hrmo + " ) AS hr_reten 
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + columna_horas + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + columna_horas + ", 0 )) AS HN_directos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + columna_horas + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + columna_horas + ", 0 )) AS HN_indirectos,
+		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + columna_horas + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + columna_horas + ", 0 )) AS HE_directos, 
+		sum( r." + columna_horas + " ) AS hr_reten 
 		FROM gstpr_prod_produccion AS p1 
 		LEFT JOIN gstpr_prod_empleadosmeisa AS em ON em.id_empleados = p1.id_empleado OR em.id_empleado_no_solvirel = p1.id_empleado
 		LEFT JOIN gstpr_prod_tipo_mano_obra_solvirel AS mo ON mo.id_tipo_mo_solvirel = em.tipo_mo_solvirel 
@@ -127,26 +127,26 @@ Partial Public Class Resumen_Asunto
         ' This count comes after AllowUserToAddRows is turned off, so the new-row placeholder is
         ' not counted and the value equals the number of work orders.
         TextBox12.Text = DataGridView3.Rows.Count
-        Dim suma1 As Double
-        Dim suma2 As Double
-        Dim suma3 As Double
-        Dim suma4 As Double
+        Dim suma_hn_directos As Double
+        Dim suma_hn_indirectos As Double
+        Dim suma_he_directos As Double
+        Dim suma_hr_reten As Double
         For Each rowElement As DataGridViewRow In DataGridView3.Rows
             ' Cells 6 to 9 are HN_directos, HN_indirectos, HE_directos and hr_reten, in the order
             ' of the SELECT list. Reordering that list changes which totals are filled. SUM
             ' returns NULL when a work order has no retained rows, so DBNull counts as 0.
-            suma1 += IIf(IsDBNull(rowElement.Cells(6).Value) = True, 0, rowElement.Cells(6).Value)
-            suma2 += IIf(IsDBNull(rowElement.Cells(7).Value) = True, 0, rowElement.Cells(7).Value)
-            suma3 += IIf(IsDBNull(rowElement.Cells(8).Value) = True, 0, rowElement.Cells(8).Value)
-            suma4 += IIf(IsDBNull(rowElement.Cells(9).Value) = True, 0, rowElement.Cells(9).Value)
+            suma_hn_directos += IIf(IsDBNull(rowElement.Cells(6).Value) = True, 0, rowElement.Cells(6).Value)
+            suma_hn_indirectos += IIf(IsDBNull(rowElement.Cells(7).Value) = True, 0, rowElement.Cells(7).Value)
+            suma_he_directos += IIf(IsDBNull(rowElement.Cells(8).Value) = True, 0, rowElement.Cells(8).Value)
+            suma_hr_reten += IIf(IsDBNull(rowElement.Cells(9).Value) = True, 0, rowElement.Cells(9).Value)
         Next
 
         ' The Double is turned into text and parsed back to Decimal. "N" then gives two decimals
         ' with group separators, so 1234.5 shows as "1,234.50" under an en-US culture.
-        TextBox29.Text = Format(Decimal.Parse(suma1), "N")
-        TextBox20.Text = Format(Decimal.Parse(suma2), "N")
-        TextBox21.Text = Format(Decimal.Parse(suma3), "N")
-        TextBox22.Text = Format(Decimal.Parse(suma4), "N")
+        TextBox29.Text = Format(Decimal.Parse(suma_hn_directos), "N")
+        TextBox20.Text = Format(Decimal.Parse(suma_hn_indirectos), "N")
+        TextBox21.Text = Format(Decimal.Parse(suma_he_directos), "N")
+        TextBox22.Text = Format(Decimal.Parse(suma_hr_reten), "N")
 
         If Not conect.isOpen Then conect.abrirConexion()
 
@@ -154,10 +154,10 @@ Partial Public Class Resumen_Asunto
         ' sorts before "year-2".
         consulta = "SELECT
 		CONCAT(YEAR(p1.fecha), '-', MONTH(p1.fecha)) as PERIODO,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + t_hrmo + ", 0 )) AS HN_directos,
-		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + t_hrmo + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + t_hrmo + ", 0 )) AS HN_indirectos,
-		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + t_hrmo + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + t_hrmo + ", 0 )) AS HE_directos, 
-		sum( r." + t_hrmo + " ) AS hr_reten 
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', p1." + columna_horas + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOD', r." + columna_horas + ", 0 )) AS HN_directos,
+		SUM(IF( p1.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', p1." + columna_horas + ", 0 )) - SUM(IF( r.id_tipohora IN ( 1, 6, 9, 11 ) AND mo.mod_moi = 'MOI', r." + columna_horas + ", 0 )) AS HN_indirectos,
+		SUM(IF(	p1.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ) AND mo.mod_moi = 'MOD', p1." + columna_horas + ",	0)) - SUM(IF( r.id_tipohora IN ( 2, 3, 4, 5, 16, 17 ), r." + columna_horas + ", 0 )) AS HE_directos, 
+		sum( r." + columna_horas + " ) AS hr_reten 
 		FROM gstpr_prod_produccion AS p1 
 		LEFT JOIN gstpr_prod_empleadosmeisa AS em ON em.id_empleados = p1.id_empleado OR em.id_empleado_no_solvirel = p1.id_empleado
 		LEFT JOIN gstpr_prod_tipo_mano_obra_solvirel AS mo ON mo.id_tipo_mo_solvirel = em.tipo_mo_solvirel 
@@ -201,21 +201,21 @@ Partial Public Class Resumen_Asunto
         DataGridView7.Columns("HE_directos").ReadOnly = True
         DataGridView7.Columns("hr_reten").ReadOnly = True
         DataGridView7.AllowUserToAddRows = False
-        suma1 = 0
-        suma2 = 0
-        suma3 = 0
-        suma4 = 0
+        suma_hn_directos = 0
+        suma_hn_indirectos = 0
+        suma_he_directos = 0
+        suma_hr_reten = 0
         For Each rowElement As DataGridViewRow In DataGridView7.Rows
             ' Cells 1 to 4 follow the monthly SELECT list, after PERIODO.
-            suma1 += IIf(IsDBNull(rowElement.Cells(1).Value) = True, 0, rowElement.Cells(1).Value)
-            suma2 += IIf(IsDBNull(rowElement.Cells(2).Value) = True, 0, rowElement.Cells(2).Value)
-            suma3 += IIf(IsDBNull(rowElement.Cells(3).Value) = True, 0, rowElement.Cells(3).Value)
-            suma4 += IIf(IsDBNull(rowElement.Cells(4).Value) = True, 0, rowElement.Cells(4).Value)
+            suma_hn_directos += IIf(IsDBNull(rowElement.Cells(1).Value) = True, 0, rowElement.Cells(1).Value)
+            suma_hn_indirectos += IIf(IsDBNull(rowElement.Cells(2).Value) = True, 0, rowElement.Cells(2).Value)
+            suma_he_directos += IIf(IsDBNull(rowElement.Cells(3).Value) = True, 0, rowElement.Cells(3).Value)
+            suma_hr_reten += IIf(IsDBNull(rowElement.Cells(4).Value) = True, 0, rowElement.Cells(4).Value)
         Next
-        TextBox33.Text = Format(Decimal.Parse(suma1), "N")
-        TextBox30.Text = Format(Decimal.Parse(suma2), "N")
-        TextBox31.Text = Format(Decimal.Parse(suma3), "N")
-        TextBox32.Text = Format(Decimal.Parse(suma4), "N")
+        TextBox33.Text = Format(Decimal.Parse(suma_hn_directos), "N")
+        TextBox30.Text = Format(Decimal.Parse(suma_hn_indirectos), "N")
+        TextBox31.Text = Format(Decimal.Parse(suma_he_directos), "N")
+        TextBox32.Text = Format(Decimal.Parse(suma_hr_reten), "N")
 
     End Sub
 
