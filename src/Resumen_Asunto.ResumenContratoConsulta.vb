@@ -31,8 +31,8 @@ Partial Public Class Resumen_Asunto
         Dim resultados1 As IEnumerable(Of RadioButton) = Panel14.Controls.OfType(Of RadioButton)()
         Dim seleccionado1 As RadioButton = resultados1.FirstOrDefault(Function(r) r.Checked)
 
-        Dim gcliente As String
-        Dim perido As String
+        Dim filtro_grabar_cliente As String
+        Dim campo_fecha_periodo As String
 
         ' Written as a quoted 'yyyy-MM-dd' literal for MySQL. Both ends are inclusive.
         Dim fecha_ini = "'" & DateTimePicker9.Value.Year & "-" & Format(DateTimePicker9.Value.Month, "00") & "-" & Format(DateTimePicker9.Value.Day, "00") & "'"
@@ -42,42 +42,42 @@ Partial Public Class Resumen_Asunto
         Dim fechaseleccionada As RadioButton = resultados2.FirstOrDefault(Function(r) r.Checked)
 
         Dim resultados3 As IEnumerable(Of RadioButton) = Panel215.Controls.OfType(Of RadioButton)()
-        Dim isejecutado As RadioButton = resultados3.FirstOrDefault(Function(r) r.Checked)
-        Dim dato_certi, dato_certi2 As String
-        If isejecutado.Text = "Ejecutado" Then
-            dato_certi = "gstpr_prod_ejecutado"
-            dato_certi2 = ""
-        ElseIf isejecutado.Text = "Certificado" Then
-            dato_certi = "gstpr_prod_certificado"
+        Dim rb_tipo_importe As RadioButton = resultados3.FirstOrDefault(Function(r) r.Checked)
+        Dim tabla_importe, filtro_certificacion As String
+        If rb_tipo_importe.Text = "Ejecutado" Then
+            tabla_importe = "gstpr_prod_ejecutado"
+            filtro_certificacion = ""
+        ElseIf rb_tipo_importe.Text = "Certificado" Then
+            tabla_importe = "gstpr_prod_certificado"
             ' Certified mode only counts OTs that are finished and have a certification.
-            dato_certi2 = " AND n.fecha_fin IS NOT NULL AND n.certificacion IS NOT NULL "
+            filtro_certificacion = " AND n.fecha_fin IS NOT NULL AND n.certificacion IS NOT NULL "
         End If
-        Dim fec_trabajo, fec_trabajo2, fech_fin_eje As String
+        Dim fec_trabajo, fec_trabajo2, filtro_periodo As String
         ' A whole contract means no date filter anywhere. A range filters the OTs by the chosen
         ' date and also filters the lines and production rows by their own date.
         If seleccionado1.Text = "Contrato Completo" Then
             fec_trabajo = ""
             fec_trabajo2 = ""
             If fechaseleccionada.Text = "Datos por Fecha Inicio OT" Then
-                perido = "n.fecha"
+                campo_fecha_periodo = "n.fecha"
             ElseIf fechaseleccionada.Text = "Datos por Fecha Fin OT" Then
-                perido = "n.fecha_fin"
+                campo_fecha_periodo = "n.fecha_fin"
             ElseIf fechaseleccionada.Text = "Datos por Fecha de Trabajo" Then
-                perido = "p.fecha"
+                campo_fecha_periodo = "p.fecha"
             End If
-            fech_fin_eje = ""
+            filtro_periodo = ""
         Else
             fec_trabajo = " AND c1.fecha >= " & fecha_ini & " and c1.fecha <= " & fecha_fin & " "
             fec_trabajo2 = " And p1.fecha >= " & fecha_ini & " And p1.fecha <= " & fecha_fin & " "
             If fechaseleccionada.Text = "Datos por Fecha Inicio OT" Then
-                perido = "n.fecha"
-                fech_fin_eje = " AND n.fecha >= " & fecha_ini & " AND n.fecha <= " & fecha_fin
+                campo_fecha_periodo = "n.fecha"
+                filtro_periodo = " AND n.fecha >= " & fecha_ini & " AND n.fecha <= " & fecha_fin
             ElseIf fechaseleccionada.Text = "Datos por Fecha Fin OT" Then
-                perido = "n.fecha_fin"
-                fech_fin_eje = " AND n.fecha_fin >= " & fecha_ini & " AND n.fecha_fin <= " & fecha_fin
+                campo_fecha_periodo = "n.fecha_fin"
+                filtro_periodo = " AND n.fecha_fin >= " & fecha_ini & " AND n.fecha_fin <= " & fecha_fin
             ElseIf fechaseleccionada.Text = "Datos por Fecha de Trabajo" Then
-                perido = "p.fecha"
-                fech_fin_eje = " AND p.fecha >= " & fecha_ini & " AND p.fecha <= " & fecha_fin
+                campo_fecha_periodo = "p.fecha"
+                filtro_periodo = " AND p.fecha >= " & fecha_ini & " AND p.fecha <= " & fecha_fin
             End If
         End If
 
@@ -85,23 +85,23 @@ Partial Public Class Resumen_Asunto
         Dim horas As RadioButton = resultados4.FirstOrDefault(Function(r) r.Checked)
         Dim column_horas, column_horas2 As String
         If horas.Text = "Hr" Then
-            gcliente = ""
+            filtro_grabar_cliente = ""
             column_horas = "hr"
             column_horas2 = ""
         Else
             ' Client hours keep only rows marked 'S'. The same filter goes on both production
             ' joins so the share ratio compares like with like.
-            gcliente = " AND p1.grabar_cliente = 'S'"
+            filtro_grabar_cliente = " AND p1.grabar_cliente = 'S'"
             column_horas = "hcl"
             column_horas2 = " AND p.grabar_cliente = 'S'"
         End If
 
 
         Dim resultados5 As IEnumerable(Of RadioButton) = TabPage4.Controls.OfType(Of RadioButton)()
-        Dim selecc As RadioButton = resultados5.FirstOrDefault(Function(r) r.Checked)
+        Dim rb_agrupacion As RadioButton = resultados5.FirstOrDefault(Function(r) r.Checked)
         Dim group_by, column_grup_march, column_from_select, column_grup_by, column_secundary As String
 
-        If selecc.Text = "General" Then
+        If rb_agrupacion.Text = "General" Then
 
             group_by = "GROUP BY w._ANO, w._MES "
             column_secundary = ""
@@ -109,14 +109,14 @@ Partial Public Class Resumen_Asunto
             column_from_select = ""
             column_grup_by = ""
 
-        ElseIf selecc.Text = "Subasuntos" Then
+        ElseIf rb_agrupacion.Text = "Subasuntos" Then
             group_by = "GROUP BY w.nombre, w._ANO, w._MES "
             column_secundary = ", s.nombre_subasunto AS nombre "
             column_grup_march = ", w.nombre "
             column_from_select = "LEFT JOIN subasuntos as s on s.id_subasunto=p1.id_subasunto "
             column_grup_by = ", p1.id_subasunto"
 
-        ElseIf selecc.Text = "Supervisores" Then
+        ElseIf rb_agrupacion.Text = "Supervisores" Then
             group_by = "GROUP BY w.nombre, w._ANO, w._MES "
             column_secundary = ", s.cod_supervisor AS nombre "
             column_grup_march = ", w.nombre "
@@ -124,13 +124,13 @@ Partial Public Class Resumen_Asunto
 LEFT JOIN gstpr_prod_supervisores as s on s.id_supervisor=n1.id_supervisor "
             column_grup_by = ", n1.id_supervisor"
 
-        ElseIf selecc.Text = "Jefes Equipo" Then
+        ElseIf rb_agrupacion.Text = "Jefes Equipo" Then
             group_by = "GROUP BY w.nombre, w._ANO, w._MES "
             column_secundary = ", s.nombre_completo AS nombre "
             column_grup_march = ", w.nombre "
             column_from_select = "LEFT JOIN empleados as s on s.cod_empleado=p1.id_jefeequipo "
             column_grup_by = ", p1.id_jefeequipo"
-        ElseIf selecc.Text = "Improductivos" Then
+        ElseIf rb_agrupacion.Text = "Improductivos" Then
             group_by = "GROUP BY w.nombre, w._ANO, w._MES "
             ' Each row gets one constant name, so the months are the same as in General, plus an
             ' empty nombre column.
@@ -140,7 +140,7 @@ LEFT JOIN gstpr_prod_supervisores as s on s.id_supervisor=n1.id_supervisor "
             column_from_select = ""
             column_grup_by = ""
 
-        ElseIf selecc.Text = "Carga Trabajo" Then
+        ElseIf rb_agrupacion.Text = "Carga Trabajo" Then
             group_by = "GROUP BY w.nombre, w._ANO, w._MES "
             column_secundary = ", '' AS nombre "
             column_grup_march = ", w.nombre "
@@ -174,22 +174,22 @@ x.*,
 SUM(c1.cantidad*pc.precio_unitario) AS certificado
 FROM
 (SELECT
-YEAR(" & perido & ") AS _ANO,
-MONTH(" & perido & ") AS _MES,
-CONCAT(YEAR(" & perido & "), '-', MONTH(" & perido & ")) as PERIODO,
+YEAR(" & campo_fecha_periodo & ") AS _ANO,
+MONTH(" & campo_fecha_periodo & ") AS _MES,
+CONCAT(YEAR(" & campo_fecha_periodo & "), '-', MONTH(" & campo_fecha_periodo & ")) as PERIODO,
 n.id_not,
 SUM(IF(p.id_tipohora IN (1,2,3,4,5,6,9,16,17), p." & column_horas & ", NULL)) AS horas,
 n.not_nueva
 FROM
 gstpr_prod_not AS n
 LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=n.id_not AND p.fecha_elimina IS NULL " & column_horas2 & "
- WHERE n.id_asunto= " & id_asunto_ & " AND n.fecha_eliminacion IS NULL " & dato_certi2 & fech_fin_eje & "
-AND n.id_not IN (SELECT c.id_not FROM " & dato_certi & " AS c WHERE c.fecha_eliminacion IS NULL AND c.asunto= " & id_asunto_ & ")
+ WHERE n.id_asunto= " & id_asunto_ & " AND n.fecha_eliminacion IS NULL " & filtro_certificacion & filtro_periodo & "
+AND n.id_not IN (SELECT c.id_not FROM " & tabla_importe & " AS c WHERE c.fecha_eliminacion IS NULL AND c.asunto= " & id_asunto_ & ")
 GROUP BY n.id_not) AS x
-LEFT JOIN " & dato_certi & " AS c1 ON c1.id_not=x.id_not AND c1.fecha_eliminacion IS NULL " & fec_trabajo & "
+LEFT JOIN " & tabla_importe & " AS c1 ON c1.id_not=x.id_not AND c1.fecha_eliminacion IS NULL " & fec_trabajo & "
 LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_preciario=c1.linea
 GROUP BY x.id_not) as y
-LEFT JOIN gstpr_prod_produccion AS p1 ON p1.id_not=y.id_not and p1.fecha_elimina IS NULL " & gcliente & fec_trabajo2 & column_from_select & " 
+LEFT JOIN gstpr_prod_produccion AS p1 ON p1.id_not=y.id_not and p1.fecha_elimina IS NULL " & filtro_grabar_cliente & fec_trabajo2 & column_from_select & " 
 GROUP BY y.id_not " & column_grup_by & ") as w " & group_by & order_sel
         Dim conString As String = con.conectionString
         Dim MyAdapter As New MySqlDataAdapter()
@@ -227,18 +227,18 @@ GROUP BY y.id_not " & column_grup_by & ") as w " & group_by & order_sel
             DataGridView4.Columns("precio_medio").DefaultCellStyle.Format = "C2"
             ' Set before the loop so the empty new-row line is not added to the totals.
             DataGridView4.AllowUserToAddRows = False
-            Dim tot1, tot2 As Double
+            Dim total_certificado, total_horas As Double
             ' Indexes follow the SELECT order: 3 is horas, 4 is certificado. Grouping and OT
             ' columns come after precio_medio, so they do not shift these.
             For Each row As DataGridViewRow In DataGridView4.Rows
-                tot1 += IIf(IsDBNull(row.Cells(4).Value), 0, row.Cells(4).Value)
-                tot2 += IIf(IsDBNull(row.Cells(3).Value), 0, row.Cells(3).Value)
+                total_certificado += IIf(IsDBNull(row.Cells(4).Value), 0, row.Cells(4).Value)
+                total_horas += IIf(IsDBNull(row.Cells(3).Value), 0, row.Cells(3).Value)
             Next
 
-            TextBox51.Text = Format(Decimal.Parse(tot1), "N") & " €"
-            TextBox52.Text = Format(Decimal.Parse(tot2), "N")
+            TextBox51.Text = Format(Decimal.Parse(total_certificado), "N") & " €"
+            TextBox52.Text = Format(Decimal.Parse(total_horas), "N")
             ' Weighted average, not a mean of the monthly prices: 1500 over 30 hours gives 50 €.
-            TextBox56.Text = If(tot2 <> 0, Format(Decimal.Parse(tot1 / tot2), "N") & " €", "")
+            TextBox56.Text = If(total_horas <> 0, Format(Decimal.Parse(total_certificado / total_horas), "N") & " €", "")
         End If
 
 
