@@ -5,7 +5,7 @@ Partial Public Class Resumen_Asunto
     Private Sub consulta_evolucion_mensual()
 
         Dim c As New Conexion
-        Dim cn As MySqlDataReader
+        Dim lector As MySqlDataReader
         Dim consulta_string As String
         If Not IsNumeric(TextBox13.Text) Then
             MsgBox("Número de meses no válido")
@@ -27,18 +27,18 @@ p.cantidad,
 p.precio_unitario
 FROM gstpr_prod_preciario as p
 WHERE p.id_asunto= " & id_asunto_ & ") AS z"
-        cn = c.consulta(consulta_string)
+        lector = c.consulta(consulta_string)
 
         Dim importe, hcl As Decimal
         Dim fecha_inicio As Date = Now.Date, fecha_fin As Date = Now.Date
 
         ' The aggregate has no GROUP BY, so it returns exactly one row. With no price lines,
         ' importe and Hcl come back NULL and are read as 0.
-        While cn.Read()
-            importe = Format(Decimal.Parse(If(IsDBNull(cn("importe")), 0, cn("importe"))), "N")
-            hcl = Format(Decimal.Parse(If(IsDBNull(cn("Hcl")), 0, cn("Hcl"))), "N")
+        While lector.Read()
+            importe = Format(Decimal.Parse(If(IsDBNull(lector("importe")), 0, lector("importe"))), "N")
+            hcl = Format(Decimal.Parse(If(IsDBNull(lector("Hcl")), 0, lector("Hcl"))), "N")
         End While
-        cn.Close()
+        lector.Close()
 
         TextBox16.Text = Format(importe, "N") & " €"
         TextBox15.Text = Format(hcl, "N") & " €"
@@ -48,15 +48,15 @@ c.inicio_contrato,
 c.fin_contrato
 FROM gstpr_prod_contrato_cliente as c
 WHERE c.id_asunto= " & id_asunto_
-        cn = c.consulta(consulta_string)
+        lector = c.consulta(consulta_string)
 
         ' If several contract rows exist, the last one read wins. A NULL start or end date falls
         ' back to today.
-        While cn.Read()
-            fecha_inicio = If(IsDBNull(cn("inicio_contrato")), Now.ToShortDateString, cn("inicio_contrato"))
-            fecha_fin = If(IsDBNull(cn("fin_contrato")), Now.ToShortDateString, cn("fin_contrato"))
+        While lector.Read()
+            fecha_inicio = If(IsDBNull(lector("inicio_contrato")), Now.ToShortDateString, lector("inicio_contrato"))
+            fecha_fin = If(IsDBNull(lector("fin_contrato")), Now.ToShortDateString, lector("fin_contrato"))
         End While
-        cn.Close()
+        lector.Close()
 
         DateTimePicker5.Value = fecha_inicio
         DateTimePicker6.Value = fecha_fin
@@ -228,7 +228,7 @@ GROUP BY PERIODO) as z GROUP BY _AÑO, _MES ORDER BY _AÑO, _MES) as y GROUP BY 
         Chart7.Series("TT_no_certif").YValueMembers = "TT_no_certif"
 
         Finally
-            If cn IsNot Nothing AndAlso Not cn.IsClosed Then cn.Close()
+            If lector IsNot Nothing AndAlso Not lector.IsClosed Then lector.Close()
             If c.isOpen Then c.cerrarConexion()
         End Try
     End Sub
@@ -462,17 +462,17 @@ GROUP BY y.PERIODO ORDER BY y._AÑO, y._MES"
         If e.KeyData = (Keys.Control Or Keys.B) Then
 
             Dim filterString As String
-            Dim stringArr() As String = ComboBox1.Text.ToString().Split(" ")
-            Dim numberOdTokens As Integer = stringArr.Count() - 1
+            Dim stringArr() As String = ComboBox1.Text.Split(" ")
+            Dim indice_ultimo_token As Integer = stringArr.Count() - 1
 
             ' Every space-separated token must appear somewhere in the name, in any order. For
             ' example, "ana gar" becomes like '%ana%' and like '%gar%'. An empty token from
             ' repeated or empty spaces becomes '%%' and matches every row.
-            For i As Integer = 0 To numberOdTokens
+            For i As Integer = 0 To indice_ultimo_token
 
                 ' Doubling single quotes keeps a name such as O'Brien from breaking the DataTable
                 ' filter expression.
-                Dim token As String = ComboBox1.Text.ToString().Split(" ")(i).Replace("'", "''")
+                Dim token As String = ComboBox1.Text.Split(" ")(i).Replace("'", "''")
                 If i = 0 Then
                     filterString = "nombre like '%" & token & "%'"
                 Else
