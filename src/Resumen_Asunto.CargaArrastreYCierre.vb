@@ -5,8 +5,8 @@ Partial Public Class Resumen_Asunto
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
-        ex = e.X
-        ey = e.Y
+        desplazamiento_x = e.X
+        desplazamiento_y = e.Y
         Arrastre = True
     End Sub
     Private Sub Form1_MouseUp(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
@@ -17,7 +17,7 @@ Partial Public Class Resumen_Asunto
             ' PointToScreen adds the form's client origin back, so for a borderless form the
             ' result is the cursor minus the grab offset. Grabbed at (10,5) with the cursor at
             ' (300,200), the form moves to (290,195).
-            Me.Location = Me.PointToScreen(New Point(Control.MousePosition.X - Me.Location.X - ex, Control.MousePosition.Y - Me.Location.Y - ey))
+            Me.Location = Me.PointToScreen(New Point(Control.MousePosition.X - Me.Location.X - desplazamiento_x, Control.MousePosition.Y - Me.Location.Y - desplazamiento_y))
         End If
     End Sub
 

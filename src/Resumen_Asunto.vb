@@ -100,8 +100,8 @@ Partial Public Class Resumen_Asunto
     ''' </summary>
     Dim matriz_produccion As String()
     Dim matriz_produccion_horas As String()
-    Dim ex As Integer
-    Dim ey As Integer
+    Dim desplazamiento_x As Integer
+    Dim desplazamiento_y As Integer
     Dim Arrastre As Boolean
 
 End Class
