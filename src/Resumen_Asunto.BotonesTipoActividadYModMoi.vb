@@ -18,8 +18,8 @@ Partial Public Class Resumen_Asunto
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim ex As New Exportar(id_asunto_, _auth_id, id_cliente)
-        ex.excel_resumen_t_actividad()
+        Dim exportador As New Exportar(id_asunto_, _auth_id, id_cliente)
+        exportador.excel_resumen_t_actividad()
     End Sub
 
     Private Sub consulta_mod_moi()

@@ -356,8 +356,8 @@ GROUP BY z.id_supervisor ORDER BY z._AÑO, z._MES"
         consulta_general()
 
         ' The export receives the asunto, user and client ids held by this form.
-        Dim e_2 As New Exportar(id_asunto_, _auth_id, id_cliente)
-        e_2.imprimir_resumen_consulta_general()
+        Dim exportador As New Exportar(id_asunto_, _auth_id, id_cliente)
+        exportador.imprimir_resumen_consulta_general()
 
 
     End Sub
