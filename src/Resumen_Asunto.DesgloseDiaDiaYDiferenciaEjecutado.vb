@@ -9,25 +9,25 @@ Partial Public Class Resumen_Asunto
     Private Sub Button52_Click(sender As Object, e As EventArgs) Handles Button52.Click
         Dim clasedatos As New Consultas_Resumen_Asunto(id_asunto_, _auth_id, id_cliente)
 
-        Dim datos(4) As String
+        Dim partes_fecha_desde(4) As String
         ' Both dates are sent as year-month-day strings with month and day padded to two digits,
         ' so month 3 and day 7 become "03" and "07".
-        datos(0) = DateTimePicker1.Value.Year
-        datos(1) = "-"
-        datos(2) = Format(DateTimePicker1.Value.Month, "00")
-        datos(3) = "-"
-        datos(4) = Format(DateTimePicker1.Value.Day, "00")
+        partes_fecha_desde(0) = DateTimePicker1.Value.Year
+        partes_fecha_desde(1) = "-"
+        partes_fecha_desde(2) = Format(DateTimePicker1.Value.Month, "00")
+        partes_fecha_desde(3) = "-"
+        partes_fecha_desde(4) = Format(DateTimePicker1.Value.Day, "00")
 
-        Dim fecha_desde As String = String.Concat(datos)
+        Dim fecha_desde As String = String.Concat(partes_fecha_desde)
 
-        Dim datos1(4) As String
-        datos1(0) = DateTimePicker2.Value.Year
-        datos1(1) = "-"
-        datos1(2) = Format(DateTimePicker2.Value.Month, "00")
-        datos1(3) = "-"
-        datos1(4) = Format(DateTimePicker2.Value.Day, "00")
+        Dim partes_fecha_hasta(4) As String
+        partes_fecha_hasta(0) = DateTimePicker2.Value.Year
+        partes_fecha_hasta(1) = "-"
+        partes_fecha_hasta(2) = Format(DateTimePicker2.Value.Month, "00")
+        partes_fecha_hasta(3) = "-"
+        partes_fecha_hasta(4) = Format(DateTimePicker2.Value.Day, "00")
 
-        Dim fecha_hasta As String = String.Concat(datos1)
+        Dim fecha_hasta As String = String.Concat(partes_fecha_hasta)
         ' Replaces any previously loaded table, so the field always holds the latest result.
         todosInfProduccionDiaDia = clasedatos.InformeProduccionDiaDia(fecha_desde, fecha_hasta)
 
