@@ -6,12 +6,12 @@ Partial Public Class Resumen_Asunto
 
     Private Sub bt_mot_modificar_Click(sender As Object, e As EventArgs) Handles bt_mot_modificar.Click
         Dim nota As Integer
-        Dim asunto As Integer
+        Dim supervisor As Integer
         Dim subasunto As Integer
         Dim jefe As Integer
 
         nota = cb_mot_not_nueva.SelectedValue
-        asunto = -1
+        supervisor = -1
         subasunto = -1
         jefe = -1
 
@@ -19,7 +19,7 @@ Partial Public Class Resumen_Asunto
         ' value.
         If bt_mot_jefe_equipo.Tag = 1 Then jefe = cb_mot_jefe_equipo.SelectedValue
         If bt_mot_subasunto.Tag = 1 Then subasunto = cb_mot_subasunto.SelectedValue
-        If bt_mot_supervisor.Tag = 1 Then asunto = cb_mot_supervisor.SelectedValue
+        If bt_mot_supervisor.Tag = 1 Then supervisor = cb_mot_supervisor.SelectedValue
 
         Dim SQL_act As String
         For Each FilaSelec In dtg_lineas_modificar.SelectedRows
@@ -56,10 +56,10 @@ Partial Public Class Resumen_Asunto
             End Try
         Next
         ' The supervisor belongs to the OT (gstpr_prod_not.id_supervisor), not to its lines.
-        If asunto <> -1 Then
+        If supervisor <> -1 Then
             Dim Conex As New Conexion
             Using cmd As New MySqlCommand("UPDATE gstpr_prod_not SET id_supervisor = @supervisor WHERE id_not = @id_not", Conex.conexion)
-                cmd.Parameters.AddWithValue("@supervisor", asunto)
+                cmd.Parameters.AddWithValue("@supervisor", supervisor)
                 cmd.Parameters.AddWithValue("@id_not", nota)
                 cmd.ExecuteNonQuery()
             End Using
