@@ -19,18 +19,18 @@ Partial Public Class Resumen_Asunto
 
         ' Each panel must have one radio checked. With none, FirstOrDefault returns Nothing and
         ' the .Text reads below throw.
-        Dim etpstf As RadioButton = Panel17.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim ANT_DES As RadioButton = Panel20.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim cerradas As RadioButton = Panel19.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim eje_cert As RadioButton = Panel21.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim columnas_cert As RadioButton = Panel22.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim alcance As RadioButton = Panel17.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim base_fecha As RadioButton = Panel20.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim tipo_horas As RadioButton = Panel19.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim agrupacion As RadioButton = Panel21.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim periodicidad As RadioButton = Panel22.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
         Dim datos As RadioButton = Panel214.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
 
         'Defino si busca en HR o HCL
 
         Dim Horas_fields As String
         Dim TH_where As String
-        If cerradas.Text = "Hr" Then
+        If tipo_horas.Text = "Hr" Then
             Horas_fields = "hr"
             TH_where = ""
         Else
@@ -46,21 +46,20 @@ Partial Public Class Resumen_Asunto
 
         ' The whole contract ignores the date pickers. The radio choice still decides which date
         ' column places each order in a period.
-        If etpstf.Text = "Contrato Completo" Then
-            Dim qw1_where As String = ""
-            _where = qw1_where
-            If ANT_DES.Text = "Datos por Fecha Inicio OT" Then
+        If alcance.Text = "Contrato Completo" Then
+            _where = ""
+            If base_fecha.Text = "Datos por Fecha Inicio OT" Then
                 fecha_ = "fecha"
-            ElseIf ANT_DES.Text = "Datos por Fecha Fin OT" Then
+            ElseIf base_fecha.Text = "Datos por Fecha Fin OT" Then
                 fecha_ = "fecha_fin"
             End If
         Else
-            If ANT_DES.Text = "Datos por Fecha Inicio OT" Then
+            If base_fecha.Text = "Datos por Fecha Inicio OT" Then
                 fecha_ = "fecha"
                 ' Both bounds are inclusive. The column filtered here is the same one that sets
                 ' each order's period.
                 _where = " AND n.fecha >= " & fecha1_ & " AND n.fecha <= " & fecha2_
-            ElseIf ANT_DES.Text = "Datos por Fecha Fin OT" Then
+            ElseIf base_fecha.Text = "Datos por Fecha Fin OT" Then
                 fecha_ = "fecha_fin"
                 _where = " AND n.fecha_fin >= " & fecha1_ & " AND n.fecha_fin <= " & fecha2_
             End If
@@ -71,7 +70,7 @@ Partial Public Class Resumen_Asunto
         Dim periodo_gb As String
         Dim fecha_year As String
         Dim fecha_periodo As String
-        If columnas_cert.Text = "Mensual" Then
+        If periodicidad.Text = "Mensual" Then
             ' MONTH and QUARTER are not zero-padded, so month 3 gives a label ending "_3". Rows
             ' are ordered by the numeric year and period, not by this text.
             periodo_sl = "y._YEAR, CONCAT(y._YEAR, '_', y._MES)"
@@ -90,8 +89,8 @@ Partial Public Class Resumen_Asunto
         Dim periodo_gb_2 As String
         Dim periodo_sl_2 As String
         Dim join_sqles As String
-        Dim id_asunto_where As String
-        If eje_cert.Text = "Subasuntos" Then
+        Dim filtro_where As String
+        If agrupacion.Text = "Subasuntos" Then
             periodo_gb2 = ", y.subasunto"
             periodo_sl2 = ", s.nombre_subasunto AS subasunto"
             periodo_gb_2 = ", s.id_subasunto"
@@ -100,11 +99,11 @@ Partial Public Class Resumen_Asunto
                         vbCrLf & "LEFT JOIN subasuntos AS s ON s.id_subasunto=n.id_subasunto"
             ' An empty combo text means no filter on this dimension.
             If ComboBox3.Text = "" Then
-                id_asunto_where = ""
+                filtro_where = ""
             Else
-                id_asunto_where = " AND s.id_subasunto = @filtro"
+                filtro_where = " AND s.id_subasunto = @filtro"
             End If
-        ElseIf eje_cert.Text = "Supervisores" Then
+        ElseIf agrupacion.Text = "Supervisores" Then
             periodo_gb2 = ", y.supervisor"
             periodo_sl2 = ", s.cod_supervisor AS supervisor"
             periodo_gb_2 = ", s.id_supervisor"
@@ -112,12 +111,12 @@ Partial Public Class Resumen_Asunto
             join_sqles = vbCrLf & "LEFT JOIN gstpr_prod_supervisores AS s ON s.id_supervisor=n.id_supervisor"
 
             If ComboBox3.Text = "" Then
-                id_asunto_where = ""
+                filtro_where = ""
             Else
-                id_asunto_where = " AND s.id_supervisor = @filtro"
+                filtro_where = " AND s.id_supervisor = @filtro"
             End If
 
-        ElseIf eje_cert.Text = "Jefes Equipo" Then
+        ElseIf agrupacion.Text = "Jefes Equipo" Then
             ' An order whose production rows fall under two team leaders gives one z row per
             ' leader. Each of those rows gets the order's full line amount joined in y.
             periodo_gb2 = ", y.jefe_equipo"
@@ -129,9 +128,9 @@ Partial Public Class Resumen_Asunto
             join_sqles = vbCrLf & "LEFT JOIN empleados AS e ON e.cod_empleado=p.id_jefeequipo"
 
             If ComboBox3.Text = "" Then
-                id_asunto_where = ""
+                filtro_where = ""
             Else
-                id_asunto_where = " AND e.cod_empleado = @filtro"
+                filtro_where = " AND e.cod_empleado = @filtro"
             End If
         Else
             ' A constant column takes the place of the grouping dimension, so the totals loop
@@ -141,17 +140,17 @@ Partial Public Class Resumen_Asunto
             periodo_gb_2 = ""
             periodo_sl_2 = ""
             join_sqles = ""
-            id_asunto_where = ""
+            filtro_where = ""
         End If
         'Declaro el funcionamiento de las horas ejecutadas
-        Dim id_tabla_group As String
+        Dim tabla_importe As String
 
         Dim isCertificacion_Where As String
         If datos.Text = "Ejecutado" Then
-            id_tabla_group = "gstpr_prod_ejecutado"
+            tabla_importe = "gstpr_prod_ejecutado"
             isCertificacion_Where = ""
         ElseIf datos.Text = "Certificado" Then
-            id_tabla_group = "gstpr_prod_certificado"
+            tabla_importe = "gstpr_prod_certificado"
             ' Certified figures include only orders that have an end date.
             isCertificacion_Where = " AND n.fecha_fin IS NOT NULL "
         End If
@@ -191,10 +190,10 @@ SUM(IF(p.id_codigo_improductivo>0, p." & Horas_fields & ", 0))/SUM(p." & Horas_f
 FROM
 gstpr_prod_not AS n
 LEFT JOIN gstpr_prod_produccion AS p ON p.id_not=n.id_not AND p.fecha_elimina IS NULL " & TH_where & join_sqles & "
-WHERE n.id_asunto= " & id_asunto_ & " AND n.fecha_eliminacion IS NULL " & isCertificacion_Where & _where & id_asunto_where & "
+WHERE n.id_asunto= " & id_asunto_ & " AND n.fecha_eliminacion IS NULL " & isCertificacion_Where & _where & filtro_where & "
 GROUP BY n.id_not" & periodo_gb_2 & "
 ORDER BY " & fecha_periodo & ") as z
-LEFT JOIN " & id_tabla_group & " AS c1 ON c1.id_not=z.id_not AND c1.fecha_eliminacion IS NULL
+LEFT JOIN " & tabla_importe & " AS c1 ON c1.id_not=z.id_not AND c1.fecha_eliminacion IS NULL
 LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_preciario=c1.linea
 GROUP BY z.id_not" & periodo_sl_2 & ") AS y
 GROUP BY " & periodo_sl & periodo_gb2 & "
@@ -202,20 +201,20 @@ ORDER BY " & periodo_gb
         'Ejecuto comando
         Dim connectionString As String = c.conectionString
 
-        Dim table00 As New MySqlDataAdapter
+        Dim adaptador As New MySqlDataAdapter
         Dim bSource00 As New BindingSource
 
-        table00 = New MySqlDataAdapter(sentencia06, connectionString)
+        adaptador = New MySqlDataAdapter(sentencia06, connectionString)
         ' @filtro is in the SQL only when a filter clause was built, so the parameter is added
         ' only then. Its value comes from the "codigo" column bound by the radio handler.
-        If id_asunto_where <> "" Then
-            table00.SelectCommand.Parameters.AddWithValue("@filtro", ComboBox3.SelectedValue)
+        If filtro_where <> "" Then
+            adaptador.SelectCommand.Parameters.AddWithValue("@filtro", ComboBox3.SelectedValue)
         End If
-        Dim commandBuilderl01 = New MySqlCommandBuilder(table00)
+        Dim commandBuilderl01 = New MySqlCommandBuilder(adaptador)
 
         table09.Clear()
         table09.Locale = System.Globalization.CultureInfo.InvariantCulture
-        table00.Fill(table09)
+        adaptador.Fill(table09)
 
         bSource00.DataSource = table09
         DataGridView11.DataSource = bSource00
@@ -258,32 +257,31 @@ ORDER BY " & periodo_gb
 
 
             Dim total_not_finaliz As Double
-            Dim total_horas As Double
-            Dim Total_import_certificado As Double
+            Dim suma_importe As Double
+            Dim suma_horas As Double
             Dim total_horas_imrpoduct As Double
             ' Cells are read by SELECT position: 3 Not_finaliz, 4 Total_horas, 5 Importe_Cert, 7
-            ' horas_improduct. total_horas collects the amount and Total_import_certificado
-            ' collects the hours, which is what the € and €/h labels below expect.
+            ' horas_improduct. suma_importe collects the amount and suma_horas the hours, which
+            ' is what the € and €/h labels below expect.
             For Each r As DataGridViewRow In DataGridView11.Rows
                 ' A period with no joined lines or production rows gives NULL here, and it counts
                 ' as zero.
                 total_not_finaliz += IIf(IsDBNull(r.Cells(3).Value), 0, r.Cells(3).Value)
-                total_horas += IIf(IsDBNull(r.Cells(5).Value), 0, r.Cells(5).Value)
-                Total_import_certificado += IIf(IsDBNull(r.Cells(4).Value), 0, r.Cells(4).Value)
+                suma_importe += IIf(IsDBNull(r.Cells(5).Value), 0, r.Cells(5).Value)
+                suma_horas += IIf(IsDBNull(r.Cells(4).Value), 0, r.Cells(4).Value)
                 total_horas_imrpoduct += IIf(IsDBNull(r.Cells(7).Value), 0, r.Cells(7).Value)
 
             Next
 
             TextBox59.Text = Format(Decimal.Parse(total_not_finaliz), "N")
-            TextBox58.Text = Format(Decimal.Parse(total_horas), "N") & " €"
-            TextBox57.Text = Format(Decimal.Parse(Total_import_certificado), "N")
+            TextBox58.Text = Format(Decimal.Parse(suma_importe), "N") & " €"
+            TextBox57.Text = Format(Decimal.Parse(suma_horas), "N")
             TextBox60.Text = Format(Decimal.Parse(total_horas_imrpoduct), "N")
-            ' This is amount over hours, given what the variables hold. For example, 1100 over 40
-            ' h shows 27.50 €/h.
-            TextBox61.Text = Format(Decimal.Parse(If(Total_import_certificado = 0, 0, total_horas / Total_import_certificado)), "N") & " €/h"
+            ' This is amount over hours. For example, 1100 over 40 h shows 27.50 €/h.
+            TextBox61.Text = Format(Decimal.Parse(If(suma_horas = 0, 0, suma_importe / suma_horas)), "N") & " €/h"
             ' This is unproductive hours over total hours. It is multiplied by 100 because "N",
             ' unlike the grid's "P", does not scale.
-            TextBox62.Text = Format(Decimal.Parse(If(Total_import_certificado = 0, 0, total_horas_imrpoduct / Total_import_certificado)) * 100, "N") & " %"
+            TextBox62.Text = Format(Decimal.Parse(If(suma_horas = 0, 0, total_horas_imrpoduct / suma_horas)) * 100, "N") & " %"
 
             Chart11.DataSource = table09
             Chart11.Series.Clear()
@@ -363,21 +361,21 @@ ORDER BY " & periodo_gb
     Private Sub RadioButton48_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
                 RadioButton48.CheckedChanged, RadioButton53.CheckedChanged, _
                 RadioButton52.CheckedChanged, RadioButton51.CheckedChanged
-        Dim asuntos As RadioButton = Panel21.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        If Not asuntos.Text = "General" Then
-            If asuntos.Text = "Subasuntos" Then
+        Dim agrupacion As RadioButton = Panel21.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        If Not agrupacion.Text = "General" Then
+            If agrupacion.Text = "Subasuntos" Then
                 ComboBox3.DataSource = todossubasuntos
                 ComboBox3.DisplayMember = "nombre"
                 ComboBox3.ValueMember = "codigo"
                 ' Clearing the text after rebinding leaves the filter empty until the user picks
                 ' an entry.
                 ComboBox3.ResetText()
-            ElseIf asuntos.Text = "Supervisores" Then
+            ElseIf agrupacion.Text = "Supervisores" Then
                 ComboBox3.DataSource = todossupervisores
                 ComboBox3.DisplayMember = "nombre"
                 ComboBox3.ValueMember = "codigo"
                 ComboBox3.ResetText()
-            ElseIf asuntos.Text = "Jefes Equipo" Then
+            ElseIf agrupacion.Text = "Jefes Equipo" Then
                 ComboBox3.DataSource = todosEmpleados
                 ComboBox3.DisplayMember = "nombre"
                 ComboBox3.ValueMember = "codigo"
