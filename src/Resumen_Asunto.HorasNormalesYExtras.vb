@@ -13,10 +13,10 @@ Partial Public Class Resumen_Asunto
         Dim c As New Conexion
         Dim rb_tipo As RadioButton = Panel8.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
         Dim rb_tipohora As RadioButton = Panel9.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
-        Dim rb_dia As RadioButton = Panel10.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
+        Dim rb_tipo_HE As RadioButton = Panel10.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
         Dim rb_tipo_HN As RadioButton = Panel11.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
-        Dim n_alto_coste As String
-        Dim _condicion_alto_coste, _valor, _precio, calc_total As String
+        Dim columna_he As String
+        Dim columna_hn_dir, _valor, _precio, calc_total As String
         _valor = TextBox39.Text
         _precio = TextBox44.Text
         ' Only empty text is rejected. Text that is not numeric still passes, and Val reads it as
@@ -28,28 +28,28 @@ Partial Public Class Resumen_Asunto
 
         ' "Hr" sums the p.hr column, and any other choice sums p.hcl.
         If rb_tipohora.Text = "Hr" Then
-            If rb_dia.Text = "Todas HE" Then
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hr,0)) AS HE "
+            If rb_tipo_HE.Text = "Todas HE" Then
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hr,0)) AS HE "
             Else
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hr,0)) AS HE "
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hr,0)) AS HE "
             End If
             If rb_tipo_HN.Text = "Todas HN" Then
                 ' This fragment ends with a comma because the HE column always follows it. That
                 ' order puts HN_Dir, HE, diferencia and total at grid indexes 3 to 6.
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hr, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hr, 0)) AS HN_Dir, "
             Else
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hr, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hr, 0)) AS HN_Dir, "
             End If
         Else
-            If rb_dia.Text = "Todas HE" Then
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hcl,0)) AS HE "
+            If rb_tipo_HE.Text = "Todas HE" Then
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hcl,0)) AS HE "
             Else
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hcl,0)) AS HE "
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hcl,0)) AS HE "
             End If
             If rb_tipo_HN.Text = "Todas HN" Then
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hcl, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hcl, 0)) AS HN_Dir, "
             Else
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hcl, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hcl, 0)) AS HN_Dir, "
             End If
         End If
 
@@ -78,7 +78,7 @@ z.*, " & calc_total & "FROM (
 SELECT
 YEAR(p.fecha) AS _ANO,
 MONTH(p.fecha) AS _MES,
-CONCAT(YEAR(p.fecha), '-', MONTH(p.fecha)) as PERIODO, " & _condicion_alto_coste & n_alto_coste & "
+CONCAT(YEAR(p.fecha), '-', MONTH(p.fecha)) as PERIODO, " & columna_hn_dir & columna_he & "
 FROM gstpr_prod_produccion AS p
 WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIODO ORDER BY _ANO, _MES) AS z"
         Dim connexioString = c.conectionString
@@ -87,7 +87,7 @@ WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIO
         adaptador = New MySqlDataAdapter(sql, connexioString)
         ' The price is sent as text, and MySQL converts it to a number inside the multiplication.
         ' The comma becomes a dot first so that the decimal part is kept.
-        adaptador.SelectCommand.Parameters.AddWithValue("@precio", _precio.ToString.Replace(",", "."))
+        adaptador.SelectCommand.Parameters.AddWithValue("@precio", _precio.Replace(",", "."))
         Dim commandBuilder As MySqlCommandBuilder = New MySqlCommandBuilder(adaptador)
         Dim table As DataTable = New DataTable()
         table.Locale = CultureInfo.InvariantCulture
@@ -147,10 +147,10 @@ WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIO
         Dim c As New Conexion
         Dim rb_tipo As RadioButton = Panel8.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
         Dim rb_tipohora As RadioButton = Panel9.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
-        Dim rb_dia As RadioButton = Panel10.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
+        Dim rb_tipo_HE As RadioButton = Panel10.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
         Dim rb_tipo_HN As RadioButton = Panel11.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
-        Dim n_alto_coste As String
-        Dim _condicion_alto_coste, _valor, _precio, calc_total As String
+        Dim columna_he As String
+        Dim columna_hn_dir, _valor, _precio, calc_total As String
         _valor = TextBox39.Text
         _precio = TextBox44.Text
         If _valor = "" Or _precio = "" Then
@@ -159,26 +159,26 @@ WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIO
         End If
 
         If rb_tipohora.Text = "Hr" Then
-            If rb_dia.Text = "Todas HE" Then
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hr,0)) AS HE "
+            If rb_tipo_HE.Text = "Todas HE" Then
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hr,0)) AS HE "
             Else
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hr,0)) AS HE "
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hr,0)) AS HE "
             End If
             If rb_tipo_HN.Text = "Todas HN" Then
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hr, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hr, 0)) AS HN_Dir, "
             Else
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hr, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hr, 0)) AS HN_Dir, "
             End If
         Else
-            If rb_dia.Text = "Todas HE" Then
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hcl,0)) AS HE "
+            If rb_tipo_HE.Text = "Todas HE" Then
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) ,p.hcl,0)) AS HE "
             Else
-                n_alto_coste = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hcl,0)) AS HE "
+                columna_he = " SUM(If(p.id_tipohora In (2, 3, 4, 5, 16, 17) AND grabar_cliente= 'S', p.hcl,0)) AS HE "
             End If
             If rb_tipo_HN.Text = "Todas HN" Then
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hcl, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11), p.hcl, 0)) AS HN_Dir, "
             Else
-                _condicion_alto_coste = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hcl, 0)) AS HN_Dir, "
+                columna_hn_dir = " SUM(IF(p.id_tipohora IN (1, 6, 9, 11) AND grabar_cliente= 'S', p.hcl, 0)) AS HN_Dir, "
             End If
         End If
 
@@ -197,14 +197,14 @@ z.*, " & calc_total & "FROM (
 SELECT
 YEAR(p.fecha) AS _ANO,
 MONTH(p.fecha) AS _MES,
-CONCAT(YEAR(p.fecha), '-', MONTH(p.fecha)) as PERIODO, " & _condicion_alto_coste & n_alto_coste & "
+CONCAT(YEAR(p.fecha), '-', MONTH(p.fecha)) as PERIODO, " & columna_hn_dir & columna_he & "
 FROM gstpr_prod_produccion AS p
 WHERE p.id_asunto= " & id_asunto_ & " AND p.fecha_elimina IS NULL GROUP BY PERIODO ORDER BY _ANO, _MES) AS z"
         Dim connexioString = c.conectionString
         Dim adaptador As MySqlDataAdapter = New MySqlDataAdapter()
         Dim source As BindingSource = New BindingSource()
         adaptador = New MySqlDataAdapter(sql, connexioString)
-        adaptador.SelectCommand.Parameters.AddWithValue("@precio", _precio.ToString.Replace(",", "."))
+        adaptador.SelectCommand.Parameters.AddWithValue("@precio", _precio.Replace(",", "."))
         Dim commandBuilder As MySqlCommandBuilder = New MySqlCommandBuilder(adaptador)
         Dim table As DataTable = New DataTable()
         table.Locale = CultureInfo.InvariantCulture
