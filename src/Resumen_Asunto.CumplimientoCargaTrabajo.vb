@@ -152,46 +152,46 @@ LEFT JOIN gstpr_prod_produccion as p on p.id_not=n.id_not " & sentencia3 & " GRO
 
         'pongo los resumenes
         Dim row As DataGridViewRow
-        Dim c1, c2, c3, c4, c5, c6 As Double
+        Dim suma_ot_n1, suma_ot_n2, suma_ot, suma_n1, suma_n2, suma_no_iniciadas As Double
 
-        c1 = 0
-        c2 = 0
-        c3 = 0
-        c4 = 0
-        c5 = 0
-        c6 = 0
+        suma_ot_n1 = 0
+        suma_ot_n2 = 0
+        suma_ot = 0
+        suma_n1 = 0
+        suma_n2 = 0
+        suma_no_iniciadas = 0
 
         ' Cell indexes follow the SELECT order: 3 Total_OT, 4 Total_OT_n1, 5 n1, 7 Total_OT_n2, 8
         ' n2, 10 No_iniciadas. Reordering or adding query columns shifts these indexes. The Porc
         ' columns 6 and 9 are not summed.
         For Each row In DataGridView13.Rows
-            c3 = c3 + IIf(IsDBNull(CType(row.Cells(3).Value, Object)), 0, CType(row.Cells(3).Value, Object))
-            c1 = c1 + IIf(IsDBNull(CType(row.Cells(4).Value, Object)), 0, CType(row.Cells(4).Value, Object))
-            c4 = c4 + IIf(IsDBNull(CType(row.Cells(5).Value, Object)), 0, CType(row.Cells(5).Value, Object))
-            c2 = c2 + IIf(IsDBNull(CType(row.Cells(7).Value, Object)), 0, CType(row.Cells(7).Value, Object))
-            c5 = c5 + IIf(IsDBNull(CType(row.Cells(8).Value, Object)), 0, CType(row.Cells(8).Value, Object))
-            c6 = c6 + IIf(IsDBNull(CType(row.Cells(10).Value, Object)), 0, CType(row.Cells(10).Value, Object))
+            suma_ot = suma_ot + IIf(IsDBNull(row.Cells(3).Value), 0, row.Cells(3).Value)
+            suma_ot_n1 = suma_ot_n1 + IIf(IsDBNull(row.Cells(4).Value), 0, row.Cells(4).Value)
+            suma_n1 = suma_n1 + IIf(IsDBNull(row.Cells(5).Value), 0, row.Cells(5).Value)
+            suma_ot_n2 = suma_ot_n2 + IIf(IsDBNull(row.Cells(7).Value), 0, row.Cells(7).Value)
+            suma_n2 = suma_n2 + IIf(IsDBNull(row.Cells(8).Value), 0, row.Cells(8).Value)
+            suma_no_iniciadas = suma_no_iniciadas + IIf(IsDBNull(row.Cells(10).Value), 0, row.Cells(10).Value)
         Next
 
-        TextBox69.Text = Format(Decimal.Parse(c1), "N")
-        TextBox70.Text = Format(Decimal.Parse(c2), "N")
-        TextBox71.Text = Format(Decimal.Parse(c3), "N")
-        TextBox74.Text = Format(Decimal.Parse(c3), "N")
-        TextBox68.Text = Format(Decimal.Parse(c4), "N")
-        TextBox66.Text = Format(Decimal.Parse(c5), "N")
+        TextBox69.Text = Format(Decimal.Parse(suma_ot_n1), "N")
+        TextBox70.Text = Format(Decimal.Parse(suma_ot_n2), "N")
+        TextBox71.Text = Format(Decimal.Parse(suma_ot), "N")
+        TextBox74.Text = Format(Decimal.Parse(suma_ot), "N")
+        TextBox68.Text = Format(Decimal.Parse(suma_n1), "N")
+        TextBox66.Text = Format(Decimal.Parse(suma_n2), "N")
         ' This box shows n1 and n2 together.
-        TextBox72.Text = Format(Decimal.Parse(c4 + c5), "N")
-        TextBox75.Text = Format(Decimal.Parse(c6), "N")
+        TextBox72.Text = Format(Decimal.Parse(suma_n1 + suma_n2), "N")
+        TextBox75.Text = Format(Decimal.Parse(suma_no_iniciadas), "N")
 
         ' Ratios come from the summed counts, not from averaging the monthly percentages. For
         ' example, 8/10 and 1/2 give 9/12 = 75.00%, not 65%. The "00.00%" format multiplies by
         ' 100, so 0.05 shows as "05.00%".
-        TextBox65.Text = Format(Decimal.Parse(If(c1 = 0, 0, c4 / c1)), "00.00%")
-        TextBox67.Text = Format(Decimal.Parse(If(c2 = 0, 0, c5 / c2)), "00.00%")
+        TextBox65.Text = Format(Decimal.Parse(If(suma_ot_n1 = 0, 0, suma_n1 / suma_ot_n1)), "00.00%")
+        TextBox67.Text = Format(Decimal.Parse(If(suma_ot_n2 = 0, 0, suma_n2 / suma_ot_n2)), "00.00%")
         ' The combined rate divides n1 plus n2 by the total order count, not by the scheduled
         ' totals.
-        TextBox73.Text = Format(Decimal.Parse((c4 + c5) / c3), "00.00%")
-        TextBox76.Text = Format(Decimal.Parse(c6 / c3), "00.00%")
+        TextBox73.Text = Format(Decimal.Parse((suma_n1 + suma_n2) / suma_ot), "00.00%")
+        TextBox76.Text = Format(Decimal.Parse(suma_no_iniciadas / suma_ot), "00.00%")
 
         ' Button19 is enabled only after a summary with at least one row has been shown.
         Button19.Enabled = True
