@@ -7,7 +7,7 @@ Partial Public Class Resumen_Asunto
 
         Dim fecha_ini As String
         Dim fecha_fin As String
-        Dim ger As String
+        Dim certificadas As String
 
         ' "x" is passed as both dates for the whole contract; any other choice sends the two
         ' picker dates.
@@ -24,16 +24,16 @@ Partial Public Class Resumen_Asunto
         ' The status choice becomes a code for the query: Todas is 2, Certificadas is 1, No
         ' Certificadas is 0.
         If rdA.Text = "Todas" Then
-            ger = 2
+            certificadas = 2
         ElseIf rdA.Text = "Certificadas" Then
-            ger = 1
+            certificadas = 1
         ElseIf rdA.Text = "No Certificadas" Then
-            ger = 0
+            certificadas = 0
         End If
 
         Dim cn As New Consultas_Resumen_Asunto(CStr(id_asunto_), _auth_id, CStr(id_cliente))
         ' -1 stands in the entry id slot, where Button26 passes the id_not chosen in ComboBox4.
-        todosAdministracion = cn.GetAdministracion(fecha_ini, fecha_fin, CInt(ger), -1)
+        todosAdministracion = cn.GetAdministracion(fecha_ini, fecha_fin, CInt(certificadas), -1)
 
         Dim bs As New BindingSource
         bs.DataSource = todosAdministracion
@@ -96,27 +96,27 @@ Partial Public Class Resumen_Asunto
 
 
         Dim total_h As Decimal = 0.0
-        Dim total_Nocert_h As Decimal = 0.0
-        Dim total_cert_h As Decimal = 0.0
+        Dim total_hn_h As Decimal = 0.0
+        Dim total_he_h As Decimal = 0.0
 
 
-        ' The totals read cells by position, so the query must keep the status at index 7 and the
-        ' hours at index 8; hidden columns still count toward these indexes.
+        ' The totals read cells by position, so the query must keep the hour type at index 7 and
+        ' the hours at index 8; hidden columns still count toward these indexes.
         For Each l As DataGridViewRow In DataGridView15.Rows
             total_h += l.Cells(8).Value
-            ' Only "N" counts as uncertified and only "E" as certified; a row with any other
-            ' status adds to the total alone, so the total can exceed the sum of the other two.
+            ' Only hour type "N" (normal) and "E" (extra) are split out; a row with any other
+            ' type adds to the total alone, so the total can exceed the sum of the other two.
             If l.Cells(7).Value = "N" Then
-                total_Nocert_h += l.Cells(8).Value
+                total_hn_h += l.Cells(8).Value
             End If
             If l.Cells(7).Value = "E" Then
-                total_cert_h += l.Cells(8).Value
+                total_he_h += l.Cells(8).Value
             End If
         Next
         ' N2 gives two decimals with the culture's group separator, so 1234.5 shows as 1,234.50
         ' under an English culture.
-        TextBox79.Text = Format(Decimal.Parse(total_Nocert_h), "N2")
-        TextBox80.Text = Format(Decimal.Parse(total_cert_h), "N2")
+        TextBox79.Text = Format(Decimal.Parse(total_hn_h), "N2")
+        TextBox80.Text = Format(Decimal.Parse(total_he_h), "N2")
         TextBox81.Text = Format(Decimal.Parse(total_h), "N2")
     End Sub
     Private Sub DataGridView15_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView15.CellDoubleClick
@@ -194,23 +194,23 @@ Partial Public Class Resumen_Asunto
         DataGridView16.AllowUserToAddRows = False
 
         Dim total_h_a As Decimal = 0.0
-        Dim total_Nocert_h_a As Decimal = 0.0
-        Dim total_cert_h_a As Decimal = 0.0
+        Dim total_hn_h_a As Decimal = 0.0
+        Dim total_he_h_a As Decimal = 0.0
 
-        ' Same positional rule as the main list: index 7 is the status and index 8 the hours.
+        ' Same positional rule as the main list: index 7 is the hour type and index 8 the hours.
         For Each l As DataGridViewRow In DataGridView16.Rows
             total_h_a += l.Cells(8).Value
             If l.Cells(7).Value = "N" Then
-                total_Nocert_h_a += l.Cells(8).Value
+                total_hn_h_a += l.Cells(8).Value
             End If
             If l.Cells(7).Value = "E" Then
-                total_cert_h_a += l.Cells(8).Value
+                total_he_h_a += l.Cells(8).Value
             End If
         Next
         ' These three boxes are shared with Button26, so they show whichever of the two last
         ' filled DataGridView16.
-        TextBox90.Text = Format(Decimal.Parse(total_Nocert_h_a), "N2")
-        TextBox89.Text = Format(Decimal.Parse(total_cert_h_a), "N2")
+        TextBox90.Text = Format(Decimal.Parse(total_hn_h_a), "N2")
+        TextBox89.Text = Format(Decimal.Parse(total_he_h_a), "N2")
         TextBox88.Text = Format(Decimal.Parse(total_h_a), "N2")
     End Sub
     ''' <summary>
@@ -242,7 +242,7 @@ Partial Public Class Resumen_Asunto
 
         Dim fecha_ini As String
         Dim fecha_fin As String
-        Dim ger As String
+        Dim certificadas As String
 
         ' The entry comes from ComboBox4, which the double-click on DataGridView15 sets, and not
         ' from the current row of any grid.
@@ -258,16 +258,16 @@ Partial Public Class Resumen_Asunto
         End If
 
         If rdA.Text = "Todas" Then
-            ger = 2
+            certificadas = 2
         ElseIf rdA.Text = "Certificadas" Then
-            ger = 1
+            certificadas = 1
         ElseIf rdA.Text = "No Certificadas" Then
-            ger = 0
+            certificadas = 0
         End If
 
         Dim cn As New Consultas_Resumen_Asunto(CStr(id_asunto_), _auth_id, CStr(id_cliente))
         ' Passing id_not here, instead of -1, asks the query for the selected entry only.
-        todosAdministracion_1 = cn.GetAdministracion(fecha_ini, fecha_fin, CInt(ger), id_not)
+        todosAdministracion_1 = cn.GetAdministracion(fecha_ini, fecha_fin, CInt(certificadas), id_not)
 
         Dim bs As New BindingSource
         bs.DataSource = todosAdministracion_1
@@ -325,22 +325,22 @@ Partial Public Class Resumen_Asunto
 
 
         Dim total_h As Decimal = 0.0
-        Dim total_Nocert_h As Decimal = 0.0
-        Dim total_cert_h As Decimal = 0.0
+        Dim total_hn_h As Decimal = 0.0
+        Dim total_he_h As Decimal = 0.0
 
-        ' The status is at index 7 and the hours at index 8, the same positional rule as the other
-        ' totals. These boxes are the ones the double-click also fills.
+        ' The hour type is at index 7 and the hours at index 8, the same positional rule as the
+        ' other totals. These boxes are the ones the double-click also fills.
         For Each l As DataGridViewRow In DataGridView16.Rows
             total_h += l.Cells(8).Value
             If l.Cells(7).Value = "N" Then
-                total_Nocert_h += l.Cells(8).Value
+                total_hn_h += l.Cells(8).Value
             End If
             If l.Cells(7).Value = "E" Then
-                total_cert_h += l.Cells(8).Value
+                total_he_h += l.Cells(8).Value
             End If
         Next
-        TextBox90.Text = Format(Decimal.Parse(total_Nocert_h), "N2")
-        TextBox89.Text = Format(Decimal.Parse(total_cert_h), "N2")
+        TextBox90.Text = Format(Decimal.Parse(total_hn_h), "N2")
+        TextBox89.Text = Format(Decimal.Parse(total_he_h), "N2")
         TextBox88.Text = Format(Decimal.Parse(total_h), "N2")
     End Sub
 End Class
