@@ -113,13 +113,13 @@ Partial Public Class Resumen_Asunto
         Try
             'Actualizacion en la hoja de horas del producido
             Dim idprod As Integer
-            Dim idObservaciones As String
+            Dim observaciones As String
             'Bucle para traer los id de produccion de las filas seleccionadas
             For Each row As DataGridViewRow In DataGridView15.Rows
                 If row.Selected Then
                     idprod = row.Cells(0).Value
-                    idObservaciones = If(IsDBNull(row.Cells(11).Value), "", row.Cells(11).Value)
-                    Dim queryup As String = "UPDATE gstpr_prod_produccion SET observaciones_administracion = '" & Replace(Replace(idObservaciones, "\", "\\"), "'", "''") & "' WHERE id_produccion = " & idprod
+                    observaciones = If(IsDBNull(row.Cells(11).Value), "", row.Cells(11).Value)
+                    Dim queryup As String = "UPDATE gstpr_prod_produccion SET observaciones_administracion = '" & Replace(Replace(observaciones, "\", "\\"), "'", "''") & "' WHERE id_produccion = " & idprod
                     cn.manipuladorDatos(queryup)
                 End If
             Next
@@ -134,7 +134,7 @@ Partial Public Class Resumen_Asunto
 
         Dim cn As New Conexion
         Dim idprod As Integer
-        Dim idUsuario As Integer = ComboBox5.SelectedValue
+        Dim idJefeEquipo As Integer = ComboBox5.SelectedValue
         If cn.isOpen = False Then
             cn.abrirConexion()
         End If
@@ -144,7 +144,7 @@ Partial Public Class Resumen_Asunto
             For Each row As DataGridViewRow In DataGridView15.Rows
                 If row.Selected Then
                     idprod = row.Cells(0).Value
-                    Dim queryup As String = "UPDATE gstpr_prod_produccion SET id_jefeequipo = '" & idUsuario & "' WHERE id_produccion = " & idprod
+                    Dim queryup As String = "UPDATE gstpr_prod_produccion SET id_jefeequipo = '" & idJefeEquipo & "' WHERE id_produccion = " & idprod
                     cn.manipuladorDatos(queryup)
                 End If
             Next
@@ -171,13 +171,13 @@ Partial Public Class Resumen_Asunto
         Dim linea As Integer = ComboBox17.SelectedValue
         'Variable de control para comparar si la OT de la fila seleccionada es la misma
         Dim idOT As Integer = -1
-        Dim idOT_ As Integer, idprod As Integer, i As Integer
+        Dim idOT_ As Integer, idprod As Integer
         Dim observaciones As String = Replace(Replace(TextBox78.Text, "\", "\\"), "'", "''")
         Dim query As String, f_fact, idfact As String
         Dim cantidadFactura As Decimal = 0
         'Recorremos la matriz de las horas seleccionadas para hacer una cantidad fact total
         For Each z As String In matriz_produccion_horas
-            cantidadFactura += Decimal.Parse(z.ToString)
+            cantidadFactura += Decimal.Parse(z)
         Next
         'Iniciamos la transacion sobre la BD
         If cn.isOpen = False Then
@@ -216,9 +216,8 @@ Partial Public Class Resumen_Asunto
             cn.manipuladorDatos(query)
             idfactTrabajo = New MySqlConnector.MySqlCommand("SELECT LAST_INSERT_ID()", cn.conexion, cn.mytrans).ExecuteScalar()
             For Each z As String In matriz_produccion
-                idprod = idfactTrabajo
-                i = Int32.Parse(z.ToString)
-                query = "UPDATE gstpr_prod_produccion SET cert_administracion = " & idprod & " WHERE id_produccion = " & i
+                idprod = Int32.Parse(z)
+                query = "UPDATE gstpr_prod_produccion SET cert_administracion = " & idfactTrabajo & " WHERE id_produccion = " & idprod
                 cn.manipuladorDatos(query)
             Next
             cn.mytrans.Commit()
