@@ -172,14 +172,14 @@ Partial Public Class Resumen_Asunto
         ' This must stay before the count and the loop below. While the new-row placeholder is
         ' present, Rows.Count is one higher and that row's empty cells are added to the totals.
         DataGridView17.AllowUserToAddRows = False
-        Dim selecciona_fila As Decimal = DataGridView17.Rows.Count
+        Dim numero_empleados As Decimal = DataGridView17.Rows.Count
         Dim todos_horas_Cybenor As Decimal = 0
-        Dim horas_Cybenor_mayor0 As Decimal = 0
+        Dim empleados_con_horas_Cybenor As Decimal = 0
 
         Dim todos_hr_Norlalor As Decimal = 0
-        Dim todos_hrLaboable As Decimal = 0
-        Dim horas_Norlalor_mayor_0 As Decimal = 0
-        Dim horas_norlalor_no_graba As Decimal = 0
+        Dim todos_hcl_Norlalor_graban As Decimal = 0
+        Dim todos_hcl_Norlalor_total As Decimal = 0
+        Dim empleados_con_horas_Norlalor As Decimal = 0
 
         ' Cells are read by position, so columns 2 to 5 of the result must be the four hour
         ' columns in this order. No DBNull check is made here, so each of these cells must hold a
@@ -187,26 +187,25 @@ Partial Public Class Resumen_Asunto
         For Each fila As DataGridViewRow In DataGridView17.Rows
             todos_horas_Cybenor += fila.Cells(2).Value
             If fila.Cells(2).Value <> 0 Then
-                horas_Cybenor_mayor0 += 1
+                empleados_con_horas_Cybenor += 1
             End If
             todos_hr_Norlalor += fila.Cells(3).Value
-            todos_hrLaboable += fila.Cells(4).Value
-            horas_Norlalor_mayor_0 += fila.Cells(5).Value
-            ' This counts employees with any nonzero value in cells 3, 4 or 5. By contrast,
-            ' horas_Norlalor_mayor_0 above is a sum of cell 5, not a count.
+            todos_hcl_Norlalor_graban += fila.Cells(4).Value
+            todos_hcl_Norlalor_total += fila.Cells(5).Value
+            ' This counts employees with any nonzero value in cells 3, 4 or 5.
             If fila.Cells(3).Value <> 0 Or fila.Cells(4).Value <> 0 Or fila.Cells(5).Value <> 0 Then
-                horas_norlalor_no_graba += 1
+                empleados_con_horas_Norlalor += 1
             End If
         Next
 
 
         TextBox98.Text = Format(Decimal.Parse(todos_horas_Cybenor), "N2")
         TextBox99.Text = Format(Decimal.Parse(todos_hr_Norlalor), "N2")
-        TextBox100.Text = Format(Decimal.Parse(todos_hrLaboable), "N2")
-        TextBox102.Text = Format(Decimal.Parse(horas_Cybenor_mayor0), "N2")
-        TextBox101.Text = Format(Decimal.Parse(horas_norlalor_no_graba), "N2")
-        TextBox103.Text = Format(Decimal.Parse(selecciona_fila), "N2")
-        TextBox104.Text = Format(Decimal.Parse(horas_Norlalor_mayor_0), "N2")
+        TextBox100.Text = Format(Decimal.Parse(todos_hcl_Norlalor_graban), "N2")
+        TextBox102.Text = Format(Decimal.Parse(empleados_con_horas_Cybenor), "N2")
+        TextBox101.Text = Format(Decimal.Parse(empleados_con_horas_Norlalor), "N2")
+        TextBox103.Text = Format(Decimal.Parse(numero_empleados), "N2")
+        TextBox104.Text = Format(Decimal.Parse(todos_hcl_Norlalor_total), "N2")
 
     End Sub
     Private Sub Button30_Click(sender As Button, e As EventArgs) Handles Button30.Click
