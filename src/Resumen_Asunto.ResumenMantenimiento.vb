@@ -54,7 +54,7 @@ Partial Public Class Resumen_Asunto
 
         ' Only the first row is checked, and the table must have at least one row. Exiting here
         ' skips the resets below, so the boxes keep the previous run's figures. This also keeps
-        ' the day divisor used for horas_termin_JR from being zero.
+        ' the day divisor used for ejecutado_hora_JR from being zero.
         If Decimal.Parse(DTanalisisHoras_JR.Rows(0)("M_OD")) + Decimal.Parse(DTanalisisHoras_JR.Rows(0)("M_OI")) = 0 Then
             MsgBox("No hay producción introducida para el día indicado")
             Exit Sub
@@ -209,8 +209,8 @@ Partial Public Class Resumen_Asunto
             TextBox235.Text = Format(Decimal.Parse(fila("Term")), "N")
         Next
         TextBox234.Text = Format(Decimal.Parse(Decimal.Parse(TextBox238.Text) + Decimal.Parse(TextBox237.Text) + Decimal.Parse(TextBox236.Text) + Decimal.Parse(TextBox235.Text)), "N")
-        Dim sumatotalHorasacumJR As Decimal
-        sumatotalHorasacumJR = 0
+        Dim suma_prolongaciones_dia_JR As Decimal
+        suma_prolongaciones_dia_JR = 0
 
         For Each fila In DT_Prolongaciones_JR.Rows
             ' DBNull overtime values are shown as 0. The three unmapped categories below are
@@ -227,26 +227,26 @@ Partial Public Class Resumen_Asunto
             ' The formatted string is converted back to Decimal, so the overtime sum is rounded to
             ' the culture's default decimals. With several rows, only the last row's sum is kept,
             ' and with no rows it stays 0.
-            sumatotalHorasacumJR = Format(Decimal.Parse(Decimal.Parse(TextBox207.Text) + Decimal.Parse(TextBox210.Text) + Decimal.Parse(TextBox208.Text) + Decimal.Parse(TextBox211.Text) + Decimal.Parse(TextBox209.Text) + Decimal.Parse(TextBox212.Text) + Decimal.Parse(TextBox213.Text) + Decimal.Parse(TextBox214.Text) + Decimal.Parse(TextBox215.Text)), "N")
+            suma_prolongaciones_dia_JR = Format(Decimal.Parse(Decimal.Parse(TextBox207.Text) + Decimal.Parse(TextBox210.Text) + Decimal.Parse(TextBox208.Text) + Decimal.Parse(TextBox211.Text) + Decimal.Parse(TextBox209.Text) + Decimal.Parse(TextBox212.Text) + Decimal.Parse(TextBox213.Text) + Decimal.Parse(TextBox214.Text) + Decimal.Parse(TextBox215.Text)), "N")
         Next
-        Dim fterminada_JR As Decimal
-        Dim horas_termin_JR As Decimal
+        Dim factor_JR As Decimal
+        Dim ejecutado_hora_JR As Decimal
 
-        fterminada_JR = Decimal.Parse(TextBox193.Text)
+        factor_JR = Decimal.Parse(TextBox193.Text)
 
         ' Executed amount per worked hour of the day, rounded through "N" text. For example, 1000
         ' executed over 40 + 10 hours gives 20.00. The guard above keeps this divisor from being
         ' zero.
-        horas_termin_JR = Format(Decimal.Parse(Decimal.Parse(decEjecutadoDia_JR) / (Format(Decimal.Parse(Decimal.Parse(TextBox187.Text) + Decimal.Parse(TextBox188.Text)), "N"))), "N")
+        ejecutado_hora_JR = Format(Decimal.Parse(Decimal.Parse(decEjecutadoDia_JR) / (Format(Decimal.Parse(Decimal.Parse(TextBox187.Text) + Decimal.Parse(TextBox188.Text)), "N"))), "N")
         ' Executed amount less the share earned in overtime, so this box and TextBox200 add back
         ' to the day's executed amount. With 20.00 per hour and 5 overtime hours this is 900.00
         ' and TextBox200 is 100.00.
-        TextBox199.Text = Format(Decimal.Parse(Decimal.Parse(decEjecutadoDia_JR) - (Decimal.Parse(Decimal.Parse(horas_termin_JR) * Decimal.Parse(sumatotalHorasacumJR)))), "N")
+        TextBox199.Text = Format(Decimal.Parse(Decimal.Parse(decEjecutadoDia_JR) - (Decimal.Parse(Decimal.Parse(ejecutado_hora_JR) * Decimal.Parse(suma_prolongaciones_dia_JR)))), "N")
 
-        TextBox200.Text = Format(Decimal.Parse(horas_termin_JR * sumatotalHorasacumJR), "N")
+        TextBox200.Text = Format(Decimal.Parse(ejecutado_hora_JR * suma_prolongaciones_dia_JR), "N")
 
         ' Day unproductive hours are weighted by the same factor, so 4.00 hours × 1.2 gives 4.80.
-        TextBox201.Text = Format(Decimal.Parse(Decimal.Parse(TextBox186.Text) * fterminada_JR), "N")
+        TextBox201.Text = Format(Decimal.Parse(Decimal.Parse(TextBox186.Text) * factor_JR), "N")
 
         ' The result equals the day's executed amount, apart from rounding.
         TextBox202.Text = Format(Decimal.Parse(Decimal.Parse(TextBox199.Text) + Decimal.Parse(TextBox200.Text)), "N")
@@ -270,17 +270,17 @@ Partial Public Class Resumen_Asunto
             ' columns of the row. The three zero boxes never count toward it.
             sumatotal_desc_comp_acum_JR = Format(Decimal.Parse(IIf(IsDBNull(fila("HE")), 0, fila("HE")) + IIf(IsDBNull(fila("HN_nocturnas")), 0, fila("HN_nocturnas")) + IIf(IsDBNull(fila("HE_festivas")), 0, fila("HE_festivas")) + IIf(IsDBNull(fila("HERT")), 0, fila("HERT")) + IIf(IsDBNull(fila("HRT_nocturnas")), 0, fila("HRT_nocturnas")) + IIf(IsDBNull(fila("HERT_festivas")), 0, fila("HERT_festivas"))), "N")
         Next
-        Dim dias_retraso_JR As Decimal
+        Dim ejecutado_hora_acum_JR As Decimal
 
-        ' This is the cumulative counterpart of horas_termin_JR: the total executed amount divided
+        ' This is the cumulative counterpart of ejecutado_hora_JR: the total executed amount divided
         ' by the accumulated direct plus indirect hours.
-        dias_retraso_JR = Format(Decimal.Parse(Decimal.Parse(decEjecutadoTotal_JR) / (Format(Decimal.Parse(Decimal.Parse(TextBox189.Text) + Decimal.Parse(TextBox190.Text)), "N"))), "N")
-        TextBox203.Text = Format(Decimal.Parse(Decimal.Parse(decEjecutadoTotal_JR) - (Decimal.Parse(Decimal.Parse(dias_retraso_JR) * Decimal.Parse(sumatotal_desc_comp_acum_JR)))), "N")
+        ejecutado_hora_acum_JR = Format(Decimal.Parse(Decimal.Parse(decEjecutadoTotal_JR) / (Format(Decimal.Parse(Decimal.Parse(TextBox189.Text) + Decimal.Parse(TextBox190.Text)), "N"))), "N")
+        TextBox203.Text = Format(Decimal.Parse(Decimal.Parse(decEjecutadoTotal_JR) - (Decimal.Parse(Decimal.Parse(ejecutado_hora_acum_JR) * Decimal.Parse(sumatotal_desc_comp_acum_JR)))), "N")
 
-        TextBox204.Text = Format(Decimal.Parse(dias_retraso_JR * sumatotal_desc_comp_acum_JR), "N")
+        TextBox204.Text = Format(Decimal.Parse(ejecutado_hora_acum_JR * sumatotal_desc_comp_acum_JR), "N")
 
         ' This uses the unrounded running total rather than the formatted text in TextBox216.
-        TextBox205.Text = Format(Decimal.Parse(Decimal.Parse(hor_tot_JR_Acum) * fterminada_JR), "N")
+        TextBox205.Text = Format(Decimal.Parse(Decimal.Parse(hor_tot_JR_Acum) * factor_JR), "N")
 
         TextBox206.Text = Format(Decimal.Parse(Decimal.Parse(TextBox203.Text) + Decimal.Parse(TextBox204.Text)), "N")
         ' The percentage is taken over direct-labour hours only, not direct plus indirect. For
