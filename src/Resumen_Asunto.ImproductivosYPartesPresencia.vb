@@ -150,29 +150,29 @@ Partial Public Class Resumen_Asunto
         ComboBox7.DroppedDown = True
         ' Assigning DataSource replaces the typed text. It is saved here, restored afterwards, and
         ' the caret is put back at the end so typing carries on.
-        Dim filtro_TBN_Tags As String = ComboBox7.Text
+        Dim texto_filtro As String = ComboBox7.Text
         Dim objConsultas As New Consultas_Resumen_Asunto(id_asunto_, _auth_id, id_cliente)
-        ComboBox7.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Empleados_Imporductivos, filtro_TBN_Tags)
-        ComboBox7.Text = filtro_TBN_Tags
+        ComboBox7.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Empleados_Imporductivos, texto_filtro)
+        ComboBox7.Text = texto_filtro
         ComboBox7.Select(ComboBox7.Text.Length, 0)
 
     End Sub
     Private Sub ComboBox8_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox8.TextChanged
 
         ComboBox8.DroppedDown = True
-        Dim filtro_TBN_Tags As String = ComboBox8.Text
+        Dim texto_filtro As String = ComboBox8.Text
         Dim objConsultas As New Consultas_Resumen_Asunto(id_asunto_, _auth_id, id_cliente)
-        ComboBox8.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Cod_improd_Imporductivos, filtro_TBN_Tags)
-        ComboBox8.Text = filtro_TBN_Tags
+        ComboBox8.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Cod_improd_Imporductivos, texto_filtro)
+        ComboBox8.Text = texto_filtro
         ComboBox8.Select(ComboBox8.Text.Length, 0)
     End Sub
     Private Sub ComboBox9_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox9.TextChanged
 
         ComboBox9.DroppedDown = True
-        Dim filtro_TBN_Tags As String = ComboBox9.Text
+        Dim texto_filtro As String = ComboBox9.Text
         Dim objConsultas As New Consultas_Resumen_Asunto(id_asunto_, _auth_id, id_cliente)
-        ComboBox9.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Not_Imporductivos, filtro_TBN_Tags)
-        ComboBox9.Text = filtro_TBN_Tags
+        ComboBox9.DataSource = objConsultas.GetFiltrocombobox_improductivos(Todos_Not_Imporductivos, texto_filtro)
+        ComboBox9.Text = texto_filtro
         ComboBox9.Select(ComboBox9.Text.Length, 0)
     End Sub
     ''' <summary>
@@ -314,8 +314,7 @@ Partial Public Class Resumen_Asunto
         ' This is set before counting, so Rows.Count excludes the blank new-row line.
         DataGridView23.AllowUserToAddRows = False
 
-        Dim cells As Integer = DataGridView23.Rows.Count
-        TextBox267.Text = cells
+        TextBox267.Text = DataGridView23.Rows.Count
     End Sub
     ''' <summary>
     ''' The four state buttons (49, 59, 69, 79) act as a single choice. Turning one on clears the
