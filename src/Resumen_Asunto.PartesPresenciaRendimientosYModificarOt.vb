@@ -159,8 +159,8 @@ Partial Public Class Resumen_Asunto
         Dim mes_ As String
         Dim fecha_carpeta As String
         Dim fecha_estacion As String
-        Dim codigo_me As String
-        Dim codigo_est As String
+        Dim contrato As String
+        Dim numero_ot As String
         Dim fecha As String
         Dim tag_ot As String
         Dim descripcion As String
@@ -169,8 +169,8 @@ Partial Public Class Resumen_Asunto
 
         'obtenemos los datos del albaran presencia
         For Each row As DataRow In InformeDiarioNot.Rows
-            codigo_est = row("n_ot")
-            codigo_me = row("contrato")
+            numero_ot = row("n_ot")
+            contrato = row("contrato")
             tag_ot = row("tag")
             ' A missing fecha_fin falls back to today, so that report is filed under today's
             ' folders.
@@ -210,8 +210,8 @@ Partial Public Class Resumen_Asunto
         '-----si no existen las carpetas las creamos
         Dim informe_html As String = My.Resources.informe_tarragona.Trim
 
-        informe_html = informe_html.Replace("{{not}}", codigo_est)
-        informe_html = informe_html.Replace("{{contrato}}", codigo_me)
+        informe_html = informe_html.Replace("{{not}}", numero_ot)
+        informe_html = informe_html.Replace("{{contrato}}", contrato)
         informe_html = informe_html.Replace("{{fecha}}", fecha)
         informe_html = informe_html.Replace("{{tag}}", tag_ot)
         informe_html = informe_html.Replace("{{descripcion}}", descripcion)
@@ -231,25 +231,25 @@ Partial Public Class Resumen_Asunto
         End If
 
         'comprobamos si existe la carpeta con el area o proyecto
-        If Not IO.Directory.Exists("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_")) Then
-            IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_"))
+        If Not IO.Directory.Exists("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_")) Then
+            IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_"))
         End If
 
         'comprobamos si existe la carpeta fecha_mes y año
-        If Not IO.Directory.Exists("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta) Then
-            IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta)
+        If Not IO.Directory.Exists("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta) Then
+            IO.Directory.CreateDirectory("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta)
         End If
 
         'comprobamos si existe la carpeta FECHA
-        If Not IO.Directory.Exists(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
-            IO.Directory.CreateDirectory(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar))
+        If Not IO.Directory.Exists(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
+            IO.Directory.CreateDirectory(("C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion).Replace("\"c, IO.Path.DirectorySeparatorChar))
         End If
 
         '-----crear word y pdf
-        Dim ruta_docx As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & codigo_est.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".doc"
-        Dim ruta_html As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & codigo_est.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".html"
-        Dim ruta_pdf As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & codigo_est.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".pdf"
-        Dim datos_not_pdf As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + codigo_me.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & codigo_est.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + "_archivos"
+        Dim ruta_docx As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & numero_ot.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".doc"
+        Dim ruta_html As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & numero_ot.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".html"
+        Dim ruta_pdf As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & numero_ot.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + ".pdf"
+        Dim carpeta_archivos As String = "C:\GESTION_DE_PPRODUCCION_SOLVIREL\INFORMES_MANTENIMIENTO\" + contrato.Replace("/", "_") + "\" + fecha_carpeta + "\" + fecha_estacion + "\SOLVIREL_INFORME_NOT_" & numero_ot.Replace("/", "_") + "_" & tag_ot.Replace("/", "_") + "_archivos"
 
         ' WriteAllText overwrites any earlier HTML for the same order and tag.
         File.WriteAllText(ruta_html, informe_html)
@@ -267,7 +267,7 @@ Partial Public Class Resumen_Asunto
             documento_word.SaveAs2(ruta_docx)
 
             '----borramos el html y la carpeta de archivos (la carpeta solo la crea Word para Windows)
-            If System.IO.Directory.Exists(datos_not_pdf) Then System.IO.Directory.Delete(datos_not_pdf, True)
+            If System.IO.Directory.Exists(carpeta_archivos) Then System.IO.Directory.Delete(carpeta_archivos, True)
             ' After SaveAs2 the open document is bound to ruta_docx, so the source HTML can be deleted
             ' while Word still holds the document.
             System.IO.File.Delete(ruta_html)
@@ -331,9 +331,9 @@ Partial Public Class Resumen_Asunto
 
     Private Sub DataGridView23_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView23.CellContentDoubleClick
         'recuperamos los datos de la fila seleccionada
-        Dim n_ot As Integer = DataGridView23.Rows(e.RowIndex).Cells(0).Value
+        Dim id_not As Integer = DataGridView23.Rows(e.RowIndex).Cells(0).Value
 
-        Form_Produccion.ComboBox5.SelectedValue = n_ot
+        Form_Produccion.ComboBox5.SelectedValue = id_not
     End Sub
 
     Private Sub Button51_Click_1(sender As Object, e As EventArgs) Handles Button51.Click
@@ -347,12 +347,12 @@ Partial Public Class Resumen_Asunto
     End Sub
 
     Private Sub cb_mot_not_nueva_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cb_mot_not_nueva.SelectedIndexChanged
-        Dim dt_combo_cargo_trabajo As New DataTable
+        Dim dt_lineas_ot As New DataTable
         Dim N_ot As Integer = CType(sender, ComboBox).SelectedValue
 
         ' The order number is set once as @n_ot and used by both the join and the WHERE clause.
         ' Rows with fecha_elimina set are excluded.
-        dt_combo_cargo_trabajo = consulta_datatable("SET @n_ot:= " + N_ot.ToString + ";
+        dt_lineas_ot = consulta_datatable("SET @n_ot:= " + N_ot.ToString + ";
         SELECT p.id_produccion, p.fecha, a.asunto, n.not_nueva, s.nombre_subasunto, e.nombre_completo, t.tipo_hora, p.hr, p.hcl, p.id_codigo_improductivo, j.nombre_completo as jefe_equipo, p.id_asunto, p.id_not, p.id_subasunto, p.id_empleado, p.id_tipohora, p.id_jefeequipo
         FROM gstpr_prod_produccion as p 
         LEFT JOIN gstpr_prod_not as n on n.id_not=n.id_not and n.id_not = @n_ot
@@ -365,7 +365,7 @@ Partial Public Class Resumen_Asunto
         ")
 
         Dim bs As New BindingSource
-        bs.DataSource = dt_combo_cargo_trabajo
+        bs.DataSource = dt_lineas_ot
         ' Mono's grid sizes the new columns against the old rows while rebinding when AllCells is on.
         dtg_lineas_modificar.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
         dtg_lineas_modificar.DataSource = bs
