@@ -1536,13 +1536,13 @@ WHERE p.id_asunto= " & Me.id_asunto_ & " and p.fecha_elimina is null " & condici
     End Function
 
     ''' <summary>
-    ''' rbuton1 to rbuton5 carry the captions of the selected radio buttons and are compared as
-    ''' literal text, so renaming a caption on the form changes the query. rbuton4 = "Hr" sums hr
-    ''' for the labour columns, and anything else sums hcl. rendimiento = 1 takes the period from
-    ''' periodo_r: 1 limits certificates and production to fecha to fecha_fin, and 0 leaves them
-    ''' open.
+    ''' base_fecha, periodo, por_ot, tipo_horas and tipo_datos carry the captions of the selected
+    ''' radio buttons and are compared as literal text, so renaming a caption on the form changes
+    ''' the query. tipo_horas = "Hr" sums hr for the labour columns, and anything else sums hcl.
+    ''' rendimiento = 1 takes the period from periodo_r: 1 limits certificates and production to
+    ''' fecha to fecha_fin, and 0 leaves them open.
     ''' </summary>
-    Public Function Getconsulta_lineas_contrato2(rendimiento As Integer, periodo_r As Integer, fecha As String, fecha_fin As String, rbuton1 As String, rbuton2 As String, rbuton3 As String, rbuton4 As String, rbuton5 As String, lineascero As Integer) As DataTable
+    Public Function Getconsulta_lineas_contrato2(rendimiento As Integer, periodo_r As Integer, fecha As String, fecha_fin As String, base_fecha As String, periodo As String, por_ot As String, tipo_horas As String, tipo_datos As String, lineascero As Integer) As DataTable
         Dim c As New Conexion
         Dim condicion As String = Nothing
         Dim condicion2 As String = Nothing
@@ -1550,7 +1550,7 @@ WHERE p.id_asunto= " & Me.id_asunto_ & " and p.fecha_elimina is null " & condici
         Dim nhcl As String
         Dim linea As String
         Dim agrupar As String
-        If rbuton4 = "Hr" Then
+        If tipo_horas = "Hr" Then
             nhcl = "hr"
 
         Else
@@ -1558,23 +1558,23 @@ WHERE p.id_asunto= " & Me.id_asunto_ & " and p.fecha_elimina is null " & condici
         End If
         If rendimiento = 0 Then
 
-            If rbuton2 = "Periodo Seleccionado" Then
-                If rbuton1 = "Datos por Fecha Inicio OT" Then
+            If periodo = "Periodo Seleccionado" Then
+                If base_fecha = "Datos por Fecha Inicio OT" Then
 
                     condicion = ""
                     condicion2 = " AND n.fecha >= @fecha AND n.fecha <= @fecha_fin"
 
-                ElseIf rbuton1 = "Datos por Fecha Fin OT" Then
+                ElseIf base_fecha = "Datos por Fecha Fin OT" Then
 
                     condicion = ""
                     condicion2 = " AND n.fecha_fin >= @fecha AND n.fecha_fin <= @fecha_fin"
 
-                ElseIf rbuton1 = "Datos por Fecha Certificación OT" Then
+                ElseIf base_fecha = "Datos por Fecha Certificación OT" Then
 
                     condicion = " AND c.fecha >= @fecha AND c.fecha <= @fecha_fin"
                     condicion2 = ""
 
-                ElseIf rbuton1 = "Datos por Fecha Trabajo" Then
+                ElseIf base_fecha = "Datos por Fecha Trabajo" Then
 
                     condicion = " AND c.fecha >= @fecha AND c.fecha <= @fecha_fin"
                     condicion2 = ""
@@ -1598,7 +1598,7 @@ WHERE p.id_asunto= " & Me.id_asunto_ & " and p.fecha_elimina is null " & condici
             End If
 
         End If
-        If rbuton3 = "Sí" Then
+        If por_ot = "Sí" Then
             ' This branch gives one row per work order and line. M_OD and M_OI are the order's
             ' hours spread by the line's share of the order value. With 20 MOD hours, a line worth
             ' 300 in an order worth 1000 gets 20 * 300 / 1000 = 6.
@@ -1645,7 +1645,7 @@ y.nombre_subasunto  "
 
         End If
         Dim condicion4 As String
-        If rbuton5 = "Solo Certificado" Then
+        If tipo_datos = "Solo Certificado" Then
             ' Takes the certified lines of orders with certificacion set. total_ot comes from the
             ' certified value when the order has one (z1), and from the executed value otherwise
             ' (z2).
@@ -1695,7 +1695,7 @@ WHERE n.id_asunto= " & Me.id_asunto_ & " and n.fecha_eliminacion is null and n.c
 LEFT JOIN gstpr_prod_certificado as c on c.id_not=n.id_not and c.fecha_eliminacion is null " & condicion & "
 LEFT JOIN gstpr_prod_preciario as pc on pc.id_preciario=c.linea
 GROUP BY n.id_not, pc.linea"
-        ElseIf rbuton5 = "Solo Ejecutado" Then
+        ElseIf tipo_datos = "Solo Ejecutado" Then
             condicion4 = " SELECT
 z.id_not,
 z.not_nueva,
@@ -1743,7 +1743,7 @@ LEFT JOIN gstpr_prod_ejecutado as c on c.id_not=n.id_not and c.fecha_eliminacion
 LEFT JOIN gstpr_prod_preciario as pc on pc.id_preciario=c.linea 
 GROUP BY n.id_not, pc.linea"
 
-        ElseIf rbuton5 = "Combinar Certificado y Ejecutado" Then
+        ElseIf tipo_datos = "Combinar Certificado y Ejecutado" Then
             ' Takes certified lines for orders with certificacion, plus executed lines for orders
             ' without it. UNION DISTINCT drops rows that repeat exactly.
             condicion4 = " SELECT
@@ -1984,7 +1984,7 @@ ORDER BY x.not_nueva"
         Return Me.todosDiferenciaProdccEjecutado
     End Function
 
-    Public Function Getconsulta_lineas_contrato(rendimiento As Integer, periodo_r As Integer, inicio As String, fin As String, rbuton1 As String, rbuton2 As String, rbuton3 As String, rbuton4 As String, rbuton5 As String, lineascero As Integer) As DataTable
+    Public Function Getconsulta_lineas_contrato(rendimiento As Integer, periodo_r As Integer, inicio As String, fin As String, base_fecha As String, periodo As String, por_ot As String, tipo_horas As String, tipo_datos As String, lineascero As Integer) As DataTable
         Dim c As New Conexion
         Dim fecha_inicio As String = "1970-01-01"
         Dim fecha_fin As String = Now.ToString("yyyy-MM-dd")
@@ -1997,7 +1997,7 @@ ORDER BY x.not_nueva"
         Dim condicion_certif_ejec_3 As String = ""
         Dim condicion_hr_hcl As String
 
-        If rbuton4 = "Hr" Then
+        If tipo_horas = "Hr" Then
             condicion_hr_hcl = "p.hr"
         Else
             condicion_hr_hcl = "p.hcl"
@@ -2006,7 +2006,7 @@ ORDER BY x.not_nueva"
         ' Unless only certificates are wanted, executed quantities are added for orders with no
         ' certificate in the window. Each order then contributes either its certified lines or its
         ' executed lines, never both.
-        If rbuton5 <> "Solo Certificado" Then
+        If tipo_datos <> "Solo Certificado" Then
             condicion_certif_ejec = " UNION ALL 
 SELECT e.asunto, e.id_not, e.fecha, e.linea, sum(e.Cantidad) FROM gstpr_prod_ejecutado AS e WHERE e.fecha_eliminacion IS NULL AND e.asunto = @asunto AND e.fecha >= @inicio_c AND e.fecha <= @fin_c AND e.id_not NOT IN ( 
 SELECT c.id_not FROM gstpr_prod_certificado AS c WHERE c.fecha_eliminacion IS NULL AND c.asunto = @asunto AND c.fecha >= @inicio_c AND c.fecha <= @fin_c GROUP BY c.id_not) GROUP BY e.id_not, e.linea"
@@ -2016,23 +2016,23 @@ SELECT c.id_not FROM gstpr_prod_certificado AS c WHERE c.fecha_eliminacion IS NU
 ) GROUP BY e.id_not, e.linea "
         End If
 
-        If rbuton2 = "Periodo Seleccionado" Then
-            If rbuton1 = "Datos por Fecha Inicio OT" Then
+        If periodo = "Periodo Seleccionado" Then
+            If base_fecha = "Datos por Fecha Inicio OT" Then
                 fecha_inicio = fecha_inicio
                 fecha_fin = fecha_fin
                 condicion = "(SELECT DISTINCT n.id_not, n.not_nueva FROM gstpr_prod_not as n 
 WHERE n.id_asunto = @asunto AND n.fecha_eliminacion IS NULL AND n.fecha>=@inicio AND n.fecha<=@fin)"
-            ElseIf rbuton1 = "Datos por Fecha Fin OT" Then
+            ElseIf base_fecha = "Datos por Fecha Fin OT" Then
                 fecha_inicio = fecha_inicio
                 fecha_fin = fecha_fin
                 condicion = "(SELECT DISTINCT n.id_not, n.not_nueva FROM gstpr_prod_not as n 
 WHERE n.id_asunto = @asunto AND n.fecha_eliminacion IS NULL AND n.fecha_fin>=@inicio AND n.fecha_fin<=@fin)"
-            ElseIf rbuton1 = "Datos por Fecha Certificación OT" Then
+            ElseIf base_fecha = "Datos por Fecha Certificación OT" Then
                 fecha_inicio = inicio
                 fecha_fin = fin
                 condicion = "(SELECT DISTINCT n.id_not, n.not_nueva FROM gstpr_prod_not as n 
 WHERE n.id_asunto = @asunto AND n.fecha_eliminacion IS NULL)"
-            ElseIf rbuton1 = "Datos por Fecha Trabajo" Then
+            ElseIf base_fecha = "Datos por Fecha Trabajo" Then
                 fecha_inicio = inicio
                 fecha_fin = fin
                 ' This selection returns only id_not, while the others also return not_nueva. The
@@ -2049,7 +2049,7 @@ WHERE n.id_asunto = @asunto AND n.fecha_eliminacion IS NULL)"
 
         ' "Sí" keeps one row per order and line. Otherwise rows are grouped by line and the sums
         ' merge orders.
-        If rbuton3 = "Sí" Then
+        If por_ot = "Sí" Then
             linea = "not_nueva, linea"
             sumas = "(pr1.Cantidad) as Cantidad , (pr1.total_linea) as total, (pr1.h_dir_contr) as h_dir_contr, (pr1.h_ind_contr) as h_ind_contr, pr1.MO_D, pr1.MO_I"
         End If
