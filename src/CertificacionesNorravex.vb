@@ -10,9 +10,9 @@ Public Class CertificacionesNorravex
     Public ListadoCertifOt As New DataTable
     Public ListadoCertifPreventivo As New DataTable
     Public TablaOtIncluidasCertifPreventivo As New DataTable
-    Dim tbl5 As New DataTable
-    Dim tbl6 As New DataTable
-    Dim tbl7 As New DataTable
+    Dim tablaImputacionesOt As New DataTable
+    Dim tablaImputacionesPreventivo As New DataTable
+    Dim tablaListadoCertificaciones As New DataTable
     Dim resultado_tb As DataTable
     Public TablaCertificaciones As New DataTable
 
@@ -58,9 +58,9 @@ WHERE n.id_not= " & id_not
     End Function
 
     ''' <summary>
-    ''' rbuton2 must match one of the three captions exactly. Any other text does nothing.
+    ''' tipo_certificacion must match one of the three captions exactly. Any other text does nothing.
     ''' </summary>
-    Public Sub certificacion(rbuton2 As String, f_parteNorravex As String, f_inicio As String, f_fin As String)
+    Public Sub certificacion(tipo_certificacion As String, f_parteNorravex As String, f_inicio As String, f_fin As String)
 
         Dim ot As String = nombre_ot(Me.id_not)
 
@@ -82,7 +82,7 @@ WHERE cc.id_asunto= " & Me.asunto
         dr.Close()
         mysqlcon.cerrarConexion()
 
-        If rbuton2 = "Fecha Fin" Then
+        If tipo_certificacion = "Fecha Fin" Then
 
             'certificaciones por fecha fin
             Dim msg As String = "Se van a generar las certificaciones de las OT's con fecha de fin " & f_parteNorravex & " y con importe mayor que 0."
@@ -92,7 +92,7 @@ WHERE cc.id_asunto= " & Me.asunto
             listado_certificaciones(contrato, f_parteNorravex)
             guardar_certificacion_norravex(contrato, f_parteNorravex, cod_contratista)
 
-        ElseIf rbuton2 = "Nº OT" Then
+        ElseIf tipo_certificacion = "Nº OT" Then
 
             'certificaciones por nº ot
             Dim msg As String = "Se va a generar la certificación de la OT " & ot
@@ -100,7 +100,7 @@ WHERE cc.id_asunto= " & Me.asunto
             listado_certificaciones(contrato, f_parteNorravex)
             guardar_certificacion_norravex(contrato, f_parteNorravex, cod_contratista)
 
-        ElseIf rbuton2 = "Preventivo" Then
+        ElseIf tipo_certificacion = "Preventivo" Then
 
             Dim msg As String = "Se va a generar la certificación de trabajos de Preventivo del periodo comprendido entre el " & Format(CDate(f_inicio), "dd-MM-yyyy") & " y el " & Format(CDate(f_fin), "dd-MM-yyyy")
             MsgBox(msg)
@@ -320,18 +320,18 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             End If
 
             'carga de la hoja de imputaciones
-            tbl5.Clear()
-            tbl5.Locale = Globalization.CultureInfo.InvariantCulture
-            tbl5 = tabla_ot_incluidas_certif_preventivo(0, id_not, "#", "#")
+            tablaImputacionesOt.Clear()
+            tablaImputacionesOt.Locale = Globalization.CultureInfo.InvariantCulture
+            tablaImputacionesOt = tabla_ot_incluidas_certif_preventivo(0, id_not, "#", "#")
 
             ' The upper bounds are inclusive, so this array has one more row than the table. The
             ' target range below is one row shorter, and Excel fills only the cells inside the
             ' range.
-            Dim imputaciones(tbl5.Rows.Count(), tbl5.Columns.Count() - 1) As Object
+            Dim imputaciones(tablaImputacionesOt.Rows.Count(), tablaImputacionesOt.Columns.Count() - 1) As Object
 
-            For col As Integer = 0 To tbl5.Columns.Count - 1
-                For fila As Integer = 0 To tbl5.Rows.Count - 1
-                    imputaciones(fila, col) = tbl5.Rows(fila).ItemArray(col)
+            For col As Integer = 0 To tablaImputacionesOt.Columns.Count - 1
+                For fila As Integer = 0 To tablaImputacionesOt.Rows.Count - 1
+                    imputaciones(fila, col) = tablaImputacionesOt.Rows(fila).ItemArray(col)
                 Next
             Next
 
@@ -342,8 +342,8 @@ WHERE n.fecha_eliminacion IS NULL AND n.id_not= " & id_not
             Dim columna As String = String.Empty
             ' The block starts at column D (4), so the last column is Columns.Count + 3. The 15
             ' columns of this query run from D to R, which leaves S free for the hours.
-            columna = ExcelColName(tbl5.Columns.Count + 3)
-            Dim rango As String = String.Format("D15:{0}{1}", columna, tbl5.Rows.Count + 14)
+            columna = ExcelColName(tablaImputacionesOt.Columns.Count + 3)
+            Dim rango As String = String.Format("D15:{0}{1}", columna, tablaImputacionesOt.Rows.Count + 14)
 
             Dim excelSheet As Excel.Worksheet = xlsWB1.Sheets("Imputaciones")
             excelSheet(rango).Value2 = imputaciones
@@ -463,23 +463,23 @@ WHERE p.linea= @linea AND p.id_asunto= " & Me.asunto
         mysqlcon.cerrarConexion()
 
         'carga de la hoja de imputaciones
-        tbl6.Clear()
-        tbl6.Locale = Globalization.CultureInfo.InvariantCulture
-        tbl6 = tabla_ot_incluidas_certif_preventivo(1, -1, f_inicio, f_fin)
+        tablaImputacionesPreventivo.Clear()
+        tablaImputacionesPreventivo.Locale = Globalization.CultureInfo.InvariantCulture
+        tablaImputacionesPreventivo = tabla_ot_incluidas_certif_preventivo(1, -1, f_inicio, f_fin)
 
-        Dim imputaciones(tbl6.Rows.Count(), tbl6.Columns.Count() - 1) As Object
+        Dim imputaciones(tablaImputacionesPreventivo.Rows.Count(), tablaImputacionesPreventivo.Columns.Count() - 1) As Object
 
-        For col As Integer = 0 To tbl6.Columns.Count - 1
-            For fila As Integer = 0 To tbl6.Rows.Count - 1
-                imputaciones(fila, col) = tbl6.Rows(fila).ItemArray(col)
+        For col As Integer = 0 To tablaImputacionesPreventivo.Columns.Count - 1
+            For fila As Integer = 0 To tablaImputacionesPreventivo.Rows.Count - 1
+                imputaciones(fila, col) = tablaImputacionesPreventivo.Rows(fila).ItemArray(col)
             Next
         Next
 
         Threading.Thread.Sleep(7000)
 
         Dim columna As String = String.Empty
-        columna = ExcelColName(tbl6.Columns.Count + 3)
-        Dim rango As String = String.Format("D15:{0}{1}", columna, tbl6.Rows.Count + 14)
+        columna = ExcelColName(tablaImputacionesPreventivo.Columns.Count + 3)
+        Dim rango As String = String.Format("D15:{0}{1}", columna, tablaImputacionesPreventivo.Rows.Count + 14)
 
         Dim excelSheet As Excel.Worksheet = xlsWB1.Sheets("Imputaciones")
         excelSheet(rango).Value2 = imputaciones
@@ -540,25 +540,25 @@ LEFT JOIN gstpr_prod_preciario AS pc ON pc.id_preciario=c.linea
 GROUP BY z.id_not"
         Dim adapter As New MySqlConnector.MySqlDataAdapter(sql0, mysqlcon.conexion)
         adapter.SelectCommand.Parameters.AddWithValue("@fecha", fecha)
-        tbl7.Clear()
-        adapter.Fill(tbl7)
+        tablaListadoCertificaciones.Clear()
+        adapter.Fill(tablaListadoCertificaciones)
         mysqlcon.cerrarConexion()
 
-        Dim imputaciones(tbl7.Rows.Count(), tbl7.Columns.Count() - 1) As Object
+        Dim imputaciones(tablaListadoCertificaciones.Rows.Count(), tablaListadoCertificaciones.Columns.Count() - 1) As Object
 
-        For col As Integer = 0 To tbl7.Columns.Count - 1
-            For fila As Integer = 0 To tbl7.Rows.Count - 1
-                imputaciones(fila, col) = tbl7.Rows(fila).ItemArray(col)
+        For col As Integer = 0 To tablaListadoCertificaciones.Columns.Count - 1
+            For fila As Integer = 0 To tablaListadoCertificaciones.Rows.Count - 1
+                imputaciones(fila, col) = tablaListadoCertificaciones.Rows(fila).ItemArray(col)
             Next
         Next
 
         Threading.Thread.Sleep(7000)
 
         Dim columna As String = String.Empty
-        columna = ExcelColName(tbl7.Columns.Count)
+        columna = ExcelColName(tablaListadoCertificaciones.Columns.Count)
         ' Here the block starts at column A. The end row, Rows.Count + 2, makes the range as tall
         ' as the array, including its extra empty row.
-        Dim rango As String = String.Format("A2:{0}{1}", columna, tbl7.Rows.Count + 2)
+        Dim rango As String = String.Format("A2:{0}{1}", columna, tablaListadoCertificaciones.Rows.Count + 2)
 
         Dim excelSheet As Excel.Worksheet = xlsWB1.Sheets("Hoja1")
         excelSheet(rango).Value2 = imputaciones
