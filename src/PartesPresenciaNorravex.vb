@@ -46,12 +46,12 @@ Public Class PartesPresenciaNorravex
         End If
         Try
         For Each parte As String In datos_parte
-            id_not = parte.ToString.Split("_")(0)
+            id_not = parte.Split("_")(0)
             ' "#" becomes the marker "Null". ConsultarExisteParte and the @linea parameter both
             ' check for it, so the two must keep using the same text.
-            linea = IIf(parte.ToString.Split("_")(1) = "#", "Null", parte.ToString.Split("_")(1))
-            horas_normales = parte.ToString.Split("_")(2)
-            horas_especiales = parte.ToString.Split("_")(3)
+            linea = IIf(parte.Split("_")(1) = "#", "Null", parte.Split("_")(1))
+            horas_normales = parte.Split("_")(2)
+            horas_especiales = parte.Split("_")(3)
 
             Dim existe_parte As Integer = ConsultarExisteParte(fecha, id_not, linea)
             ' ConsultarExisteParte returns -1 when nothing matches. An active row for the same
@@ -305,7 +305,7 @@ GROUP BY p.parte_presencia_norravex) as z"
     Public Sub leer_Archivo_parte_presencia_norravex()
         Dim conexiones As New Conexion
 
-        Dim excelapp, tablas As Object
+        Dim excelapp, hoja As Object
         excelapp = CreateObject("Excel.Application") 'Crea la instancia del libro
         Try
         excelapp.Workbooks.Add() 'Añade un libro
@@ -315,20 +315,20 @@ GROUP BY p.parte_presencia_norravex) as z"
         ruta_excel = Resumen_Asunto.OpenFileDialog1.FileName
 
         excelapp.Workbooks.Open(ruta_excel, True, True) 'la ruta del archivo a abrir
-        tablas = excelapp.Worksheets("Partes")
+        hoja = excelapp.Worksheets("Partes")
 
         ' Searches upward from row 1000000 for the last non-empty cell in column A.
-        Dim numero_filas As Integer = tablas.Range("A1000000").End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row() - 1
+        Dim numero_filas As Integer = hoja.Range("A1000000").End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row() - 1
 
         Dim arraydata As System.Array
         ' Range.Value returns a 1-based array, so sheet entry i is read at arraydata(i + 1, …).
-        arraydata = tablas.Range(tablas.Cells(2, 1), tablas.Cells(numero_filas + 1, 9)).Value()
-        Dim fechas(numero_filas - 1), lineas(numero_filas - 1), partes(numero_filas - 1), Nots(numero_filas - 1) As String
+        arraydata = hoja.Range(hoja.Cells(2, 1), hoja.Cells(numero_filas + 1, 9)).Value()
+        Dim fechas(numero_filas - 1), lineas(numero_filas - 1), partes(numero_filas - 1), claves_fecha_linea(numero_filas - 1) As String
         For i As Integer = 0 To numero_filas - 1
             fechas(i) = arraydata(i + 1, 8).ToString
             lineas(i) = arraydata(i + 1, 9).ToString
             partes(i) = arraydata(i + 1, 1).ToString
-            Nots(i) = Format(CDate(fechas(i)), "yyyy-MM-dd") & "_" & lineas(i)
+            claves_fecha_linea(i) = Format(CDate(fechas(i)), "yyyy-MM-dd") & "_" & lineas(i)
 
         Next
 
@@ -357,9 +357,9 @@ WHERE p.fecha_eliminar IS NULL AND n.id_asunto = " & Me.asunto & " And (p.estado
         ' sheet rows with the same date and supervisor all map to the first of them.
         For Each fila In tabla01.Rows
             If Not IsDBNull(fila("parte_presencia_norravex")) Then
-                Dim compilacion As String
-                compilacion = (Format(fila("fecha"), "yyyy-MM-dd") & "_" & fila("cod_supervisor"))
-                Dim elementIndex As Integer = Array.IndexOf(Nots, compilacion)
+                Dim clave As String
+                clave = (Format(fila("fecha"), "yyyy-MM-dd") & "_" & fila("cod_supervisor"))
+                Dim elementIndex As Integer = Array.IndexOf(claves_fecha_linea, clave)
                 If elementIndex <> -1 Then
                     Dim parte As String
                     parte = arraydata(elementIndex + 1, 1)
@@ -380,9 +380,9 @@ WHERE fecha_eliminar IS NULL AND id_parte_presencia_norravex= " & fila("id_parte
         ' pass, so the state from the sheet row holding that code wins.
         For Each fila In tabla01.Rows
             If Not IsDBNull(fila("parte_presencia_norravex")) Then
-                Dim compilacion As String
-                compilacion = fila("parte_presencia_norravex")
-                Dim elementIndex As Integer = Array.IndexOf(partes, compilacion)
+                Dim clave As String
+                clave = fila("parte_presencia_norravex")
+                Dim elementIndex As Integer = Array.IndexOf(partes, clave)
                 If elementIndex <> -1 Then
                     Dim estado As String
                     estado = arraydata(elementIndex + 1, 7)
@@ -398,7 +398,7 @@ WHERE fecha_eliminar IS NULL AND id_parte_presencia_norravex= " & fila("id_parte
         Finally
         excelapp.DisplayAlerts = False
         excelapp.Quit()
-        tablas = Nothing
+        hoja = Nothing
         excelapp = Nothing
         End Try
     End Sub
