@@ -204,9 +204,9 @@ Partial Public Class Resumen_Asunto
             text_periodos = ""
             text_periodos_certificados = ""
         End If
-        Dim radio_buton_botton_directo As RadioButton = Panel13.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim radio_buton_botton_directo_id As RadioButton = Panel211.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim radio_buton_botton_directo_mostrar As RadioButton = Panel221.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim rb_por_ot As RadioButton = Panel13.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim rb_tipo_horas As RadioButton = Panel211.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
+        Dim rb_tipo_datos As RadioButton = Panel221.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
 
         Dim cert_ord_fecha As Integer = 0
         If CheckBox8.Checked Then
@@ -215,7 +215,7 @@ Partial Public Class Resumen_Asunto
 
         Dim l As New Consultas_Resumen_Asunto(id_asunto_, _auth_id, id_cliente)
 
-        EjecutadoCertificadolineasContrato = l.Getconsulta_lineas_contrato(0, 0, fecha_inicio_contrato, fecha_hoy, acumulados.Text, periodos.Text, radio_buton_botton_directo.Text, radio_buton_botton_directo_id.Text, radio_buton_botton_directo_mostrar.Text, cert_ord_fecha)
+        EjecutadoCertificadolineasContrato = l.Getconsulta_lineas_contrato(0, 0, fecha_inicio_contrato, fecha_hoy, acumulados.Text, periodos.Text, rb_por_ot.Text, rb_tipo_horas.Text, rb_tipo_datos.Text, cert_ord_fecha)
 
         Dim bindingSource1 As New BindingSource
         bindingSource1.DataSource = EjecutadoCertificadolineasContrato
