@@ -14,50 +14,50 @@ Partial Public Class Form_Produccion
         Button47.BackColor = Color.Aqua
 
         Dim mi_ParteDiario As New Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
-        ' Busco el Numero del Partre
+        ' TextBox96 holds "<report id>_<responsible>"; the responsible is booked as team leader.
         Dim NPARTE As String = TextBox96.Text
         Dim NumerosNP() As String = NPARTE.Split("_")
-        Dim NP As Integer = NumerosNP(1)
+        Dim id_jefeequipo As Integer = NumerosNP(1)
         Dim FECHA As Date
         FECHA = DateTimePicker7.Value
         Dim USER_FECHA As String = FECHA.ToString("yyyy-MM-dd")
         Dim id_parte As Integer = TextBox102.Text
 
-        Dim id_linea_parte, orden, operario, regmo, regci, tiempo_muerto, carimbo_tm, carimbo_fin_he, pieces, flag_final As Integer
-        Dim horas_extra, descripcion As String
-        Dim weight_ini, weight_fin, estimadas, conformadas, rechazadas, horas As Double
+        Dim not_parte, id_linea, id_empleado, nocturna, festivo, id_codigo_improductivo, existe_inc, taller, subasunto_parte, administracion As Integer
+        Dim grabar, incidencia As String
+        Dim hr_n, hr_e, hcl_n, hcl_e, hr_n_imp, hr_e_imp As Double
 
         For Each opRow In DataGridView11.Rows
-            id_linea_parte = opRow.cells(1).value
-            operario = opRow.cells(2).value
-            pieces = opRow.cells(3).value
-            orden = opRow.cells(4).value
-            carimbo_tm = opRow.cells(5).value
-            weight_ini = opRow.cells(7).value
-            weight_fin = opRow.cells(8).value
-            estimadas = opRow.cells(9).value
-            conformadas = opRow.cells(10).value
-            rechazadas = opRow.cells(11).value
-            horas = opRow.cells(12).value
-            horas_extra = IIf(opRow.cells(13).value = "False", "N", "S")
-            regmo = IIf(opRow.cells(14).value = "False", 0, 1)
-            regci = IIf(opRow.cells(15).value = "False", 0, 1)
-            carimbo_fin_he = IIf(opRow.cells(16).value = "False", 0, 1)
-            flag_final = IIf(opRow.cells(17).value = "False", 0, 1)
-            tiempo_muerto = IIf(opRow.cells(18).value = "False", 0, 1)
-            tiempo_muerto = IIf(opRow.cells(19).value = 0, -1, opRow.cells(19).value)
-            descripcion = opRow.cells(20).value
-            Dim descr_tiempo_muerto As Boolean = opRow.cells(21).value
+            not_parte = opRow.cells(1).value
+            id_empleado = opRow.cells(2).value
+            subasunto_parte = opRow.cells(3).value
+            id_linea = opRow.cells(4).value
+            existe_inc = opRow.cells(5).value
+            hr_n = opRow.cells(7).value
+            hr_e = opRow.cells(8).value
+            hcl_n = opRow.cells(9).value
+            hcl_e = opRow.cells(10).value
+            hr_n_imp = opRow.cells(11).value
+            hr_e_imp = opRow.cells(12).value
+            grabar = IIf(opRow.cells(13).value = "False", "N", "S")
+            nocturna = IIf(opRow.cells(14).value = "False", 0, 1)
+            festivo = IIf(opRow.cells(15).value = "False", 0, 1)
+            taller = IIf(opRow.cells(16).value = "False", 0, 1)
+            administracion = IIf(opRow.cells(17).value = "False", 0, 1)
+            id_codigo_improductivo = IIf(opRow.cells(18).value = "False", 0, 1)
+            id_codigo_improductivo = IIf(opRow.cells(19).value = 0, -1, opRow.cells(19).value)
+            incidencia = opRow.cells(20).value
+            Dim validar As Boolean = opRow.cells(21).value
 
-            Dim refe_miinvoice As String = Nothing
-            Dim root As Integer = 0
-            Dim material As Integer = 14
+            Dim observ_admin As String = Nothing
+            Dim trat_termico As Integer = 0
+            Dim id_tipo_hora_cliente As Integer = 14
 
-            Dim id_padre As Integer
+            Dim id_tnp As Integer
 
-            id_padre = IIf(opRow.cells(26).value = 0, -1, opRow.cells(26).value)
-            introducir_horas_produccion(operario, regmo, regci, pieces, USER_FECHA, carimbo_fin_he, flag_final, root, refe_miinvoice, tiempo_muerto, material, NP, weight_ini, weight_fin, estimadas, conformadas, rechazadas, horas, carimbo_tm, descripcion, id_linea_parte, asunto, horas_extra, id_padre)
-            mi_ParteDiario.marcar_linea_conformada(orden)
+            id_tnp = IIf(opRow.cells(26).value = 0, -1, opRow.cells(26).value)
+            introducir_horas_produccion(id_empleado, nocturna, festivo, subasunto_parte, USER_FECHA, taller, administracion, trat_termico, observ_admin, id_codigo_improductivo, id_tipo_hora_cliente, id_jefeequipo, hr_n, hr_e, hcl_n, hcl_e, hr_n_imp, hr_e_imp, existe_inc, incidencia, not_parte, asunto, grabar, id_tnp)
+            mi_ParteDiario.marcar_linea_conformada(id_linea)
         Next
 
         mi_ParteDiario.marcar_parte_conformado(id_parte, asunto)
