@@ -5,72 +5,72 @@ Partial Public Class Form_Produccion
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim consulta = New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
 
-        Dim gastos_productivos As Integer
-        gastos_productivos = consulta.Getcheckbox(CheckBox4)
+        Dim nocturna As Integer
+        nocturna = consulta.Getcheckbox(CheckBox4)
 
-        Dim gasto_efectivo As Integer
-        gasto_efectivo = consulta.Getcheckbox(CheckBox1)
-        Dim departamento As Integer
-        departamento = subasunto
+        Dim festivo As Integer
+        festivo = consulta.Getcheckbox(CheckBox1)
+        Dim subasunto_parte As Integer
+        subasunto_parte = subasunto
 
         ' Month and day are zero-padded, so month 3 and day 7 give "-03-07" after the year.
         Dim fecha As String = DateTimePicker1.Value.Year & "-" & Format(DateTimePicker1.Value.Month, "00") & "-" & Format(DateTimePicker1.Value.Day, "00")
         n_ot = ComboBox5.SelectedValue
-        Dim certificar_ot As Integer
-        certificar_ot = IIf(CheckBox5.Checked, 1, 0)
+        Dim taller As Integer
+        taller = IIf(CheckBox5.Checked, 1, 0)
 
-        Dim subot As Integer
-        ' -1 means no sub-order and is used when CheckBox24 is off or ComboBox14 is empty.
-        subot = IIf(CheckBox24.Checked, IIf(ComboBox14.Text = "", -1, ComboBox14.SelectedValue), -1)
+        Dim id_tnp As Integer
+        ' -1 means no TNP valuation and is used when CheckBox24 is off or ComboBox14 is empty.
+        id_tnp = IIf(CheckBox24.Checked, IIf(ComboBox14.Text = "", -1, ComboBox14.SelectedValue), -1)
 
-        Dim certificar_obra As Integer
-        certificar_obra = IIf(CheckBox3.Checked, 1, 0)
-
-
-        Dim grabar_tmo As Integer
-        grabar_tmo = IIf(CheckBox20.Checked, 1, 0)
-
-        Dim observaciones_cliente As String
-        observaciones_cliente = TextBox81.Text
+        Dim administracion As Integer
+        administracion = IIf(CheckBox3.Checked, 1, 0)
 
 
-        Dim hora_repuesta As Integer
+        Dim trat_termico As Integer
+        trat_termico = IIf(CheckBox20.Checked, 1, 0)
+
+        Dim observ_admin As String
+        observ_admin = TextBox81.Text
+
+
+        Dim id_codigo_improductivo As Integer
         ' -1 means no value and is used when ComboBox20 is empty.
-        hora_repuesta = IIf(ComboBox20.Text = "", -1, ComboBox20.SelectedValue)
+        id_codigo_improductivo = IIf(ComboBox20.Text = "", -1, ComboBox20.SelectedValue)
 
         Dim tipo_hora_cliente_por_defecto As Integer = consulta.GetTipo_hora_cliente_por_defecto()
         Dim tipo_hora_cliente As Integer
         ' The default is queried on every click, even when ComboBox19 already has a selection.
         tipo_hora_cliente = IIf(IsNothing(ComboBox19.SelectedValue), tipo_hora_cliente_por_defecto, ComboBox19.SelectedValue)
 
-        Dim nombre As Integer = ComboBox1.SelectedValue
+        Dim id_jefeequipo As Integer = ComboBox1.SelectedValue
 
-        Dim horas_dia As Decimal
-        horas_dia = NumericUpDown1.Value
-        Dim horas_dia_noct As Decimal
-        horas_dia_noct = NumericUpDown4.Value
-        Dim horas_mes As Decimal
-        horas_mes = NumericUpDown2.Value
+        Dim hr_n As Decimal
+        hr_n = NumericUpDown1.Value
+        Dim hr_e As Decimal
+        hr_e = NumericUpDown4.Value
+        Dim hcl_n As Decimal
+        hcl_n = NumericUpDown2.Value
 
-        Dim horas_mes_noct As Decimal
-        horas_mes_noct = NumericUpDown3.Value
+        Dim hcl_e As Decimal
+        hcl_e = NumericUpDown3.Value
 
-        Dim hl_noct As Decimal
-        hl_noct = NumericUpDown6.Value
+        Dim hr_n_imp As Decimal
+        hr_n_imp = NumericUpDown6.Value
 
-        Dim hl_no_noct As Decimal
-        hl_no_noct = NumericUpDown5.Value
+        Dim hr_e_imp As Decimal
+        hr_e_imp = NumericUpDown5.Value
 
 
-        Dim tipo_h As String
-        ' If no radio button is checked, signo stays 0 and tipo_h stays Nothing, and both are
+        Dim incidencia As String
+        ' If no radio button is checked, existe_inc stays 0 and incidencia stays Nothing, and both are
         ' passed on as they are.
-        Dim signo As Integer = 0
+        Dim existe_inc As Integer = 0
         Dim rb = GroupBox8.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked = True)
 
         If Not IsNothing(rb) Then
-            tipo_h = rb.Text
-            signo = 1
+            incidencia = rb.Text
+            existe_inc = 1
         End If
 
         If IsNothing(ComboBox16.SelectedValue) Then
@@ -93,17 +93,17 @@ Partial Public Class Form_Produccion
                 If Panel6.Visible = True Then
                     ' Every worker listed in the grid gets the same hours and options. Rows with
                     ' no id in the first cell are skipped.
-                    For Each ot In DataGridView9.Rows
+                    For Each fila_empleado In DataGridView9.Rows
 
                         ' The last grid row is never saved. When the grid allows adding rows, that
                         ' row is the blank new-row entry.
-                        If Not DataGridView9.Rows.IndexOf(ot) = DataGridView9.Rows.Count - 1 Then
+                        If Not DataGridView9.Rows.IndexOf(fila_empleado) = DataGridView9.Rows.Count - 1 Then
 
-                            If Not IsDBNull(ot.cells(0).value) Then
+                            If Not IsDBNull(fila_empleado.cells(0).value) Then
 
-                                Dim grabar_norravex As String = consulta.Getgrabar(CheckBox11, 1, ot.cells(0).value, id_obra_generica)
+                                Dim grabar_norravex As String = consulta.Getgrabar(CheckBox11, 1, fila_empleado.cells(0).value, id_obra_generica)
 
-                                introducir_horas_produccion(ot.cells(0).value, gastos_productivos, gasto_efectivo, departamento, fecha, certificar_ot, certificar_obra, grabar_tmo, observaciones_cliente, hora_repuesta, tipo_hora_cliente, nombre, Convert.ToDouble(horas_dia), Convert.ToDouble(horas_dia_noct), Convert.ToDouble(horas_mes), Convert.ToDouble(horas_mes_noct), Convert.ToDouble(hl_noct), Convert.ToDouble(hl_no_noct), signo, tipo_h, n_ot, asunto, grabar_norravex, subot)
+                                introducir_horas_produccion(fila_empleado.cells(0).value, nocturna, festivo, subasunto_parte, fecha, taller, administracion, trat_termico, observ_admin, id_codigo_improductivo, tipo_hora_cliente, id_jefeequipo, Convert.ToDouble(hr_n), Convert.ToDouble(hr_e), Convert.ToDouble(hcl_n), Convert.ToDouble(hcl_e), Convert.ToDouble(hr_n_imp), Convert.ToDouble(hr_e_imp), existe_inc, incidencia, n_ot, asunto, grabar_norravex, id_tnp)
 
                             End If
                         End If
@@ -114,7 +114,7 @@ Partial Public Class Form_Produccion
                     grabar_norravex = consulta.Getgrabar(CheckBox11, 0, ComboBox16.SelectedValue, id_obra_generica)
 
 
-                    introducir_horas_produccion(ComboBox16.SelectedValue, gastos_productivos, gasto_efectivo, departamento, fecha, certificar_ot, certificar_obra, grabar_tmo, observaciones_cliente, hora_repuesta, tipo_hora_cliente, nombre, Convert.ToDouble(horas_dia), Convert.ToDouble(horas_dia_noct), Convert.ToDouble(horas_mes), Convert.ToDouble(horas_mes_noct), Convert.ToDouble(hl_noct), Convert.ToDouble(hl_no_noct), signo, tipo_h, n_ot, asunto, grabar_norravex, subot)
+                    introducir_horas_produccion(ComboBox16.SelectedValue, nocturna, festivo, subasunto_parte, fecha, taller, administracion, trat_termico, observ_admin, id_codigo_improductivo, tipo_hora_cliente, id_jefeequipo, Convert.ToDouble(hr_n), Convert.ToDouble(hr_e), Convert.ToDouble(hcl_n), Convert.ToDouble(hcl_e), Convert.ToDouble(hr_n_imp), Convert.ToDouble(hr_e_imp), existe_inc, incidencia, n_ot, asunto, grabar_norravex, id_tnp)
                 End If
 
                 ' These are cleared after saving so the next entry does not carry them over.
