@@ -22,15 +22,15 @@ Partial Public Class Form_Produccion
 
     End Sub
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
-        ' 6 is the value MsgBox returns for Yes; No and Cancel both leave without importing.
-        If 6 = MsgBox("Para poder actualizar necesita el archivo descargado de la plataforma de Norravex y actualizado con el listado de certificaciones. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
+        ' No and Cancel both leave without importing.
+        If MsgBoxResult.Yes = MsgBox("Para poder actualizar necesita el archivo descargado de la plataforma de Norravex y actualizado con el listado de certificaciones. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
             Dim leer As New Exportar(asunto, _auth_id, id_cliente)
             leer.leer_Archivo_certificacion_norravex()
             Dim notificacion = MsgBox("El proceso ha terminado", MsgBoxStyle.OkOnly)
         End If
     End Sub
     Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
-        If 6 = MsgBox("Para poder actualizar necesita el archivo descargado de la plataforma de Norravex y actualizado con el listado de certificaciones. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
+        If MsgBoxResult.Yes = MsgBox("Para poder actualizar necesita el archivo descargado de la plataforma de Norravex y actualizado con el listado de certificaciones. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
             Dim leer As New Exportar(asunto, _auth_id, id_cliente)
             leer.leer_Archivo_certificacion_norravex_para_casar_unicos()
 
@@ -39,7 +39,7 @@ Partial Public Class Form_Produccion
     End Sub
 
     Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
-        If 6 = MsgBox("Para poder actualizar necesita el archivo con la carga de trabajo suministrado por el cliente. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
+        If MsgBoxResult.Yes = MsgBox("Para poder actualizar necesita el archivo con la carga de trabajo suministrado por el cliente. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
             Dim leer As New Exportar(asunto, _auth_id, id_cliente)
             leer.leer_carga_trabajo_Norravex()
 
@@ -48,7 +48,7 @@ Partial Public Class Form_Produccion
     End Sub
 
     Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
-        If 6 = MsgBox("Para Emitir la carta de valoración se utilizan los datos de previsto a fin y tiene que estar la NOT en estado TT. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
+        If MsgBoxResult.Yes = MsgBox("Para Emitir la carta de valoración se utilizan los datos de previsto a fin y tiene que estar la NOT en estado TT. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
             ' The letter prints only when the order's state label reads TT. Any other state ends
             ' silently after the confirmation.
             If Label18.Text = "TT" Then
@@ -61,7 +61,7 @@ Partial Public Class Form_Produccion
     End Sub
 
     Private Sub Button27_Click(sender As Object, e As EventArgs) Handles Button27.Click
-        If 6 = MsgBox("Para poder actualizar necesita el archivo con la fecha de programación suministrado por el cliente. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
+        If MsgBoxResult.Yes = MsgBox("Para poder actualizar necesita el archivo con la fecha de programación suministrado por el cliente. ¿Desea Continuar?", MsgBoxStyle.YesNoCancel) Then
             Dim leer As New Exportar(asunto, _auth_id, id_cliente)
             leer.leer_fecha_programcion_Norravex()
 
@@ -167,14 +167,14 @@ Partial Public Class Form_Produccion
         End If
     End Sub
     Private Sub avisos_reten()
-        Dim jj As New Conexion
-        If jj.isOpen = False Then
-            jj.abrirConexion()
+        Dim conex As New Conexion
+        If conex.isOpen = False Then
+            conex.abrirConexion()
         End If
         Dim select_reten As String = "SELECT id_reten FROM gstpr_prod_reten WHERE id_not= " & ComboBox5.SelectedValue
-        Dim data As New MySqlDataAdapter(select_reten, jj.conexion)
+        Dim data As New MySqlDataAdapter(select_reten, conex.conexion)
         Dim data_reder As MySqlDataReader
-        data_reder = jj.consulta(select_reten)
+        data_reder = conex.consulta(select_reten)
         ' Any retained record for the selected order turns the box yellow; none restores the
         ' default colour.
         If data_reder.HasRows = False Then
@@ -183,16 +183,16 @@ Partial Public Class Form_Produccion
             GroupBox5.BackColor = Color.Yellow
         End If
         data_reder.Close()
-        jj.cerrarConexion()
+        conex.cerrarConexion()
     End Sub
     Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellContentDoubleClick
         Dim id_not As Integer = DataGridView3.Rows(e.RowIndex).Cells(7).Value
         ComboBox5.SelectedValue = id_not
     End Sub
     Private Sub DataGridView1_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentDoubleClick
-        Dim id_not As Integer = DataGridView1.Rows(e.RowIndex).Cells(1).Value
+        Dim id_empleado As Integer = DataGridView1.Rows(e.RowIndex).Cells(1).Value
         Dim fecha As String = DataGridView1.Rows(e.RowIndex).Cells(3).Value
-        ComboBox16.SelectedValue = id_not
+        ComboBox16.SelectedValue = id_empleado
         ' The cell's string is converted to a Date with the current culture.
         DateTimePicker1.Value = fecha
     End Sub
@@ -211,15 +211,15 @@ Partial Public Class Form_Produccion
         End If
     End Sub
     Private Sub consulta_horas_dia_obra()
-        Dim xx As New Conexion
+        Dim conex As New Conexion
         ' The date is built as yyyy-MM-dd to compare with p.fecha; month 3 and day 7 become 03 and
         ' 07.
-        Dim vv1 As String = DateTimePicker1.Value.Year
-        Dim vv2 = Format(DateTimePicker1.Value.Month, "00")
-        Dim vv3 = Format(DateTimePicker1.Value.Day, "00")
-        Dim fecha_consulta = vv1 + "-" + vv2 + "-" + vv3
-        If xx.isOpen = False Then
-            xx.abrirConexion()
+        Dim anio As String = DateTimePicker1.Value.Year
+        Dim mes = Format(DateTimePicker1.Value.Month, "00")
+        Dim dia = Format(DateTimePicker1.Value.Day, "00")
+        Dim fecha_consulta = anio + "-" + mes + "-" + dia
+        If conex.isOpen = False Then
+            conex.abrirConexion()
         End If
         ' hr sums every hour, but hcl counts only rows marked grabar_cliente='S'. Grouping by name
         ' and hour type gives each employee one row per type. Deleted rows and rows of deleted
@@ -234,7 +234,7 @@ LEFT JOIN empleados as e on e.cod_empleado=p.id_empleado
 LEFT JOIN gstpr_prod_tipo_hora as t on t.id_tipo_hora=p.id_tipohora
 LEFT JOIN gstpr_prod_not AS n on n.id_not=p.id_not
 WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_eliminacion IS NULL AND p.fecha= '" + fecha_consulta + "' GROUP BY e.nombre_completo, p.id_tipohora"
-        Dim conectionstring As String = xx.conectionString
+        Dim conectionstring As String = conex.conectionString
         Dim data As New MySqlDataAdapter
         Dim bindingsours As New BindingSource
         data = New MySqlDataAdapter(consulta_produccion, conectionstring)
@@ -244,7 +244,7 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
         data.Fill(dt)
         bindingsours.DataSource = dt
         DataGridView3.DataSource = bindingsours
-        xx.cerrarConexion()
+        conex.cerrarConexion()
         DataGridView3.Columns("nombre_completo").Width = 200
         DataGridView3.Columns("tipo_hora").Width = 60
         DataGridView3.Columns("hr").Width = 45
@@ -259,7 +259,7 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
         consulta_horas_dia_obra()
     End Sub
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
-        Dim xx As New Conexion
+        Dim conex As New Conexion
         If ComboBox5.Text = "" Then
             MsgBox("No se ha indicado OT para modificar fecha de fin")
             Exit Sub
@@ -267,19 +267,19 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
         ' ToShortDateString follows the current culture, so the text matches the '%d/%m/%Y'
         ' pattern only where the short date is day/month/year.
         Dim fecha_fin_ = " STR_TO_DATE('" + DateTimePicker1.Value.ToShortDateString + "', '%d/%m/%Y')"
-        If xx.isOpen = False Then
-            xx.abrirConexion()
+        If conex.isOpen = False Then
+            conex.abrirConexion()
         End If
         ' Only orders not marked deleted get the new end date.
         Dim update As String = "UPDATE gstpr_prod_not SET fecha_fin = " + fecha_fin_ + " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5.SelectedValue
-        xx.manipuladorDatos(update)
-        xx.cerrarConexion()
+        conex.manipuladorDatos(update)
+        conex.cerrarConexion()
         MsgBox("Fecha de fin modificada")
         actualizar_not(ComboBox5.SelectedValue)
     End Sub
 
     Private Sub Button37_Click(sender As Object, e As EventArgs) Handles Button37.Click
-        Dim xx As New Conexion
+        Dim conex As New Conexion
         If ComboBox5.Text = "" Then
             MsgBox("No se ha indicado OT para modificar descripción")
             Exit Sub
@@ -296,28 +296,28 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
             ' EscapeString escapes quotes so the text can sit inside the quoted SQL literal.
             texto = MySqlHelper.EscapeString(texto)
         End If
-        If xx.isOpen = False Then
-            xx.abrirConexion()
+        If conex.isOpen = False Then
+            conex.abrirConexion()
         End If
         Dim update As String = "UPDATE gstpr_prod_not SET descripcion = " + "'" + texto + "'" + " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5.SelectedValue
-        xx.manipuladorDatos(update)
-        xx.cerrarConexion()
+        conex.manipuladorDatos(update)
+        conex.cerrarConexion()
         MsgBox("Descripcion modificada")
         actualizar_not(ComboBox5.SelectedValue)
     End Sub
     Private Sub Button34_Click(sender As Object, e As EventArgs) Handles Button34.Click
-        Dim xx As New Conexion
+        Dim conex As New Conexion
         If ComboBox5.Text = "" Then
             MsgBox("No se ha indicado OT para modificar fecha de fin")
             Exit Sub
         End If
-        If xx.isOpen = False Then
-            xx.abrirConexion()
+        If conex.isOpen = False Then
+            conex.abrirConexion()
         End If
         ' A NULL fecha_fin reopens the order; only orders not marked deleted are affected.
         Dim update2 As String = "UPDATE gstpr_prod_not SET fecha_fin = Null WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5.SelectedValue
-        xx.manipuladorDatos(update2)
-        xx.cerrarConexion()
+        conex.manipuladorDatos(update2)
+        conex.cerrarConexion()
         MsgBox("Fecha de fin modificada")
         actualizar_not(ComboBox5.SelectedValue)
     End Sub
@@ -329,9 +329,9 @@ WHERE p.id_asunto = " & asunto & " AND p.fecha_elimina IS NULL AND n.fecha_elimi
         End If
         ' Cell 0 holds the order id and cell 2 the value shown in TextBox1.
         Dim id_not As Integer = DataGridView4.Rows(e.RowIndex).Cells(0).Value
-        Dim id_codevinc As Integer = DataGridView4.Rows(e.RowIndex).Cells(2).Value
+        Dim orden As Integer = DataGridView4.Rows(e.RowIndex).Cells(2).Value
         ComboBox5.SelectedValue = id_not
-        TextBox1.Text = id_codevinc
+        TextBox1.Text = orden
         p1 = 0
     End Sub
 
