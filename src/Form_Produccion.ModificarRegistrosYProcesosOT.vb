@@ -57,20 +57,20 @@ Partial Public Class Form_Produccion
         ' The production table's soft-delete column is fecha_elimina, unlike fecha_eliminacion in
         ' the other tables. Only active rows of the current asunto that match the checked criteria
         ' are listed.
-        Dim test As String = "SELECT p.id_produccion As codigo, n.not_nueva AS not_modificar, p.fecha as fecha_modoficar, e.nombre_completo as empleado_modificar " & vbCrLf &
+        Dim sql_seleccion As String = "SELECT p.id_produccion As codigo, n.not_nueva AS not_modificar, p.fecha as fecha_modoficar, e.nombre_completo as empleado_modificar " & vbCrLf &
 "FROM gstpr_prod_produccion AS p " & vbCrLf &
 "LEFT JOIN gstpr_prod_not as n on n.id_not=p.id_not AND n.fecha_eliminacion IS NULL" & vbCrLf &
 "LEFT JOIN empleados as e on e.cod_empleado=p.id_empleado" & vbCrLf &
 "WHERE p.id_asunto = " & asunto & busqueda & " AND p.fecha_elimina IS NULL"
 
-        Dim cmdDatos8 As New MySqlDataAdapter(test, conex.conexion)
+        Dim cmdDatos8 As New MySqlDataAdapter(sql_seleccion, conex.conexion)
         tabla12.Clear()
         cmdDatos8.Fill(tabla12)
 
         Dim constr13 As String = conex.conectionString
         Dim mDataAdp12 As New MySqlDataAdapter
         Dim bSource12 As New BindingSource
-        mDataAdp12 = New MySqlDataAdapter(test, constr13)
+        mDataAdp12 = New MySqlDataAdapter(sql_seleccion, constr13)
         Dim cmdb12 As New MySqlCommandBuilder(mDataAdp12)
         Dim dt12 As New DataTable
         dt12.Reset()
@@ -231,8 +231,8 @@ Partial Public Class Form_Produccion
 
 
     Private Sub DataGridView2_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView2.RowHeaderMouseClick
-        Dim id_not As Integer = asunto
-        Dim id_disenno As Integer = ComboBox5.SelectedValue
+        Dim id_asunto As Integer = asunto
+        Dim id_not As Integer = ComboBox5.SelectedValue
 
     End Sub
 
@@ -246,7 +246,7 @@ Partial Public Class Form_Produccion
         ' not change.
         Dim id_linea As Integer = DataGridView2.CurrentRow.Cells(12).Value
         Dim concepto As String = DataGridView2.CurrentRow.Cells(0).Value
-        Dim c_head As Integer = ComboBox5.SelectedValue
+        Dim id_not As Integer = ComboBox5.SelectedValue
         Dim items As String = Nothing
 
         If conn.isOpen = False Then conn.abrirConexion()
@@ -254,7 +254,7 @@ Partial Public Class Form_Produccion
         ' save handler reads cells by index. Entries are filtered by line and by the OT in
         ' ComboBox5, not by asunto.
         Dim mystring20 As String = "SELECT e.fecha, e.cantidad, e.observaciones, e.id_ejecutado FROM gstpr_prod_ejecutado AS e" & vbCrLf &
-"WHERE e.fecha_eliminacion IS NULL AND e.linea = " & id_linea & " AND e.id_not= " & c_head &
+"WHERE e.fecha_eliminacion IS NULL AND e.linea = " & id_linea & " AND e.id_not= " & id_not &
 " ORDER BY e.fecha"
         Dim cmdDatos48 As New MySqlDataAdapter(mystring20, conn.conexion)
         tabla15.Clear()
@@ -360,14 +360,14 @@ Partial Public Class Form_Produccion
                 Dim cantidad_modificada As Decimal = DataGridView6.Rows(row.index).Cells(1).Value
                 Dim fecha_modificada As Date = DataGridView6.Rows(row.index).Cells(0).Value
                 ' An empty observation is stored as NULL.
-                Dim observciones As String = DataGridView6.Rows(row.index).Cells(2).Value.ToString
+                Dim observaciones As String = DataGridView6.Rows(row.index).Cells(2).Value.ToString
                 Dim strSQL As String = "UPDATE gstpr_prod_ejecutado SET fecha_modificacion= Now(), empleado_modificacion= " & _auth_id & ", fecha= @fecha, " & vbCrLf & "cantidad = @cantidad, observaciones= @observaciones WHERE id_ejecutado = @id_ejecutado"
                 Using cmd As New MySqlCommand(strSQL, conex.conexion)
                     ' The date is sent as a yyyy-MM-dd string, so the time part of the edited
                     ' value is dropped.
                     cmd.Parameters.AddWithValue("@fecha", Format(fecha_modificada, "yyyy-MM-dd"))
                     cmd.Parameters.AddWithValue("@cantidad", cantidad_modificada)
-                    cmd.Parameters.AddWithValue("@observaciones", If(observciones = "", CObj(DBNull.Value), CObj(observciones)))
+                    cmd.Parameters.AddWithValue("@observaciones", If(observaciones = "", CObj(DBNull.Value), CObj(observaciones)))
                     cmd.Parameters.AddWithValue("@id_ejecutado", id_ejecutado)
                     cmd.ExecuteNonQuery()
                 End Using
@@ -389,9 +389,9 @@ Partial Public Class Form_Produccion
     ''' </summary>
     Private Sub DataGridView6_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView6.CellValueChanged
 
-        If Int32.Parse(e.ColumnIndex.ToString()) = 1 Then
-            Dim yourTextBoxValue As Decimal = DataGridView6.CurrentCell.EditedFormattedValue.ToString().Replace(".", ",")
-            DataGridView6.CurrentCell.Value = yourTextBoxValue
+        If e.ColumnIndex = 1 Then
+            Dim cantidad As Decimal = DataGridView6.CurrentCell.EditedFormattedValue.ToString().Replace(".", ",")
+            DataGridView6.CurrentCell.Value = cantidad
         End If
     End Sub
 
