@@ -20,14 +20,14 @@ Partial Public Class Form_Produccion
 
     Private Sub Label72_DoubleClick(sender As Object, e As EventArgs) Handles Label72.DoubleClick
         Dim myConexion As New Conexion
-        ' Holds the order id selected in ComboBox5, used as id_not.
-        Dim ID_OPERARIO_TIEMPO As Integer = ComboBox5.SelectedValue
+        ' The order selected in ComboBox5.
+        Dim id_not As Integer = ComboBox5.SelectedValue
 
         If Not myConexion.isOpen() Then
             myConexion.abrirConexion()
         End If
 
-        Dim insert As String = "UPDATE gstpr_prod_not SET observaciones= @observaciones WHERE id_not= " & ID_OPERARIO_TIEMPO
+        Dim insert As String = "UPDATE gstpr_prod_not SET observaciones= @observaciones WHERE id_not= " & id_not
         Dim cmd As New MySqlCommand(insert, myConexion.conexion)
         cmd.Parameters.AddWithValue("@observaciones", TextBox81.Text)
         cmd.ExecuteNonQuery()
@@ -516,20 +516,20 @@ Partial Public Class Form_Produccion
         ' Iterates backwards because removing a control shifts the indexes of those after it; only
         ' names containing "_" are removed, which leaves the designer controls in the panel.
         For x = Panel8.Controls.Count - 1 To 0 Step -1
-            Dim dynamicTextElement As Control = Panel8.Controls.Item(x)
+            Dim control_panel As Control = Panel8.Controls.Item(x)
 
-            If TypeOf dynamicTextElement Is Button Then
-                Dim myTextBox1 As Button = dynamicTextElement
-                If myTextBox1.Name.Contains("_") Then
-                    Panel8.Controls.Remove(myTextBox1)
-                    myTextBox1.Dispose()
+            If TypeOf control_panel Is Button Then
+                Dim boton As Button = control_panel
+                If boton.Name.Contains("_") Then
+                    Panel8.Controls.Remove(boton)
+                    boton.Dispose()
                 End If
             End If
-            If TypeOf dynamicTextElement Is CheckBox Then
-                Dim myTextBox1 As CheckBox = dynamicTextElement
-                If myTextBox1.Name.Contains("_") Then
-                    Panel8.Controls.Remove(myTextBox1)
-                    myTextBox1.Dispose()
+            If TypeOf control_panel Is CheckBox Then
+                Dim casilla As CheckBox = control_panel
+                If casilla.Name.Contains("_") Then
+                    Panel8.Controls.Remove(casilla)
+                    casilla.Dispose()
                 End If
             End If
         Next
