@@ -329,17 +329,17 @@ WHERE p.id_preciario= " & IIf(IsNothing(ComboBox12.SelectedValue), -1, ComboBox1
 	LEFT JOIN gstpr_prod_codigo_improductivo as c ON c.id_cod_improductivo=p.id_codigo_improductivo
 	WHERE n.fecha_eliminacion IS NULL AND p.id_empleado= " & ComboBox16.SelectedValue & " AND p.fecha = '" & fecha & "' AND p.fecha_elimina IS NULL"
 
-            Dim ConexionMatrix As String = conexion.conectionString
-            Dim ADAPTADORMATRIX As New MySqlDataAdapter
-            Dim SOURCEMATRIX As New BindingSource
-            ADAPTADORMATRIX = New MySqlDataAdapter(sql, ConexionMatrix)
-            Dim COMANDBUILDER As New MySqlCommandBuilder(ADAPTADORMATRIX)
-            Dim TABLAMATRIX As New DataTable
+            Dim cadena_conexion As String = conexion.conectionString
+            Dim adaptador_produccion As New MySqlDataAdapter
+            Dim fuente_produccion As New BindingSource
+            adaptador_produccion = New MySqlDataAdapter(sql, cadena_conexion)
+            Dim COMANDBUILDER As New MySqlCommandBuilder(adaptador_produccion)
+            Dim tabla_produccion As New DataTable
             ' Invariant locale keeps the values independent of the user's culture.
-            TABLAMATRIX.Locale = System.Globalization.CultureInfo.InvariantCulture
-            ADAPTADORMATRIX.Fill(TABLAMATRIX)
-            SOURCEMATRIX.DataSource = TABLAMATRIX
-            DataGridView3.DataSource = SOURCEMATRIX
+            tabla_produccion.Locale = System.Globalization.CultureInfo.InvariantCulture
+            adaptador_produccion.Fill(tabla_produccion)
+            fuente_produccion.DataSource = tabla_produccion
+            DataGridView3.DataSource = fuente_produccion
 
 
             conexion.cerrarConexion()
