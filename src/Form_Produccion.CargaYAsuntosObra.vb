@@ -220,19 +220,19 @@ WHERE cc.obra_generica = @obra_generica" & permiso_usuario_asunto &
         Dim Interval As Integer = 35
 
         For Each Row In tabla10.Rows
-            Dim a As New RadioButton
-            a.Name = "asunto_" & Row("id_asunto")
-            a.Text = Row("asunto")
-            a.Height = 22
-            a.Width = 120
-            a.Font = New Font(a.Font, FontStyle.Bold)
-            a.Location = New Point(10, Interval)
+            Dim radio As New RadioButton
+            radio.Name = "asunto_" & Row("id_asunto")
+            radio.Text = Row("asunto")
+            radio.Height = 22
+            radio.Width = 120
+            radio.Font = New Font(radio.Font, FontStyle.Bold)
+            radio.Location = New Point(10, Interval)
             Interval += 25
-            a.Visible = True
+            radio.Visible = True
 
-            AddHandler a.CheckedChanged, AddressOf RadioButton_CheckedChanged_Asunto
+            AddHandler radio.CheckedChanged, AddressOf RadioButton_CheckedChanged_Asunto
 
-            Panel1.Controls.Add(a)
+            Panel1.Controls.Add(radio)
         Next
 
         ' The initial job is matched by display text against asunto_, and if nothing matches, no
@@ -240,11 +240,11 @@ WHERE cc.obra_generica = @obra_generica" & permiso_usuario_asunto &
         ' RadioButton_CheckedChanged_Asunto.
         For Each Obj As Control In Panel1.Controls
             If TypeOf Obj Is RadioButton Then
-                Dim aa As RadioButton
-                aa = Obj
+                Dim radio As RadioButton
+                radio = Obj
 
                 If Obj.Text = asunto_ Then
-                    aa.Checked = True
+                    radio.Checked = True
                 End If
             End If
         Next
@@ -285,28 +285,28 @@ WHERE s.id_asunto = @id_asunto ORDER BY s.subasunto"
         Dim cont_1 As Integer = 0
 
         For Each Row In tabla11.Rows
-            Dim a As New RadioButton
-            a.Name = "subasunto_" & Row("id_subasunto")
-            a.Text = Row("subasunto_")
-            a.Height = 22
-            a.Width = 375
-            a.Font = New Font(a.Font, FontStyle.Bold)
-            a.Location = New Point(10, Interval)
+            Dim radio As New RadioButton
+            radio.Name = "subasunto_" & Row("id_subasunto")
+            radio.Text = Row("subasunto_")
+            radio.Height = 22
+            radio.Width = 375
+            radio.Font = New Font(radio.Font, FontStyle.Bold)
+            radio.Location = New Point(10, Interval)
             Interval += 25
-            a.Visible = True
+            radio.Visible = True
 
             ' The first sub-job is checked and stored before its handler is attached, so this
             ' default does not raise RadioButton_CheckedChanged_Subasunto.
             If cont_1 = 0 Then
                 'Marco el primero por defecto
-                a.Checked = True
+                radio.Checked = True
                 cont_1 = 1
                 Me.subasunto = Row("id_subasunto")
             End If
 
-            AddHandler a.CheckedChanged, AddressOf RadioButton_CheckedChanged_Subasunto
+            AddHandler radio.CheckedChanged, AddressOf RadioButton_CheckedChanged_Subasunto
 
-            Panel2.Controls.Add(a)
+            Panel2.Controls.Add(radio)
         Next
 
 
