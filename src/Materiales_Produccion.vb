@@ -213,10 +213,10 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
         Dim filtro_total As String = ""
         Dim filtro_campo As String = ""
         Dim columna As String = ""
-        Dim w As Integer = tb.Text.ToString().Split(" ").Count
+        Dim num_palabras As Integer = tb.Text.Split(" ").Count
 
-        For i = 0 To w - 1
-            Dim the_word As String = tb.Text.ToString.Split(" ")(i)
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = tb.Text.Split(" ")(i)
 
             If i = 0 Then
                 Dim count_columnas As Integer = 0
@@ -224,9 +224,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -238,9 +238,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -259,10 +259,10 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
         Dim filtro_total As String = ""
         Dim filtro_campo As String = ""
         Dim columna As String = ""
-        Dim w As Integer = bt.ToString().Split(" ").Count
+        Dim num_palabras As Integer = bt.Split(" ").Count
 
-        For i = 0 To w - 1
-            Dim the_word As String = bt.ToString().Split(" ")(i)
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = bt.Split(" ")(i)
 
             If i = 0 Then
                 Dim count_columnas As Integer = 0
@@ -270,9 +270,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -284,9 +284,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -303,20 +303,20 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
 
     Public Function GetFiltroDatagrid_uncampo(ByVal and_or As String, ByVal dt As DataTable, ByVal tb As String, ByVal campo1 As String) As DataTable
         Dim filtro_total As String
-        Dim w As Integer = tb.ToString().Split(" ").Count
-        For i = 0 To w - 1
-            Dim the_word As String = tb.ToString().Split(" ")(i)
+        Dim num_palabras As Integer = tb.Split(" ").Count
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = tb.Split(" ")(i)
             If i = 0 Then
                 If tb = "#" Then
                     filtro_total = ""
                 Else
-                    filtro_total = "Convert(" + campo1 + ",'System.String') like " & "'%" & the_word & "%'"
+                    filtro_total = "Convert(" + campo1 + ",'System.String') like " & "'%" & palabra & "%'"
                 End If
             Else
                 If tb = "#" Then
                     filtro_total = ""
                 Else
-                    filtro_total = filtro_total + " " + and_or + " " + "Convert(" + campo1 + ",'System.String') like " + "'%" & the_word & "%'"
+                    filtro_total = filtro_total + " " + and_or + " " + "Convert(" + campo1 + ",'System.String') like " + "'%" & palabra & "%'"
                 End If
             End If
         Next
