@@ -636,24 +636,24 @@ WHERE l.id_lista = " & id_lista_material & " GROUP BY l.id_elementos_lista"
     End Function
 
     Public Function Get_Listbox(ByVal txt As TextBox, ByVal tb As DataTable) As Integer
-        Dim myLb As New ListBox
-        myLb.Name = "lb_" + tb.Namespace + "_" + txt.Location.X.ToString + "_" + txt.Location.Y.ToString
-        myLb.Location = New Point(txt.Location.X, txt.Location.Y + (txt.Height / 2))
-        myLb.Width = txt.Width
-        myLb.Visible = True
-        myLb.BringToFront()
-        AddHandler myLb.SelectedIndexChanged, AddressOf ListBox1_SelectedIndexChanged
+        Dim lista As New ListBox
+        lista.Name = "lb_" + tb.Namespace + "_" + txt.Location.X.ToString + "_" + txt.Location.Y.ToString
+        lista.Location = New Point(txt.Location.X, txt.Location.Y + (txt.Height / 2))
+        lista.Width = txt.Width
+        lista.Visible = True
+        lista.BringToFront()
+        AddHandler lista.SelectedIndexChanged, AddressOf lista_SelectedIndexChanged
 
 
         For Each c As DataRow In tb.Rows
-            myLb.Items.Add(New LBItem(CStr(c("nombre")), CStr(c("codigo"))))
+            lista.Items.Add(New LBItem(CStr(c("nombre")), CStr(c("codigo"))))
         Next
-        txt.Parent.Controls.Add(myLb)
+        txt.Parent.Controls.Add(lista)
         Return 1
 
     End Function
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As ListBox, ByVal e As System.EventArgs)
+    Private Sub lista_SelectedIndexChanged(ByVal sender As ListBox, ByVal e As System.EventArgs)
         Dim txt As TextBox
         Dim li As LBItem = sender.SelectedItem
         For Each c As Control In sender.Parent.Controls
