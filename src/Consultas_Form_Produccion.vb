@@ -1441,7 +1441,7 @@ WHERE fecha_eliminacion IS NULL AND id_asunto= " & asunto
     ''' EnableSsl, which upgrades the connection with STARTTLS. Delivery failures surface as
     ''' exceptions from Send, and nothing here catches them.
     ''' </summary>
-    Public Sub EnvioMail(ByVal destinatarios_correo As String, ByVal ast As String, ByVal cm As String)
+    Public Sub EnvioMail(ByVal destinatarios_correo As String, ByVal asunto_correo As String, ByVal cuerpo_correo As String)
 
         Dim mail As New System.Net.Mail.MailMessage
         Dim SmtpServer As New System.Net.Mail.SmtpClient
@@ -1468,8 +1468,8 @@ WHERE fecha_eliminacion IS NULL AND id_asunto= " & asunto
         Next
 
         mail.SubjectEncoding = System.Text.Encoding.UTF8
-        mail.Subject = ast
-        mail.Body = cm
+        mail.Subject = asunto_correo
+        mail.Body = cuerpo_correo
         mail.BodyEncoding = System.Text.Encoding.UTF8
         mail.IsBodyHtml = True
         mail.Priority = System.Net.Mail.MailPriority.Normal
