@@ -212,9 +212,9 @@ Partial Public Class Form_Produccion
 
             Dim rb As RadioButton
             rb = Panel1.Controls.OfType(Of RadioButton).FirstOrDefault(Function(r) r.Checked)
-            Dim i_asunto As String
+            Dim texto_asunto As String
             If Not IsNothing(rb) Then
-                i_asunto = rb.Text
+                texto_asunto = rb.Text
             End If
 
 
@@ -222,7 +222,7 @@ Partial Public Class Form_Produccion
 
             ' The matter is looked up by the button's text. With no button checked the text is
             ' empty. With no match, asunto keeps its previous value.
-            Dim sql3 As String = "SELECT id_asunto FROM asuntos WHERE asunto= '" & MySqlHelper.EscapeString(If(i_asunto, "")) & "'"
+            Dim sql3 As String = "SELECT id_asunto FROM asuntos WHERE asunto= '" & MySqlHelper.EscapeString(If(texto_asunto, "")) & "'"
             Dim adapter3 = New MySqlDataAdapter(sql3, conexion2.conexion)
 
             Dim reader3 As MySqlDataReader = conexion2.consulta(sql3)

@@ -195,7 +195,7 @@ WHERE p.fecha = '" & DateTimePicker1.Value.ToString("yyyy/MM/dd") & "' AND p.fec
     End Sub
     Private Sub obtener_historico_contrato(cod_empleado As Long, fecha As String, subasunto As String)
         Dim cn As New Conexion
-        Dim cRgtr As MySqlDataReader
+        Dim lector As MySqlDataReader
         Dim consulta As String
         ' Both results are reset so that values from an earlier employee or date never carry over.
         id_hist_picaje = Nothing
@@ -228,11 +228,11 @@ WHERE p.fecha = '" & DateTimePicker1.Value.ToString("yyyy/MM/dd") & "' AND p.fec
                                 LEFT JOIN lineas_telefonicas AS l On l.id_linea = hl.id_linea
                                 WHERE e.cod_empleado = " & cod_empleado & " GROUP BY e.cod_empleado
                                 ORDER BY e.apellidos ASC, e.nombre ASC"
-        cRgtr = cn.consulta(consulta)
-        While cRgtr.Read
-            id_contrato = cRgtr.Item("id_historico_contrato")
+        lector = cn.consulta(consulta)
+        While lector.Read
+            id_contrato = lector.Item("id_historico_contrato")
         End While
-        cRgtr.Close()
+        lector.Close()
         ' With no contract on that date, the existing daily record is looked up by employee code
         ' instead of by contract.
         If id_contrato = "" Or id_contrato = Nothing Then
@@ -240,42 +240,42 @@ WHERE p.fecha = '" & DateTimePicker1.Value.ToString("yyyy/MM/dd") & "' AND p.fec
                                 id_hist_picaje
                                 FROM historico_picajes 
                                 WHERE id_empleado = " & cod_empleado & " AND id_subasunto " & IIf(subasunto = "", "IS NULL", "= " & subasunto) & " AND f_picaje = '" & fecha & "'"
-            cRgtr = cn.consulta(consulta)
-            While cRgtr.Read
-                id_hist_picaje = IIf(IsNothing(cRgtr.Item("id_hist_picaje")), 0, cRgtr.Item("id_hist_picaje"))
+            lector = cn.consulta(consulta)
+            While lector.Read
+                id_hist_picaje = IIf(IsNothing(lector.Item("id_hist_picaje")), 0, lector.Item("id_hist_picaje"))
             End While
-            cRgtr.Close()
+            lector.Close()
         Else
             consulta = "SELECT 
                                 id_hist_picaje
                                 FROM historico_picajes 
                                 WHERE id_historico_contrato = " & id_contrato & " AND id_subasunto " & IIf(subasunto = "", "IS NULL", "= " & subasunto) & " AND f_picaje = '" & fecha & "'"
-            cRgtr = cn.consulta(consulta)
-            While cRgtr.Read
-                id_hist_picaje = IIf(IsNothing(cRgtr.Item("id_hist_picaje")), 0, cRgtr.Item("id_hist_picaje"))
+            lector = cn.consulta(consulta)
+            While lector.Read
+                id_hist_picaje = IIf(IsNothing(lector.Item("id_hist_picaje")), 0, lector.Item("id_hist_picaje"))
             End While
-            cRgtr.Close()
+            lector.Close()
         End If
         cn.cerrarConexion()
     End Sub
     Private Sub crear_parte_novita()
         Dim cn As New Conexion
-        Dim cRgtr As MySqlDataReader
+        Dim lector As MySqlDataReader
         Dim consulta As String
         If Not cn.isOpen() Then cn.abrirConexion()
         Dim cod_admin As Integer = ComboBox1.SelectedValue
         Dim fh = DateTimePicker1.Value
         ' There is one hours sheet per date and responsible. An existing one is reused and a new
-        ' one is inserted only when none is found, where paso stays 0.
+        ' one is inserted only when none is found, where id_parte_existente stays 0.
         consulta = "SELECT id_parte_hora FROM partes_horas WHERE fh_parte_hora = '" & fh.ToString("yyyy-MM-dd") & "' AND id_empleado_parte= " & cod_admin
-        cRgtr = cn.consulta(consulta)
-        Dim paso As Integer
-        While cRgtr.Read
-            paso = IIf(IsNothing(cRgtr.Item("id_parte_hora")), 0, cRgtr.Item("id_parte_hora"))
+        lector = cn.consulta(consulta)
+        Dim id_parte_existente As Integer
+        While lector.Read
+            id_parte_existente = IIf(IsNothing(lector.Item("id_parte_hora")), 0, lector.Item("id_parte_hora"))
         End While
-        cRgtr.Close()
-        id_parte_hora = paso
-        If paso = 0 Then
+        lector.Close()
+        id_parte_hora = id_parte_existente
+        If id_parte_existente = 0 Then
             consulta = "INSERT INTO partes_horas (fh_parte_hora, id_empleado_parte) VALUES ('" & fh.ToString("yyyy-MM-dd") & "', " & cod_admin & ")"
             cn.manipuladorDatos(consulta)
             id_parte_hora = cn.ultimo_id("partes_horas")
@@ -317,7 +317,7 @@ hora_envio_documento) VALUES (" & _auth_id & ", " & id_produccion & ", " & id_hi
         ' method reads.
         obtener_historico_contrato(e, f, id_subasunto)
         Dim cn As New Conexion
-        Dim rstP As MySqlDataReader
+        Dim lector As MySqlDataReader
         Dim pendiente As Integer = 0
         Dim id_hist_contrato As String = ""
         Dim cod_empl As String = ""
@@ -345,11 +345,11 @@ hora_envio_documento) VALUES (" & _auth_id & ", " & id_produccion & ", " & id_hi
                 sql = "INSERT INTO historico_picajes (id_historico_contrato, id_empleado, revision, id_subasunto, f_picaje, observaciones, id_empleado_creacion, fh_creacion_picaje, is_pdte_revisar, origen_picaje, id_parte_hora) VALUES (" & id_hist_contrato & ", " & cod_empl & ", 1, " & IIf(id_subasunto = "", "NULL", id_subasunto) & ", '" & f & "', Null, " & _auth_id & ", NOW(), " & pendiente & ", 'Darwing', " & id_parte_hora & ");"
                 cn.manipuladorDatos(sql)
                 ' The last id generated on this connection is taken as the id of the record just inserted.
-                rstP = cn.consulta("SELECT LAST_INSERT_ID() AS ult")
-                While rstP.Read
-                    id_hist_picaje = rstP.Item("ult") & ""
+                lector = cn.consulta("SELECT LAST_INSERT_ID() AS ult")
+                While lector.Read
+                    id_hist_picaje = lector.Item("ult") & ""
                 End While
-                rstP.Close()
+                lector.Close()
             End If
             ' The hour breakdown always attaches to id_hist_picaje. That is either the existing
             ' record for this contract or employee, sub-matter and date, or the one just inserted
@@ -375,7 +375,7 @@ hora_envio_documento) VALUES (" & _auth_id & ", " & id_produccion & ", " & id_hi
         If Not cn.isOpen() Then cn.abrirConexion()
         id_not_nuevo_alta_ = -1
 
-        Dim rsL As MySqlDataReader
+        Dim lector As MySqlDataReader
         Dim cliente As String = ""
         Dim contrato As String = ""
 
@@ -389,15 +389,15 @@ LEFT JOIN clientes AS cl on cl.id_cliente=cc.id_cliente
 WHERE cc.id_asunto= " & asunto
         Dim da As New MySqlDataAdapter(consultaC, cn.conexion)
 
-        rsL = cn.consulta(consultaC)
+        lector = cn.consulta(consultaC)
         ' Client and contract stay empty when the matter has no contract row. With several rows,
         ' the last one read is kept.
-        While rsL.Read
-            cliente = rsL.Item("cliente") & ""
-            contrato = rsL.Item("contrato")
+        While lector.Read
+            cliente = lector.Item("cliente") & ""
+            contrato = lector.Item("contrato")
         End While
 
-        rsL.Close()
+        lector.Close()
         cn.cerrarConexion()
 
         NOT_Cliente.id_asunto_ = asunto
