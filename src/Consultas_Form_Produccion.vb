@@ -686,8 +686,8 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
         Dim dv As New BindingSource
         Dim filtro As String
 
-        For u = 0 To tb.ToString.Split(" ").Count - 1
-            Dim cadena_dividida As String = tb.ToString.Split(" ")(u).Replace("'", "''")
+        For u = 0 To tb.Split(" ").Count - 1
+            Dim cadena_dividida As String = tb.Split(" ")(u).Replace("'", "''")
             If u = 0 Then
                 filtro = "nombre like '%" & cadena_dividida & "%'"
             Else
@@ -698,8 +698,7 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
         dv.DataSource = dt
         dv.Filter = filtro
 
-        Dim result As DataTable = dv.DataSource
-        Return result
+        Return dv.DataSource
 
     End Function
 #End Region '------------------ Consultas SELECT -------------------
