@@ -19,10 +19,10 @@ Partial Public Class Form_Produccion
         Dim id_empleado_final As Integer = IIf(ComboBox6.Text = "", ComboBox16.SelectedValue, ComboBox6.SelectedValue)
         ' Month and day are zero-padded to match MySQL's yyyy-MM-dd, e.g. month 3 and day 5 give
         ' "-03-05".
-        Dim day_final As String = DateTimePicker2.Value.Year & "-" & Format(CInt(DateTimePicker2.Value.Month), "00") & "-" & Format(CInt(DateTimePicker2.Value.Day), "00")
+        Dim day_final As String = DateTimePicker2.Value.Year & "-" & Format(DateTimePicker2.Value.Month, "00") & "-" & Format(DateTimePicker2.Value.Day, "00")
         Dim id_not_inicial As Integer = ComboBox5.SelectedValue
         Dim id_empleado_inicial As Integer = ComboBox16.SelectedValue
-        Dim day_inicial As String = DateTimePicker1.Value.Year & "-" & Format(CInt(DateTimePicker1.Value.Month), "00") & "-" & Format(CInt(DateTimePicker1.Value.Day), "00")
+        Dim day_inicial As String = DateTimePicker1.Value.Year & "-" & Format(DateTimePicker1.Value.Month, "00") & "-" & Format(DateTimePicker1.Value.Day, "00")
         Dim busqueda As String = " "
         Dim columnas As String = " "
         Dim mensaje As String = " "
