@@ -294,8 +294,8 @@ FROM gstpr_prod_produccion AS p
 
 
             tipo_mo = sender.Text
-            Dim obras = New Consultas_Form_Produccion(Me.asunto, Me._auth_id, Me.id_cliente)
-            TodosHoraspreciario = obras.GetTotal_Horas_Preciario(id_not, tipo_mo)
+            Dim consultas = New Consultas_Form_Produccion(Me.asunto, Me._auth_id, Me.id_cliente)
+            TodosHoraspreciario = consultas.GetTotal_Horas_Preciario(id_not, tipo_mo)
 
 
             For Each row In TodosHoraspreciario.Rows
@@ -522,12 +522,12 @@ FROM gstpr_prod_produccion AS p
         SplitContainer3.BringToFront()
         SplitContainer3.Location = New Point(400, 700)
 
-        Dim obras = New Parte_Diario(Me.asunto, Me._auth_id, Me.id_cliente, Me.id_obra_generica)
-        todosPartesHoras = obras.partes_a_conformar()
+        Dim parte_diario = New Parte_Diario(Me.asunto, Me._auth_id, Me.id_cliente, Me.id_obra_generica)
+        todosPartesHoras = parte_diario.partes_a_conformar()
 
         For Each parte In todosPartesHoras.Rows
 
-            obras.añadir_panel(parte("codigo"), todosPartesHoras.Rows.IndexOf(parte), parte("responsable") & "_" & parte("codigo"), SplitContainer5.Panel1)
+            parte_diario.añadir_panel(parte("codigo"), todosPartesHoras.Rows.IndexOf(parte), parte("responsable") & "_" & parte("codigo"), SplitContainer5.Panel1)
 
         Next
 

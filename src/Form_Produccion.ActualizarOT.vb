@@ -362,8 +362,8 @@ FROM
         ' A RadioButton in GroupBox5 must be checked; with none, checkedButton is Nothing and
         ' reading its Text throws.
         Dim checkedButton = GroupBox5.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
-        Dim tb As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
-        TodosHoraspreciario = tb.GetTotal_Horas_Preciario(n_ot, checkedButton.Text)
+        Dim consultas As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+        TodosHoraspreciario = consultas.GetTotal_Horas_Preciario(n_ot, checkedButton.Text)
         ' Each row overwrites the same text boxes, so with several rows only the last row's budget
         ' is shown; with no rows the boxes keep their previous values.
         For Each row In TodosHoraspreciario.Rows
@@ -387,7 +387,7 @@ FROM
         Next
 
         ' Any result other than -1 from GetsubcontratacionesVinculadas shows Label71.
-        If tb.GetsubcontratacionesVinculadas(n_ot) <> -1 Then
+        If consultas.GetsubcontratacionesVinculadas(n_ot) <> -1 Then
             Label71.Visible = True
         Else
             Label71.Visible = False

@@ -62,14 +62,14 @@ Partial Public Class Form_Produccion
     ''' </summary>
     Public Function definir_tipohora(id_tipohora As Integer, nocturna As Integer, festivo As Integer, existe_inc As Integer, incidencia As String)
         Dim conexion_Base As New Conexion
-        Dim asuntos As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+        Dim consultas As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
 
         Dim sql As String
         Dim datos_asunto As MySqlDataReader
 
         ' Si asunto principal, o mtto corrrectivo o mejoras
         Dim totalMttoyMej As Integer
-        totalMttoyMej = asuntos.GetasuntosMtto(asunto)  ' en función del tipo de asunto, mtto, mejora o proyecto, si está dentro del grupo, se da un trato u otro
+        totalMttoyMej = consultas.GetasuntosMtto(asunto)  ' en función del tipo de asunto, mtto, mejora o proyecto, si está dentro del grupo, se da un trato u otro
 
         ' Si se crea por incidencia y hemos pasado el valor a insertar
         If existe_inc = 1 Then
@@ -207,17 +207,17 @@ Partial Public Class Form_Produccion
         'Validar si horas más horas del día superan las de la BD y consultar si desea introducirlas:
         ' Mejor sacarlo en una tabla para permitir iterar y presentar varios empleados en los que se supere las jornada laboral
 
-        Dim asuntos As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
-        TodosHorasEmpleadosDia = asuntos.GetTotal_Horas_Empleados(id_empleado, fecha)
-        NombreEmpleado = asuntos.GetNombreEmpleado(id_empleado)
+        Dim consultas As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
+        TodosHorasEmpleadosDia = consultas.GetTotal_Horas_Empleados(id_empleado, fecha)
+        NombreEmpleado = consultas.GetNombreEmpleado(id_empleado)
         ' Each row overwrites the previous values, so only the last row counts. An empty table
         ' leaves all four at 0.
-        For Each Cliente In TodosHorasEmpleadosDia.Rows
+        For Each fila In TodosHorasEmpleadosDia.Rows
             'nuevo tratamiento para producción
-            hr_n_bdd = IIf(IsDBNull(Cliente("hr_N")), 0, Cliente("hr_N"))
-            hr_e_bdd = IIf(IsDBNull(Cliente("hr_E")), 0, Cliente("hr_E"))
-            hcl_n_bdd = IIf(IsDBNull(Cliente("hcl_N")), 0, Cliente("hcl_N"))
-            hcl_e_bdd = IIf(IsDBNull(Cliente("hcl_E")), 0, Cliente("hcl_E"))
+            hr_n_bdd = IIf(IsDBNull(fila("hr_N")), 0, fila("hr_N"))
+            hr_e_bdd = IIf(IsDBNull(fila("hr_E")), 0, fila("hr_E"))
+            hcl_n_bdd = IIf(IsDBNull(fila("hcl_N")), 0, fila("hcl_N"))
+            hcl_e_bdd = IIf(IsDBNull(fila("hcl_E")), 0, fila("hcl_E"))
         Next
         Dim hr_n_acum, hr_e_acum, hcl_n_acum, hcl_e_acum As Double
         ' Stored hours plus the new ones are checked against the caps. For example, 6 stored plus
@@ -246,7 +246,7 @@ Partial Public Class Form_Produccion
             id_tipohora_novita = definir_tipohora(1, nocturna, festivo, existe_inc, incidencia)
 
             'añadimos una función para que las 2 horas se tengan en cuenta según en que linea van y las máximas a registrar y si es nocturna o diurna
-            num_linea = asuntos.GetNum_linea_tarragona(not_parte, id_tipohora_novita, 0)
+            num_linea = consultas.GetNum_linea_tarragona(not_parte, id_tipohora_novita, 0)
 
             ' SE DEBEN GUARDAR SOLO LAS QUE VAN SIN INCIDENCIAS IMPRODUCTIVAS, LAS IMPRODUCTIVAS VAN ENLAZADAS CON LAS DE GSTVW_HORAS_PRODUCCION
             ' MODIFICADO FUNCION PARA QUE COJA EL ID DE PRODUCCION DE EXISTIR.
@@ -309,7 +309,7 @@ hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fec
             id_tipohora_novita = definir_tipohora(2, nocturna, festivo, existe_inc, incidencia)
 
             'añadimos una función para que las 2 horas se tengan en cuenta según en que linea van y las máximas a registrar y si es nocturna o diurna
-            num_linea = asuntos.GetNum_linea_tarragona(not_parte, id_tipohora_novita, hcl_e + hr_e_imp)
+            num_linea = consultas.GetNum_linea_tarragona(not_parte, id_tipohora_novita, hcl_e + hr_e_imp)
 
             'Para permitir horas improductivas a los empleados sin tiempos detallados:
             If hr_e_imp > 0 Then  ' Desde el convertidor de Produccion viene un string No informado, por lo que no genera problemas
@@ -345,7 +345,7 @@ hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fec
                 conexion_Base2.cerrarConexion()
             End If
         End If
-        TodosEmpleadosJefeEquipoDia = asuntos.GetEmpleados_JefeEquipo_dia_not(not_parte, id_jefeequipo, fecha)  ' para sacar el nombre del empleado de forma más eficiente
+        TodosEmpleadosJefeEquipoDia = consultas.GetEmpleados_JefeEquipo_dia_not(not_parte, id_jefeequipo, fecha)  ' para sacar el nombre del empleado de forma más eficiente
         ' Answering Yes keeps standby mode on for the next entry. Answering No turns it off.
         If CheckBox7.Checked = True Then
             If MsgBox("Va a seguir añadiendo datos al RETEN", MsgBoxStyle.YesNo, "RETEN") = MsgBoxResult.Yes Then
