@@ -8,35 +8,35 @@ Partial Public Class NOT_Cliente
 
         Dim c As New Conexion
         Dim Reader As MySqlDataReader
-        Dim s As String
-        Dim v As String
-        Dim x As String
+        Dim año As String
+        Dim mes As String
+        Dim dia As String
 
         Try '-------------------------------------- DATOS DEL PRODUCTO [INICIO] ------------------------------------------------------------------------------------------------------------------------
 
 
-            Dim horas_presistas As Integer = Convert.ToInt32(NumericUpDown1.Value)      'RECOGER LAS HORAS PRESTADAS               
-            s = DateTimePicker3.Value.Year      'Obtenemos el año de fin producto
-            v = Format(DateTimePicker3.Value.Month, "00")
-            x = Format(DateTimePicker3.Value.Day, "00")
-            Dim fecha_fin_prod As String = IIf(s & "-" & v & "-" & x = "2000-01-01", "Null", "'" & s & "-" & v & "-" & x & "'")
+            Dim horas_previstas As Integer = Convert.ToInt32(NumericUpDown1.Value)      'RECOGER LAS HORAS PRESTADAS               
+            año = DateTimePicker3.Value.Year      'Obtenemos el año de fin producto
+            mes = Format(DateTimePicker3.Value.Month, "00")
+            dia = Format(DateTimePicker3.Value.Day, "00")
+            Dim fecha_fin_prod As String = IIf(año & "-" & mes & "-" & dia = "2000-01-01", "Null", "'" & año & "-" & mes & "-" & dia & "'")
 
             'LIMPIAR COSTE
-            Dim coste As Decimal
-            coste = Decimal.Parse(IIf(IsNothing(TextBox12.Text), "0", TextBox12.Text))
+            Dim importe_previsto As Decimal
+            importe_previsto = Decimal.Parse(IIf(IsNothing(TextBox12.Text), "0", TextBox12.Text))
 
             'DATOS LINEALES DEL PRODUCTO
-            Dim proveedor As String = ComboBox5_1.Text
-            Dim importe_previsto As Integer = TextBox1.Text
+            Dim numero_ot As String = ComboBox5_1.Text
+            Dim orden As Integer = TextBox1.Text
 
             Dim fecha_inicio As Date = DateTimePicker1.Value
             Dim fecha_fin As Date = DateTimePicker2.Value
 
             Dim id_cliente As Integer = id_cliente_
             Dim id_asunto As Integer = id_asunto_
-            Dim id_supervisor As Integer = IIf(ComboBox2.Text = "", 0, ComboBox2.SelectedValue)
+            Dim subasunto As Integer = IIf(ComboBox2.Text = "", 0, ComboBox2.SelectedValue)
             Dim Clas_Solvirel As Integer = IIf(ComboBox1.Text = "", 14, ComboBox1.SelectedValue)
-            Dim id_proyecto As String = TextBox3.Text
+            Dim clasificacion_solvirel As String = TextBox3.Text
 
             Dim Contrato As String = MySqlHelper.EscapeString(TextBox2.Text)
 
@@ -47,9 +47,9 @@ Partial Public Class NOT_Cliente
                 descripcion = IIf(ComboBox21.Text = "", "Null", "'" & MySqlHelper.EscapeString(ComboBox21.Text) & "'")
             End If
 
-            Dim descripcio_trabajos As String = IIf(TextBox9.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox9.Text) & "'")
+            Dim descripcion_trabajos As String = IIf(TextBox9.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox9.Text) & "'")
 
-            Dim obervaciones As String = IIf(TextBox13.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox13.Text) & "'")
+            Dim observaciones As String = IIf(TextBox13.Text = "", "Null", "'" & MySqlHelper.EscapeString(TextBox13.Text) & "'")
 
             Dim certificacion As String = IIf(TextBox10.Text = "", "x", MySqlHelper.EscapeString(TextBox10.Text))
 
@@ -59,41 +59,41 @@ Partial Public Class NOT_Cliente
 
             Dim id_tipo_not As Integer = ComboBox16.SelectedValue
 
-            Dim Key_documental As Integer
-            Dim Au_Documental As String = Nothing
-            Dim gr_planifcacion_dorranix As String = Nothing
-            Dim tipo_act_dorranix As String = Nothing
-            Dim planificacion_dorranix As String = Nothing
+            Dim tipo_actividad As Integer
+            Dim tag_ As String = Nothing
+            Dim servicio As String = Nothing
+            Dim vario As String = Nothing
+            Dim id_proyecto As String = Nothing
             Dim servicio_dorranix As String = Nothing
-            Dim Puesto_responsable_trabajo As String = Nothing
+            Dim id_supervisor As String = Nothing
 
             Dim id_puesto_trabajo As Integer = 0
             Dim id_planificacion_dorranix As Integer = 0
-            Dim id_aplicacion As Integer = 0
+            Dim instalacion As Integer = 0
 
             If TabPage1.Enabled = True Then
-                Au_Documental = MySqlHelper.EscapeString(TextBox4.Text)
-                Key_documental = ComboBox7.SelectedValue
-                Puesto_responsable_trabajo = IIf(IsDBNull(ComboBox3.SelectedValue), 0, ComboBox3.SelectedValue)
-                planificacion_dorranix = IIf(ComboBox4.Text = "", -1, ComboBox4.SelectedValue)
-                gr_planifcacion_dorranix = TextBox6.Text
-                tipo_act_dorranix = MySqlHelper.EscapeString(TextBox7.Text)
+                tag_ = MySqlHelper.EscapeString(TextBox4.Text)
+                tipo_actividad = ComboBox7.SelectedValue
+                id_supervisor = IIf(IsDBNull(ComboBox3.SelectedValue), 0, ComboBox3.SelectedValue)
+                id_proyecto = IIf(ComboBox4.Text = "", -1, ComboBox4.SelectedValue)
+                servicio = TextBox6.Text
+                vario = MySqlHelper.EscapeString(TextBox7.Text)
                 servicio_dorranix = Nothing
                 id_puesto_trabajo = 0
                 id_planificacion_dorranix = 0
-                id_aplicacion = 0
+                instalacion = 0
             ElseIf TabPage2.Enabled = True Then
                 Dim clasificacionSeleccionada As RadioButton = GroupBox2.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
                 Dim tipoActividadSeleccionado As RadioButton = GroupBox3.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
                 Dim planificacionSeleccionado As RadioButton = GroupBox4.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked)
                 Dim ClasificacionOrden As String = clasificacionSeleccionada.Text
-                Dim PuestoTrabajoDorranix As Integer = ComboBox10.SelectedValue
+                Dim id_tipo_servicio As Integer = ComboBox10.SelectedValue
                 id_puesto_trabajo = ComboBox12.SelectedValue
-                Puesto_responsable_trabajo = IIf(IsDBNull(ComboBox13.SelectedValue), 0, ComboBox13.SelectedValue)
-                id_aplicacion = ComboBox11.SelectedValue
-                Au_Documental = Nothing
-                planificacion_dorranix = IIf(ComboBox4.Text = "", -1, ComboBox4.SelectedValue)
-                tipo_act_dorranix = Nothing
+                id_supervisor = IIf(IsDBNull(ComboBox13.SelectedValue), 0, ComboBox13.SelectedValue)
+                instalacion = ComboBox11.SelectedValue
+                tag_ = Nothing
+                id_proyecto = IIf(ComboBox4.Text = "", -1, ComboBox4.SelectedValue)
+                vario = Nothing
                 If Not c.isOpen Then
                     c.abrirConexion()
                 End If
@@ -107,7 +107,7 @@ Partial Public Class NOT_Cliente
                 Dim sql_tipo_act_dorranix As String = "SELECT id_cl_actividad FROM gstpr_dorranix_cl_actividad WHERE cl_actividad = '" & tipoActividadSeleccionado.Text & "'"
                 Reader = c.consulta(sql_tipo_act_dorranix)
                 While Reader.Read()
-                    Key_documental = Reader("id_cl_actividad")
+                    tipo_actividad = Reader("id_cl_actividad")
                 End While
                 Reader.Close()
 
@@ -130,34 +130,34 @@ Partial Public Class NOT_Cliente
                 c.abrirConexion()
             End If
 
-            Dim modificar_producto As String
-            modificar_producto = "UPDATE gstpr_prod_not SET fecha = STR_TO_DATE('" & fecha_inicio.ToShortDateString & "', '%d/%m/%Y')" &
+            Dim modificar_ot As String
+            modificar_ot = "UPDATE gstpr_prod_not SET fecha = STR_TO_DATE('" & fecha_inicio.ToShortDateString & "', '%d/%m/%Y')" &
                                                     ", fecha_fin = " & fecha_fin_oculta &
-                                                    ", tag = '" & Au_Documental &
+                                                    ", tag = '" & tag_ &
                                                     "', fecha_finalizacion = " & fecha_fin_prod &
-                                                    ", importe_previsto = " & coste.ToString(System.Globalization.CultureInfo.InvariantCulture) &
+                                                    ", importe_previsto = " & importe_previsto.ToString(System.Globalization.CultureInfo.InvariantCulture) &
                                                     ", id_asunto = " & id_asunto &
                                                     ", contrato = '" & Contrato &
-                                                    "', id_supervisor = " & Puesto_responsable_trabajo &
+                                                    "', id_supervisor = " & id_supervisor &
                                                     ", clasificacion_solvirel = '" & Clas_Solvirel &
-                                                    "', id_subasunto = " & id_supervisor &
-                                                    ", id_proyecto = " & IIf(planificacion_dorranix = -1, "Null", planificacion_dorranix) &
+                                                    "', id_subasunto = " & subasunto &
+                                                    ", id_proyecto = " & IIf(id_proyecto = -1, "Null", id_proyecto) &
                                                     ", descripcion = " & descripcion &
-                                                    ", descripcion_trabajos = " & descripcio_trabajos &
-                                                    ", tipo_actividad = " & Key_documental &
-                                                    ", vario = '" & tipo_act_dorranix &
+                                                    ", descripcion_trabajos = " & descripcion_trabajos &
+                                                    ", tipo_actividad = " & tipo_actividad &
+                                                    ", vario = '" & vario &
                                                     "', certificacion = " & IIf(certificacion = "x", "Null", "'" & certificacion & "'") &
                                                     ", estado_norravex = " & IIf(norravex_aprueba = "x", "Null", "'" & norravex_aprueba & "'") &
                                                     ", acta = " & IIf(id_acta = "x", "Null", "'" & id_acta & "'") &
                                                     ", gr_planificacion_dorranix ='" & id_planificacion_dorranix &
                                                     "', id_tipo_not = " & id_tipo_not &
-                                                    ", instalacion_sistema_dorranix = '" & id_aplicacion &
+                                                    ", instalacion_sistema_dorranix = '" & instalacion &
                                                     "', Puesto_trabajo_responsable_dorranix = " & id_puesto_trabajo &
                                                     ", Servicio_dorranix = '" & servicio_dorranix &
-                                                    "', horas_previstas = " & horas_presistas &
-                                                    ", observaciones = " & obervaciones &
+                                                    "', horas_previstas = " & horas_previstas &
+                                                    ", observaciones = " & observaciones &
                                                     " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
-            c.manipuladorDatos(modificar_producto)
+            c.manipuladorDatos(modificar_ot)
 
             c.cerrarConexion()
             MsgBox("La OT ha sido modificada")
@@ -176,9 +176,9 @@ Partial Public Class NOT_Cliente
         End If
         Try
 
-            Dim eliminar_producto As String
-            eliminar_producto = "UPDATE gstpr_prod_not SET fecha_eliminacion = Now(), id_empleado_elimina = " & _auth_id & " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
-            c.manipuladorDatos(eliminar_producto)
+            Dim eliminar_ot As String
+            eliminar_ot = "UPDATE gstpr_prod_not SET fecha_eliminacion = Now(), id_empleado_elimina = " & _auth_id & " WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
+            c.manipuladorDatos(eliminar_ot)
             MsgBox("OT " & ComboBox5_1.Text & " Eliminada.")
             c.cerrarConexion()
         Catch ex As Exception
