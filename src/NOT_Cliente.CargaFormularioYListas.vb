@@ -131,18 +131,18 @@ Partial Public Class NOT_Cliente
         Dim conn As New Conexion()
 
         Dim Datareader As MySqlDataReader
-        Dim consultaMostrarAsunto As String
+        Dim consultaTipoOT As String
         Dim dataadapter2 As MySqlDataAdapter
         Dim resultado As String = "-1"
 
         If conn.isOpen = False Then
             conn.abrirConexion()
         End If
-        consultaMostrarAsunto = "SELECT id_tipo_not FROM gstpr_prod_contrato_cliente WHERE id_asunto = " & id_asunto_
+        consultaTipoOT = "SELECT id_tipo_not FROM gstpr_prod_contrato_cliente WHERE id_asunto = " & id_asunto_
 
-        dataadapter2 = New MySqlDataAdapter(consultaMostrarAsunto, conn.conexion)
+        dataadapter2 = New MySqlDataAdapter(consultaTipoOT, conn.conexion)
 
-        Datareader = conn.consulta(consultaMostrarAsunto)
+        Datareader = conn.consulta(consultaTipoOT)
 
         ' Each pass overwrites resultado, so with several contract rows for the matter the last
         ' one wins.

@@ -339,8 +339,8 @@ WHERE fecha_eliminacion IS NULL AND id_not = " & ComboBox5_1.SelectedValue
                         RemoveHandler ComboBox8.SelectedIndexChanged, AddressOf ComboBox8_SelectedIndexChanged
                         cargar_lineas_contrato(ComboBox8, tabla12)
                         AddHandler ComboBox8.SelectedIndexChanged, AddressOf ComboBox8_SelectedIndexChanged
-                        Dim id_va As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
-                        actualizar_valoracion(id_va)
+                        Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+                        actualizar_valoracion(id_valoracion)
 
                         s2 = 1
                     End If
@@ -411,9 +411,9 @@ WHERE e.fecha_eliminacion IS NULL AND e.id_not = " & id_not_tnp & " AND e.linea 
         If Not cls.isOpen Then cls.abrirConexion()
         Try
             ' With no valuation selected, SelectedValue is Nothing, which converts to 0 here.
-            Dim id_va As Integer = ComboBox9.SelectedValue
+            Dim id_valoracion As Integer = ComboBox9.SelectedValue
             ' Highest revision first, so it is the item shown after binding.
-            Dim sql As String = "SELECT revision AS nombre, id_revision_valoracion AS codigo FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion= " & id_va & " ORDER BY revision DESC"
+            Dim sql As String = "SELECT revision AS nombre, id_revision_valoracion AS codigo FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion= " & id_valoracion & " ORDER BY revision DESC"
             Dim cmd = New MySqlDataAdapter(sql, cls.conexion)
 
             tbl.Clear()

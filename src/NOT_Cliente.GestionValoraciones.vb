@@ -20,22 +20,22 @@ Partial Public Class NOT_Cliente
             Dim aceptada_supervisor As String = IIf(CheckBox2.Checked, fecha, "Null")
             Dim aceptada_cliente As String = IIf(CheckBox3.Checked, fecha, "Null")
 
-            Dim consulta_No_ As String = "SELECT MAX(nombre) as num_ot FROM gstpr_prod_valoraciones WHERE id_asunto = " & id_asunto
-            Dim adaptador As New MySqlDataAdapter(consulta_No_, c.conexion)
+            Dim consulta_numero_valoracion As String = "SELECT MAX(nombre) as num_ot FROM gstpr_prod_valoraciones WHERE id_asunto = " & id_asunto
+            Dim adaptador As New MySqlDataAdapter(consulta_numero_valoracion, c.conexion)
             Dim myreader As MySqlDataReader
-            myreader = c.consulta(consulta_No_)
-            Dim nombre_OT As Integer
+            myreader = c.consulta(consulta_numero_valoracion)
+            Dim numero_valoracion As Integer
             While myreader.Read
                 If IsDBNull(myreader("num_ot")) = True Then
-                    nombre_OT = 1
+                    numero_valoracion = 1
                 Else
-                    nombre_OT = Integer.Parse(myreader("num_ot")) + 1
+                    numero_valoracion = Integer.Parse(myreader("num_ot")) + 1
                 End If
             End While
             myreader.Close()
 
             Dim consulta As String = "INSERT INTO gstpr_prod_valoraciones (id_asunto, id_not, id_supervisor, fecha, texto, aceptada_supervisor, aceptada_cliente, nombre)
-        VALUES (" & id_asunto & ", " & id_not & ", " & id_supervisor & ", " & fecha & ", " & texto & ", " & aceptada_supervisor & ", " & aceptada_cliente & ", '" & nombre_OT & "')"
+        VALUES (" & id_asunto & ", " & id_not & ", " & id_supervisor & ", " & fecha & ", " & texto & ", " & aceptada_supervisor & ", " & aceptada_cliente & ", '" & numero_valoracion & "')"
 
             c.manipuladorDatos(consulta)
 
@@ -172,9 +172,9 @@ Partial Public Class NOT_Cliente
 
             c.cerrarConexion()
 
-            Dim valoracion_1 As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+            Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-            actualizar_valoracion(valoracion_1)
+            actualizar_valoracion(id_valoracion)
 
         Catch ex As Exception
             c.cerrarConexion()
@@ -225,9 +225,9 @@ Partial Public Class NOT_Cliente
 
             TextBox25.ResetText()
 
-            Dim valoracion_1 As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+            Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-            actualizar_valoracion(valoracion_1)
+            actualizar_valoracion(id_valoracion)
 
         Catch ex As Exception
             c.cerrarConexion()
@@ -259,9 +259,9 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
                 End If
             Next
 
-            Dim valoracion_1 As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+            Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-            actualizar_valoracion(valoracion_1)
+            actualizar_valoracion(id_valoracion)
 
         Catch ex As Exception
             c.cerrarConexion()
@@ -269,7 +269,7 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
         End Try
     End Sub
 
-    Sub actualizar_valoracion(valoracion_1 As Integer)
+    Sub actualizar_valoracion(id_valoracion As Integer)
 
         Dim c As New Conexion()
         If c.isOpen = False Then
@@ -278,7 +278,7 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
 
         Try
 
-            If valoracion_1 = -1 Then
+            If id_valoracion = -1 Then
                 c.cerrarConexion()
                 Exit Sub
             End If
@@ -288,7 +288,7 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
 
             Dim consulta_1 = "SELECT r.fecha, r.texto, v.aceptada_supervisor, v.aceptada_cliente FROM gstpr_prod_valoraciones AS v
         LEFT JOIN gstpr_prod_revision_valoraciones as r on r.id_valoracion=v.id_valoracion and r.revision=(SELECT MAX(revision) FROM gstpr_prod_revision_valoraciones 
-        WHERE fecha_eliminacion IS NULL AND id_valoracion= " & valoracion_1 & ") WHERE v.fecha_eliminacion IS NULL AND v.id_valoracion = " & valoracion_1
+        WHERE fecha_eliminacion IS NULL AND id_valoracion= " & id_valoracion & ") WHERE v.fecha_eliminacion IS NULL AND v.id_valoracion = " & id_valoracion
 
             Dim reader As MySqlDataReader
 
@@ -323,7 +323,7 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
                     FROM gstpr_lineas_valoracion AS lv
                     LEFT JOIN gstpr_prod_preciario AS p ON p.id_preciario=lv.id_linea_preciario
                     WHERE lv.fecha_eliminacion IS NULL AND lv.id_revision_valoracion IN (SELECT id_revision_valoracion FROM gstpr_prod_revision_valoraciones 
-                    WHERE id_valoracion = " & valoracion_1 & ")"
+                    WHERE id_valoracion = " & id_valoracion & ")"
 
             Dim str1 As String = c.conectionString
             Dim sda1 As New MySqlDataAdapter
@@ -390,9 +390,9 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
 
         Try
 
-            Dim valoracion_1 As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+            Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-            Dim consulta_1 As String = "SELECT max(revision) AS orden, id_revision_valoracion FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion = " & valoracion_1
+            Dim consulta_1 As String = "SELECT max(revision) AS orden, id_revision_valoracion FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion
 
             Dim reader As MySqlDataReader
 

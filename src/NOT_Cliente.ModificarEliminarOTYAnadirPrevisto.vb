@@ -12,20 +12,20 @@ Partial Public Class NOT_Cliente
         Dim mes As String
         Dim dia As String
 
-        Try '-------------------------------------- DATOS DEL PRODUCTO [INICIO] ------------------------------------------------------------------------------------------------------------------------
+        Try '-------------------------------------- DATOS DE LA OT [INICIO] ------------------------------------------------------------------------------------------------------------------------
 
 
-            Dim horas_previstas As Integer = Convert.ToInt32(NumericUpDown1.Value)      'RECOGER LAS HORAS PRESTADAS               
-            año = DateTimePicker3.Value.Year      'Obtenemos el año de fin producto
+            Dim horas_previstas As Integer = Convert.ToInt32(NumericUpDown1.Value)      'HORAS PREVISTAS               
+            año = DateTimePicker3.Value.Year      'Año de la fecha de finalización
             mes = Format(DateTimePicker3.Value.Month, "00")
             dia = Format(DateTimePicker3.Value.Day, "00")
             Dim fecha_fin_prod As String = IIf(año & "-" & mes & "-" & dia = "2000-01-01", "Null", "'" & año & "-" & mes & "-" & dia & "'")
 
-            'LIMPIAR COSTE
+            'IMPORTE PREVISTO
             Dim importe_previsto As Decimal
             importe_previsto = Decimal.Parse(IIf(IsNothing(TextBox12.Text), "0", TextBox12.Text))
 
-            'DATOS LINEALES DEL PRODUCTO
+            'DATOS DE LA OT
             Dim numero_ot As String = ComboBox5_1.Text
             Dim orden As Integer = TextBox1.Text
 

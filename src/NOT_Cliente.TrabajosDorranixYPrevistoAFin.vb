@@ -68,13 +68,13 @@ Partial Public Class NOT_Cliente
       ' If either the line or the quantity is empty, nothing is added and no message is shown.
       If ComboBox6.Text = "" Or TextBox5.Text = "" Then
       Else
-        Dim text2 As String = ComboBox6.Text
-        Dim text3 As String = TextBox5.Text
-        Dim text6 As Integer = ComboBox6.SelectedValue
+        Dim linea As String = ComboBox6.Text
+        Dim cantidad As String = TextBox5.Text
+        Dim id_preciario As Integer = ComboBox6.SelectedValue
 
         ' Column order matters: cell 0 is the delete checkbox read by Button2, and cell 3 holds
         ' id_preciario.
-        Me.DataGridView1.Rows.Add(New Object() {False, text2, text3, text6})
+        Me.DataGridView1.Rows.Add(New Object() {False, linea, cantidad, id_preciario})
         Me.DataGridView1.AllowUserToAddRows = False
       End If
     Catch ex As Exception
@@ -116,15 +116,15 @@ Partial Public Class NOT_Cliente
                     id_previsto = row.Cells(5).Value
                     ' Soft delete: the row stays in the table and is stamped with the deletion
                     ' time and the employee.
-                    Dim eliminar_preciario_1 As String = ("UPDATE gstpr_prod_previsto_a_fin SET fecha_eliminacion= Now(), empleado_eliminacion= " & _auth_id & " WHERE id_previsto_a_fin = " & id_previsto)
+                    Dim eliminar_previsto As String = ("UPDATE gstpr_prod_previsto_a_fin SET fecha_eliminacion= Now(), empleado_eliminacion= " & _auth_id & " WHERE id_previsto_a_fin = " & id_previsto)
 
-                    c.manipuladorDatos(eliminar_preciario_1)
+                    c.manipuladorDatos(eliminar_previsto)
 
-                    Dim insertar_hoja_3 As String = ("INSERT INTO gstpr_prod_previsto_a_fin (asunto, linea, cantidad, fecha, id_not)
+                    Dim insertar_previsto As String = ("INSERT INTO gstpr_prod_previsto_a_fin (asunto, linea, cantidad, fecha, id_not)
         VALUES (" & Asunto_previsto & ", " & Linea_previsto & ", '" & MySqlHelper.EscapeString(Cantidad_previsto.Replace(",", ".")) &
                                          "', STR_TO_DATE('" & Fecha.ToShortDateString() & "', '%d/%m/%Y'), " & n_ot & ")")
 
-                    c.manipuladorDatos(insertar_hoja_3)
+                    c.manipuladorDatos(insertar_previsto)
                     c.cerrarConexion()
 
                 End If
@@ -153,9 +153,9 @@ Partial Public Class NOT_Cliente
 
                     Dim id_previsto As Long
                     id_previsto = row.Cells(5).Value
-                    Dim eliminar_preciario_1 As String = ("UPDATE gstpr_prod_previsto_a_fin SET fecha_eliminacion= Now(), empleado_eliminacion= " & _auth_id & " WHERE id_previsto_a_fin = " & id_previsto)
+                    Dim eliminar_previsto As String = ("UPDATE gstpr_prod_previsto_a_fin SET fecha_eliminacion= Now(), empleado_eliminacion= " & _auth_id & " WHERE id_previsto_a_fin = " & id_previsto)
 
-                    c.manipuladorDatos(eliminar_preciario_1)
+                    c.manipuladorDatos(eliminar_previsto)
                     c.cerrarConexion()
 
                 End If

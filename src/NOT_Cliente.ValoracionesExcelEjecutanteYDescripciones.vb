@@ -10,10 +10,10 @@ Partial Public Class NOT_Cliente
 
         Try
             Dim reader As Global.MySqlConnector.MySqlDataReader
-            Dim item As String = ComboBox19.Text
+            Dim ejecutante As String = ComboBox19.Text
             ' LIKE with surrounding % matches any ejecutante that contains the chosen text, so one
             ' name can match several rows.
-            Dim sql As String = "SELECT cod_supervisor AS nombre, id_supervisor AS codigo FROM gstpr_prod_supervisores WHERE ejecutante LIKE '%" & Global.MySqlConnector.MySqlHelper.EscapeString(item) & "%'"
+            Dim sql As String = "SELECT cod_supervisor AS nombre, id_supervisor AS codigo FROM gstpr_prod_supervisores WHERE ejecutante LIKE '%" & Global.MySqlConnector.MySqlHelper.EscapeString(ejecutante) & "%'"
 
             reader = conexion.consulta(sql)
             ' Every matching row overwrites the selection, so the last supervisor returned wins.
@@ -112,17 +112,17 @@ Partial Public Class NOT_Cliente
         End If
 
         ' An empty ComboBox9 maps to -1, which stops the report before any query runs.
-        Dim val As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+        Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-        If val <> -1 Then
+        If id_valoracion <> -1 Then
 
             Dim sql As String = "SELECT v.nombre, c.contrato, n.n_ot, r.fecha, r.texto, r.revision, n.id_not
         FROM gstpr_prod_valoraciones AS v
         LEFT JOIN gstpr_prod_revision_valoraciones as r on r.id_valoracion=v.id_valoracion and r.revision=(SELECT MAX(revision) FROM gstpr_prod_revision_valoraciones 
-        WHERE fecha_eliminacion IS NULL AND id_valoracion= " & val & ")
+        WHERE fecha_eliminacion IS NULL AND id_valoracion= " & id_valoracion & ")
         LEFT JOIN gstpr_prod_contrato_cliente as c on c.id_asunto=v.id_asunto
         LEFT JOIN gstpr_prod_not as n on n.id_not=v.id_not
-        WHERE v.fecha_eliminacion IS NULL AND v.id_valoracion = " & val
+        WHERE v.fecha_eliminacion IS NULL AND v.id_valoracion = " & id_valoracion
             Dim reader As Global.MySqlConnector.MySqlDataReader
             reader = conexion.consulta(sql)
 
@@ -157,7 +157,7 @@ Partial Public Class NOT_Cliente
 
             Dim g As New Exportar(id_asunto_, _auth_id, id_cliente_)
 
-            g.generar_TNP_norravex(nombre_, fecha_, contrato_, n_ot_, texto_, revision_, val, id_not_)
+            g.generar_TNP_norravex(nombre_, fecha_, contrato_, n_ot_, texto_, revision_, id_valoracion, id_not_)
 
         Else
             Exit Sub
@@ -167,8 +167,8 @@ Partial Public Class NOT_Cliente
     Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
 
         ' An empty selection passes -1 to actualizar_valoracion.
-        Dim v As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
-        actualizar_valoracion(v)
+        Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
+        actualizar_valoracion(id_valoracion)
 
     End Sub
 
