@@ -36,9 +36,9 @@ Partial Public Class FormParteDiario
         Dim fecha As String
         fecha = String.Concat(p_f)
         ' Parsing fails on empty or non-numeric text, so nothing is generated or saved.
-        Dim id_e As Integer = Integer.Parse(TextBox94.Text)
+        Dim cod_responsable As Integer = Integer.Parse(TextBox94.Text)
         Dim parte_diario As New Parte_Diario(asunto, _auth_id, id_cliente, id_obra_generica)
-        Dim parte_produccion As Integer = parte_diario.generar_parte_produccion(fecha, id_e)
+        Dim parte_produccion As Integer = parte_diario.generar_parte_produccion(fecha, cod_responsable)
 
         ' The parte number returned above is used by every later step, so it must be saved first.
         parte_diario.guardar_parte_de_produccion2(parte_produccion)
@@ -52,19 +52,19 @@ Partial Public Class FormParteDiario
         datos_ots = parte_diario.datos_ot_partes_a_conformar(-1, parte_produccion)
 
         Dim consulta As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
-        For Each p_p In datos_ots.Rows
-            Dim id_NOT As Integer = p_p("id_not")
-            Dim n_ot As String = p_p("n_ot")
-            Dim id_subasunto As Integer = p_p("id_subasunto")
-            Dim subasunto As String = p_p("subasunto")
+        For Each linea_parte In datos_ots.Rows
+            Dim id_NOT As Integer = linea_parte("id_not")
+            Dim n_ot As String = linea_parte("n_ot")
+            Dim id_subasunto As Integer = linea_parte("id_subasunto")
+            Dim subasunto As String = linea_parte("subasunto")
             Dim id_asunto As Integer = parte_diario.extraer_asunto(id_subasunto)
-            Dim cod_e As Integer = p_p("cod_empleado")
-            Dim id_linea As Integer = p_p("id_linea")
+            Dim cod_empleado As Integer = linea_parte("cod_empleado")
+            Dim id_linea As Integer = linea_parte("id_linea")
             ' dato_parte is split on "_" and read by position; it must hold at least 14 fields (0
             ' to 11 and 13 are read), or indexing throws before any hours are booked for this
             ' line.
-            Dim hr_N As Double = p_p("dato_parte").split("_")(0)
-            Dim N As Integer = p_p("dato_parte").split("_")(1)
+            Dim hr_N As Double = linea_parte("dato_parte").split("_")(0)
+            Dim N As Integer = linea_parte("dato_parte").split("_")(1)
             Dim hr_E As Double
             ' A field of 1 books the whole hr_N as normal hours; any other value books none. Field
             ' 2 does the same for extra hours below, so both can be set at once.
@@ -73,7 +73,7 @@ Partial Public Class FormParteDiario
             Else
                 hr_E = 0
             End If
-            Dim es_extra As Integer = p_p("dato_parte").split("_")(2)
+            Dim es_extra As Integer = linea_parte("dato_parte").split("_")(2)
             Dim hr_H As Double
             If es_extra = 1 Then
                 hr_H = hr_N
@@ -81,15 +81,15 @@ Partial Public Class FormParteDiario
             Else
                 hr_H = 0
             End If
-            Dim N_E As Integer = p_p("dato_parte").split("_")(3)
-            Dim Nh_E As Integer = p_p("dato_parte").split("_")(4)
+            Dim N_E As Integer = linea_parte("dato_parte").split("_")(3)
+            Dim Nh_E As Integer = linea_parte("dato_parte").split("_")(4)
             Dim tipo_h As Integer = 0
-            Dim anomalía_tarea As Integer = p_p("dato_parte").split("_")(5)
-            Dim error_tarea As Integer = p_p("dato_parte").split("_")(6)
-            Dim cliente_tarea As Integer = p_p("dato_parte").split("_")(7)
+            Dim anomalía_tarea As Integer = linea_parte("dato_parte").split("_")(5)
+            Dim error_tarea As Integer = linea_parte("dato_parte").split("_")(6)
+            Dim cliente_tarea As Integer = linea_parte("dato_parte").split("_")(7)
             Dim res_n As Double = 0
             Dim res_h As Double = 0
-            Dim leido As Integer = p_p("dato_parte").split("_")(8)
+            Dim leido As Integer = linea_parte("dato_parte").split("_")(8)
             ' Confirmed hours count only when field 8 is 1, e.g. 3.5 normal hours with field 8 at
             ' 0 leave res_n at 0.
             If N = 1 And leido = 1 Then
@@ -98,25 +98,25 @@ Partial Public Class FormParteDiario
             If es_extra = 1 And leido = 1 Then
                 res_h = hr_N
             End If
-            Dim es_ap As Integer = IIf(p_p("dato_parte").split("_")(9) = 0, 0, p_p("dato_parte").split("_")(9))
-            Dim es_apb As Integer = p_p("dato_parte").split("_")(10)
-            Dim el_b_a As Integer = IIf(p_p("dato_parte").split("_")(11) = -1, -1, p_p("dato_parte").split("_")(11))
-            Dim e_añadido As Integer = IIf(p_p("dato_parte").split("_")(13) = 0, 0, p_p("dato_parte").split("_")(13))
+            Dim es_ap As Integer = IIf(linea_parte("dato_parte").split("_")(9) = 0, 0, linea_parte("dato_parte").split("_")(9))
+            Dim es_apb As Integer = linea_parte("dato_parte").split("_")(10)
+            Dim el_b_a As Integer = IIf(linea_parte("dato_parte").split("_")(11) = -1, -1, linea_parte("dato_parte").split("_")(11))
+            Dim e_añadido As Integer = IIf(linea_parte("dato_parte").split("_")(13) = 0, 0, linea_parte("dato_parte").split("_")(13))
 
             Dim dt_h As DataTable
-            dt_h = consulta.GetTotal_Horas_Empleados(cod_e, fecha)
+            dt_h = consulta.GetTotal_Horas_Empleados(cod_empleado, fecha)
             For Each item In dt_h.Rows
                 Dim hr_N_p As Double = item("hr_N")
                 Dim hr_E_p As Double = item("hr_E")
                 Dim hcl_N_p As Double = item("hcl_N")
                 Dim hcl_E_p As Double = item("hcl_E")
             Next
-            Dim coment_cliente As String = consulta.Getgrabar(CheckBox23, 1, cod_e, id_obra_generica)
+            Dim coment_cliente As String = consulta.Getgrabar(CheckBox23, 1, cod_empleado, id_obra_generica)
             Dim hr_tr_n As Double = hr_E
             Dim hr_tr_h As Double = hr_H
             Dim d_a As Integer = 14
             Dim com_al_cliente As String = Nothing
-            Form_Produccion.introducir_horas_produccion(cod_e, N_E, anomalía_tarea, id_subasunto, fecha, cliente_tarea, Nh_E, tipo_h, com_al_cliente, es_ap, d_a, id_e, hr_E, hr_H, hr_tr_n, hr_tr_h, res_n, res_h, es_apb, el_b_a, id_NOT, id_asunto, coment_cliente, e_añadido)
+            Form_Produccion.introducir_horas_produccion(cod_empleado, N_E, anomalía_tarea, id_subasunto, fecha, cliente_tarea, Nh_E, tipo_h, com_al_cliente, es_ap, d_a, cod_responsable, hr_E, hr_H, hr_tr_n, hr_tr_h, res_n, res_h, es_apb, el_b_a, id_NOT, id_asunto, coment_cliente, e_añadido)
             parte_diario.marcar_linea_conformada(id_linea)
             ' This runs once per row with that row's asunto. With no rows nothing is booked or
             ' marked, though the message still appears.

@@ -79,15 +79,15 @@ Partial Public Class Rendimientos
     End Function
 
     Private Function comprobar_selecciona_compararcon() As Boolean
-        Dim selecccion As Boolean
+        Dim seleccion As Boolean
         ' Only -1 in either selection counts as not chosen, so the 0 left by resetear_rdto_filtros
         ' still passes as True.
         If rdto_btn_seleccionado = -1 Or comp_btn_seleccionado = -1 Then
-            selecccion = False
+            seleccion = False
         Else
-            selecccion = True
+            seleccion = True
         End If
-        Return selecccion
+        Return seleccion
     End Function
 
     ''' <summary>
