@@ -60,7 +60,7 @@ Partial Public Class FormParteDiario
                 ' x_y" in ComboBox8 contributes "A12". The last matching column wins, and with no
                 ' match the index stays 0.
                 If columnas.HeaderText = ComboBox1.Text + "-" + Split(ComboBox8.Text, "_")(0).Split(" ")(0) + " " + ComboBox9.Text Then
-                    columna_parte_horas = Integer.Parse(columnas.Index.ToString())
+                    columna_parte_horas = columnas.Index
 
 
                 End If
@@ -508,7 +508,7 @@ Partial Public Class FormParteDiario
     ''' </summary>
     Private Sub DataGridView10_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView10.ColumnHeaderMouseClick
         'paera borrar columnas de horas
-        columna_Seleccionada = Integer.Parse(e.ColumnIndex.ToString())
+        columna_Seleccionada = e.ColumnIndex
     End Sub
 
     Private Sub Button80_Click(sender As Object, e As EventArgs) Handles Button80.Click

@@ -71,7 +71,7 @@ Partial Public Class NOT_Cliente
             c.abrirConexion()
         End If
 
-        Dim motivo_revision As String = TextBox25.Text.ToString
+        Dim motivo_revision As String = TextBox25.Text
         If TextBox25.Text = "" Then
             MsgBox("Por favor indique el motivo de la revisión o modificación y vuelva a pulsar modificar")
             Exit Sub
@@ -162,7 +162,7 @@ Partial Public Class NOT_Cliente
             Dim id_linea_preciario As Integer = ComboBox8.SelectedValue
             Dim cantidad As Double = Double.Parse(TextBox19.Text.Replace(".", ","))
             Dim horas As Double = Double.Parse(TextBox20.Text.Replace(".", ","))
-            Dim texto As String = IIf(TextBox24.Text = "", "Null", "'" + MySqlHelper.EscapeString(TextBox24.Text.ToString) + "'")
+            Dim texto As String = IIf(TextBox24.Text = "", "Null", "'" + MySqlHelper.EscapeString(TextBox24.Text) + "'")
             Dim clasificacion_trabajos As String = Panel3.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Text
 
             Dim consulta = "INSERT INTO gstpr_lineas_valoracion (id_revision_valoracion, id_not, id_linea_preciario, cantidad, horas, texto, clasificacion_trabajos)
@@ -189,7 +189,7 @@ Partial Public Class NOT_Cliente
             c.abrirConexion()
         End If
 
-        Dim motivo_revision As String = TextBox25.Text.ToString
+        Dim motivo_revision As String = TextBox25.Text
         If TextBox25.Text = "" Then
             MsgBox("Por favor indique el motivo de la revisión o modificación y vuelva a pulsar modificar")
             Exit Sub
@@ -204,7 +204,7 @@ Partial Public Class NOT_Cliente
                     Dim id_linea_preciario As Integer = ComboBox8.SelectedValue
                     Dim cantidad As Double = Double.Parse(TextBox19.Text.Replace(".", ","))
                     Dim horas As Double = Double.Parse(TextBox20.Text.Replace(".", ","))
-                    Dim texto As String = IIf(TextBox24.Text = "", "Null", "'" + MySqlHelper.EscapeString(TextBox24.Text.ToString) + "'")
+                    Dim texto As String = IIf(TextBox24.Text = "", "Null", "'" + MySqlHelper.EscapeString(TextBox24.Text) + "'")
                     Dim clasificacion_trabajos As String = Panel3.Controls.OfType(Of RadioButton)().FirstOrDefault(Function(r) r.Checked).Text
 
                     Dim id_linea_valoracion As Long = fila.Cells(0).Value
