@@ -109,7 +109,7 @@ Partial Public Class NorlalorWeldingBook
     End Sub
 
     ''' <summary>
-    ''' Loads one circuit into the fields of the circuit view (NorlalorWeldingBook.4.vb case 5).
+    ''' Loads one circuit into the fields of the circuit view (NorlalorWeldingBook.PanelDatosIndividuales.vb case 5).
     ''' </summary>
     Public Sub datos_individuales_circuito(id_circuito As Integer)
         Dim c As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
@@ -138,7 +138,7 @@ Partial Public Class NorlalorWeldingBook
     End Sub
 
     ''' <summary>
-    ''' Fills the joint fields as the joint view lays them out (NorlalorWeldingBook.4.vb case 2). In
+    ''' Fills the joint fields as the joint view lays them out (NorlalorWeldingBook.PanelDatosIndividuales.vb case 2). In
     ''' another view the combos hold other lists, so only the joint view is filled.
     ''' </summary>
     Private Sub cargar_union(id_union As Integer)
