@@ -112,7 +112,7 @@ Partial Public Class HomologacionSoldador
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim EP As Integer
+        Dim id_proceso As Integer
         Dim entrada_idlaboratorio As Integer = idlaboratorio
         ' The name joins the procedure text, the compact date, the branch text and the laboratory
         ' id (the number, not its name), e.g. "WPS-01", yyyyMMdd, "Norte" and 3 give
@@ -134,20 +134,20 @@ Partial Public Class HomologacionSoldador
         Dim _Consultas = New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
 
         ' -1 means no process with this name exists; any other value stops the insert.
-        EP = _Consultas.ExisteProcesoHomologacion(txtid)
+        id_proceso = _Consultas.ExisteProcesoHomologacion(txtid)
 
-        If EP = -1 Then 'Registro de proceso de homologación
+        If id_proceso = -1 Then 'Registro de proceso de homologación
             ' The requester's name appears only in this confirmation text.
             If MsgBox("Se va a generar el proceso de homologación " & txtid & " solicitado por " & ComboBox6.Text.ToString & ", Continuar?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                 Exit Sub
             Else
                 'Insertar nuevo proceso de homologación
-                EP = _Consultas.InsertProcesoHomologacion(txtid, fecha, entrada_idlaboratorio, entrada_idwps, entrada_idpqr, entrada_iddelegacion)
+                id_proceso = _Consultas.InsertProcesoHomologacion(txtid, fecha, entrada_idlaboratorio, entrada_idwps, entrada_idpqr, entrada_iddelegacion)
                 ' Rebinding makes the new process appear in the list, then it is selected by the
                 ' id returned from the insert. ComboBox5's change handler is attached by now, so
                 ' it fires on this rebind.
                 ComboBox5.DataSource = _Consultas.GetProcesoHomologacion()
-                ComboBox5.SelectedValue = EP
+                ComboBox5.SelectedValue = id_proceso
             End If
         Else
             MsgBox("El proceso ya existe")

@@ -11,7 +11,7 @@ Partial Public Class HomologacionSoldador
 
     Private Sub Button_SubirDocumentacion(sender As Button, e As EventArgs)
 
-        Dim bbd001, bbd002, bbd003, nombre_archivo, extension As String
+        Dim tabla_documento, campo_id_documento, campo_nombre_documento, nombre_archivo, extension As String
         Dim id_fichero As Integer
         Dim conex As New Conexion
         If conex.isOpen = False Then
@@ -25,9 +25,9 @@ Partial Public Class HomologacionSoldador
         DatosTablaDocumentos = consultas.DatosDocumentacion(proceso)
 
         For Each Row As DataRow In DatosTablaDocumentos.Rows
-            bbd001 = Row("tabla")
-            bbd002 = Row("campo_id")
-            bbd003 = Row("campo_nombre")
+            tabla_documento = Row("tabla")
+            campo_id_documento = Row("campo_id")
+            campo_nombre_documento = Row("campo_nombre")
             id_fichero = Row("id_tipo_fichero")
         Next
 
@@ -91,7 +91,7 @@ Partial Public Class HomologacionSoldador
                     fs.Close()
 
                     ' insertamos el fichero en el gestor doc
-                    insert_uploads = "INSERT gstpr_gestor_documental (tabla, id_tabla, id_elemento_general, id_upload, hash_doc, empleado_crear, fecha_crear) VALUES ('" & bbd001 & "', " & ruta_fichero & ", " & proceso & ", " & vbCrLf & "                    " & ultimo_id & ", '" & hash_doc & "', " & _auth_id & ", Now())"
+                    insert_uploads = "INSERT gstpr_gestor_documental (tabla, id_tabla, id_elemento_general, id_upload, hash_doc, empleado_crear, fecha_crear) VALUES ('" & tabla_documento & "', " & ruta_fichero & ", " & proceso & ", " & vbCrLf & "                    " & ultimo_id & ", '" & hash_doc & "', " & _auth_id & ", Now())"
                     conex.manipuladorDatos(insert_uploads)
 
                     conex.mytrans.Commit()
@@ -131,7 +131,7 @@ Partial Public Class HomologacionSoldador
     End Function
 
     Private Sub visor_de_documentos(sender As Button, e As EventArgs)
-        Dim bbd001, bbd002, bbd003 As String
+        Dim tabla_documento, campo_id_documento, campo_nombre_documento As String
         Dim conex As New Conexion
         If conex.isOpen = False Then
             conex.abrirConexion()
@@ -143,9 +143,9 @@ Partial Public Class HomologacionSoldador
         DatosTablaDocumentos = consultas.DatosDocumentacion(proceso)
 
         For Each Row As DataRow In DatosTablaDocumentos.Rows
-            bbd001 = Row("tabla")
-            bbd002 = Row("campo_id")
-            bbd003 = Row("campo_nombre")
+            tabla_documento = Row("tabla")
+            campo_id_documento = Row("campo_id")
+            campo_nombre_documento = Row("campo_nombre")
         Next
         Select Case proceso
             Case 3
@@ -185,7 +185,7 @@ Partial Public Class HomologacionSoldador
     End Sub
 
     Private Sub Button_DescargarDocumentacion(sender As Button, e As EventArgs)
-        Dim bbd001, bbd002, bbd003 As String
+        Dim tabla_documento, campo_id_documento, campo_nombre_documento As String
         Dim conex As New Conexion
         If conex.isOpen = False Then
             conex.abrirConexion()
@@ -195,9 +195,9 @@ Partial Public Class HomologacionSoldador
         DatosTablaDocumentos = consultas.DatosDocumentacion(proceso)
 
         For Each Row As DataRow In DatosTablaDocumentos.Rows
-            bbd001 = Row("tabla")
-            bbd002 = Row("campo_id")
-            bbd003 = Row("campo_nombre")
+            tabla_documento = Row("tabla")
+            campo_id_documento = Row("campo_id")
+            campo_nombre_documento = Row("campo_nombre")
         Next
         Dim ruta_fichero As Integer
         Select Case proceso
@@ -343,10 +343,10 @@ Partial Public Class HomologacionSoldador
         Dim consultas As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
 
         For Each Row_Fila In DTG.SelectedRows
-            Dim ID_OBJT As Integer = DTG.Item(0, Row_Fila.Index).Value
+            Dim id_soldador As Integer = DTG.Item(0, Row_Fila.Index).Value
 
-            If consultas.GetExisteHomologacionSoldadores(ID_OBJT, ComboBox5.SelectedValue) = "0" Then
-                Dim result As String = consultas.InsertHomologacionSoldador(1, ID_OBJT, ComboBox4.SelectedValue, ComboBox5.SelectedValue, 0, TextBox6.Text, "#", 0, -1, 0)
+            If consultas.GetExisteHomologacionSoldadores(id_soldador, ComboBox5.SelectedValue) = "0" Then
+                Dim result As String = consultas.InsertHomologacionSoldador(1, id_soldador, ComboBox4.SelectedValue, ComboBox5.SelectedValue, 0, TextBox6.Text, "#", 0, -1, 0)
             Else
                 MsgBox("La homologacion del soldador " & DTG.Item(1, Row_Fila.Index).Value & " ya existe")
             End If

@@ -223,7 +223,7 @@ Partial Public Class HomologacionSoldador
     ''' This repeats the ComboBox4 load without clearing the PDF viewer, so any change to one needs
     ''' the same change in the other.
     ''' </summary>
-    Public Function kp()
+    Public Function cargar_datos_wps()
         idwps = ComboBox4.SelectedValue
         txtwps = ComboBox4.Text
         Dim c As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)

@@ -15,12 +15,12 @@ Partial Public Class HomologacionSoldador
             End If
         Next
         ' Crear una instancia de la clase ConsultasHomologacionSoldador
-        Dim class2Instance As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
+        Dim consultas As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
         ' Date passed to the query as yyyy-MM-dd text.
         Dim fecha_actual As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
 
         ' Obtener los datos a través de la clase ConsultasHomologacionSoldador
-        TodosEmpleados3 = class2Instance.GetEmpleados2Todos(-1, fecha_actual)
+        TodosEmpleados3 = consultas.GetEmpleados2Todos(-1, fecha_actual)
 
         ' Crear un nuevo DataGridView
         Dim dtg As New DataGridView()
@@ -162,13 +162,13 @@ Partial Public Class HomologacionSoldador
         Next
 
         ' Crear una instancia de la clase ConsultasHomologacionSoldador
-        Dim class2Instance As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
+        Dim consultas As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
 
         ' Obtener los datos a través de la clase ConsultasHomologacionSoldador
-        Dim soldador As String
+        Dim id_proceso As String
         ' SelectedValue is Nothing when nothing is selected in ComboBox5.
-        soldador = ComboBox5.SelectedValue
-        TodosconvocadosProcHomolog = class2Instance.FiltrarConvocadosProcesoHomologacion(soldador)
+        id_proceso = ComboBox5.SelectedValue
+        TodosconvocadosProcHomolog = consultas.FiltrarConvocadosProcesoHomologacion(id_proceso)
 
         ' Crear un nuevo DataGridView
         Dim dtg As New DataGridView()
@@ -220,10 +220,10 @@ Partial Public Class HomologacionSoldador
 
 
         Dim fechaSeleccionada As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
-        ' Cells(0) of the double-clicked row must hold the id used as id_convocatoria, in both the
+        ' Cells(0) of the double-clicked row must hold the welder's employee code, in both the
         ' welder grid and the candidates grid.
-        Dim id_convocatoria As Integer = sender.Rows(e.RowIndex).Cells(0).Value
-        TodosHomologacionesSoldador = consultasHomologacionSoldador.GetHomologacionSoldadores(id_convocatoria, fechaSeleccionada)
+        Dim cod_empleado As Integer = sender.Rows(e.RowIndex).Cells(0).Value
+        TodosHomologacionesSoldador = consultasHomologacionSoldador.GetHomologacionSoldadores(cod_empleado, fechaSeleccionada)
 
         ' Eliminar el TableLayoutPanel anterior si existe
         For i As Integer = SplitContainer6.Panel1.Controls.Count - 1 To 0 Step -1
@@ -235,11 +235,11 @@ Partial Public Class HomologacionSoldador
         Next
 
         ' Rebuilt from scratch on each double-click after the previous panel is removed.
-        Dim tlp_crear_uniones As New TableLayoutPanel
-        tlp_crear_uniones.Name = "tlp_crear_uniones"
-        tlp_crear_uniones.Dock = DockStyle.Fill
-        tlp_crear_uniones.AutoScroll = True
-        SplitContainer6.Panel1.Controls.Add(tlp_crear_uniones)
+        Dim tlp_homologaciones As New TableLayoutPanel
+        tlp_homologaciones.Name = "tlp_crear_uniones"
+        tlp_homologaciones.Dock = DockStyle.Fill
+        tlp_homologaciones.AutoScroll = True
+        SplitContainer6.Panel1.Controls.Add(tlp_homologaciones)
 
         Dim panel_height As Integer
         Dim panel_width As Integer
@@ -251,8 +251,8 @@ Partial Public Class HomologacionSoldador
         Dim filas_totales As Integer = Math.Floor(TodosHomologacionesSoldador.Rows.Count / 2) + 1
 
         ' Both columns share the width less 4 pixels, e.g. 600 wide gives 298 each.
-        tlp_crear_uniones.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, (panel_width - 4) / 2))
-        tlp_crear_uniones.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, (panel_width - 4) / 2))
+        tlp_homologaciones.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, (panel_width - 4) / 2))
+        tlp_homologaciones.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, (panel_width - 4) / 2))
 
         Dim contador_fila As Integer = 0
         Dim contador_columna As Integer = 0
@@ -262,10 +262,10 @@ Partial Public Class HomologacionSoldador
         ' active.
         If VerTodos_SoloAlta = 1 Then
             ' Mostrar todos los empleados
-            Empleado = consultasHomologacionSoldador.GetEmpleados2Todos(id_convocatoria, fechaSeleccionada)
+            Empleado = consultasHomologacionSoldador.GetEmpleados2Todos(cod_empleado, fechaSeleccionada)
         Else
             'o solo los de alta
-            Empleado = consultasHomologacionSoldador.GetEmpleados2(id_convocatoria, fechaSeleccionada)
+            Empleado = consultasHomologacionSoldador.GetEmpleados2(cod_empleado, fechaSeleccionada)
 
         End If
 
@@ -298,13 +298,13 @@ Partial Public Class HomologacionSoldador
 
             ' One row style is added per procedure, each (height - 2 * rows) / rows high, e.g. 400
             ' high with 3 rows gives 131.33.
-            tlp_crear_uniones.RowStyles.Add(New RowStyle(SizeType.Absolute, ((panel_height - (2 * filas_totales)) / filas_totales)))
-            Dim botera_pdf As New TableLayoutPanel
+            tlp_homologaciones.RowStyles.Add(New RowStyle(SizeType.Absolute, ((panel_height - (2 * filas_totales)) / filas_totales)))
+            Dim botonera As New TableLayoutPanel
 
             ' The table id 4 and this procedure's ids are passed through into the button names.
-            botera_pdf = botonera_Pdf(4, row("id_wps"), row("id_homologacion"))
-            botera_pdf.Dock = DockStyle.Fill
-            tlp_crear_uniones.Controls.Add(botera_pdf, contador_columna, contador_fila)
+            botonera = botonera_Pdf(4, row("id_wps"), row("id_homologacion"))
+            botonera.Dock = DockStyle.Fill
+            tlp_homologaciones.Controls.Add(botonera, contador_columna, contador_fila)
 
             ' Cells fill left then right, then move down: (0,0), (1,0), (0,1), (1,1)...
             If contador_columna < 1 Then
