@@ -92,7 +92,7 @@ Partial Public Class NorlalorWeldingBook
 
     Dim placas As Integer = 0
     Dim resultado_sector As Integer = 0
-    Dim calidad_porduccion As Integer = 100
+    Dim calidad_produccion As Integer = 100
     ''' <summary>
     ''' These fields are Public, unlike their neighbours, so code outside this class can read and
     ''' set them directly.

@@ -62,7 +62,7 @@ Partial Public Class NorlalorWeldingBook
 
     Private Sub Seleccionar_Union(sender As Button, e As EventArgs) Handles Button5.Click
         ' This is set on every click, even when the guard below skips the rest.
-        calidad_porduccion = 100
+        calidad_produccion = 100
 
 
         If 0 = Btn_Seleccionar_Union Then

@@ -14,14 +14,14 @@ Partial Public Class NorlalorWeldingBook
     ''' sender.Parent must be a Button, because the first loop casts each of them to Button.
     ''' </summary>
     Private Sub crear_TLP_produccion_zona2(sender As Button, e As EventArgs)
-        ' After this block calidad_porduccion is 1 whichever value it had before.
-        If calidad_porduccion <> 1 Then
-            calidad_porduccion = 1
+        ' After this block calidad_produccion is 1 whichever value it had before.
+        If calidad_produccion <> 1 Then
+            calidad_produccion = 1
         End If
         'pintar boton
-        For Each bnt As Button In sender.Parent.Controls
-            bnt.BackColor = SystemColors.Control
-            bnt.ForeColor = SystemColors.ControlText
+        For Each btn As Button In sender.Parent.Controls
+            btn.BackColor = SystemColors.Control
+            btn.ForeColor = SystemColors.ControlText
         Next
         ' Only buttons one level inside a TableLayoutPanel of Panel1 are reset. Buttons placed
         ' directly in Panel1, or nested deeper, keep their colours.
@@ -30,9 +30,9 @@ Partial Public Class NorlalorWeldingBook
                 Dim tlp As TableLayoutPanel = DirectCast(ctrl, TableLayoutPanel)
                 For Each ctrl_tlp As Control In tlp.Controls
                     If TypeOf ctrl_tlp Is Button Then
-                        Dim bnt As Button = DirectCast(ctrl_tlp, Button)
-                        bnt.BackColor = SystemColors.Control
-                        bnt.ForeColor = SystemColors.ControlText
+                        Dim btn As Button = DirectCast(ctrl_tlp, Button)
+                        btn.BackColor = SystemColors.Control
+                        btn.ForeColor = SystemColors.ControlText
                     End If
                 Next
             End If

@@ -312,7 +312,7 @@ Partial Public Class NorlalorWeldingBook
         sender.ForeColor = SystemColors.ControlText
 
         seleccion_produccion_calidad = 0
-        calidad_porduccion = 0
+        calidad_produccion = 0
         Ver_Remesa_en_Informe = 0
         If AccionesEND = 1 Or AccionesEND = 2 Then crear_TLP_calidad_zona2()
         tlp_resumen_uniones()
