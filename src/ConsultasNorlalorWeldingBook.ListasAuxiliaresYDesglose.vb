@@ -379,10 +379,10 @@ Partial Public Class ConsultasNorlalorWeldingBook
         End If
         Dim unionSelect As String
         Dim unionGroup As String
-        Dim IuNION As String
+        Dim filtroUniones As String
         Dim selection As String
         Dim selection2 As String
-        Dim camara As String
+        Dim tablaPrincipal As String
         ' Only 1, 2 and 5 assign the query fragments; any other value leaves them unset, so
         ' callers must pass one of these.
         If btn_seleccionado = 1 Or btn_seleccionado = 2 Then
@@ -392,31 +392,31 @@ Partial Public Class ConsultasNorlalorWeldingBook
             ' against selection, so the two must name the same key: the isometric in one mode, the
             ' circuit in the other.
             unionGroup = "a.id_isometrico"
-            ' IuNION restricts every CTE and the joint list to drawings or circuits of @asunto
+            ' filtroUniones restricts every CTE and the joint list to drawings or circuits of @asunto
             ' that have no fecha_eliminar.
-            IuNION = "u.id_isometrico IN (" &
+            filtroUniones = "u.id_isometrico IN (" &
                     "SELECT s.id_isometrico FROM gstpr_iso_isometricos as s WHERE s.fecha_eliminar IS NULL AND s.id_asunto=@asunto" &
                     " GROUP BY s.id_isometrico" &
                     ")"
             selection = "s.id_isometrico"
             selection2 = "s.cod_isometrico"
-            ' camara is the FROM table of the final list, filtered by its own fecha_eliminar and
+            ' tablaPrincipal is the FROM table of the final list, filtered by its own fecha_eliminar and
             ' id_asunto columns.
-            camara = "gstpr_iso_isometricos"
+            tablaPrincipal = "gstpr_iso_isometricos"
         ElseIf btn_seleccionado = 5 Then
             'Consulta para vista después de confirmar desglose de circuitos
             unionSelect = "a.id_circuito, a.numero_circuito"
             unionGroup = "a.id_circuito"
-            IuNION = "u.id_circuito IN (" &
+            filtroUniones = "u.id_circuito IN (" &
                     "SELECT s.id_circuito FROM gstpr_calidad_circuitos as s WHERE s.fecha_eliminar IS NULL AND s.id_asunto=@asunto" &
                     " GROUP BY s.id_circuito" &
                     ")"
             selection = "s.id_circuito"
             selection2 = "s.numero_circuito"
-            camara = "gstpr_calidad_circuitos"
+            tablaPrincipal = "gstpr_calidad_circuitos"
         End If
         ' @asunto is a session variable, so the SET has to run on this same connection before the
-        ' query reads it in each IuNION subquery and in the final WHERE. The SET returns no rows,
+        ' query reads it in each filtroUniones subquery and in the final WHERE. The SET returns no rows,
         ' so Fill takes its rows only from the SELECT.
         Dim donde As String = "SET @asunto := " & asunto & "; " & vbCrLf &
 "with datos_union as (SELECT " & vbCrLf &
@@ -444,7 +444,7 @@ unionSelect & "," & vbCrLf &
 "FROM gstpr_calidad_resultados_ensayos as i" & vbCrLf &
 "LEFT JOIN gstpr_iso_union as u on u.id_union=i.id_union" & vbCrLf &
 "LEFT JOIN gstpr_iso_informe as f on f.id_informe=i.id_informe" & vbCrLf &
-"WHERE " & IuNION & " AND i.fecha_eliminar IS NULL " & vbCrLf &
+"WHERE " & filtroUniones & " AND i.fecha_eliminar IS NULL " & vbCrLf &
 "GROUP BY id_union_nfr, i.id_ensayo, i.id_informe" & vbCrLf &
 "window w as (PARTITION BY id_union_nfr)," & vbCrLf &
 "w1 as (PARTITION BY id_union_nfr, i.id_ensayo ORDER BY i.id_resultado_ensayo ASC ROWS BETWEEN UNBOUNDED PRECEDING AND CURRENT ROW)," & vbCrLf &
@@ -471,7 +471,7 @@ unionSelect & "," & vbCrLf &
 "LEFT JOIN gstpr_calidad_remesas as r ON r.id_remesa=d.remesa" & vbCrLf &
 "LEFT JOIN gstpr_calidad_laboratorios as l ON l.id_laboratorio=r.id_laboratorio" & vbCrLf &
 "LEFT JOIN gstpr_iso_union as u on u.id_union=d.id_union" & vbCrLf &
-"WHERE " & IuNION & " AND d.fecha_eliminacion IS NULL AND u.fecha_eliminar IS NULL" & vbCrLf &
+"WHERE " & filtroUniones & " AND d.fecha_eliminacion IS NULL AND u.fecha_eliminar IS NULL" & vbCrLf &
 "GROUP BY d.id_union, d.id_tipo_ensayo" & vbCrLf &
 "window w as (PARTITION BY d.id_union) ORDER BY u.id_isometrico), produccion as (SELECT" & vbCrLf &
 "p.id_union as id_union_prd," & vbCrLf &
@@ -513,7 +513,7 @@ unionSelect & "," & vbCrLf &
 "LEFT JOIN gstpr_calidad_coladas as c2 on c2.id_colada=p.id_colada2" & vbCrLf &
 "LEFT JOIN gstpr_calidad_coladas as ca on ca.id_colada=p.material_aporte" & vbCrLf &
 "LEFT JOIN gstpr_prod_list_ordenfabricacion as of on of.id_orden_fabricacion=p.orden_fabricacion" & vbCrLf &
-"WHERE p.fecha_eliminar IS NULL AND " & IuNION & " AND u.fecha_eliminar IS NULL" & vbCrLf &
+"WHERE p.fecha_eliminar IS NULL AND " & filtroUniones & " AND u.fecha_eliminar IS NULL" & vbCrLf &
 "window w as (PARTITION BY p.id_union) ORDER BY u.id_isometrico)  SELECT" & vbCrLf &
 "u.id_union," & vbCrLf &
 "CONCAT(u.cod_union, if(crp.cod_repeticion IS NULL, '', crp.cod_repeticion)) as cod_union," & vbCrLf &
@@ -569,7 +569,7 @@ unionSelect & "," & vbCrLf &
 "LEFT JOIN (SELECT i.* FROM informes AS i) AS i ON i.id_union_nfr=u.id_union " & vbCrLf &
 "LEFT JOIN (SELECT r.* FROM remesa as r) AS r ON r.id_union_rms=u.id_union " & vbCrLf &
 "LEFT JOIN (SELECT p.* FROM produccion as p) AS p ON p.id_union_prd=u.id_union " & vbCrLf &
-"WHERE " & IuNION & " AND u.fecha_eliminar IS NULL" & vbCrLf &
+"WHERE " & filtroUniones & " AND u.fecha_eliminar IS NULL" & vbCrLf &
 "GROUP BY u.id_isometrico, u.id_union" & vbCrLf &
 "ORDER BY u.id_isometrico, CAST(orden1 as INT)ASC, u.id_union DESC) as a GROUP BY " & unionGroup & ") " & vbCrLf &
 "SELECT " & vbCrLf &
@@ -600,7 +600,7 @@ selection2 & ", " & vbCrLf &
 "IF(a.end_realizados IS NULL, 0, a.end_realizados) as end_realizados," & vbCrLf &
 "IF(a.end_liberados IS NULL, 0, a.end_liberados) as end_liberados," & vbCrLf &
 "IF(a.estado_lib_end IS NULL, 0, a.estado_lib_end) as estado_lib_end" & vbCrLf &
-"FROM " & camara & " as s " & vbCrLf &
+"FROM " & tablaPrincipal & " as s " & vbCrLf &
 "LEFT JOIN gstpr_iso_diametros as d on d.id_diametro=s.id_diametro" & vbCrLf &
 "LEFT JOIN gstpr_iso_system as sy on sy.id_system=s.id_system" & vbCrLf &
 "LEFT JOIN gstpr_iso_unidad as u on u.id_unidad=s.id_unidad" & vbCrLf &

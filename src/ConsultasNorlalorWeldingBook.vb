@@ -59,7 +59,7 @@ Partial Public Class ConsultasNorlalorWeldingBook
     Dim TodosUnionesEND As New DataTable
     Dim TodosUnionesProduccion As New DataTable
     Dim TodosPruebasCircuitos As New DataTable
-    Dim GetDatosCircuitos As New DataTable
+    Dim datosCircuito As New DataTable
     Dim todosTipoAislamiento As New DataTable
     Dim todosEspesorAislamiento As New DataTable
     Dim todosSecEjecucion As New DataTable
@@ -517,10 +517,10 @@ salir2:
         Dim s As String = "SELECT c.*, a.asunto FROM gstpr_calidad_circuitos as c 
 LEFT JOIN asuntos as a on a.id_asunto=c.id_asunto WHERE id_circuito= " & id_circuito
         Dim ad As New MySqlConnector.MySqlDataAdapter(s, cn.conexion)
-        GetDatosCircuitos.Clear()
-        ad.Fill(GetDatosCircuitos)
+        datosCircuito.Clear()
+        ad.Fill(datosCircuito)
         cn.cerrarConexion()
-        Return GetDatosCircuitos
+        Return datosCircuito
     End Function
 
     Public Function GetWPS() As DataTable
