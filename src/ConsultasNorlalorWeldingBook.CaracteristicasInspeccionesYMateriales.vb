@@ -71,9 +71,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         ' The order is fixed by SQL: select list, FROM (inner SELECT, FROM, JOINs, WHERE, WINDOW),
         ' then the derived-table alias, then the outer GROUP BY. The WINDOW clause must stay after
         ' WHERE and inside the parentheses.
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -121,9 +119,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -168,9 +164,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -220,9 +214,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -269,9 +261,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -316,9 +306,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>
@@ -363,9 +351,7 @@ FIRST_VALUE( e1.cod_estado_ddcc ) over w2 AS est_ddcc, "
         sentencia_select_primaria = sentencia_select_primaria.Substring(0, sentencia_select_primaria.Length - 2)
         sentencia_select_interior_secundaria = sentencia_select_interior_secundaria.Substring(0, sentencia_select_interior_secundaria.Length - 2)
 
-        Dim sentencia As String = sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
-
-        Return sentencia
+        Return sentencia_select_princial & sentencia_select_primaria & sentencia_from_principal & sentencia_select_interior & sentencia_select_interior_secundaria & sentencia_from_primaria & sentencia_from_secundaria & sentencia_where & sentencia_window & sentencia_terminal & sentencia_group_by
     End Function
 
     ''' <summary>

@@ -138,7 +138,7 @@ Partial Public Class HomologacionSoldador
 
         If id_proceso = -1 Then 'Registro de proceso de homologación
             ' The requester's name appears only in this confirmation text.
-            If MsgBox("Se va a generar el proceso de homologación " & txtid & " solicitado por " & ComboBox6.Text.ToString & ", Continuar?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+            If MsgBox("Se va a generar el proceso de homologación " & txtid & " solicitado por " & ComboBox6.Text & ", Continuar?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                 Exit Sub
             Else
                 'Insertar nuevo proceso de homologación
