@@ -61,9 +61,9 @@ Partial Public Class HomologacionSoldador
             For Each ws As Microsoft.Office.Interop.Excel.Worksheet In xlWb.Worksheets
                 If ws.Name <> "Datos_wps" Then ' Comente esta linea para que lea todas las hojas
                     ws.Select()
-                    ' -4162 is xlUp, so this jumps up from row 1000000 to the last filled cell of
+                    ' xlUp jumps up from row 1000000 to the last filled cell of
                     ' column A. Text beyond column A is never read.
-                    maximo = ws.Range("A1000000").End(-4162).Row ' se usa para contar cuantas filas hay
+                    maximo = ws.Range("A1000000").End(Microsoft.Office.Interop.Excel.XlDirection.xlUp).Row ' se usa para contar cuantas filas hay
                     Dim arreglo As Array
                     ' A multi-cell Value comes back as a 1-based two-dimensional array, so rows
                     ' are indexed from 1 and the column index is always 1. Its elements are

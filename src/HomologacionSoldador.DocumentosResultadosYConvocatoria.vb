@@ -54,7 +54,7 @@ Partial Public Class HomologacionSoldador
             Dim id_doc As Integer = consultas.ExisteDocumentoEnGestor(ruta_fichero, proceso, hash_doc, 0)
             If id_doc <> -1 Then
                 Dim DescripcionRegistro As String = consultas.IdentificarRegistroporHash(id_doc)
-                If MsgBox("El documento ya está subido, como adjunto de " & DescripcionRegistro & ", ¿desea eliminarlo y asignarlo al registro actual?", 3) = MsgBoxResult.Yes Then
+                If MsgBox("El documento ya está subido, como adjunto de " & DescripcionRegistro & ", ¿desea eliminarlo y asignarlo al registro actual?", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
                     ' Si existe en gstpr_gestor_documental, pero es una version antigua, se elimina
                     insert_uploads = "UPDATE gstpr_gestor_documental SET fecha_eliminar = Now(), empleado_eliminar = " & _auth_id & " WHERE id_gestor_documentacion = " & id_doc
                     conex.manipuladorDatos(insert_uploads)
@@ -252,7 +252,7 @@ Partial Public Class HomologacionSoldador
 
             Dim consultas As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
 
-            If MsgBox("Va a introducir la homologación favorable de los Soldadores seleccionados, continuar?", 4) <> MsgBoxResult.No Then
+            If MsgBox("Va a introducir la homologación favorable de los Soldadores seleccionados, continuar?", MsgBoxStyle.YesNo) <> MsgBoxResult.No Then
                 For Each Row_Fila In DTG.SelectedRows
                     Dim id_relacion_soldador_ps_coord_sol As Integer = DTG.Item(4, Row_Fila.Index).Value
                     Dim id_soldador As Integer = DTG.Item(0, Row_Fila.Index).Value
@@ -262,7 +262,7 @@ Partial Public Class HomologacionSoldador
                         fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
                         Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, idwps, idprocesoshomolog, 1, TextBox6.Text, fecha_renov, 0, id_relacion_soldador_ps_coord_sol, 0)
                     Else
-                        If MsgBox("La homologacion ya existe, desea modificar los datos", 3) = MsgBoxResult.Yes Then
+                        If MsgBox("La homologacion ya existe, desea modificar los datos", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
 
 
                             fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
@@ -287,7 +287,7 @@ Partial Public Class HomologacionSoldador
 
             Dim consultas As New ConsultasHomologacionSoldador(id_asunto_, _auth_id, id_cliente_)
 
-            If MsgBox("Va a introducir la homologación NO favorable de los Soldadores seleccionados, SOLDADOR NO HOMOLOGADO, continuar?", 4) <> MsgBoxResult.No Then
+            If MsgBox("Va a introducir la homologación NO favorable de los Soldadores seleccionados, SOLDADOR NO HOMOLOGADO, continuar?", MsgBoxStyle.YesNo) <> MsgBoxResult.No Then
                 For Each Row_Fila In DTG.SelectedRows
                     Dim id_relacion_soldador_ps_coord_sol As Integer = DTG.Item(4, Row_Fila.Index).Value
                     Dim id_soldador As Integer = DTG.Item(0, Row_Fila.Index).Value
@@ -297,7 +297,7 @@ Partial Public Class HomologacionSoldador
                         fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
                         Dim result As String = consultas.InsertHomologacionSoldador(0, id_soldador, idwps, idprocesoshomolog, 0, TextBox6.Text, "#", 0, id_relacion_soldador_ps_coord_sol, 0)
                     Else
-                        If MsgBox("La homologacion ya existe, desea modificar los datos", 3) = MsgBoxResult.Yes Then
+                        If MsgBox("La homologacion ya existe, desea modificar los datos", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
 
 
                             fecha_renov = consultas.GetFechaRenovacionProcesoHomologacion(ComboBox5.SelectedValue)
