@@ -50,18 +50,18 @@ FROM empleados as e INNER JOIN historico_contratos AS hc ON hc.cod_empleado=e.co
     End Function
 
     Public Function GetEmpleados2(cod_empleado As Integer, fecha As String) As DataTable
-        Dim c1, c2, c3 As String
+        Dim filtro_empleado, agrupar_empleado, campo_renovacion As String
         ' A code of -1 selects every employee. The subquery is then grouped per employee and keeps
         ' only the earliest accepted renewal date, so each welder appears once. Any other code
         ' filters to that employee and gives one row per accepted, non-deleted qualification.
         If cod_empleado = -1 Then
-            c1 = ""
-            c2 = "GROUP BY h.cod_empleado"
-            c3 = "MIN(h.fecha_renovacion)"
+            filtro_empleado = ""
+            agrupar_empleado = "GROUP BY h.cod_empleado"
+            campo_renovacion = "MIN(h.fecha_renovacion)"
         Else
-            c1 = " WHERE e.cod_empleado = " & cod_empleado
-            c2 = ""
-            c3 = "h.fecha_renovacion"
+            filtro_empleado = " WHERE e.cod_empleado = " & cod_empleado
+            agrupar_empleado = ""
+            campo_renovacion = "h.fecha_renovacion"
         End If
         Dim c As New Conexion()
         If c.isOpen = False Then
@@ -69,7 +69,7 @@ FROM empleados as e INNER JOIN historico_contratos AS hc ON hc.cod_empleado=e.co
         End If
         ' ordenar drops the first two characters of cod_soldador and casts the rest to a number,
         ' so "AB7" sorts before "AB12" rather than after it as text would. The HAVING clause needs
-        ' no GROUP BY in MySQL; it drops employees without a welder code, and c1 must stay before
+        ' no GROUP BY in MySQL; it drops employees without a welder code, and filtro_empleado must stay before
         ' it because WHERE has to precede HAVING.
         Dim consultaSQL As String = "SELECT 
 e.cod_empleado as codigo, 
@@ -87,7 +87,7 @@ FROM empleados as e
 INNER JOIN historico_contratos AS hc ON hc.cod_empleado=e.cod_empleado AND (@fecha >= hc.f_alta AND (@fecha <= hc.f_baja OR hc.f_baja IS NULL))  
 LEFT JOIN (SELECT 
 h.cod_empleado, 
-" & c3 & " as fecha_renovacion,
+" & campo_renovacion & " as fecha_renovacion,
 hc.f_alta,
 hc.f_baja,
 DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) as dif_dias,
@@ -96,7 +96,7 @@ IF(Now() > h.fecha_renovacion, 'Externa', IF(hc.id_historico_contrato IS NOT NUL
 FROM gstpr_calidad_homol_homologacionesSoldadores as h
 LEFT JOIN gstpr_calidad_wps as w on w.id_wps=h.id_wps
 LEFT JOIN historico_contratos as hc on hc.cod_empleado=h.cod_empleado AND hc.f_alta <= DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) AND (hc.f_baja >= DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) OR hc.f_baja IS NULL)
-WHERE h.fecha_eliminar IS NULL AND h.resultado = 1 " & c2 & ") as a on a.cod_empleado=e.cod_empleado " & c1 & " HAVING e.cod_soldador IS NOT NULL ORDER BY ordenar"
+WHERE h.fecha_eliminar IS NULL AND h.resultado = 1 " & agrupar_empleado & ") as a on a.cod_empleado=e.cod_empleado " & filtro_empleado & " HAVING e.cod_soldador IS NOT NULL ORDER BY ordenar"
         Dim adaptador As New MySqlDataAdapter(consultaSQL, c.conexion)
         adaptador.SelectCommand.Parameters.AddWithValue("@fecha", fecha)
         TodosEmpleados2.Clear()
@@ -106,15 +106,15 @@ WHERE h.fecha_eliminar IS NULL AND h.resultado = 1 " & c2 & ") as a on a.cod_emp
     End Function
 
     Public Function GetEmpleados2Todos(cod_empleado As Integer, fecha As String) As DataTable
-        Dim c1, c2, c3 As String
+        Dim filtro_empleado, agrupar_empleado, campo_renovacion As String
         If cod_empleado = -1 Then
-            c1 = ""
-            c2 = "GROUP BY h.cod_empleado"
-            c3 = "MIN(h.fecha_renovacion)"
+            filtro_empleado = ""
+            agrupar_empleado = "GROUP BY h.cod_empleado"
+            campo_renovacion = "MIN(h.fecha_renovacion)"
         Else
-            c1 = " WHERE e.cod_empleado = " & cod_empleado
-            c2 = ""
-            c3 = "h.fecha_renovacion"
+            filtro_empleado = " WHERE e.cod_empleado = " & cod_empleado
+            agrupar_empleado = ""
+            campo_renovacion = "h.fecha_renovacion"
         End If
         Dim c As New Conexion()
         If c.isOpen = False Then
@@ -139,7 +139,7 @@ FROM empleados as e
 INNER JOIN historico_contratos AS hc ON hc.cod_empleado=e.cod_empleado AND hc.f_alta = (SELECT max(x.f_alta) FROM historico_contratos as x WHERE x.cod_empleado= e.cod_empleado) 
 LEFT JOIN (SELECT 
 h.cod_empleado, 
-" & c3 & " as fecha_renovacion,
+" & campo_renovacion & " as fecha_renovacion,
 hc.f_alta,
 hc.f_baja,
 DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) as dif_dias,
@@ -148,7 +148,7 @@ IF(Now() > h.fecha_renovacion, 'Externa', IF(hc.id_historico_contrato IS NOT NUL
 FROM gstpr_calidad_homol_homologacionesSoldadores as h
 LEFT JOIN gstpr_calidad_wps as w on w.id_wps=h.id_wps
 LEFT JOIN historico_contratos as hc on hc.cod_empleado=h.cod_empleado AND hc.f_alta <= DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) AND (hc.f_baja >= DATE_ADD(h.fecha_renovacion,INTERVAL -180 DAY) OR hc.f_baja IS NULL)
-WHERE h.fecha_eliminar IS NULL AND h.resultado = 1 " & c2 & ") as a on a.cod_empleado=e.cod_empleado " & c1 & " HAVING e.cod_soldador IS NOT NULL ORDER BY ordenar"
+WHERE h.fecha_eliminar IS NULL AND h.resultado = 1 " & agrupar_empleado & ") as a on a.cod_empleado=e.cod_empleado " & filtro_empleado & " HAVING e.cod_soldador IS NOT NULL ORDER BY ordenar"
         Dim adaptador As New MySqlDataAdapter(consultaSQL, c.conexion)
         adaptador.SelectCommand.Parameters.AddWithValue("@fecha", fecha)
         TodosEmpleados2.Clear()
