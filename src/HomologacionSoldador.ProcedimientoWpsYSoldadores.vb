@@ -361,12 +361,12 @@ Partial Public Class HomologacionSoldador
             ' The new-row placeholder allowed by AllowUserToAddRows holds Nothing here, so it
             ' keeps the default green.
             If Not (IsDBNull(row.Cells(6).Value) Or IsNothing(row.Cells(6).Value)) Then
-                Dim le As Integer = DateDiff("d", Now.Date, Date.Parse(row.Cells(6).Value))
-                If le < 1 Then
+                Dim dias_restantes As Integer = DateDiff("d", Now.Date, Date.Parse(row.Cells(6).Value))
+                If dias_restantes < 1 Then
                     row.DefaultCellStyle.BackColor = Color.Red
-                ElseIf le = 1 Or le = 2 Or le = 3 Or le = 4 Or le = 5 Or le = 6 Or le = 7 Or le = 8 Or le = 9 Or le = 10 Then
+                ElseIf dias_restantes = 1 Or dias_restantes = 2 Or dias_restantes = 3 Or dias_restantes = 4 Or dias_restantes = 5 Or dias_restantes = 6 Or dias_restantes = 7 Or dias_restantes = 8 Or dias_restantes = 9 Or dias_restantes = 10 Then
                     row.DefaultCellStyle.BackColor = Color.OrangeRed
-                ElseIf le = 11 Or le = 12 Or le = 13 Or le = 14 Or le = 15 Or le = 16 Or le = 17 Or le = 18 Or le = 19 Or le = 20 Then
+                ElseIf dias_restantes = 11 Or dias_restantes = 12 Or dias_restantes = 13 Or dias_restantes = 14 Or dias_restantes = 15 Or dias_restantes = 16 Or dias_restantes = 17 Or dias_restantes = 18 Or dias_restantes = 19 Or dias_restantes = 20 Then
                     row.DefaultCellStyle.BackColor = Color.PaleGoldenrod
                 End If
             End If
