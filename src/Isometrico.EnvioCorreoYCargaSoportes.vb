@@ -19,7 +19,7 @@ Partial Public Class Isometrico
     ''' the user's stored password as the SMTP credential. Send is synchronous and not caught here,
     ''' so an SmtpException reaches the caller.
     ''' </summary>
-    Public Sub EnvioMail(ByVal destinatarios_correo As ArrayList, ByVal ast As String, ByVal cm As String)
+    Public Sub EnvioMail(ByVal destinatarios_correo As ArrayList, ByVal asunto_correo As String, ByVal cuerpo_correo As String)
         Dim message As New System.Net.Mail.MailMessage
         Dim smtp As New System.Net.Mail.SmtpClient
         Dim correo As String = Formulario_Acceso.usuario
@@ -43,8 +43,8 @@ Partial Public Class Isometrico
 
 
         message.SubjectEncoding = System.Text.Encoding.UTF8
-        message.Subject = ast
-        message.Body = cm
+        message.Subject = asunto_correo
+        message.Body = cuerpo_correo
         message.BodyEncoding = System.Text.Encoding.UTF8
         message.IsBodyHtml = True
 
