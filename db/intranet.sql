@@ -1944,7 +1944,7 @@ ALTER TABLE empleados
   ADD COLUMN IF NOT EXISTS cod_soldador_BP VARCHAR(20) NULL,
   ADD COLUMN IF NOT EXISTS cod_soldador_Portugal VARCHAR(20) NULL;
 ALTER TABLE asuntos ADD COLUMN IF NOT EXISTS asunto VARCHAR(200) NULL;
--- Test types: the END grid has one column per fixed id 1-18 (ConsultasNorlalorWeldingBook.3.vb consulta_dgv_end).
+-- Test types: the END grid has one column per fixed id 1-18 (ConsultasNorlalorWeldingBook.UnionesEnsayosYEstados.vb consulta_dgv_end).
 INSERT IGNORE INTO gstpr_calidad_tipos_ensayos (id_ensayo, nombre_ensayo, mostrar_siempre, orden) VALUES
   (1, 'RxATT', 1, 1),
   (2, 'L.P. Final', 1, 2),
@@ -3478,7 +3478,7 @@ ALTER TABLE gstpr_lineas_valoracion ADD COLUMN IF NOT EXISTS clasificacion_traba
 ALTER TABLE gstpr_lineas_valoracion ADD COLUMN IF NOT EXISTS fecha_eliminacion DATETIME NULL;
 ALTER TABLE gstpr_lineas_valoracion ADD COLUMN IF NOT EXISTS id_empleado_elimina INT NULL;
 
--- The Dorranix tab's radio captions (NOT_Cliente.3.Designer.vb) are looked up by text in these tables; the
+-- The Dorranix tab's radio captions (NOT_Cliente.InitializeComponent.Designer.vb) are looked up by text in these tables; the
 -- "Clase de orden" and "Clase de actividad" captions are also the 'Servicio' and 'Departamento' elements.
 CREATE TABLE IF NOT EXISTS gstpr_dorranix_cl_orden (
   id_cl_orden INT NOT NULL AUTO_INCREMENT PRIMARY KEY

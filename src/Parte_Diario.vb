@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' gstpr_prod_partes_horas (one row per report) and gstpr_prod_datos_partes_horas (one row per hour entry), with
 ''' the asuntos it touches in gstpr_prod_partes_horas_asuntos; Form_Produccion confirms it per asunto (Button43/47)
 ''' and Consultas_Cybenor reads the same tables. It acts on the default instances FormParteDiario and Form_Produccion.
-''' Each hour entry is kept as a "dato_parte" string of 14 "_"-separated fields, the order FormParteDiario.5 reads:
+''' Each hour entry is kept as a "dato_parte" string of 14 "_"-separated fields, the order FormParteDiario.GuardarCybenorYConformado reads:
 ''' 0 hours, 1 normal, 2 extra, 3 night, 4 administration, 5 holiday, 6 (unused, 0), 7 workshop, 8 unproductive,
 ''' 9 unproductive code, 10 incidence, 11 incidence type, 12 standby (retén), 13 TNP valuation (-1 = none).
 ''' </summary>
