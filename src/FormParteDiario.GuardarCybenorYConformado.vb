@@ -81,27 +81,27 @@ Partial Public Class FormParteDiario
             Else
                 hr_H = 0
             End If
-            Dim N_E As Integer = linea_parte("dato_parte").split("_")(3)
-            Dim Nh_E As Integer = linea_parte("dato_parte").split("_")(4)
-            Dim tipo_h As Integer = 0
-            Dim anomalía_tarea As Integer = linea_parte("dato_parte").split("_")(5)
+            Dim nocturna As Integer = linea_parte("dato_parte").split("_")(3)
+            Dim administracion As Integer = linea_parte("dato_parte").split("_")(4)
+            Dim trat_termico As Integer = 0
+            Dim festivo As Integer = linea_parte("dato_parte").split("_")(5)
             Dim error_tarea As Integer = linea_parte("dato_parte").split("_")(6)
-            Dim cliente_tarea As Integer = linea_parte("dato_parte").split("_")(7)
-            Dim res_n As Double = 0
-            Dim res_h As Double = 0
+            Dim taller As Integer = linea_parte("dato_parte").split("_")(7)
+            Dim hr_n_imp As Double = 0
+            Dim hr_e_imp As Double = 0
             Dim leido As Integer = linea_parte("dato_parte").split("_")(8)
             ' Confirmed hours count only when field 8 is 1, e.g. 3.5 normal hours with field 8 at
-            ' 0 leave res_n at 0.
+            ' 0 leave hr_n_imp at 0.
             If N = 1 And leido = 1 Then
-                res_n = hr_N
+                hr_n_imp = hr_N
             End If
             If es_extra = 1 And leido = 1 Then
-                res_h = hr_N
+                hr_e_imp = hr_N
             End If
-            Dim es_ap As Integer = IIf(linea_parte("dato_parte").split("_")(9) = 0, 0, linea_parte("dato_parte").split("_")(9))
-            Dim es_apb As Integer = linea_parte("dato_parte").split("_")(10)
-            Dim el_b_a As Integer = IIf(linea_parte("dato_parte").split("_")(11) = -1, -1, linea_parte("dato_parte").split("_")(11))
-            Dim e_añadido As Integer = IIf(linea_parte("dato_parte").split("_")(13) = 0, 0, linea_parte("dato_parte").split("_")(13))
+            Dim id_codigo_improductivo As Integer = IIf(linea_parte("dato_parte").split("_")(9) = 0, 0, linea_parte("dato_parte").split("_")(9))
+            Dim existe_inc As Integer = linea_parte("dato_parte").split("_")(10)
+            Dim incidencia As Integer = IIf(linea_parte("dato_parte").split("_")(11) = -1, -1, linea_parte("dato_parte").split("_")(11))
+            Dim id_tnp As Integer = IIf(linea_parte("dato_parte").split("_")(13) = 0, 0, linea_parte("dato_parte").split("_")(13))
 
             Dim dt_h As DataTable
             dt_h = consulta.GetTotal_Horas_Empleados(cod_empleado, fecha)
@@ -111,12 +111,12 @@ Partial Public Class FormParteDiario
                 Dim hcl_N_p As Double = item("hcl_N")
                 Dim hcl_E_p As Double = item("hcl_E")
             Next
-            Dim coment_cliente As String = consulta.Getgrabar(CheckBox23, 1, cod_empleado, id_obra_generica)
-            Dim hr_tr_n As Double = hr_E
-            Dim hr_tr_h As Double = hr_H
-            Dim d_a As Integer = 14
-            Dim com_al_cliente As String = Nothing
-            Form_Produccion.introducir_horas_produccion(cod_empleado, N_E, anomalía_tarea, id_subasunto, fecha, cliente_tarea, Nh_E, tipo_h, com_al_cliente, es_ap, d_a, cod_responsable, hr_E, hr_H, hr_tr_n, hr_tr_h, res_n, res_h, es_apb, el_b_a, id_NOT, id_asunto, coment_cliente, e_añadido)
+            Dim grabar As String = consulta.Getgrabar(CheckBox23, 1, cod_empleado, id_obra_generica)
+            Dim hcl_n As Double = hr_E
+            Dim hcl_e As Double = hr_H
+            Dim id_tipo_hora_cliente As Integer = 14
+            Dim observ_admin As String = Nothing
+            Form_Produccion.introducir_horas_produccion(cod_empleado, nocturna, festivo, id_subasunto, fecha, taller, administracion, trat_termico, observ_admin, id_codigo_improductivo, id_tipo_hora_cliente, cod_responsable, hr_E, hr_H, hcl_n, hcl_e, hr_n_imp, hr_e_imp, existe_inc, incidencia, id_NOT, id_asunto, grabar, id_tnp)
             parte_diario.marcar_linea_conformada(id_linea)
             ' This runs once per row with that row's asunto. With no rows nothing is booked or
             ' marked, though the message still appears.
