@@ -83,28 +83,28 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
         Dim con_da As New Consultas_Form_Produccion(id_asunto_, _auth_id, id_cliente_)
         TodosNotSinCertificacion = con_da.GetNot_sin_Certifcacion(id_asunto_)
         TodosN_CertificacionesAsunto = con_da.GetN_CertifcacionesAsunto(id_asunto_)
-        Dim ListaN_OT_ As New ArrayList
+        Dim certificaciones_asunto As New ArrayList
         For Each row In TodosN_CertificacionesAsunto.Rows
 
-            ListaN_OT_.Add(row("Certificacion"))
+            certificaciones_asunto.Add(row("Certificacion"))
 
         Next
 
-        Dim ListaN_SiNO_existe_C As New ArrayList
+        Dim ListaN_OT_sin_certificacion As New ArrayList
         For i As Integer = 0 To lastRow - 2
             ' Keeps sheet rows whose column A value is not yet stored as a certification in this
             ' asunto.
-            If ListaN_OT_.Contains(Convert.ToString(datos(i + 1, 1))) = False Then
-                ListaN_SiNO_existe_C.Add(datos(i + 1, 1))
+            If certificaciones_asunto.Contains(Convert.ToString(datos(i + 1, 1))) = False Then
+                ListaN_OT_sin_certificacion.Add(datos(i + 1, 1))
             End If
         Next
 
 
         Dim fuente As Double = 9.75
-        Dim x_ As Integer = 15
+        Dim pos_vertical As Integer = 15
 
-        Dim a = ListaN_SiNO_existe_C.Count
-        For Each N_OT In ListaN_SiNO_existe_C
+        Dim a = ListaN_OT_sin_certificacion.Count
+        For Each N_OT In ListaN_OT_sin_certificacion
             ' IndexOf returns the first match, so repeated values all show the first row's data.
             Dim index As Integer = Array.IndexOf(MatrizN_OT, Convert.ToString(N_OT))
             Dim N_OT_ As String = datos(index + 1, 1)
@@ -114,7 +114,7 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
             _label.Name = N_OT_
             _label.Height = 24
             _label.Width = 200
-            _label.Location = New Point(10, x_)
+            _label.Location = New Point(10, pos_vertical)
             _label.Visible = True
             _label.Text = N_OT_ & " " & Cert_
             _label.TextAlign = ContentAlignment.TopRight
@@ -124,7 +124,7 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
 
             ' Checkboxes start at x = 230 and move 130 right per matching order. Each label row
             ' moves 30 down.
-            Dim y_ As Integer = 230
+            Dim pos_horizontal As Integer = 230
 
 
             For Each rowtbl In TodosNotSinCertificacion.Rows
@@ -134,16 +134,16 @@ WHERE orden= 1 AND fecha_eliminacion IS NULL AND certificacion IS NULL AND id_as
                     ' the first "_" only, so part 1 keeps the whole of N_OT_.
                     chk.Name = rowtbl("id_not") & "_" & N_OT_
                     chk.Text = rowtbl("not_nueva")
-                    chk.Location = New Point(y_, x_)
+                    chk.Location = New Point(pos_horizontal, pos_vertical)
                     AddHandler chk.Click, AddressOf EventoClick
                     Form_Produccion.Panel7.Controls.Add(chk)
-                    y_ += 130
+                    pos_horizontal += 130
 
                 End If
             Next
 
 
-            x_ += 30
+            pos_vertical += 30
         Next
 
 
@@ -217,9 +217,9 @@ WHERE v.fecha_eliminacion IS NULL AND v.id_not = " & NOT_Cliente.id_not_valoraci
         col = ExcelColName(tbl10.Columns.Count + 3)
         ' Column D is 4, so 15 columns end at 15 + 3 = 18, which is R. With 10 rows the range is
         ' D15:R24.
-        Dim _recordArray As String = String.Format("D15:{0}{1}", col, tbl10.Rows.Count + 14)
+        Dim rango_celdas As String = String.Format("D15:{0}{1}", col, tbl10.Rows.Count + 14)
         Dim worksheet As Microsoft.Office.Interop.Excel.Worksheet = workbook.Sheets("Imputaciones")
-        worksheet.Range(_recordArray).Value2 = recordArray
+        worksheet.Range(rango_celdas).Value2 = recordArray
 
         worksheet.Range("S10").Value = NOT_Cliente.fecha_valoracion
         worksheet.Range("O9").Value = NOT_Cliente.id_not_valoracion
