@@ -183,11 +183,11 @@ condicion & " GROUP BY NOMBRE, GRABAR"
                     dataArrayp(i, j) = tbl4_3.Rows(i).ItemArray(j)
                 Next
             Next
-            Dim rango_celdas As String = String.Empty
-            rango_celdas = ExcelColName(tbl4_3.Columns.Count)
+            Dim ultima_columna As String = String.Empty
+            ultima_columna = ExcelColName(tbl4_3.Columns.Count)
             ' Data starts at row 8, so N workers end at row N+7. For example, 12 workers fill rows
             ' 8 to 19.
-            celdas = $"A8:{rango_celdas}{tbl4_3.Rows.Count + 7}"
+            celdas = $"A8:{ultima_columna}{tbl4_3.Rows.Count + 7}"
 
             xlsw_hoja1 = xlsWB1.Sheets("Personal")
             xlsw_hoja1.Range(celdas).Value2 = dataArrayp
@@ -224,9 +224,9 @@ condicion & " GROUP BY NOMBRE, GRABAR"
             Next
 
 
-            rango_celdas = String.Empty
-            rango_celdas = ExcelColName(tbl4_3.Columns.Count)
-            celdas = $"A8:{rango_celdas}{tbl4_3.Rows.Count + 7}"
+            ultima_columna = String.Empty
+            ultima_columna = ExcelColName(tbl4_3.Columns.Count)
+            celdas = $"A8:{ultima_columna}{tbl4_3.Rows.Count + 7}"
 
             xlsw_hoja1 = xlsWB1.Sheets("Personal")
             xlsw_hoja1.Range(celdas).Value2 = dataArrayp
@@ -328,10 +328,10 @@ AND p.fecha= @fecha AND p.id_not=" & id_not & condicion_num_linea & " GROUP BY p
 
                 xlsWb_hoja_OT.Range("H3").Value = descripcion_linea
 
-                Dim HCL_ext As Decimal
+                Dim hcl_fuera As Decimal
 
-                Dim HCL_fuera_centro As Decimal
-                Dim col_hcf As String
+                Dim hcl_improd As Decimal
+                Dim cod_perdidas As String
 
 
                 For x As Integer = 0 To (tbl4.Rows.Count - 1)
@@ -343,9 +343,9 @@ AND p.fecha= @fecha AND p.id_not=" & id_not & condicion_num_linea & " GROUP BY p
                     hcl_Normal = IIf(IsDBNull(tbl4.Rows(x)(2)), 0, tbl4.Rows(x)(2))
                     hcl_Extra = IIf(IsDBNull(tbl4.Rows(x)(3)), 0, tbl4.Rows(x)(3))
                     tipo_he = IIf(IsDBNull(tbl4.Rows(x)(4)), "", tbl4.Rows(x)(4))
-                    HCL_ext = IIf(IsDBNull(tbl4.Rows(x)(5)), 0, tbl4.Rows(x)(5))
-                    HCL_fuera_centro = IIf(IsDBNull(tbl4.Rows(x)(6)), 0, tbl4.Rows(x)(6))
-                    col_hcf = IIf(IsDBNull(tbl4.Rows(x)(7)), "", tbl4.Rows(x)(7))
+                    hcl_fuera = IIf(IsDBNull(tbl4.Rows(x)(5)), 0, tbl4.Rows(x)(5))
+                    hcl_improd = IIf(IsDBNull(tbl4.Rows(x)(6)), 0, tbl4.Rows(x)(6))
+                    cod_perdidas = IIf(IsDBNull(tbl4.Rows(x)(7)), "", tbl4.Rows(x)(7))
                     ' Template rows start at 8 and end at the last filled cell in column A. A
                     ' worker row matches on both DNI (column B) and GRABAR (column C), so the same
                     ' person with two GRABAR values fills two separate rows.
@@ -370,17 +370,17 @@ AND p.fecha= @fecha AND p.id_not=" & id_not & condicion_num_linea & " GROUP BY p
                                     xlsWb_hoja_OT.Cells(j_, "I") = tipo_he
                                 End If
 
-                                If HCL_ext <> 0 Then
-                                    xlsWb_hoja_OT.Cells(j_, "J") = HCL_ext
+                                If hcl_fuera <> 0 Then
+                                    xlsWb_hoja_OT.Cells(j_, "J") = hcl_fuera
                                 End If
 
                                 ' Asunto 46435 never gets columns K and M filled.
-                                If HCL_fuera_centro <> 0 AndAlso id_asunto_ <> 46435 Then
-                                    xlsWb_hoja_OT.Cells(j_, "K") = HCL_fuera_centro
+                                If hcl_improd <> 0 AndAlso id_asunto_ <> 46435 Then
+                                    xlsWb_hoja_OT.Cells(j_, "K") = hcl_improd
                                 End If
 
-                                If col_hcf <> "" AndAlso id_asunto_ <> 46435 Then
-                                    xlsWb_hoja_OT.Cells(j_, "M") = col_hcf
+                                If cod_perdidas <> "" AndAlso id_asunto_ <> 46435 Then
+                                    xlsWb_hoja_OT.Cells(j_, "M") = cod_perdidas
                                 End If
                             End If
                         End If
