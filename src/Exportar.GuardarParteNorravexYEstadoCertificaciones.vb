@@ -46,8 +46,8 @@ Partial Public Class Exportar
         xlsWB1.Close()
         xlsApp1.Quit()
 
-        Dim pdf As PartesPresenciaNorravex = New PartesPresenciaNorravex(id_asunto_, _auth_id, id_cliente_)
-        pdf.añadir_datos_parte(ruta, Form_Produccion.fecha_parterepsol, id_supervisor, id_contrato, empresa, ot_parte_presencia)
+        Dim partes_presencia As PartesPresenciaNorravex = New PartesPresenciaNorravex(id_asunto_, _auth_id, id_cliente_)
+        partes_presencia.añadir_datos_parte(ruta, Form_Produccion.fecha_parterepsol, id_supervisor, id_contrato, empresa, ot_parte_presencia)
         ' Emptied so the next parte starts with no work orders.
         ot_parte_presencia.Clear()
 
