@@ -77,7 +77,7 @@ WHERE (descripcion IS NULL OR tipo_actividad IS NULL OR estado_ot <> 'TT') AND i
 
             Dim OT_buscado As String
 
-            If indice <> -1 Then ' Se ha encontrado el material buscado
+            If indice <> -1 Then ' Se ha encontrado la OT buscada
 
                 OT_buscado = vArray(indice + 1, 28)
                 Dim Descripcion_equivalente As String = vArray(indice + 1, 9)
@@ -88,10 +88,10 @@ WHERE (descripcion IS NULL OR tipo_actividad IS NULL OR estado_ot <> 'TT') AND i
                 Dim cmd3 As New MySqlDataAdapter(query, conex.conexion)
                 cmd3.SelectCommand.Parameters.AddWithValue("@tipo_actividad", If(tipo_actividad, ""))
                 dr = cmd3.SelectCommand.ExecuteReader()
-                Dim id_ceco As Integer = 0
+                Dim id_tipo_actividad As Integer = 0
                 ' If several activity types match, the last one read is kept.
                 While dr.Read = True
-                    id_ceco = dr("id_tipo_actividad_cliente")
+                    id_tipo_actividad = dr("id_tipo_actividad_cliente")
                 End While
                 dr.Close()
 
@@ -100,7 +100,7 @@ WHERE (descripcion IS NULL OR tipo_actividad IS NULL OR estado_ot <> 'TT') AND i
                 Dim cmd4 As New MySqlCommand(query, conex.conexion)
                 cmd4.Parameters.AddWithValue("@descripcion", If(IsNothing(Descripcion_equivalente), CObj(DBNull.Value), CObj(Descripcion_equivalente.Replace("'", ""))))
                 ' Zero is stored as NULL.
-                cmd4.Parameters.AddWithValue("@tipo_actividad", IIf(id_ceco = "0", DBNull.Value, CStr(id_ceco)))
+                cmd4.Parameters.AddWithValue("@tipo_actividad", IIf(id_tipo_actividad = "0", DBNull.Value, CStr(id_tipo_actividad)))
                 ' A status of "0" is stored as NULL, and an empty cell as an empty string.
                 cmd4.Parameters.AddWithValue("@estado_ot", IIf(estado_parte = "0", DBNull.Value, If(estado_parte, "")))
                 cmd4.ExecuteNonQuery()
