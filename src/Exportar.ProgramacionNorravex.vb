@@ -46,8 +46,8 @@ Partial Public Class Exportar
             Dim celda_coordinador As Integer = .Find("COORDINADOR").Column
             Dim celda_n_st As Integer = .Find("NUM. ST").Column
             Dim celda_des As Integer = .Find("DESCRIPCION").Column
-            Dim celda_not_mantis As Integer = .Find("TAG").Column
-            Dim fecha_ini_proyecto As Integer = .Find("FECHA INICIO PROGR.").Column
+            Dim celda_tag As Integer = .Find("TAG").Column
+            Dim celda_fecha_inicio As Integer = .Find("FECHA INICIO PROGR.").Column
             Dim celda_tipo_actividad As Integer = .Find("T. ACT.").Column
             Dim celda_unidad As Integer = .Find("UNIDAD").Column
 
@@ -64,7 +64,7 @@ Partial Public Class Exportar
                 ' Only rows whose start date is strictly after the load date and whose description
                 ' contains "SOLVIREL" enter list_nst. Other rows are never looked up in production
                 ' or created.
-                If arr(i + 1, fecha_ini_proyecto) > d_carga And Convert.ToString(arr(i + 1, celda_des)).Contains("SOLVIREL") Then
+                If arr(i + 1, celda_fecha_inicio) > d_carga And Convert.ToString(arr(i + 1, celda_des)).Contains("SOLVIREL") Then
                     list_nst.Add("'" + MySqlHelper.EscapeString(Convert.ToString(arr(i + 1, celda_n_st))) + "'")
                 End If
             Next
@@ -117,24 +117,24 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
                         Dim codigo_no_st As String = arr(posicion + 1, celda_n_st)
                         ' The date is rebuilt as yyyy-MM-dd so the plain string comparisons
                         ' against N+1 and N+2 below match. The cell must hold a date value.
-                        Dim fecha_st As String = Format(arr(posicion + 1, fecha_ini_proyecto).Year, "0000") & "-" & Format(arr(posicion + 1, fecha_ini_proyecto).Month, "00") & "-" & Format(arr(posicion + 1, fecha_ini_proyecto).Day, "00")
-                        Dim tag_st As String = arr(posicion + 1, celda_not_mantis)
+                        Dim fecha_st As String = Format(arr(posicion + 1, celda_fecha_inicio).Year, "0000") & "-" & Format(arr(posicion + 1, celda_fecha_inicio).Month, "00") & "-" & Format(arr(posicion + 1, celda_fecha_inicio).Day, "00")
+                        Dim tag_st As String = arr(posicion + 1, celda_tag)
                         Dim unidad As String = arr(posicion + 1, celda_unidad)
                         Dim cod_superv As String = arr(posicion + 1, celda_coordinador)
                         Dim nombre_not As String = tag_st & " " & arr(posicion + 1, celda_des)
 
                         Dim tipo_act As String = arr(posicion + 1, celda_tipo_actividad)
 
-                        '****fecha Hoy que se sube la programacion
+                        '****día N+1: el siguiente día laborable tras la fecha de carga
 
-                        Dim hoy As Date = IIf(d_carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, d_carga.AddDays(3), d_carga.AddDays(1))
+                        Dim dia_n1 As Date = IIf(d_carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, d_carga.AddDays(3), d_carga.AddDays(1))
 
 
-                        '***Fecha de hoy + 1 dia
-                        Dim fecha_proxima As Date = hoy.AddDays(1)
-                        Dim fecha_carga_temp = Format(hoy.Year, "0000") & "-" & Format(hoy.Month, "00") & "-" & Format(hoy.Day, "00")
+                        '***día N+2: el día siguiente al N+1
+                        Dim dia_n2 As Date = dia_n1.AddDays(1)
+                        Dim fecha_n1 = Format(dia_n1.Year, "0000") & "-" & Format(dia_n1.Month, "00") & "-" & Format(dia_n1.Day, "00")
 
-                        Dim fecha_proxima_carga = Format(fecha_proxima.Year, "0000") & "-" & Format(fecha_proxima.Month, "00") & "-" & Format(fecha_proxima.Day, "00")
+                        Dim fecha_n2 = Format(dia_n2.Year, "0000") & "-" & Format(dia_n2.Month, "00") & "-" & Format(dia_n2.Day, "00")
 
                         If lista_n_ot.Contains(n_ot) Then
                             Dim filas As DataRow() = tabla01.Select("n_ot='" + n_ot + "'")
@@ -145,11 +145,11 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
 
                             ' An N+1 match fills fecha_n1 and an N+2 match fills fecha_n2. Any
                             ' other start date inserts nothing for this order.
-                            If fecha_st = fecha_carga_temp Then
-                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_carga_temp & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
+                            If fecha_st = fecha_n1 Then
+                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_n1 & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
                                 c.manipuladorDatos(sql)
-                            ElseIf fecha_st = fecha_proxima_carga Then
-                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n2, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_proxima_carga & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
+                            ElseIf fecha_st = fecha_n2 Then
+                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n2, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_n2 & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
                                 c.manipuladorDatos(sql)
                             End If
 
@@ -199,11 +199,11 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
 
                             Dim id_not As Integer = c.ultimo_id("gstpr_prod_not")
                             '**añado la programcion n+1 o n+2
-                            If fecha_st = fecha_carga_temp Then
-                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_carga_temp & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
+                            If fecha_st = fecha_n1 Then
+                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_n1 & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
                                 c.manipuladorDatos(sql)
-                            ElseIf fecha_st = fecha_proxima_carga Then
-                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n2, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_proxima_carga & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
+                            ElseIf fecha_st = fecha_n2 Then
+                                sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n2, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_n2 & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"
                                 c.manipuladorDatos(sql)
                             End If
                         End If
