@@ -110,7 +110,7 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
                 '****** cojo l ot y su fecha de programacion
                 For Each ot As String In vector_n_st
                     If Not IsNothing(ot) Then
-                        Dim n_ot As String = ot.ToString
+                        Dim n_ot As String = ot
                         ' IndexOf returns the first match. When a NUM. ST appears on several rows,
                         ' every pass reads the first row's data and repeats its inserts.
                         Dim posicion As Integer = Array.IndexOf(vector_n_st, n_ot)
