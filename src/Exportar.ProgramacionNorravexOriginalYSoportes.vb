@@ -42,17 +42,17 @@ Partial Public Class Exportar
         Dim _Fecha As Date = anno & "-" & mes & "-" & dia
         Dim fecha_carga As String = Format(_Fecha.Year, "0000") & "-" & Format(_Fecha.Month, "00") & "-" & Format(_Fecha.Day, "00")
 
-        Dim columna_ As Integer = objetoHojaActiva.Range("XFD2").End(Excel.XlDirection.xlToLeft).column
+        Dim ultima_columna As Integer = objetoHojaActiva.Range("XFD2").End(Excel.XlDirection.xlToLeft).column
         ' The supervisor column is located by the "COORDINADOR" header in row 2. If that header is
         ' absent, Find returns Nothing and reading Column throws.
-        Dim supervisor As Integer = CType(objetoHojaActiva.range(objetoHojaActiva.Cells(2, 1), objetoHojaActiva.Cells(2, columna_)), Excel.Range).Find(What:="COORDINADOR", SearchDirection:=Excel.XlSearchDirection.xlNext).Column
+        Dim columna_supervisor As Integer = CType(objetoHojaActiva.range(objetoHojaActiva.Cells(2, 1), objetoHojaActiva.Cells(2, ultima_columna)), Excel.Range).Find(What:="COORDINADOR", SearchDirection:=Excel.XlSearchDirection.xlNext).Column
 
         ' Range.Value gives a 1-based two-dimensional array, so array row i + 1 is sheet row i +
         ' 3.
         Dim arr2 As Array = rango.Value
 
         Dim nots(ultima_fila - 3) As String
-        Dim array_noty_solvirel As New ArrayList
+        Dim ots_solvirel As New ArrayList
 
         For i As Integer = 0 To ultima_fila - 3
             nots(i) = If(arr2(i + 1, 1) Is Nothing, Nothing, arr2(i + 1, 1).ToString)
@@ -60,7 +60,7 @@ Partial Public Class Exportar
             ' Only orders dated after the sheet date whose column 5 contains SOLVIREL are kept.
             ' They are stored quoted and escaped, the same form that is checked later.
             If (arr2(i + 1, 9) > _Fecha And Convert.ToString(arr2(i + 1, 5)).Contains("SOLVIREL")) Then
-                array_noty_solvirel.Add("'" & texto_sql(nots(i)) & "'")
+                ots_solvirel.Add("'" & texto_sql(nots(i)) & "'")
             End If
         Next
 
@@ -83,24 +83,24 @@ fecha,
 fecha_fin,
 certificacion
 FROM gstpr_prod_not
-WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 0, "NULL", String.Join(", ", array_noty_solvirel.ToArray)) & ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
+WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(ots_solvirel.Count = 0, "NULL", String.Join(", ", ots_solvirel.ToArray)) & ") AND id_asunto= " & id_asunto_ & " GROUP BY id_not"
         Dim da As MySqlDataAdapter = New MySqlDataAdapter(sintaxis, conec.conexion)
         tabla01.Clear()
         da.Fill(tabla01)
 
-        Dim notys As New ArrayList
+        Dim ots_guardadas As New ArrayList
 
         ' All inserts share one transaction. Any exception rolls back every order of the sheet.
         conec.mytrans = conec.conexion.BeginTransaction()
         Try
             For Each row In tabla01.Rows
-                notys.Add(row("n_ot"))
+                ots_guardadas.Add(row("n_ot"))
             Next
 
             For Each elemento_not In nots
                 If IsNothing(elemento_not) Then
                 Else
-                    Dim id_supervisor As Integer = 0, id_proceso As Integer = 0, id_subproceso As Integer = 0
+                    Dim id_supervisor As Integer = 0, id_tipo_actividad As Integer = 0, id_subasunto As Integer = 0
                     Dim contrato As String = Nothing
                     Dim nr_not As String = elemento_not.ToString
                     ' IndexOf returns the first match, so a repeated order number always reads the
@@ -108,19 +108,19 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
                     Dim i As Integer = Array.IndexOf(nots, nr_not)
                     Dim nr_nueva As String = arr2(i + 1, 1)
                     Dim fecha As String = Format(arr2(i + 1, 9).Year, "0000") & "-" & Format(arr2(i + 1, 9).Month, "00") & "-" & Format(arr2(i + 1, 9).Day, "00")
-                    Dim not_nueva As String = arr2(i + 1, 3)
-                    Dim supervisor_x_cod As String = arr2(i + 1, supervisor)
-                    Dim tag As String = not_nueva & " " & arr2(i + 1, 5)
+                    Dim tag_st As String = arr2(i + 1, 3)
+                    Dim supervisor_x_cod As String = arr2(i + 1, columna_supervisor)
+                    Dim nombre_not As String = tag_st & " " & arr2(i + 1, 5)
                     Dim tipo_act_cliente As String = arr2(i + 1, 2)
 
                     ' The next working day skips the weekend when the following day is Saturday. A
                     ' Friday sheet gives Monday as fecha_n1 and Tuesday as fecha_n2. A Saturday
                     ' sheet gives Sunday.
-                    Dim fecha_f As Date = IIf(_Fecha.AddDays(1).DayOfWeek = DayOfWeek.Saturday, _Fecha.AddDays(3), _Fecha.AddDays(1))
-                    Dim fecha_n1 As String = Format(fecha_f.Year, "0000") & "-" & Format(fecha_f.Month, "00") & "-" & Format(fecha_f.Day, "00")
+                    Dim dia_n1 As Date = IIf(_Fecha.AddDays(1).DayOfWeek = DayOfWeek.Saturday, _Fecha.AddDays(3), _Fecha.AddDays(1))
+                    Dim fecha_n1 As String = Format(dia_n1.Year, "0000") & "-" & Format(dia_n1.Month, "00") & "-" & Format(dia_n1.Day, "00")
                     ' fecha_n2 is always the day after fecha_n1, with no weekend check.
-                    Dim fn2 As Date = fecha_f.AddDays(1)
-                    Dim fecha_n2 As String = Format(fn2.Year, "0000") & "-" & Format(fn2.Month, "00") & "-" & Format(fn2.Day, "00")
+                    Dim dia_n2 As Date = dia_n1.AddDays(1)
+                    Dim fecha_n2 As String = Format(dia_n2.Year, "0000") & "-" & Format(dia_n2.Month, "00") & "-" & Format(dia_n2.Day, "00")
 
                     If Not conec.isOpen Then
                         conec.abrirConexion()
@@ -128,7 +128,7 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
 
                     ' Stored orders only get a schedule row. tabla01 holds only orders from the
                     ' filtered list.
-                    If notys.Contains(nr_not) Then
+                    If ots_guardadas.Contains(nr_not) Then
                         Dim foundRows() = tabla01.Select("n_ot='" & nr_not.Replace("'", "''") & "'")
                         Dim pos_fila As Integer = tabla01.Rows.IndexOf(foundRows(0))
                         Dim id_not_found As Integer = CInt(tabla01.Rows(pos_fila).Item("id_not"))
@@ -139,7 +139,7 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
                         sintaxis = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, empleado_crea, fecha_crea) VALUES (" & id_not_found & ", '" & fecha_carga & "', '" & fecha_n1 & "', '" & fecha_n2 & "', " & _auth_id & ", now())"
                         conec.manipuladorDatos(sintaxis)
                     Else
-                        If array_noty_solvirel.Contains("'" & texto_sql(nr_not) & "'") Then
+                        If ots_solvirel.Contains("'" & texto_sql(nr_not) & "'") Then
                             '4: obtener el id_Supervisor
                             sintaxis = "SELECT id_supervisor FROM gstpr_prod_supervisores WHERE cod_supervisor = '" & texto_sql(supervisor_x_cod) & "'"
                             dr = conec.consulta(sintaxis)
@@ -152,7 +152,7 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
                             sintaxis = "SELECT id_tipo_actividad_cliente FROM gstpr_prod_tipo_actividad_cliente WHERE tipo_actividad_cliente = '" & texto_sql(tipo_act_cliente) & "' AND id_cliente = 103"
                             dr = conec.consulta(sintaxis)
                             While (dr.Read())
-                                id_proceso = dr("id_tipo_actividad_cliente")
+                                id_tipo_actividad = dr("id_tipo_actividad_cliente")
                             End While
                             dr.Close()
                             '6: obtener el contrato
@@ -166,12 +166,12 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
                             sintaxis = "SELECT id_subasunto FROM subasuntos WHERE subasunto= 0 AND siglas_prev = '' AND siglas_post = '' AND id_asunto = " & id_asunto_
                             dr = conec.consulta(sintaxis)
                             While (dr.Read())
-                                id_subproceso = dr("id_subasunto")
+                                id_subasunto = dr("id_subasunto")
                             End While
                             dr.Close()
 
                             sintaxis = "INSERT INTO gstpr_prod_not (n_ot, orden, not_nueva, fecha, tag, id_asunto, contrato, id_supervisor, clasificacion_solvirel, id_subasunto, descripcion, tipo_actividad, id_tipo_not, fecha_creacion, id_empleado_creacion)
-        VALUES ('" & texto_sql(nr_nueva) & "', 1, '" & texto_sql(nr_nueva) & "-1', '" & fecha & "', '" & texto_sql(not_nueva) & "', " & id_asunto_ & ", '" & texto_sql(contrato) & "', " & id_supervisor & ", 15, " & id_subproceso & ", '" & texto_sql(tag) & "', " & id_proceso & ", 8, Now(), " & _auth_id & ")"
+        VALUES ('" & texto_sql(nr_nueva) & "', 1, '" & texto_sql(nr_nueva) & "-1', '" & fecha & "', '" & texto_sql(tag_st) & "', " & id_asunto_ & ", '" & texto_sql(contrato) & "', " & id_supervisor & ", 15, " & id_subasunto & ", '" & texto_sql(nombre_not) & "', " & id_tipo_actividad & ", 8, Now(), " & _auth_id & ")"
                             conec.manipuladorDatos(sintaxis)
 
                             ' This id must be read right after the order insert, because it links
@@ -184,8 +184,8 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(array_noty_solvirel.Count = 
 
                             sintaxis = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, empleado_crea, fecha_crea) VALUES (" & nuevo_not & ", '" & fecha_carga & "', '" & fecha_n1 & "', '" & fecha_n2 & "', " & _auth_id & ", now())"
                             conec.manipuladorDatos(sintaxis)
-                            While array_noty_solvirel.Contains("'" & texto_sql(nr_not) & "'")
-                                array_noty_solvirel.Remove("'" & texto_sql(nr_not) & "'")
+                            While ots_solvirel.Contains("'" & texto_sql(nr_not) & "'")
+                                ots_solvirel.Remove("'" & texto_sql(nr_not) & "'")
                             End While
                         End If
                     End If
