@@ -102,7 +102,7 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" & If(ots_solvirel.Count = 0, "NUL
                 Else
                     Dim id_supervisor As Integer = 0, id_tipo_actividad As Integer = 0, id_subasunto As Integer = 0
                     Dim contrato As String = Nothing
-                    Dim nr_not As String = elemento_not.ToString
+                    Dim nr_not As String = elemento_not
                     ' IndexOf returns the first match, so a repeated order number always reads the
                     ' first row's data.
                     Dim i As Integer = Array.IndexOf(nots, nr_not)
