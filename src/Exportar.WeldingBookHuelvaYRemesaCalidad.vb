@@ -201,8 +201,8 @@ Partial Public Class Exportar
 
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            Dim ructor As String = FolderBrowserDialog1.SelectedPath & "\WMappPlantilla Rev2Huelva_" & nombre_archivo.Replace("/", "_").Replace("""", "") & ".xlsx"
-            xlsWb.SaveAs(ructor)
+            Dim ruta_destino As String = FolderBrowserDialog1.SelectedPath & "\WMappPlantilla Rev2Huelva_" & nombre_archivo.Replace("/", "_").Replace("""", "") & ".xlsx"
+            xlsWb.SaveAs(ruta_destino)
             xlsWb.Close()
             xlsApp.Quit()
             File.Delete("c:\temporal\test1.xlsx")
@@ -298,12 +298,12 @@ ORDER BY i.cod_isometrico, t.nombre_ensayo, u.cod_union"
 
         Dim ColumnName As String = String.Empty
         ColumnName = ExcelColName(tbl3.Columns.Count)
-        Dim UddaVariable As String = tbl3.Rows(0).Item("REMESA")
+        Dim titulo_remesa As String = tbl3.Rows(0).Item("REMESA")
         Dim ColRange As String = String.Format("A7:{0}{1}", ColumnName, tbl3.Rows.Count + 6)
 
         With DirectCast(xlsWb.Sheets("Remesa"), Microsoft.Office.Interop.Excel.Worksheet)
             .Range(ColRange).Value2 = Array
-            .Range("B1").Value2 = UddaVariable
+            .Range("B1").Value2 = titulo_remesa
         End With
 
         xlsWb.SaveAs(CrearNombre)
