@@ -70,7 +70,7 @@ LEFT JOIN gstpr_prod_previsto_a_fin AS pf ON pf.id_not=n.id_not AND pf.fecha_eli
 
         Dim sql As String
         Dim where As String
-        Dim temp As String
+        Dim consulta As String
         Dim i As Integer
         If Not conex.isOpen Then conex.abrirConexion()
         For i = 1 To 3
@@ -112,7 +112,7 @@ WHERE c.fecha_eliminacion IS NULL AND c.asunto= @id_asunto)"
             End Select
 
             'excel de estado
-            temp = "SELECT
+            consulta = "SELECT
 	x.PERIODO,
 COUNT(DISTINCT x.id_not) AS Total_OT,
 SUM(x.cantidad*x.precio_unitario) AS certificado
@@ -135,7 +135,7 @@ GROUP BY n.id_not, p1.id_preciario) AS x
 GROUP BY x.PERIODO ORDER BY x._AÑO, x._MES"
 
             'rellenamos el dataSet con los datos
-            Dim mydata As New MySqlDataAdapter(temp, conex.conexion)
+            Dim mydata As New MySqlDataAdapter(consulta, conex.conexion)
             ' PERIODO is built without zero padding (e.g. "2023-4"), so rows are ordered by the
             ' numeric year and month, not by this text. The one @id_asunto value serves both the
             ' join and the WHERE clause.
@@ -144,31 +144,31 @@ GROUP BY x.PERIODO ORDER BY x._AÑO, x._MES"
             ' add this section's rows to the previous one's.
             tbl1.Clear()
             mydata.Fill(tbl1)
-            Dim xx(,) As Object = Nothing
+            Dim datos_resumen(,) As Object = Nothing
 
             ' The array gets one more row than the table has, and that last row stays Nothing, so
             ' its cells are written empty.
-            ReDim xx(tbl1.Rows.Count, tbl1.Columns.Count - 1)
+            ReDim datos_resumen(tbl1.Rows.Count, tbl1.Columns.Count - 1)
             For k As Integer = 0 To tbl1.Columns.Count - 1
                 For x As Integer = 0 To tbl1.Rows.Count - 1
-                    xx(x, k) = tbl1.Rows(x).ItemArray(k)
+                    datos_resumen(x, k) = tbl1.Rows(x).ItemArray(k)
                 Next
             Next
 
             ' Excel.Range, Excel-ben soronként adhatunk értéket az array-nek, de majd az nyilván lassabb, az alábbi pedig gyorsabb(nehezebb)
             hoja = miExcel.Sheets("Hoja1")
-            Dim Start_row As String = String.Empty
+            Dim ultima_columna_resumen As String = String.Empty
             ' The summary query returns 3 columns, so this gives "C" and the block fills A..C
             ' under the PERIODO, TOTAL OT's and IMPORTE PERIODO headers.
-            Start_row = ExcelColName(tbl1.Columns.Count)
+            ultima_columna_resumen = ExcelColName(tbl1.Columns.Count)
 
             ' Data starts at nFil + 2, under the header row written at nFil + 1.
-            Dim ran As String = String.Format("A{0}:{1}{2}", nFil + 2, Start_row, tbl1.Rows.Count + (nFil + 2))
-            hoja.Range(ran).Value2 = xx
+            Dim ran As String = String.Format("A{0}:{1}{2}", nFil + 2, ultima_columna_resumen, tbl1.Rows.Count + (nFil + 2))
+            hoja.Range(ran).Value2 = datos_resumen
 
             'excel resumen por partes
 
-            temp = "SELECT
+            consulta = "SELECT
 z.*,
 (z.`Ordinario (R-M)` + z.`Servicios (SV)` + z.`Auxilios (1O-1I)` + z.`Paradas (P-D)` + z.`Grandes Reparaciones (BB)` + z.`Siniestros (6S)` + z.`Inversiones (I)`) as Suma_parciales
 FROM
@@ -201,28 +201,28 @@ LEFT JOIN gstpr_prod_tipo_actividad_cliente as ta ON ta.id_tipo_actividad_client
 " & where & "
 GROUP BY n.id_not, p1.id_preciario) AS x
 GROUP BY x.PERIODO ORDER BY x._AÑO, x._MES) AS z"
-            Dim mydata1 As New MySqlDataAdapter(temp, conex.conexion)
+            Dim mydata1 As New MySqlDataAdapter(consulta, conex.conexion)
             mydata1.SelectCommand.Parameters.AddWithValue("@id_asunto", id_asunto_)
             tbl2.Clear()
             mydata1.Fill(tbl2)
-            Dim xx1(,) As Object = Nothing
-            ReDim xx1(tbl2.Rows.Count, tbl2.Columns.Count - 1)
+            Dim datos_por_tipo(,) As Object = Nothing
+            ReDim datos_por_tipo(tbl2.Rows.Count, tbl2.Columns.Count - 1)
             For k As Integer = 0 To tbl2.Columns.Count - 1
                 For x As Integer = 0 To tbl2.Rows.Count - 1
-                    xx1(x, k) = tbl2.Rows(x).ItemArray(k)
+                    datos_por_tipo(x, k) = tbl2.Rows(x).ItemArray(k)
                 Next
             Next
 
             ' Excel.Range, Excel-ben soronként adhatunk értéket az array-nek, de majd az nyilván lassabb, az alábbi pedig gyorsabb(nehezebb)
             hoja = miExcel.Sheets("Hoja1")
-            Dim Start_row1 As String = String.Empty
+            Dim ultima_columna_por_tipo As String = String.Empty
             ' The end column is counted from column A. The split table has 9 columns (PERIODO,
             ' seven types, Suma_parciales), so 9 + 3 + 1 = 13 gives "M", and the block fills E..M
             ' under its headers.
-            Start_row1 = ExcelColName(tbl2.Columns.Count + tbl1.Columns.Count + 1)
+            ultima_columna_por_tipo = ExcelColName(tbl2.Columns.Count + tbl1.Columns.Count + 1)
 
-            Dim ran1 As String = String.Format("E{0}:{1}{2}", nFil + 2, Start_row1, tbl2.Rows.Count + (nFil + 2))
-            hoja.Range(ran1).Value2 = xx1
+            Dim ran1 As String = String.Format("E{0}:{1}{2}", nFil + 2, ultima_columna_por_tipo, tbl2.Rows.Count + (nFil + 2))
+            hoja.Range(ran1).Value2 = datos_por_tipo
         Next
         ' One connection serves all three sections and is closed only after the last one.
         conex.cerrarConexion()
