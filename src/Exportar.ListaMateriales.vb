@@ -130,12 +130,12 @@ Partial Public Class Exportar
         Dim i As Integer = 5
         ' Starting at 0 means any rows whose id_isometrico is 0 and that come before every other
         ' id get no drawing heading.
-        Dim controlb As Integer = "0"
+        Dim id_isometrico_anterior As Integer = "0"
         'Volcamos la tabla temporal al excel pasando por los id_isometrico difrentes
         For Each filas In Isometrico.tabla03.Rows
             ' A heading is written only when id_isometrico changes, so tabla03 must be grouped by
             ' drawing; interleaved ids would repeat a heading for each switch.
-            If controlb <> filas("id_isometrico") Then
+            If id_isometrico_anterior <> filas("id_isometrico") Then
                 'id_isometrico
                 Xhojas.Cells(i, "A") = filas("cod_isometrico")
 
@@ -157,9 +157,9 @@ Partial Public Class Exportar
                 i = i + 2
                 ' Recorded after the heading so later lines of the same drawing are written under
                 ' it without a new heading.
-                controlb = filas("id_isometrico")
+                id_isometrico_anterior = filas("id_isometrico")
             End If
-            Dim Pos_tabla02 = Isometrico.tabla03.Rows.IndexOf(filas)
+            Dim posicion_fila = Isometrico.tabla03.Rows.IndexOf(filas)
 
             '---------------------------------------------------------------------
 
@@ -182,7 +182,7 @@ Partial Public Class Exportar
             'Completo
             Xhojas.Cells(i, "F") = filas("Completo")
 
-            'Cod UniÔn - union2
+            'Cod Unión - union2
             Xhojas.Cells(i, "G") = ("'" & filas("cod_union") & "-" & filas("union2"))
 
             'creamos bordes exteriores
