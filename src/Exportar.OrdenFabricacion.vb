@@ -2,15 +2,15 @@ Partial Public Class Exportar
     Sub imprimir_orden_de_fabricacion()
 
         Dim hoja As Microsoft.Office.Interop.Excel.Worksheet = Nothing
-        Dim x As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.Application
+        Dim app_excel As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.Application
 
         'incia excel y muestraen pantalla el libro de trabajo
-        x.Visible = True
+        app_excel.Visible = True
 
-        x.DisplayAlerts = False  ' para evitar mostrar los mensajes de alerta
+        app_excel.DisplayAlerts = False  ' para evitar mostrar los mensajes de alerta
 
         'se agrega el libro
-        Dim libros_trabajo As Microsoft.Office.Interop.Excel.Workbook = x.Workbooks.Add
+        Dim libros_trabajo As Microsoft.Office.Interop.Excel.Workbook = app_excel.Workbooks.Add
 
         System.Threading.Thread.Sleep(5000)
 
@@ -86,27 +86,27 @@ Partial Public Class Exportar
         Dim range As Object
         range = hoja.Cells(1, 1)
 
-        Dim ancho_de_fila, altura_de_columna As Single
-        Dim eu_Left, eu_Top As Double
+        Dim left_imagen, top_imagen As Single
+        Dim ancho_celda, alto_celda As Double
 
-        ' eu_Left is the width of column A in points. For example, if column A starts at 0 and is
-        ' 66 points wide, ancho_de_fila = 0 + 33 - 170 = -137, which is clamped to 1 below.
-        eu_Left = CDbl(range.Offset(0, 1).Left - range.Left)
-        ancho_de_fila = CSng(range.Left + (eu_Left / 2) - 170)
+        ' ancho_celda is the width of column A in points. For example, if column A starts at 0 and is
+        ' 66 points wide, left_imagen = 0 + 33 - 170 = -137, which is clamped to 1 below.
+        ancho_celda = CDbl(range.Offset(0, 1).Left - range.Left)
+        left_imagen = CSng(range.Left + (ancho_celda / 2) - 170)
 
         ' The clamp keeps the picture's position at least 1 point from the sheet edge, so the logo
         ' lands at left 251 (1 + 250) in that example.
-        If ancho_de_fila < 1 Then
-            ancho_de_fila = 1
+        If left_imagen < 1 Then
+            left_imagen = 1
         End If
 
-        ' Row 1 is 50 points high, so eu_Top is 50 and altura_de_columna = 0 + 25 - 127.5 =
+        ' Row 1 is 50 points high, so alto_celda is 50 and top_imagen = 0 + 25 - 127.5 =
         ' -102.5. That is clamped to 1, giving a picture top of 6.
-        eu_Top = CDbl(range.Offset(1, 0).Top - range.Top)
-        altura_de_columna = CSng(range.Top + (eu_Top / 2) - 127.5)
+        alto_celda = CDbl(range.Offset(1, 0).Top - range.Top)
+        top_imagen = CSng(range.Top + (alto_celda / 2) - 127.5)
 
-        If altura_de_columna < 1 Then
-            altura_de_columna = 1
+        If top_imagen < 1 Then
+            top_imagen = 1
         End If
 
         ' AddPicture takes a file path, so the logo resource is written to Documents first. A file
@@ -115,7 +115,7 @@ Partial Public Class Exportar
 
         ' The arguments msoFalse (not linked) and msoTrue (saved with the document) embed the
         ' image in the workbook. That is why the file can be deleted right after.
-        hoja.Shapes.AddPicture(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\logo-solvirel.png", Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, ancho_de_fila + 250, altura_de_columna + 5, 70, 35)
+        hoja.Shapes.AddPicture(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\logo-solvirel.png", Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, left_imagen + 250, top_imagen + 5, 70, 35)
 
 
         IO.File.Delete(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\logo-solvirel.png")
