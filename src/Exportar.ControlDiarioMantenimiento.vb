@@ -133,8 +133,8 @@ Partial Public Class Exportar
 
         ' Both percentages go in as text, exactly as the caller formatted them, and are not parsed
         ' as numbers like the other cells.
-        objHoja.Range("I21").Value = porc_dia.ToString
-        objHoja.Range("J21").Value = porc_total.ToString
+        objHoja.Range("I21").Value = porc_dia
+        objHoja.Range("J21").Value = porc_total
         objHoja.Range("I22").Value = Decimal.Parse(D_C_dia)
         objHoja.Range("J22").Value = Decimal.Parse(D_C_acum)
         ' The folder must exist before SaveAs, which does not create missing folders.
