@@ -79,17 +79,17 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
 
         Threading.Thread.Sleep(7000)
 
-        Dim countColLetter = String.Empty
+        Dim ultima_columna = String.Empty
         ' With the query's six columns this asks for column 8, H. The block then spans D:H,
         ' one column for each value in data.
-        countColLetter = ExcelColName(tbl11.Columns.Count + 2)
-        Dim countColLetterBody = String.Format("B15:{0}{1}", "B", tbl11.Rows.Count + 14)
+        ultima_columna = ExcelColName(tbl11.Columns.Count + 2)
+        Dim rango_texto = String.Format("B15:{0}{1}", "B", tbl11.Rows.Count + 14)
         ' The range starts at row 15, so its last row is the row count plus 14. For example, 3
         ' rows fill D15:H17.
-        Dim countColLetterData = String.Format("D15:{0}{1}", countColLetter, tbl11.Rows.Count + 14)
+        Dim rango_datos = String.Format("D15:{0}{1}", ultima_columna, tbl11.Rows.Count + 14)
         mySheet = DirectCast(myBook.Sheets("TNP"), Excel.Worksheet)
-        CType(mySheet, Excel._Worksheet).Range(countColLetterBody).Value2 = data_body
-        CType(mySheet, Excel._Worksheet).Range(countColLetterData).Value2 = data
+        CType(mySheet, Excel._Worksheet).Range(rango_texto).Value2 = data_body
+        CType(mySheet, Excel._Worksheet).Range(rango_datos).Value2 = data
 
 
         CType(mySheet, Excel._Worksheet).Range("C5").Value = n_tnp
@@ -107,20 +107,20 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
         CType(mySheet, Excel._Worksheet).Range("H14").Value = "Importe"
 
 
-        CType(mySheet, Excel._Worksheet).Range(countColLetterBody).Font.Size = 9
+        CType(mySheet, Excel._Worksheet).Range(rango_texto).Font.Size = 9
         ' Always formats rows 15 to 23, no matter how many work lines were written.
         For i As Integer = 15 To 15 + 8
-            Dim RangeCountry As String = String.Format("B{0}{1}{2}{3}", i, ":", "C", i)
-            Dim CountryColumn As Excel.Range = CType(mySheet, Excel._Worksheet).Range(RangeCountry)
-            CountryColumn.HorizontalAlignment = Excel.XlHAlign.xlHAlignCenterAcrossSelection
-            CountryColumn.EntireRow.AutoFit()
+            Dim rango_fila As String = String.Format("B{0}{1}{2}{3}", i, ":", "C", i)
+            Dim celdas_fila As Excel.Range = CType(mySheet, Excel._Worksheet).Range(rango_fila)
+            celdas_fila.HorizontalAlignment = Excel.XlHAlign.xlHAlignCenterAcrossSelection
+            celdas_fila.EntireRow.AutoFit()
         Next
 
         ' Hours are summed over every valuation line. Importe only counts when Clasif is one
         ' of the three listed classifications, and each total is fed by exactly one of them.
         Dim totalHoras As Double = 0
         Dim totalMaterial As Double = 0
-        Dim totalHorasM As Double = 0
+        Dim totalMediosElevacion As Double = 0
         Dim totalPNU As Double = 0
 
         query = "SELECT IF(lv.texto is null, p.descripcion, lv.texto) AS texto, p.linea, p.precio_unitario AS P_U, lv.cantidad, (p.precio_unitario * lv.cantidad) as Importe, 
@@ -141,7 +141,7 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
             If row("Clasif") = "Materiales" Then
                 totalMaterial += Double.Parse(row("Importe"))
             ElseIf row("Clasif") = "Medios Elevación" Then
-                totalHorasM += Double.Parse(row("Importe"))
+                totalMediosElevacion += Double.Parse(row("Importe"))
             ElseIf row("Clasif") = "Precios Unitarios" Then
                 totalPNU += Double.Parse(row("Importe"))
             End If
@@ -149,7 +149,7 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
 
         CType(mySheet, Excel._Worksheet).Range("C27").Value = totalHoras
         CType(mySheet, Excel._Worksheet).Range("H27").Value = totalMaterial
-        CType(mySheet, Excel._Worksheet).Range("H28").Value = totalHorasM
+        CType(mySheet, Excel._Worksheet).Range("H28").Value = totalMediosElevacion
         CType(mySheet, Excel._Worksheet).Range("H29").Value = totalPNU
 
         myBook.SaveAs(ruta_guardar)
