@@ -95,7 +95,7 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
         CType(mySheet, Excel._Worksheet).Range("C5").Value = n_tnp
         ' The leading apostrophe makes Excel store the date as text, so it is not
         ' reinterpreted as a date serial or reformatted.
-        CType(mySheet, Excel._Worksheet).Range("C6").Value = "'" & fecha.ToString
+        CType(mySheet, Excel._Worksheet).Range("C6").Value = "'" & fecha
         CType(mySheet, Excel._Worksheet).Range("H5").Value = contrato
         CType(mySheet, Excel._Worksheet).Range("H7").Value = n_ot
         CType(mySheet, Excel._Worksheet).Range("B11").Value = descripcion
