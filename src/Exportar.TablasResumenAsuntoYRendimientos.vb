@@ -40,15 +40,15 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Resumen_Asunto.table04.Columns.Count)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Resumen_Asunto.table04.Columns.Count)
         ' Data start at row 2, leaving row 1 for the headers. With 3 table rows the range ends at
         ' row 5, so it spans rows 2 to 5: four rows, matching the array's four.
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Resumen_Asunto.table04.Rows.Count + 2)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Resumen_Asunto.table04.Rows.Count + 2)
         ' A single Value2 assignment writes the whole block in one COM call. Array cells that fall
         ' outside the range are ignored.
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
@@ -89,11 +89,11 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Resumen_Asunto.table09.Columns.Count)
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Resumen_Asunto.table09.Rows.Count + 2)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Resumen_Asunto.table09.Columns.Count)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Resumen_Asunto.table09.Rows.Count + 2)
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
@@ -188,11 +188,11 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Resumen_Asunto.todosInfProduccion.Columns.Count)
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Resumen_Asunto.todosInfProduccion.Rows.Count + 2)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Resumen_Asunto.todosInfProduccion.Columns.Count)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Resumen_Asunto.todosInfProduccion.Rows.Count + 2)
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
@@ -232,11 +232,11 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Resumen_Asunto.table_desglose_ot.Columns.Count)
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Resumen_Asunto.table_desglose_ot.Rows.Count + 2)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Resumen_Asunto.table_desglose_ot.Columns.Count)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Resumen_Asunto.table_desglose_ot.Rows.Count + 2)
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
@@ -277,11 +277,11 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Rendimientos.tb_resultado.Columns.Count)
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Rendimientos.tb_resultado.Rows.Count + 2)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Rendimientos.tb_resultado.Columns.Count)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Rendimientos.tb_resultado.Rows.Count + 2)
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
@@ -322,11 +322,11 @@ Partial Public Class Exportar
             Next
         Next
 
-        Dim sFilasColumnas As String = String.Empty
-        sFilasColumnas = ExcelColName(Resumen_Asunto.EjecutadoCertificadolineasContrato.Columns.Count)
-        Dim h As String = String.Format("A2:{0}{1}", sFilasColumnas, Resumen_Asunto.EjecutadoCertificadolineasContrato.Rows.Count + 2)
+        Dim ultima_columna As String = String.Empty
+        ultima_columna = ExcelColName(Resumen_Asunto.EjecutadoCertificadolineasContrato.Columns.Count)
+        Dim rango As String = String.Format("A2:{0}{1}", ultima_columna, Resumen_Asunto.EjecutadoCertificadolineasContrato.Rows.Count + 2)
         CType(libro.Sheets("Hoja1"),
-          Excel._Worksheet).Range(h, Type.Missing).Value2 = arr
+          Excel._Worksheet).Range(rango, Type.Missing).Value2 = arr
 
         Dim iColumns As Integer = 1
 
