@@ -54,7 +54,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Resumen_Asunto.table04.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
@@ -99,7 +99,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Resumen_Asunto.table09.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
@@ -198,7 +198,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Resumen_Asunto.todosInfProduccion.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
@@ -242,7 +242,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Resumen_Asunto.table_desglose_ot.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
@@ -287,7 +287,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Rendimientos.tb_resultado.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
@@ -332,7 +332,7 @@ Partial Public Class Exportar
 
 
         For Each column As Data.DataColumn In Resumen_Asunto.EjecutadoCertificadolineasContrato.Columns
-            hoja.Cells(1, iColumns).Value2 = column.ColumnName.ToString()
+            hoja.Cells(1, iColumns).Value2 = column.ColumnName
             iColumns += 1
         Next
 
