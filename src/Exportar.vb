@@ -75,14 +75,14 @@ Partial Public Class Exportar
         End If
 
         If c.isOpen = False Then c.abrirConexion()
-        Dim Nota_linea_remesa As String = ""
+        Dim columnas_rxdtt_rr As String = ""
 
         Dim Sql_tabla3 As String
 
         If Normal_Reducido = 0 Then
-            Nota_linea_remesa = ""
+            columnas_rxdtt_rr = ""
         Else
-            Nota_linea_remesa = "GROUP_CONCAT(DISTINCT IF( dr.id_tipo_ensayo = 15 AND cr.id_revision_realizacion=2, IFNULL('X',''), '') SEPARATOR '') AS REQ_RXDTT_RR,
+            columnas_rxdtt_rr = "GROUP_CONCAT(DISTINCT IF( dr.id_tipo_ensayo = 15 AND cr.id_revision_realizacion=2, IFNULL('X',''), '') SEPARATOR '') AS REQ_RXDTT_RR,
 GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=2, IFNULL(re.fecha_ensayo,''), '') SEPARATOR '') AS FECHA_RXDTT_RR,
 GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=2, IFNULL(inf.informe,''), '') SEPARATOR '') AS INFORME_RXDTT_RR,
 FORMAT(SUM(IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=2, IF ( cr.Resultado = 1, cr.placas, 0 ),'')),'N','es-ES') AS PLACAS_A_RXDTT_RR,
@@ -175,7 +175,7 @@ GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF
 FORMAT(SUM(IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF ( cr.Resultado = 1, cr.placas, 0 ), '')),'N','es-ES') AS PLACAS_A_RXDTT_R,
 FORMAT(SUM(IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF ( cr.Resultado = 0, cr.placas, 0 ), '')),'N','es-ES') AS PLACAS_R_RXDTT_R,
 FORMAT(SUM(IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF ( cr.Resultado = 2, cr.placas, 0 ), '')),'N','es-ES') AS PLACAS_RF_RXDTT_R,
-GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF ( cr.Resultado <> 1, cr.Sector, ''), '') SEPARATOR '') AS SECTOR_RXDTT_R, " & Nota_linea_remesa & "
+GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 15 AND cr.id_revision_realizacion=1, IF ( cr.Resultado <> 1, cr.Sector, ''), '') SEPARATOR '') AS SECTOR_RXDTT_R, " & columnas_rxdtt_rr & "
 GROUP_CONCAT(DISTINCT IF( dr.id_tipo_ensayo = 6, IFNULL('X',''), '') SEPARATOR '') AS REQ_DUREZAS,
 GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 6, IFNULL(re.fecha_ensayo,''), '') SEPARATOR '') AS FECHA_DUREZAS,
 GROUP_CONCAT(DISTINCT IF( cr.id_ensayo = 6, IFNULL(inf.informe,''), '') SEPARATOR '') AS INFORME_DUREZAS,
