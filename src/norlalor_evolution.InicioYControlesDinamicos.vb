@@ -12,7 +12,7 @@ Partial Public Class norlalor_evolution
         Me.WindowState = FormWindowState.Maximized
         Me.SetStyle(ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor Or ControlStyles.AllPaintingInWmPaint, True)
         Dim bd As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
-        menu = bd.GetMenus()
+        menus = bd.GetMenus()
         AddHandler TCmenus.MouseClick, AddressOf evento_click_tabcontrol_menu
         AddHandler TCInicio.MouseClick, AddressOf evento_click_tabcontrol_menu
         AddHandler TCInicio.MouseDown, AddressOf cerrar_tabpage

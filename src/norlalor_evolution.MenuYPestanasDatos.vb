@@ -14,7 +14,7 @@ Partial Public Class norlalor_evolution
     Private Sub cargar_menu()
         TCmenus.TabPages.Clear()
 
-        For Each row_tp In menu.Rows
+        For Each row_tp In menus.Rows
             Dim tp As New TabPage
             tp.Name = row_tp("cod_menu")
             tp.Text = row_tp("cod_menu")

@@ -50,7 +50,7 @@ Partial Public Class norlalor_evolution
     ''' These tables are empty, with no columns, until loaded.
     ''' </summary>
     Private asuntos_permiso As New DataTable
-    Private menu As New DataTable
+    Private menus As New DataTable
     Private submenu As New DataTable
     Private caracteristicas As New DataTable
     ''' <summary>
