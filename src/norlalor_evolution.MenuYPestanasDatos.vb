@@ -161,8 +161,8 @@ Partial Public Class norlalor_evolution
         r.Width = 18
         r.Height = 18
 
-        Dim cerrar_asunto As Image = My.Resources.x_cerrar
-        e.Graphics.DrawImage(cerrar_asunto, r)
+        Dim icono_cerrar As Image = My.Resources.x_cerrar
+        e.Graphics.DrawImage(icono_cerrar, r)
     End Sub
 
     ''' <summary>
