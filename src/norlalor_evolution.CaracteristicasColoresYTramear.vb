@@ -51,7 +51,7 @@ Partial Public Class norlalor_evolution
 
         Next
     End Sub
-    Private Function datatable_caracteristicas(tabla As String, campo_id As String, campo_nombre As String, asunto As Integer, id_asunto As Integer, isometr As Integer, id_isometrico As Integer) As DataTable
+    Private Function datatable_caracteristicas(tabla As String, campo_id As String, campo_nombre As String, filtro_asunto As Integer, id_asunto As Integer, filtro_isometrico As Integer, id_isometrico As Integer) As DataTable
         Dim tabla_dat As New DataTable
 
 
@@ -67,7 +67,7 @@ Partial Public Class norlalor_evolution
         End If
 
 
-        If isometr = 0 Then
+        If filtro_isometrico = 0 Then
             sql3 = ""
             campo_nombre = "x." + campo_nombre
         Else
@@ -80,7 +80,7 @@ Partial Public Class norlalor_evolution
 
         End If
 
-        If asunto = 0 Then
+        If filtro_asunto = 0 Then
             sql = ""
             ' The name is prefixed only if it has no "x" yet, so "nombre" becomes "x.nombre" while
             ' an already built expression is left as it is.
