@@ -32,22 +32,22 @@ Partial Public Class norlalor_evolution
 
             End If
         Next
-        For Each bt As ComboBox In ObtenerControles(Of ComboBox)(sc.Panel1)
-            bt.SelectedIndex = -1
+        For Each cb As ComboBox In ObtenerControles(Of ComboBox)(sc.Panel1)
+            cb.SelectedIndex = -1
 
 
         Next
-        For Each bt As TextBox In ObtenerControles(Of TextBox)(sc.Panel1)
-            bt.Text = ""
+        For Each tb As TextBox In ObtenerControles(Of TextBox)(sc.Panel1)
+            tb.Text = ""
 
         Next
-        For Each bt As DateTimePicker In ObtenerControles(Of DateTimePicker)(sc.Panel1)
-            bt.Value = Now
+        For Each dtp As DateTimePicker In ObtenerControles(Of DateTimePicker)(sc.Panel1)
+            dtp.Value = Now
 
 
         Next
-        For Each bt As CheckBox In ObtenerControles(Of CheckBox)(sc.Panel1)
-            bt.Checked = False
+        For Each chk As CheckBox In ObtenerControles(Of CheckBox)(sc.Panel1)
+            chk.Checked = False
 
         Next
     End Sub
@@ -258,8 +258,8 @@ Partial Public Class norlalor_evolution
         Dim cod_cara_tramo As Integer = 9
         Dim cn As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
 
-        Dim mat = ComboBox1.Text
-        Dim id_mat As Integer = ComboBox1.SelectedValue
+        Dim nombre_asunto = ComboBox1.Text
+        Dim id_asunto_elegido As Integer = ComboBox1.SelectedValue
         cn.Gettag_texto(cod_cara_tramo)
 
         Dim sc_padre As New SplitContainer
@@ -326,7 +326,7 @@ Partial Public Class norlalor_evolution
 
         'datatable de caracteristicas del tramo
         caracteristicas = cn.GetCaracteristicas(id_tramo, "1,2,3,4,5,6")
-        Dim i3 As Integer = 0
+        Dim fila As Integer = 0
         For Each dr In caracteristicas.Rows
 
             Dim bt As New Button
@@ -336,18 +336,18 @@ Partial Public Class norlalor_evolution
             AddHandler bt.MouseClick, AddressOf seleccionar_boton
             ' Characteristics fill rows from 0. Row 5 holds AÑADIR and CERRAR, so a sixth
             ' characteristic reaches the same row.
-            tlp.Controls.Add(bt, 0, i3)
+            tlp.Controls.Add(bt, 0, fila)
 
 
 
-            Dim ctrsl As New Object
-            ctrsl = crear_cuadro_herramienta(dr("id_cuadro_herramienta"), "cb" & dr("cod_caracteristica"), dr("cod_caracteristica"), dr("id_cuadro_herramienta"), IIf("1,5,6".Contains(dr("id_tipo_caracteristica")), 1, 0))
+            Dim cuadro As New Object
+            cuadro = crear_cuadro_herramienta(dr("id_cuadro_herramienta"), "cb" & dr("cod_caracteristica"), dr("cod_caracteristica"), dr("id_cuadro_herramienta"), IIf("1,5,6".Contains(dr("id_tipo_caracteristica")), 1, 0))
 
-            If TypeOf ctrsl Is ComboBox Then
+            If TypeOf cuadro Is ComboBox Then
                 Dim dt As New DataTable
 
                 If Not IsDBNull(dr("tabla_caracteristica")) Then
-                    Dim cb1 As ComboBox = ctrsl
+                    Dim cb1 As ComboBox = cuadro
 
 
                     If dr("filtro_isometrico") = 1 Then
@@ -365,12 +365,12 @@ Partial Public Class norlalor_evolution
                     cargar_combobox(cb1, dt)
                     ' The "empl" tag marks the employee list for code that reads combo tags.
                     If dr("tabla_caracteristica") = "empleados" Then cb1.Tag = "empl"
-                    ctrsl = cb1
+                    cuadro = cb1
                 End If
 
 
-            ElseIf TypeOf ctrsl Is CheckBox Then
-                Dim ck As CheckBox = ctrsl
+            ElseIf TypeOf cuadro Is CheckBox Then
+                Dim ck As CheckBox = cuadro
                 AddHandler ck.Click, AddressOf checkedchange_caracteristicas
                 ' For checkbox characteristics the label button is disabled, so the checkbox is
                 ' the only way to set it.
@@ -378,8 +378,8 @@ Partial Public Class norlalor_evolution
 
             End If
 
-            tlp.Controls.Add(ctrsl, 1, i3)
-            i3 += 1
+            tlp.Controls.Add(cuadro, 1, fila)
+            fila += 1
         Next
         ' This runs after the combos are bound, so their default first selection is cleared. It
         ' finds this panel because sc's name ends in "editar".
@@ -415,19 +415,19 @@ Partial Public Class norlalor_evolution
 
         For Each col As DataColumn In dt2.Columns
 
-            Dim groupDataGridViewAutoFilterColumn6 As New DataGridViewAutoFilter.DataGridViewAutoFilterTextBoxColumn()
+            Dim columna_filtro As New DataGridViewAutoFilter.DataGridViewAutoFilterTextBoxColumn()
 
-            groupDataGridViewAutoFilterColumn6.DataPropertyName = col.ColumnName
-            groupDataGridViewAutoFilterColumn6.Name = col.ColumnName
-            groupDataGridViewAutoFilterColumn6.HeaderText = col.ColumnName
+            columna_filtro.DataPropertyName = col.ColumnName
+            columna_filtro.Name = col.ColumnName
+            columna_filtro.HeaderText = col.ColumnName
 
             ' Only the id, code and isometric columns stay visible. The test is a substring match
             ' against the list text.
             If Not "id_tramo, cod_tramo, cod_isometrico".Contains(col.ColumnName) Then
-                groupDataGridViewAutoFilterColumn6.Visible = False
+                columna_filtro.Visible = False
             End If
 
-            dgv.Columns.AddRange(New DataGridViewColumn() {groupDataGridViewAutoFilterColumn6})
+            dgv.Columns.AddRange(New DataGridViewColumn() {columna_filtro})
 
         Next
         ' The handler is attached before DataSource is set, so the first binding is already
