@@ -10,16 +10,16 @@ Partial Public Class norlalor_evolution
     ''' rebuilds the parameter grid and the records table in the selected tab's SplitContainer.
     ''' </summary>
     Public Sub crear_panel_submenu_con_tabpage(ByVal sender As Button, e As EventArgs)
-        Dim d_asunto As Integer = sender.Tag
+        Dim id_elemento_general As Integer = sender.Tag
         Dim consultas As New Consultas_OrdenFabricacion(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
         Dim consultasWeldingBook As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
-        Dim db_name As String
+        Dim clave_pestaña As String
         Dim code As Integer
         Dim tag As String
         Dim nombre_pestaña, tag_pestaña As String
-        Dim clases = consultasWeldingBook.consulta_datatable("SELECT * FROM gstpr_wm_elementos_generales WHERE id_elemento_general = " & d_asunto)
-        Dim caracteristicas = consultasWeldingBook.GetCaracteristicas(d_asunto, "1,2,3,4,5,6")
-        Dim botones = consultasWeldingBook.consulta_datatable("SELECT * FROM gstpr_wm_button WHERE id_elemento_general = " & d_asunto)
+        Dim clases = consultasWeldingBook.consulta_datatable("SELECT * FROM gstpr_wm_elementos_generales WHERE id_elemento_general = " & id_elemento_general)
+        Dim caracteristicas = consultasWeldingBook.GetCaracteristicas(id_elemento_general, "1,2,3,4,5,6")
+        Dim botones = consultasWeldingBook.consulta_datatable("SELECT * FROM gstpr_wm_button WHERE id_elemento_general = " & id_elemento_general)
 
         Dim max_fila_botones As Integer = 0
 
@@ -42,15 +42,15 @@ Partial Public Class norlalor_evolution
             End If
         Next
 
-        code = d_asunto
+        code = id_elemento_general
         nombre_pestaña = BT_asunto.Text
         Dim id_tema As Integer = BT_asunto.Tag
         tag = consultasWeldingBook.Gettag_texto(code)
         tag_pestaña = nombre_pestaña & " " & tag
-        db_name = id_tema & " " & code
+        clave_pestaña = id_tema & " " & code
         Dim existe_tag As Integer = existe_pestaña(tag_pestaña)
         Dim sc1 As New SplitContainer
-        Dim dtg_name_name, dtg_class_name As Integer
+        Dim formato_dtg_metodo, formato_dtg_clase As Integer
         If existe_tag = 0 Then
             Dim datatable As New DataTable
             ' Each row overwrites the previous result, so only the last row of clases decides the
@@ -59,12 +59,12 @@ Partial Public Class norlalor_evolution
                 ' Calls the method named in addhandler_metodo with the topic id and runs the SQL
                 ' text it returns.
                 datatable = consultasWeldingBook.consulta_datatable(CallByName(consultasWeldingBook, row_metodos("addhandler_metodo"), CallType.Method, BT_asunto.Tag))
-                dtg_name_name = row_metodos("formato_dtg_metodo")
-                dtg_class_name = row_metodos("formato_dtg_clase")
+                formato_dtg_metodo = row_metodos("formato_dtg_metodo")
+                formato_dtg_clase = row_metodos("formato_dtg_clase")
             Next
 
-            sc1 = añadir_pestaña_tabcontrol(tag_pestaña, db_name, code)
-            llenar_datagridview(datatable, sc1, db_name, dtg_name_name)
+            sc1 = añadir_pestaña_tabcontrol(tag_pestaña, clave_pestaña, code)
+            llenar_datagridview(datatable, sc1, clave_pestaña, formato_dtg_metodo)
 
         Else
             For Each pestaña As TabPage In TCInicio.TabPages
@@ -155,7 +155,7 @@ Partial Public Class norlalor_evolution
         tlp_pestaña.Dock = DockStyle.Fill
         sc2.Panel1.Controls.Add(tlp_pestaña)
 
-        Dim f_2 As Integer = 0
+        Dim fila_actual As Integer = 0
         Dim filter_caracteristicas As String = "''"
         Dim filter_grua As String = "''"
         Dim name_cuadro As String
@@ -166,20 +166,20 @@ Partial Public Class norlalor_evolution
             ' argument.
             button = crear_cuadro_herramienta(5, "bt" & row("cod_caracteristica"), row("cod_caracteristica"), 0, IIf("1,5,6".Contains(row("id_tipo_caracteristica")), 1, 0))
             AddHandler button.MouseClick, AddressOf seleccionar_boton
-            tlp_pestaña.Controls.Add(button, 0, f_2)
+            tlp_pestaña.Controls.Add(button, 0, fila_actual)
 
-            Dim combobox2 = New Object
+            Dim cuadro = New Object
             ' A null addhandler is passed as "0", and only combos whose Tag is not "0" get the
             ' dynamic handler.
-            combobox2 = crear_cuadro_herramienta(row("id_cuadro_herramienta"), "cb" & row("cod_caracteristica"), row("cod_caracteristica"), IIf(IsDBNull(row("addhandler")), "0", row("addhandler")), IIf("1,5,6".Contains(row("id_tipo_caracteristica")), 1, 0))
+            cuadro = crear_cuadro_herramienta(row("id_cuadro_herramienta"), "cb" & row("cod_caracteristica"), row("cod_caracteristica"), IIf(IsDBNull(row("addhandler")), "0", row("addhandler")), IIf("1,5,6".Contains(row("id_tipo_caracteristica")), 1, 0))
 
-            If TypeOf combobox2 Is ComboBox Then
+            If TypeOf cuadro Is ComboBox Then
 
                 Dim datatable = New DataTable
 
                 ' Without a source table, the combo is added with no items.
                 If Not IsDBNull(row("tabla_caracteristica")) Then
-                    Dim combobox As ComboBox = combobox2
+                    Dim combobox As ComboBox = cuadro
                     ' Uses the container name up to the first space.
                     datatable = datatable_caracteristicas(row("tabla_caracteristica"), row("campoid"), row("campo_nombre"), row("filtro_asunto"), sc1.Name.Split(" "c)(0), row("filtro_isometrico"), -1)
                     cargar_combobox(combobox, datatable)
@@ -187,17 +187,17 @@ Partial Public Class norlalor_evolution
                     If combobox.Tag <> "0" Then
                         AddHandler combobox.SelectedIndexChanged, AddressOf asignar_evento_dinamico_combobox
                     End If
-                    combobox2 = combobox
+                    cuadro = combobox
                 End If
 
-            ElseIf TypeOf combobox2 Is DateTimePicker Then
-                Dim DateTime_picker As DateTimePicker = combobox2
+            ElseIf TypeOf cuadro Is DateTimePicker Then
+                Dim DateTime_picker As DateTimePicker = cuadro
                 AddHandler DateTime_picker.ValueChanged, AddressOf cargar_empleados_por_fecha
-                combobox2 = DateTime_picker
+                cuadro = DateTime_picker
             End If
-            tlp_pestaña.Controls.Add(combobox2, 1, f_2)
+            tlp_pestaña.Controls.Add(cuadro, 1, fila_actual)
 
-            f_2 += 1
+            fila_actual += 1
         Next
 
 
@@ -205,7 +205,7 @@ Partial Public Class norlalor_evolution
 
         For Each row_button In botones.Rows
             Dim button As New Button
-            button = crear_cuadro_herramienta(5, row_button("name_button"), row_button("cod_button"), d_asunto, 1)
+            button = crear_cuadro_herramienta(5, row_button("name_button"), row_button("cod_button"), id_elemento_general, 1)
             button.Tag = row_button("addhandler")
 
             button.Font = New Font("arial", 9, FontStyle.Bold)
@@ -213,7 +213,7 @@ Partial Public Class norlalor_evolution
 
             ' Buttons go below the characteristic rows. For example, with 4 characteristics, fila
             ' 1 lands in grid row 5.
-            tlp_pestaña.Controls.Add(button, row_button("columna"), f_2 + row_button("fila"))
+            tlp_pestaña.Controls.Add(button, row_button("columna"), fila_actual + row_button("fila"))
         Next
 
         Dim datatable_dtg_clases As New DataTable
@@ -235,7 +235,7 @@ Partial Public Class norlalor_evolution
 
         dataGridView1.Tag = sc2.Tag
 
-        formato_dtg(dtg_class_name, dataGridView1)
+        formato_dtg(formato_dtg_clase, dataGridView1)
 
         ' Columns are built by hand so each header gets the auto-filter dropdown.
         For Each column As DataColumn In datatable_dtg_clases.Columns
