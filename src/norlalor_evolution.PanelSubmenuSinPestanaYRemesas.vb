@@ -248,16 +248,16 @@ Partial Public Class norlalor_evolution
 
         Dim cons As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
 
-        Dim fila_tag As Integer = BT_asunto.Tag
+        Dim id_asunto_elegido As Integer = BT_asunto.Tag
 
-        Dim text_soldadura As String
+        Dim nombre_remesa As String
         Dim id_pintura As Integer
         Dim current_cb As ComboBox
 
         For Each nombre_cb As ComboBox In ObtenerControles(Of ComboBox)(sender.Parent)
             If nombre_cb.Name.Contains("Nombre") Then
                 current_cb = nombre_cb
-                text_soldadura = current_cb.Text
+                nombre_remesa = current_cb.Text
                 If current_cb.Text = "0" Or current_cb.Text = "" Then
                     MsgBox("Seleccione Nombre. Proceso cancelado")
                     Exit Sub
@@ -267,10 +267,10 @@ Partial Public Class norlalor_evolution
             End If
         Next
 
-        If Not existe_remesa_pintura(text_soldadura, fila_tag) Then
-            Dim text_sql As String = text_soldadura.Replace("\", "\\").Replace("'", "''")
-            id_pintura = cons_wb.ejecutar_insert("INSERT INTO gstpr_wm_pintura (cod_pintura, id_asunto, f_crear, e_crear) VALUES ('" + text_sql + "', " + fila_tag.ToString + ", Now(), " + _auth_id + ");", "gstpr_wm_pintura")
-            cargar_combobox(current_cb, cons.consulta_datatable("SELECT id_pintura as codigo, cod_pintura as nombre FROM gstpr_wm_pintura WHERE f_eliminar IS NULL AND id_asunto = " & fila_tag))
+        If Not existe_remesa_pintura(nombre_remesa, id_asunto_elegido) Then
+            Dim text_sql As String = nombre_remesa.Replace("\", "\\").Replace("'", "''")
+            id_pintura = cons_wb.ejecutar_insert("INSERT INTO gstpr_wm_pintura (cod_pintura, id_asunto, f_crear, e_crear) VALUES ('" + text_sql + "', " + id_asunto_elegido.ToString + ", Now(), " + _auth_id + ");", "gstpr_wm_pintura")
+            cargar_combobox(current_cb, cons.consulta_datatable("SELECT id_pintura as codigo, cod_pintura as nombre FROM gstpr_wm_pintura WHERE f_eliminar IS NULL AND id_asunto = " & id_asunto_elegido))
             current_cb.SelectedValue = id_pintura
         End If
 
@@ -280,10 +280,10 @@ Partial Public Class norlalor_evolution
         For Each fila_caracteristica As Object In data.Rows
             Dim id_caracteristica As Integer = fila_caracteristica("id_caracteristica")
             Dim existe_caracteristica As String = caracteristicas_activadas(fila_caracteristica("cod_caracteristica"), "crear_panel")
-            Dim id_pedido_tipo_caracteristica As Integer = fila_caracteristica("id_tipo_caracteristica")
+            Dim id_tipo_caracteristica As Integer = fila_caracteristica("id_tipo_caracteristica")
 
             If existe_caracteristica <> "" And existe_caracteristica <> "_" Then
-                cons_wb.wm_anadir_caracteristicas(11, id_pintura, id_caracteristica, existe_caracteristica.Split("_")(0), existe_caracteristica.Split("_")(1), id_pedido_tipo_caracteristica)
+                cons_wb.wm_anadir_caracteristicas(11, id_pintura, id_caracteristica, existe_caracteristica.Split("_")(0), existe_caracteristica.Split("_")(1), id_tipo_caracteristica)
             End If
         Next
         data = Nothing
@@ -295,16 +295,16 @@ Partial Public Class norlalor_evolution
 
         Dim cons As New ConsultasNorlalorWeldingBook(id_asunto_, _auth_id, id_cliente_, id_ObraGenerica)
 
-        Dim fila_tag As Integer = BT_asunto.Tag
+        Dim id_asunto_elegido As Integer = BT_asunto.Tag
 
-        Dim text_soldadura As String
+        Dim nombre_remesa As String
         Dim id_tratamiento_termico As Integer
         Dim current_cb As ComboBox
 
         For Each nombre_cb As ComboBox In ObtenerControles(Of ComboBox)(sender.Parent)
             If nombre_cb.Name.Contains("Nombre") Then
                 current_cb = nombre_cb
-                text_soldadura = current_cb.Text
+                nombre_remesa = current_cb.Text
                 If current_cb.Text = "0" Or current_cb.Text = "" Then
                     MsgBox("Seleccione Nombre. Proceso cancelado")
                     Exit Sub
@@ -314,10 +314,10 @@ Partial Public Class norlalor_evolution
             End If
         Next
 
-        If Not existe_remesa_tratamiento_termico(text_soldadura, fila_tag) Then
-            Dim text_sql As String = text_soldadura.Replace("\", "\\").Replace("'", "''")
-            id_tratamiento_termico = cons_wb.ejecutar_insert("INSERT INTO gstpr_wm_tratamiento_termico (cod_tratamiento_termico, id_asunto, f_crear, e_crear) VALUES ('" + text_sql + "', " + fila_tag.ToString + ", Now(), " + _auth_id + ");", "gstpr_wm_tratamiento_termico")
-            cargar_combobox(current_cb, cons.consulta_datatable("SELECT id_tratamiento_termico as codigo, cod_tratamiento_termico as nombre FROM gstpr_wm_tratamiento_termico WHERE f_eliminar IS NULL AND id_asunto = " & fila_tag))
+        If Not existe_remesa_tratamiento_termico(nombre_remesa, id_asunto_elegido) Then
+            Dim text_sql As String = nombre_remesa.Replace("\", "\\").Replace("'", "''")
+            id_tratamiento_termico = cons_wb.ejecutar_insert("INSERT INTO gstpr_wm_tratamiento_termico (cod_tratamiento_termico, id_asunto, f_crear, e_crear) VALUES ('" + text_sql + "', " + id_asunto_elegido.ToString + ", Now(), " + _auth_id + ");", "gstpr_wm_tratamiento_termico")
+            cargar_combobox(current_cb, cons.consulta_datatable("SELECT id_tratamiento_termico as codigo, cod_tratamiento_termico as nombre FROM gstpr_wm_tratamiento_termico WHERE f_eliminar IS NULL AND id_asunto = " & id_asunto_elegido))
             current_cb.SelectedValue = id_tratamiento_termico
         End If
 
@@ -327,10 +327,10 @@ Partial Public Class norlalor_evolution
         For Each fila_caracteristica As Object In data.Rows
             Dim id_caracteristica As Integer = fila_caracteristica("id_caracteristica")
             Dim existe_caracteristica As String = caracteristicas_activadas(fila_caracteristica("cod_caracteristica"), "crear_panel")
-            Dim id_pedido_tipo_caracteristica As Integer = fila_caracteristica("id_tipo_caracteristica")
+            Dim id_tipo_caracteristica As Integer = fila_caracteristica("id_tipo_caracteristica")
 
             If existe_caracteristica <> "" And existe_caracteristica <> "_" Then
-                cons_wb.wm_anadir_caracteristicas(12, id_tratamiento_termico, id_caracteristica, existe_caracteristica.Split("_")(0), existe_caracteristica.Split("_")(1), id_pedido_tipo_caracteristica)
+                cons_wb.wm_anadir_caracteristicas(12, id_tratamiento_termico, id_caracteristica, existe_caracteristica.Split("_")(0), existe_caracteristica.Split("_")(1), id_tipo_caracteristica)
             End If
         Next
         data = Nothing
