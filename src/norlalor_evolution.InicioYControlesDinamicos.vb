@@ -87,10 +87,10 @@ Partial Public Class norlalor_evolution
         CallByName(Me, funcionAEjecutar, CallType.Get, sender, e)
     End Sub
 
-    Private Sub cargar_asuntos_permiso(sender As ComboBox)
+    Private Sub cargar_asuntos_permiso(combo As ComboBox)
         Dim conex As New Conexion
         If conex.isOpen = False Then : conex.abrirConexion() : End If
-        Dim querry As String
+        Dim consulta As String
         Dim resultados As MySqlDataReader = Nothing
         Dim nivel As Integer = 0
         '**********Buscamos el nivel Delegación de empleado
@@ -106,11 +106,11 @@ Partial Public Class norlalor_evolution
         End If
         resultados.Close()
         '*********
-        If nivel = 0 Then : querry = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos WHERE id_asunto IN (SELECT asunto FROM gstpr_permisos_asunto WHERE usuario = @usuario)"
-        ElseIf nivel = 1 Then : querry = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos WHERE id_delegacion_libro_asuntos IN (SELECT id_delegacion FROM relacion_empleado_delegacion WHERE cod_empleado = @usuario)"
-        ElseIf nivel = 2 Then : querry = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos"
+        If nivel = 0 Then : consulta = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos WHERE id_asunto IN (SELECT asunto FROM gstpr_permisos_asunto WHERE usuario = @usuario)"
+        ElseIf nivel = 1 Then : consulta = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos WHERE id_delegacion_libro_asuntos IN (SELECT id_delegacion FROM relacion_empleado_delegacion WHERE cod_empleado = @usuario)"
+        ElseIf nivel = 2 Then : consulta = "SELECT asunto AS nombre, id_asunto AS codigo FROM asuntos"
         End If
-        Dim adapter As New MySqlDataAdapter(querry, conex.conexion)
+        Dim adapter As New MySqlDataAdapter(consulta, conex.conexion)
         adapter.SelectCommand.Parameters.AddWithValue("@usuario", _auth_id)
         ' The table is cleared before filling, so reloading does not duplicate rows.
         asuntos_permiso.Clear()
@@ -121,10 +121,10 @@ Partial Public Class norlalor_evolution
         End Try
         ' Binding happens after the connection is closed because the adapter has already copied
         ' the rows into the table.
-        sender.DisplayMember = "nombre"
-        sender.ValueMember = "codigo"
-        sender.DataSource = asuntos_permiso
-        sender.SelectedIndex = -1
+        combo.DisplayMember = "nombre"
+        combo.ValueMember = "codigo"
+        combo.DataSource = asuntos_permiso
+        combo.SelectedIndex = -1
     End Sub
 
     Private Function crear_cuadro_herramienta(ByVal id_cuadro_herramienta As Integer, ByVal nombre As String, ByVal texto As String, ByVal tag As String, ByVal activo As Integer)
