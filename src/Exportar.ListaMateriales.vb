@@ -55,7 +55,7 @@ Partial Public Class Exportar
         'creamos bordes exteriores
         With Xhojas.Range(Xhojas.Cells(1, "a"), Xhojas.Cells(1, "g")).Borders
             .LineStyle = XlLineStyle.xlContinuous
-            .Weight = 2
+            .Weight = XlBorderWeight.xlThin
         End With
         'establecemos el color de fondo al rango de celdas.
         Xhojas.Range(Xhojas.Cells(1, "a"), Xhojas.Cells(1, "g")).Interior.Color = System.Drawing.Color.AliceBlue
@@ -113,7 +113,7 @@ Partial Public Class Exportar
         'creamos bordes exteriores
         With Xhojas.Range(Xhojas.Cells(3, "a"), Xhojas.Cells(3, "g")).Borders
             .LineStyle = XlLineStyle.xlContinuous
-            .Weight = 2
+            .Weight = XlBorderWeight.xlThin
         End With
         'rellenamos la cabecera
         Xhojas.Cells(3, "A") = "Nº LISTADO"
@@ -150,7 +150,7 @@ Partial Public Class Exportar
                 'creamos bordes exteriores
                 With Xhojas.Range(Xhojas.Cells(i, "a"), Xhojas.Cells(i, "g")).Borders
                     .LineStyle = XlLineStyle.xlContinuous
-                    .Weight = 2
+                    .Weight = XlBorderWeight.xlThin
                 End With
                 Xhojas.Rows(i + 1).RowHeight = 8
                 'aumenta dos para pasar a la siguiente linea
@@ -188,7 +188,7 @@ Partial Public Class Exportar
             'creamos bordes exteriores
             With Xhojas.Range(Xhojas.Cells(i, "a"), Xhojas.Cells(i, "g")).Borders
                 .LineStyle = XlLineStyle.xlContinuous
-                .Weight = 2
+                .Weight = XlBorderWeight.xlThin
             End With
 
             Xhojas.Rows(i + 1).RowHeight = 8

@@ -53,7 +53,7 @@ Partial Public Class Exportar
         'linea(s) superior
         With hoja.Range(hoja.Cells(1, "a"), hoja.Cells(1, "h"))
             .Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
-            .Borders.Weight = 2
+            .Borders.Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             .Interior.Color = System.Drawing.Color.AliceBlue
         End With
 
@@ -134,7 +134,7 @@ Partial Public Class Exportar
 
         With hoja.Range(hoja.Cells(3, "a"), hoja.Cells(3, "h"))
             .Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlDouble
-            .Borders.Weight = 2
+            .Borders.Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             .Font.Size = 9
             .Font.Bold = True
         End With
@@ -176,7 +176,7 @@ Partial Public Class Exportar
                 'linea(s) arriba en el encabezado de 5 columnas
                 With hoja.Range(hoja.Cells(fila1, "a"), hoja.Cells(fila1, "e"))
                     .Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlDouble
-                    .Borders.Weight = 2
+                    .Borders.Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
                 End With
 
                 'encabezado de 5 columnas en cada spool
@@ -213,7 +213,7 @@ Partial Public Class Exportar
             hoja.Cells(fila1, "H") = drv.Item("schedule1")
             With hoja.Range(hoja.Cells(fila1, "a"), hoja.Cells(fila1, "h"))
                 .Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlDashDot ' La 1a de 3 lineas
-                .Borders.Weight = 2
+                .Borders.Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             End With
             hoja.Rows(fila1 + 1).RowHeight = 7
 
@@ -227,7 +227,7 @@ Partial Public Class Exportar
             hoja.Cells(fila1 + 2, "H") = drv.Item("schedule2")
             With hoja.Range(hoja.Cells(fila1 + 2, "a"), hoja.Cells(fila1 + 2, "h"))
                 .Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlDashDot ' 2a de 3 lineas
-                .Borders.Weight = 2
+                .Borders.Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
             End With
 
             ' Column A is merged over the three rows so the joint code spans both lines. Only the
