@@ -176,19 +176,19 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
 
         ' For an empty grid, Excel stays open with a blank workbook.
         If (Subcontratas_Mantenimiento.DataGridView1.Columns.Count = 0) Or (Subcontratas_Mantenimiento.DataGridView1.Rows.Count = 0) Then Return
-        Dim dt As New DataSet
-        dt.Tables.Add()
+        Dim ds As New DataSet
+        ds.Tables.Add()
 
         ' Only visible columns are copied, and each is named by its header text. Two headers
         ' with the same text would make Columns.Add throw.
         For i As Integer = 0 To Subcontratas_Mantenimiento.DataGridView1.ColumnCount - 1
             If Subcontratas_Mantenimiento.DataGridView1.Columns(i).Visible Then
-                dt.Tables(0).Columns.Add(Subcontratas_Mantenimiento.DataGridView1.Columns(i).HeaderText)
+                ds.Tables(0).Columns.Add(Subcontratas_Mantenimiento.DataGridView1.Columns(i).HeaderText)
             End If
         Next
 
         For iRowCount As Integer = 0 To Subcontratas_Mantenimiento.DataGridView1.RowCount - 1
-            Dim dRow As DataRow = dt.Tables(0).NewRow()
+            Dim dRow As DataRow = ds.Tables(0).NewRow()
             ' Counts visible columns only, so the DataRow index stays in step with the columns
             ' created above.
             Dim iColumnCount As Integer = 0
@@ -198,10 +198,10 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
                     iColumnCount += 1
                 End If
             Next
-            dt.Tables(0).Rows.Add(dRow)
+            ds.Tables(0).Rows.Add(dRow)
         Next
 
-        Dim dTable As DataTable = dt.Tables(0)
+        Dim dTable As DataTable = ds.Tables(0)
         Dim iColCount1 As Integer = 0
         Dim iRowCount1 As Integer = 0
         For Each col As DataColumn In dTable.Columns
@@ -227,8 +227,8 @@ SELECT e.texto, DATE_FORMAT(e.fecha,'%d-%m-%Y') as fecha, p.linea, ROUND(p.preci
 
         ' Covers the data block only, without headers. For example, 4 columns and 10 rows give
         ' A2:D11.
-        Dim Cell As Excel.Range = DirectCast(oSheet.Range("A2", (ExcelColName(dTable.Columns.Count) & (dTable.Rows.Count + 1))), Excel.Range)
-        For Each element In Cell
+        Dim celdas As Excel.Range = DirectCast(oSheet.Range("A2", (ExcelColName(dTable.Columns.Count) & (dTable.Rows.Count + 1))), Excel.Range)
+        For Each element In celdas
             ' Text values are trimmed. Numbers held as text are turned into real numbers by
             ' the arithmetic, so Excel stores them as numeric.
             If Not IsNumeric(element.Value) Then

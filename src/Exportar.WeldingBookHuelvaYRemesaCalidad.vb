@@ -162,9 +162,9 @@ Partial Public Class Exportar
 	LEFT JOIN gstpr_iso_codigo_repeticion AS crp ON crp.id_cod_repeticion = u.id_cod_repeticion 
 	WHERE u.fecha_eliminar IS NULL AND " & Filtro_Iso_Circuito_linea_Spool & " GROUP BY u.id_union ORDER BY CAST(orden1 as INT)ASC, c.id_circuito, i.cod_isometrico"
 
-        Dim dt As New MySqlDataAdapter(SQLCONSULTA, conn.conexion)
+        Dim da As New MySqlDataAdapter(SQLCONSULTA, conn.conexion)
         tbl.Clear()
-        dt.Fill(tbl)
+        da.Fill(tbl)
 
         ReDim Array(tbl.Rows.Count, tbl.Columns.Count - 1)
 
@@ -281,9 +281,9 @@ LEFT JOIN gstpr_iso_codigo_repeticion AS crp ON crp.id_cod_repeticion = u.id_cod
 WHERE dr.fecha_eliminacion IS NULL AND r.id_remesa = " & id_remesa & " 
 ORDER BY i.cod_isometrico, t.nombre_ensayo, u.cod_union"
 
-        Dim dt As New MySqlDataAdapter(SQLCONSULTA, conn.conexion)
+        Dim da As New MySqlDataAdapter(SQLCONSULTA, conn.conexion)
         tbl3.Clear()
-        dt.Fill(tbl3)
+        da.Fill(tbl3)
 
         conn.cerrarConexion()
 
