@@ -686,8 +686,8 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
         Dim dv As New BindingSource
         Dim filtro As String
 
-        For u = 0 To tb.ToString.Split(" ").Count - 1
-            Dim cadena_dividida As String = tb.ToString.Split(" ")(u).Replace("'", "''")
+        For u = 0 To tb.Split(" ").Count - 1
+            Dim cadena_dividida As String = tb.Split(" ")(u).Replace("'", "''")
             If u = 0 Then
                 filtro = "nombre like '%" & cadena_dividida & "%'"
             Else
@@ -698,8 +698,7 @@ FROM gstpr_prod_tipo_not WHERE id_cliente= " & id_cliente & " OR id_cliente IS N
         dv.DataSource = dt
         dv.Filter = filtro
 
-        Dim result As DataTable = dv.DataSource
-        Return result
+        Return dv.DataSource
 
     End Function
 #End Region '------------------ Consultas SELECT -------------------
@@ -1441,7 +1440,7 @@ WHERE fecha_eliminacion IS NULL AND id_asunto= " & asunto
     ''' EnableSsl, which upgrades the connection with STARTTLS. Delivery failures surface as
     ''' exceptions from Send, and nothing here catches them.
     ''' </summary>
-    Public Sub EnvioMail(ByVal destinatarios_correo As String, ByVal ast As String, ByVal cm As String)
+    Public Sub EnvioMail(ByVal destinatarios_correo As String, ByVal asunto_correo As String, ByVal cuerpo_correo As String)
 
         Dim mail As New System.Net.Mail.MailMessage
         Dim SmtpServer As New System.Net.Mail.SmtpClient
@@ -1468,8 +1467,8 @@ WHERE fecha_eliminacion IS NULL AND id_asunto= " & asunto
         Next
 
         mail.SubjectEncoding = System.Text.Encoding.UTF8
-        mail.Subject = ast
-        mail.Body = cm
+        mail.Subject = asunto_correo
+        mail.Body = cuerpo_correo
         mail.BodyEncoding = System.Text.Encoding.UTF8
         mail.IsBodyHtml = True
         mail.Priority = System.Net.Mail.MailPriority.Normal

@@ -213,10 +213,10 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
         Dim filtro_total As String = ""
         Dim filtro_campo As String = ""
         Dim columna As String = ""
-        Dim w As Integer = tb.Text.ToString().Split(" ").Count
+        Dim num_palabras As Integer = tb.Text.Split(" ").Count
 
-        For i = 0 To w - 1
-            Dim the_word As String = tb.Text.ToString.Split(" ")(i)
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = tb.Text.Split(" ")(i)
 
             If i = 0 Then
                 Dim count_columnas As Integer = 0
@@ -224,9 +224,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -238,9 +238,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -259,10 +259,10 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
         Dim filtro_total As String = ""
         Dim filtro_campo As String = ""
         Dim columna As String = ""
-        Dim w As Integer = bt.ToString().Split(" ").Count
+        Dim num_palabras As Integer = bt.Split(" ").Count
 
-        For i = 0 To w - 1
-            Dim the_word As String = bt.ToString().Split(" ")(i)
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = bt.Split(" ")(i)
 
             If i = 0 Then
                 Dim count_columnas As Integer = 0
@@ -270,9 +270,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -284,9 +284,9 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
                     columna = cl.ColumnName
                     If cl.DataType Is Type.GetType("System.String") Then
                         If count_columnas = 0 Then
-                            filtro_campo = columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = columna & " like " & "'%" & palabra & "%'"
                         Else
-                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & the_word & "%'"
+                            filtro_campo = filtro_campo + " or " + columna & " like " & "'%" & palabra & "%'"
                         End If
                         count_columnas = (count_columnas + 1)
                     End If
@@ -303,20 +303,20 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
 
     Public Function GetFiltroDatagrid_uncampo(ByVal and_or As String, ByVal dt As DataTable, ByVal tb As String, ByVal campo1 As String) As DataTable
         Dim filtro_total As String
-        Dim w As Integer = tb.ToString().Split(" ").Count
-        For i = 0 To w - 1
-            Dim the_word As String = tb.ToString().Split(" ")(i)
+        Dim num_palabras As Integer = tb.Split(" ").Count
+        For i = 0 To num_palabras - 1
+            Dim palabra As String = tb.Split(" ")(i)
             If i = 0 Then
                 If tb = "#" Then
                     filtro_total = ""
                 Else
-                    filtro_total = "Convert(" + campo1 + ",'System.String') like " & "'%" & the_word & "%'"
+                    filtro_total = "Convert(" + campo1 + ",'System.String') like " & "'%" & palabra & "%'"
                 End If
             Else
                 If tb = "#" Then
                     filtro_total = ""
                 Else
-                    filtro_total = filtro_total + " " + and_or + " " + "Convert(" + campo1 + ",'System.String') like " + "'%" & the_word & "%'"
+                    filtro_total = filtro_total + " " + and_or + " " + "Convert(" + campo1 + ",'System.String') like " + "'%" & palabra & "%'"
                 End If
             End If
         Next
@@ -636,24 +636,24 @@ WHERE l.id_lista = " & id_lista_material & " GROUP BY l.id_elementos_lista"
     End Function
 
     Public Function Get_Listbox(ByVal txt As TextBox, ByVal tb As DataTable) As Integer
-        Dim myLb As New ListBox
-        myLb.Name = "lb_" + tb.Namespace + "_" + txt.Location.X.ToString + "_" + txt.Location.Y.ToString
-        myLb.Location = New Point(txt.Location.X, txt.Location.Y + (txt.Height / 2))
-        myLb.Width = txt.Width
-        myLb.Visible = True
-        myLb.BringToFront()
-        AddHandler myLb.SelectedIndexChanged, AddressOf ListBox1_SelectedIndexChanged
+        Dim lista As New ListBox
+        lista.Name = "lb_" + tb.Namespace + "_" + txt.Location.X.ToString + "_" + txt.Location.Y.ToString
+        lista.Location = New Point(txt.Location.X, txt.Location.Y + (txt.Height / 2))
+        lista.Width = txt.Width
+        lista.Visible = True
+        lista.BringToFront()
+        AddHandler lista.SelectedIndexChanged, AddressOf lista_SelectedIndexChanged
 
 
         For Each c As DataRow In tb.Rows
-            myLb.Items.Add(New LBItem(CStr(c("nombre")), CStr(c("codigo"))))
+            lista.Items.Add(New LBItem(CStr(c("nombre")), CStr(c("codigo"))))
         Next
-        txt.Parent.Controls.Add(myLb)
+        txt.Parent.Controls.Add(lista)
         Return 1
 
     End Function
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As ListBox, ByVal e As System.EventArgs)
+    Private Sub lista_SelectedIndexChanged(ByVal sender As ListBox, ByVal e As System.EventArgs)
         Dim txt As TextBox
         Dim li As LBItem = sender.SelectedItem
         For Each c As Control In sender.Parent.Controls
