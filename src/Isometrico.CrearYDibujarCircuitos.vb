@@ -319,7 +319,7 @@ WHERE u.id_circuito= " & id_circuito & " ORDER BY i.id_isometrico, u.id_union"
 
         Dim consulta As String = "SELECT d.id_union, d.id_tipo_ensayo, t.orden, e.liberado AS liberado FROM gstpr_calidad_datos_remesa AS d
         LEFT JOIN gstpr_calidad_tipos_ensayos AS t ON t.id_ensayo=d.id_tipo_ensayo
-        LEFT JOIN gstpr_calidad_resultados_ensayos AS e ON e.id_ensayo = d.id_tipo_ensayo
+        LEFT JOIN gstpr_calidad_resultados_ensayos AS e ON e.id_ensayo = d.id_tipo_ensayo AND e.id_union = d.id_union
         WHERE d.id_union = " & union_id & " GROUP BY d.id_union, d.id_tipo_ensayo"
 
 

@@ -1033,6 +1033,25 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T5c_el_resultado_liberado_de_otra_union_no_libera_la_union()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim pendiente = NuevaUnion(iso, "1")
+        Dim liberada = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union IN (@p1, @p2)", circ, pendiente, liberada)
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
+        NuevaLinea(remesa, iso, pendiente, 1)
+        NuevaLinea(remesa, iso, liberada, 1)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_union, Resultado, liberado) VALUES (1, @p0, 1, 1)", liberada)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        Assert.Equal(Color.Red, CasillaDe(f.Panel2, "circckbox_" & pendiente & "_union_" & iso & "_").BackColor)
+        Assert.Equal(Color.Cyan, CasillaDe(f.Panel2, "circckbox_" & liberada & "_union_" & iso & "_").BackColor)
+    End Sub
+
+    <Fact>
     Public Sub J1_4_subir_pdfs_de_un_informe_por_SFTP()
         Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto) VALUES (@p0, @p1), (@p2, @p1)", "INF0" & marca, asunto, "INF" & marca)
         Dim informe = CInt(Valor("SELECT MAX(id_informe) FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
