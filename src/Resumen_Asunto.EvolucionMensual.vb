@@ -90,6 +90,9 @@ Partial Public Class Resumen_Asunto
         Dim periodo_sl_2 As String
         Dim join_sqles As String
         Dim filtro_where As String
+        ' Each z row's share of its order: 1, except with team leaders, where one order can give
+        ' several z rows.
+        Dim proporcion As String = "1"
         If agrupacion.Text = "Subasuntos" Then
             periodo_gb2 = ", y.subasunto"
             periodo_sl2 = ", s.nombre_subasunto AS subasunto"
@@ -118,7 +121,10 @@ Partial Public Class Resumen_Asunto
 
         ElseIf agrupacion.Text = "Jefes Equipo" Then
             ' An order whose production rows fall under two team leaders gives one z row per
-            ' leader. Each of those rows gets the order's full line amount joined in y.
+            ' leader. Each row takes that leader's share of the order's hours (an equal share when
+            ' the order has none), and the order count and line amount are scaled by it, so the
+            ' leaders' rows add up to the order once.
+            proporcion = "IFNULL(SUM(p." & Horas_fields & ") / (SELECT SUM(p." & Horas_fields & ") FROM gstpr_prod_produccion AS p WHERE p.id_not = n.id_not AND p.fecha_elimina IS NULL" & TH_where & "), 1 / COUNT(*) OVER (PARTITION BY n.id_not))"
             periodo_gb2 = ", y.jefe_equipo"
             periodo_sl2 = ", e.nombre_completo AS jefe_equipo"
             periodo_gb_2 = ", e.cod_empleado"
@@ -168,7 +174,7 @@ Partial Public Class Resumen_Asunto
         ' with 500 and 30 h with 600 give 1100 / 40 = 27.5 per hour, not (50 + 20) / 2 = 35.
         sentencia06 = "SELECT
 " & periodo_sl & " AS PERIODO" & periodo_gb2 & ",
-SUM(y.Not_finaliz) as Not_finaliz,
+SUM(y.Not_finaliz * y.proporcion) as Not_finaliz,
 SUM(y.Total_horas) as Total_horas,
 SUM(y.Importe_Cert) as Importe_Cert,
 SUM(y.Importe_Cert)/SUM(y.Total_horas) as Precio_hora,
@@ -177,13 +183,14 @@ SUM(y.horas_improduct)/SUM(y.Total_horas) as porcentaje_improduct
 FROM(
 SELECT
 z.*,
-SUM(c1.cantidad*pc.precio_unitario) as Importe_Cert,
+SUM(c1.cantidad*pc.precio_unitario*z.proporcion) as Importe_Cert,
 SUM(c1.cantidad*pc.precio_unitario)/SUM(z.total_horas) as Precio_hora
 FROM(
 SELECT
 " & fecha_year & periodo_sl2 & ",
 n.id_not,
 COUNT(DISTINCT n.id_not) as Not_finaliz,
+" & proporcion & " as proporcion,
 SUM(p." & Horas_fields & ") as Total_horas,
 SUM(IF(p.id_codigo_improductivo>0, p." & Horas_fields & ", 0)) as horas_improduct,
 SUM(IF(p.id_codigo_improductivo>0, p." & Horas_fields & ", 0))/SUM(p." & Horas_fields & ") as porcentaje_improduct

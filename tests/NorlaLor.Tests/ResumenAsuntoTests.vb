@@ -359,6 +359,20 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T9_4_por_jefes_de_equipo_una_OT_de_dos_jefes_cuenta_una_vez()
+        ' OT1 gets 6 h under a second team leader; its 100 € executed are split, not doubled.
+        Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, id_jefeequipo, administracion, Nocturno, festiva) VALUES (913004, '2026-11-12', @p1, @p0, 913001, 913001, 1, 6, 6, 'S', 913001, 0, 0, 0)", A, OT1)
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        r.RadioButton51.Checked = True
+        r.Button18.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(2D, "N"), r.TextBox59.Text)
+        Assert.Equal(Format(100D, "N") & " €", r.TextBox58.Text)
+    End Sub
+
+    <Fact>
     Public Sub T10_cumplimiento_de_carga_de_trabajo()
         Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, unidad) VALUES (@p0, '2026-11-01', '2026-11-10', '2026-11-20', 'T01'), (@p1, '2026-11-01', '2026-11-10', '2026-11-20', 'T02')", OT1, OT2)
         Try
