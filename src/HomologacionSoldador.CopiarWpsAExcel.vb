@@ -44,6 +44,9 @@ Partial Public Class HomologacionSoldador
 
         Dim xlApp As Object, xlWb As Object, xlWs As Object
         xlApp = CreateObject("Excel.Application")
+        ' Excel is quit in Finally, so a cancelled dialog or a sheet that fails to parse does not
+        ' leave it running.
+        Try
         xlWb = xlApp.Workbooks.Add
         Dim destino As String
 
@@ -311,8 +314,12 @@ Partial Public Class HomologacionSoldador
             ' Documents. The chosen file is left as it was on disk.
             xlWs.SaveAs(destinof)  'libro con la informacion que se va a modificar que esta en la carpeta destino
             xlWb.Close()
-            xlApp.Quit()
         End If
+        Finally
+        ' No save prompt: after an error the opened workbook is left with unsaved changes.
+        xlApp.DisplayAlerts = False
+        xlApp.Quit()
+        End Try
 
     End Sub
 
