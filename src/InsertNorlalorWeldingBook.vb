@@ -28,16 +28,22 @@ Public Class InsertNorlalorWeldingBook
                 Try
                     myConexion.mytrans = myConexion.conexion.BeginTransaction
                     Dim sql As String = "INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_system, id_unidad, id_modulo, id_linea, id_hoja, id_empleado_crear, fecha_creacion, id_asunto, 
-id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES ('" & cod_isometrico & "', " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
+id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES (@cod_isometrico, " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
 " & IIf(id_unidad = -1, "Null", id_unidad) & ", " & IIf(id_modulo = -1, "Null", id_modulo) & ", " & IIf(id_linea = -1, "Null", id_linea) & ", " & IIf(id_hoja = -1, "Null", id_hoja) & ", 
 " & _auth_id & ", Now(), " & asunto & ", " & _obra_generica & ", " & IIf(id_categoria = -1, "Null", id_categoria) & ", " & IIf(id_servicio = -1, "Null", id_servicio) & ", 
-" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", '" & plano & "', " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", 
+" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", @plano, @observaciones, 
 " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_isometrico", cod_isometrico)
+                    cmd.Parameters.AddWithValue("@plano", plano)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     Dim id_isometrico_ultimo As Integer = myConexion.ultimo_id("gstpr_iso_isometricos")
 
-                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), '" & observ_revision & "')"
-                    myConexion.manipuladorDatos(sql)
+                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), @observ_revision)"
+                    cmd = New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@observ_revision", observ_revision)
+                    cmd.ExecuteNonQuery()
                     myConexion.mytrans.Commit()
                     myConexion.cerrarConexion()
                     resultado = "El isometrico " & cod_isometrico & " ha sido creado"
@@ -55,16 +61,22 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
                     myConexion.manipuladorDatos(sql)
 
                     sql = "INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_system, id_unidad, id_modulo, id_linea, id_hoja, id_empleado_crear, fecha_creacion, id_asunto, 
-id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES ('" & cod_isometrico & "', " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
+id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES (@cod_isometrico, " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
 " & IIf(id_unidad = -1, "Null", id_unidad) & ", " & IIf(id_modulo = -1, "Null", id_modulo) & ", " & IIf(id_linea = -1, "Null", id_linea) & ", " & IIf(id_hoja = -1, "Null", id_hoja) & ", 
 " & _auth_id & ", Now(), " & asunto & ", " & _obra_generica & ", " & IIf(id_categoria = -1, "Null", id_categoria) & ", " & IIf(id_servicio = -1, "Null", id_servicio) & ", 
-" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", '" & plano & "', " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", 
+" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", @plano, @observaciones, 
 " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_isometrico", cod_isometrico)
+                    cmd.Parameters.AddWithValue("@plano", plano)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     Dim id_isometrico_ultimo As Integer = myConexion.ultimo_id("gstpr_iso_isometricos")
 
-                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), '" & observ_revision & "')"
-                    myConexion.manipuladorDatos(sql)
+                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), @observ_revision)"
+                    cmd = New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@observ_revision", observ_revision)
+                    cmd.ExecuteNonQuery()
 
                     myConexion.mytrans.Commit()
                     myConexion.cerrarConexion()
@@ -112,17 +124,23 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
                     myConexion.manipuladorDatos(sql)
 
                     sql = "INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_system, id_unidad, id_modulo, id_linea, id_hoja, id_empleado_crear, fecha_creacion, id_asunto, 
-id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES ('" & cod_isometrico & "', " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
+id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) VALUES (@cod_isometrico, " & id_diametro & ", " & IIf(id_system = -1, "Null", id_system) & ", 
 " & IIf(id_unidad = -1, "Null", id_unidad) & ", " & IIf(id_modulo = -1, "Null", id_modulo) & ", " & IIf(id_linea = -1, "Null", id_linea) & ", " & IIf(id_hoja = -1, "Null", id_hoja) & ", 
 " & _auth_id & ", Now(), " & asunto & ", " & _obra_generica & ", " & IIf(id_categoria = -1, "Null", id_categoria) & ", " & IIf(id_servicio = -1, "Null", id_servicio) & ", 
-" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", '" & plano & "', " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", 
+" & IIf(id_especificacion = -1, "Null", id_especificacion) & ", " & IIf(id_material = -1, "Null", id_material) & ", @plano, @observaciones, 
 " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_isometrico", cod_isometrico)
+                    cmd.Parameters.AddWithValue("@plano", plano)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
 
                     Dim id_isometrico_ultimo As Integer = myConexion.ultimo_id("gstpr_iso_isometricos")
 
-                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), '" & observ_revision & "')"
-                    myConexion.manipuladorDatos(sql)
+                    sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_ultimo & ", " & revision & ", Now(), @observ_revision)"
+                    cmd = New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@observ_revision", observ_revision)
+                    cmd.ExecuteNonQuery()
 
                     myConexion.mytrans.Commit()
                     myConexion.cerrarConexion()

@@ -132,6 +132,18 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB8b_anadir_un_isometrico_con_comilla_en_el_codigo_y_el_plano()
+        Dim f = Abrir()
+        f.TextBox5.Text = "ISO-O'NEIL"
+        f.TextBox8.Text = "0"
+        f.TextBox9.Text = "PL-O'NEIL"
+        f.Button15.PerformClick()
+        Esperar()
+        Assert.Equal({"El isometrico ISO-O'NEIL ha sido creado"}, Mensajes.ToArray())
+        Assert.Equal("PL-O'NEIL", Valor("SELECT plano FROM gstpr_iso_isometricos WHERE cod_isometrico = @p0 AND id_asunto = @p1", "ISO-O'NEIL", idAsunto))
+    End Sub
+
+    <Fact>
     Public Sub WB4_vista_circuito_y_nuevo_circuito_del_asunto()
         Dim f = Abrir()
         f.Button17.PerformClick()
