@@ -169,14 +169,18 @@ id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, pla
             Case 1 'Crea la union
                 Try
                     Dim sql As String = "INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, Observaciones, id_tipo_union, id_zona_trabajo, id_schedule, id_rating, id_material, id_circuito, spool, 
-Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, empleado_anular, fecha_anular, id_union_critica, id_tipo_conexion) VALUES ('" & cod_union & "', 
-" & id_isometrico & ", " & IIf(id_diametro = -1, "Null", id_diametro) & ", " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(id_tipo_union = -1, "Null", id_tipo_union) & ", 
+Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, empleado_anular, fecha_anular, id_union_critica, id_tipo_conexion) VALUES (@cod_union, 
+" & id_isometrico & ", " & IIf(id_diametro = -1, "Null", id_diametro) & ", @observaciones, " & IIf(id_tipo_union = -1, "Null", id_tipo_union) & ", 
 " & IIf(id_zona_trabajo = -1, "Null", id_zona_trabajo) & ", " & IIf(id_schedule = -1, "Null", id_schedule) & ", " & IIf(id_rating = -1, "Null", id_rating) & ", " & IIf(id_material = -1, "Null", id_material) & ", 
 " & IIf(id_circuito = -1, "Null", id_circuito) & ", " & IIf(spool = -1, "Null", spool) & ", " & IIf(pieza1 = -1, "Null", pieza1) & ", " & IIf(pieza2 = -1, "Null", pieza2) & ", 
-" & IIf(Tie_in = "", "Null", "'" & Tie_in & "'") & ", " & IIf(pulgadas_equiv = -1, "Null", pulgadas_equiv).ToString.Replace(",", ".") & ", " & IIf(revision_modificar = -1, "Null", revision_modificar) & ", 
+@Tie_in, " & IIf(pulgadas_equiv = -1, "Null", pulgadas_equiv).ToString.Replace(",", ".") & ", " & IIf(revision_modificar = -1, "Null", revision_modificar) & ", 
 " & _auth_id & ", Now(), " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ", " & IIf(union_critica = -1, "Null", union_critica) & ", 
 " & IIf(tipo_conexion = -1, "Null", tipo_conexion) & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_union", cod_union)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.Parameters.AddWithValue("@Tie_in", IIf(Tie_in = "", DBNull.Value, Tie_in))
+                    cmd.ExecuteNonQuery()
                     Dim id_union_ultima As Integer = myConexion.ultimo_id("gstpr_iso_union")
 
                     myConexion.cerrarConexion()
@@ -196,14 +200,18 @@ Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_cr
 id_empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_union = " & id_union
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, Observaciones, id_tipo_union, id_zona_trabajo, id_schedule, id_rating, id_material, id_circuito, 
-spool, Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, id_cod_repeticion, id_union_critica, id_tipo_conexion) SELECT '" & cod_union & "', 
-id_isometrico, " & IIf(id_diametro = -1, "id_diametro", id_diametro) & ", " & IIf(IsNothing(observaciones), "Observaciones", "'" & observaciones & "'") & ", " & IIf(id_tipo_union = -1, "id_tipo_union", id_tipo_union) & ", 
+spool, Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, id_cod_repeticion, id_union_critica, id_tipo_conexion) SELECT @cod_union, 
+id_isometrico, " & IIf(id_diametro = -1, "id_diametro", id_diametro) & ", " & IIf(IsNothing(observaciones), "Observaciones", "@observaciones") & ", " & IIf(id_tipo_union = -1, "id_tipo_union", id_tipo_union) & ", 
 " & IIf(id_zona_trabajo = -1, "id_zona_trabajo", id_zona_trabajo) & ", " & IIf(id_schedule = -1, "id_schedule", id_schedule) & ", " & IIf(id_rating = -1, "id_rating", id_rating) & ", 
 " & IIf(id_material = -1, "id_material", id_material) & ", " & IIf(id_circuito = -1, "id_circuito", id_circuito) & ", " & IIf(spool = -1, "spool", spool) & ", " & IIf(pieza1 = -1, "Pieza1", pieza1) & ", " & IIf(pieza2 = -1, "Pieza2", pieza2) & ", 
-" & IIf(IsNothing(Tie_in), "Tie_in", Tie_in) & ", " & pulgadas_equiv.ToString.Replace(",", ".") & ", " & IIf(revision_modificar = -1, "Null", revision_modificar) & ", " & _auth_id & ", Now(), id_cod_repeticion, 
+" & IIf(IsNothing(Tie_in), "Tie_in", "@Tie_in") & ", " & pulgadas_equiv.ToString.Replace(",", ".") & ", " & IIf(revision_modificar = -1, "Null", revision_modificar) & ", " & _auth_id & ", Now(), id_cod_repeticion, 
 " & IIf(union_critica = -1, "id_union_critica", union_critica) & ", " & IIf(tipo_conexion = -1, "id_tipo_conexion", tipo_conexion) & " FROM gstpr_iso_union WHERE id_union = " & id_union
 
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_union", cod_union)
+                    cmd.Parameters.AddWithValue("@observaciones", observaciones)
+                    cmd.Parameters.AddWithValue("@Tie_in", Tie_in)
+                    cmd.ExecuteNonQuery()
                     Dim id_union_ultima As Integer = myConexion.ultimo_id("gstpr_iso_union")
 
                     myConexion.cerrarConexion()
@@ -270,11 +278,15 @@ FROM gstpr_iso_union WHERE id_union = " & id_union
                 Try
                     Dim sql As String
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, fecha_crear, 
-id_asunto, id_obra_generica, empleado_anular, fecha_anular) VALUES ('" & numero_circuito & "', " & IIf(agrupacion_1 = "#", "Null", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "#", "Null", "'" & agrupacion_2 & "'") & ", 
-" & IIf(presion = "#", "Null", "'" & presion & "'") & ", " & IIf(tipo_prueba = -1, "Null", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "Null", prueba_realizada) & ", 
-" & IIf(fecha_prueba = "#", "Null", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "", "Null", "'" & Observaciones & "'") & ", " & _auth_id & ", Now(), 
+id_asunto, id_obra_generica, empleado_anular, fecha_anular) VALUES (@numero_circuito, " & IIf(agrupacion_1 = "#", "Null", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "#", "Null", "'" & agrupacion_2 & "'") & ", 
+@presion, " & IIf(tipo_prueba = -1, "Null", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "Null", prueba_realizada) & ", 
+" & IIf(fecha_prueba = "#", "Null", "'" & fecha_prueba & "'") & ", @observaciones, " & _auth_id & ", Now(), 
 " & asunto & ", " & _obra_generica & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@numero_circuito", numero_circuito)
+                    cmd.Parameters.AddWithValue("@presion", IIf(presion = "#", DBNull.Value, presion))
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(Observaciones = "", DBNull.Value, Observaciones))
+                    cmd.ExecuteNonQuery()
                     Dim id_circuito_ultimo As Integer = myConexion.ultimo_id("gstpr_calidad_circuitos")
                     myConexion.cerrarConexion()
 
@@ -292,11 +304,15 @@ id_asunto, id_obra_generica, empleado_anular, fecha_anular) VALUES ('" & numero_
                     sql = "UPDATE gstpr_calidad_circuitos SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_circuito = " & id_circuito
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, 
-fecha_crear, id_asunto, id_obra_generica) Select '" & numero_circuito & "', " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
-" & IIf(presion = "#", "presion", "'" & presion & "'") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
-" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "'" & Observaciones & "'") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
+fecha_crear, id_asunto, id_obra_generica) Select @numero_circuito, " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
+" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
+" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
 FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@numero_circuito", numero_circuito)
+                    cmd.Parameters.AddWithValue("@presion", presion)
+                    cmd.Parameters.AddWithValue("@observaciones", Observaciones)
+                    cmd.ExecuteNonQuery()
                     Dim id_circuito_ultimo As Integer = myConexion.ultimo_id("gstpr_calidad_circuitos")
                     myConexion.cerrarConexion()
 
@@ -334,11 +350,15 @@ FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
                     Dim sql As String = "UPDATE gstpr_calidad_circuitos SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_circuito = " & id_circuito
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, 
-fecha_crear, id_asunto, id_obra_generica) Select '" & numero_circuito & "', " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
-" & IIf(presion = "#", "presion", "'" & presion & "'") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
-" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "'" & Observaciones & "'") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
+fecha_crear, id_asunto, id_obra_generica) Select @numero_circuito, " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
+" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
+" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
 FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@numero_circuito", numero_circuito)
+                    cmd.Parameters.AddWithValue("@presion", presion)
+                    cmd.Parameters.AddWithValue("@observaciones", Observaciones)
+                    cmd.ExecuteNonQuery()
                     Dim id_circuito_ultimo As Integer = myConexion.ultimo_id("gstpr_calidad_circuitos")
                     myConexion.cerrarConexion()
                     NorlalorWeldingBook.TextBox6.Text = reasignar_circuito_al_modificarlo(id_circuito, id_circuito_ultimo)
@@ -361,9 +381,12 @@ FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
             Case 1 'Crea la linea
                 Try
                     Dim sql As String = "INSERT INTO gstpr_iso_linea (linea, id_empleado_crear, fecha_crear, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
+VALUES (@cod_linea, " & _auth_id & ", Now(), @observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
 " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_linea", cod_linea)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
 
                     resultado = "La línea " & cod_linea & " ha sido creado"
@@ -377,9 +400,12 @@ VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = ""
                     Dim sql As String = "UPDATE gstpr_iso_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_linea = " & id_linea
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_iso_linea (linea, id_empleado_crear, fecha_crear, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
+VALUES (@cod_linea, " & _auth_id & ", Now(), @observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
 " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_linea", cod_linea)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
                     resultado = "La línea " & cod_linea & " ha sido modificado"
 
@@ -414,9 +440,12 @@ VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = ""
                     Dim sql As String = "UPDATE gstpr_iso_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_linea = " & id_linea
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_iso_linea (linea, id_empleado_crear, fecha_crear, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
+VALUES (@cod_linea, " & _auth_id & ", Now(), @observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", 
 " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_linea", cod_linea)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
                     resultado = "La línea " & cod_linea & " ha sido desanulado"
                 Catch ex As Exception
@@ -437,9 +466,12 @@ VALUES ('" & cod_linea & "', " & _auth_id & ", Now(), " & IIf(observaciones = ""
             Case 1 'Crea el spool
                 Try
                     Dim sql As String = "INSERT INTO gstpr_iso_spool (spool, empleado_tramear, fecha_trameado, id_isometrico, id_empleado_crear, fecha_creacion, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
-" & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+VALUES (@cod_spool, " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
+@observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_spool", cod_spool)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
 
                     resultado = "El spool " & cod_spool & " ha sido creado"
@@ -454,9 +486,12 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
                     myConexion.manipuladorDatos(sql)
 
                     sql = "INSERT INTO gstpr_iso_spool (spool, empleado_tramear, fecha_trameado, id_isometrico, id_empleado_crear, fecha_creacion, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
-" & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+VALUES (@cod_spool, " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
+@observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_spool", cod_spool)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
                     resultado = "El spool " & cod_spool & " ha sido modificado"
                 Catch ex As Exception
@@ -490,9 +525,12 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
                     Dim sql As String = "UPDATE gstpr_iso_spool SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_spool = " & id_spool
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_iso_spool (spool, empleado_tramear, fecha_trameado, id_isometrico, id_empleado_crear, fecha_creacion, Observaciones, empleado_anular, fecha_anular) 
-VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
-" & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
-                    myConexion.manipuladorDatos(sql)
+VALUES (@cod_spool, " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & ", " & IIf(fecha_trameado = "#", "Null", "'" & fecha_trameado & "'") & ", " & id_isometrico & ", " & _auth_id & ", Now(), 
+@observaciones, " & IIf(empleado_anular = -1, "Null", empleado_anular) & ", " & IIf(fecha_anular = "#", "Null", "'" & fecha_anular & "'") & ")"
+                    Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                    cmd.Parameters.AddWithValue("@cod_spool", cod_spool)
+                    cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+                    cmd.ExecuteNonQuery()
                     myConexion.cerrarConexion()
                     resultado = "El spool " & cod_spool & " ha sido desanulado"
                 Catch ex As Exception
@@ -631,13 +669,17 @@ VALUES ('" & cod_spool & "', " & IIf(empleado_tramear = -1, "Null", empleado_tra
 id_empleado_eliminar = " & _auth_id & ", fecha_eliminar = Now() WHERE id_union = " & id_union
             myConexion.manipuladorDatos(sql)
             sql = "INSERT INTO gstpr_iso_union (cod_union, id_isometrico, id_diametro, Observaciones, id_tipo_union, id_zona_trabajo, id_schedule, id_rating, id_material, id_circuito, spool, 
-Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, id_union_critica, id_tipo_conexion) VALUES ('" & cod_union & "', 
-" & id_isometrico & ", " & IIf(diametro = -1, "Null", diametro) & ", " & IIf(observaciones = "", "Null", "'" & observaciones & "'") & ", " & IIf(tipounion = -1, "Null", tipounion) & ", 
+Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_crear, fecha_creacion, id_union_critica, id_tipo_conexion) VALUES (@cod_union, 
+" & id_isometrico & ", " & IIf(diametro = -1, "Null", diametro) & ", @observaciones, " & IIf(tipounion = -1, "Null", tipounion) & ", 
 " & IIf(ubicacion = -1, "Null", ubicacion) & ", " & IIf(schedule = -1, "Null", schedule) & ", " & IIf(rating = -1, "Null", rating) & ", " & IIf(material = -1, "Null", material) & ", 
 " & IIf(circuito = -1, "Null", circuito) & ", " & IIf(spool = -1, "Null", spool) & ", " & IIf(pieza1 = -1, "Null", pieza1) & ", " & IIf(pieza2 = -1, "Null", pieza2) & ", 
-" & IIf(Tie_in = "", "Null", "'" & Tie_in & "'") & ", " & IIf(pulgadas_equivalentes = -1, "Null", pulgadas_equivalentes).ToString.Replace(",", ".") & ", " & IIf(revision = -1, "Null", revision) & ", 
+@Tie_in, " & IIf(pulgadas_equivalentes = -1, "Null", pulgadas_equivalentes).ToString.Replace(",", ".") & ", " & IIf(revision = -1, "Null", revision) & ", 
 " & _auth_id & ", Now(), " & IIf(union_critica = -1, "Null", union_critica) & ", " & IIf(tipo_conexion = -1, "Null", tipo_conexion) & ")"
-            myConexion.manipuladorDatos(sql)
+            Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+            cmd.Parameters.AddWithValue("@cod_union", cod_union)
+            cmd.Parameters.AddWithValue("@observaciones", IIf(observaciones = "", DBNull.Value, observaciones))
+            cmd.Parameters.AddWithValue("@Tie_in", IIf(Tie_in = "", DBNull.Value, Tie_in))
+            cmd.ExecuteNonQuery()
             Dim id_union_ultima As Integer = myConexion.ultimo_id("gstpr_iso_union")
             myConexion.cerrarConexion()
             NorlalorWeldingBook.TextBox6.Text = reasignar_union_al_modificarlo(id_union, id_union_ultima)
@@ -655,8 +697,10 @@ Pieza1, Pieza2, Tie_in, pulgadas_equivalentes, id_revision_creacion, empleado_cr
         Try
             Dim sql As String
             sql = "INSERT INTO gstpr_calidad_remesas (remesa, fecha_aviso, fecha_ensayo, id_usuario_modif, fecha_modificacion, id_asunto, id_obra_generica, id_laboratorio) VALUES 
-('" & remesa & "', " & IIf(fecha_aviso = "#", "Null", "'" & fecha_aviso & "'") & ", " & IIf(fecha_ensayo = "#", "Null", "'" & fecha_ensayo & "'") & ", " & _auth_id & ", Now(), " & asunto & ", " & _obra_generica & ", " & IIf(laboratorio = -1, "Null", laboratorio) & ")"
-            myConexion.manipuladorDatos(sql)
+(@remesa, " & IIf(fecha_aviso = "#", "Null", "'" & fecha_aviso & "'") & ", " & IIf(fecha_ensayo = "#", "Null", "'" & fecha_ensayo & "'") & ", " & _auth_id & ", Now(), " & asunto & ", " & _obra_generica & ", " & IIf(laboratorio = -1, "Null", laboratorio) & ")"
+            Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+            cmd.Parameters.AddWithValue("@remesa", remesa)
+            cmd.ExecuteNonQuery()
             Dim id_remesa As Integer = myConexion.ultimo_id("gstpr_calidad_remesas")
             myConexion.cerrarConexion()
             resultado = id_remesa
@@ -824,9 +868,11 @@ WHERE id_union = " & id_union & " AND fecha_eliminar IS NULL"
         End If
         Try
             Dim sql As String
-            sql = "INSERT INTO gstpr_iso_informe (informe, id_remesa, id_laboratorio, fecha, asunto, obra_generica, empleado_crear, fecha_crear) VALUES ('" & informe & "', 
+            sql = "INSERT INTO gstpr_iso_informe (informe, id_remesa, id_laboratorio, fecha, asunto, obra_generica, empleado_crear, fecha_crear) VALUES (@informe, 
 " & id_remesa & ", " & id_laboratorio & ", '" & fecha_informe & "', " & asunto & ", " & _obra_generica & ", " & _auth_id & ", Now())"
-            myConexion.manipuladorDatos(sql)
+            Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+            cmd.Parameters.AddWithValue("@informe", informe)
+            cmd.ExecuteNonQuery()
             Dim id_informe As Integer = myConexion.ultimo_id("gstpr_iso_informe")
             myConexion.cerrarConexion()
             resultado = id_informe
@@ -1281,11 +1327,13 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
         Try
             myConexion.mytrans = myConexion.conexion.BeginTransaction
             sql = "INSERT INTO gstpr_iso_isometricos (cod_isometrico, id_diametro, id_system, id_unidad, id_modulo, id_linea, id_hoja, id_empleado_crear, fecha_creacion, id_asunto, 
-id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) SELECT '" & cod_nuevo_isometrico & "', id_diametro, id_system, id_unidad, 
+id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, empleado_anular, fecha_anular) SELECT @cod_nuevo_isometrico, id_diametro, id_system, id_unidad, 
 id_modulo, id_linea, id_hoja, " & _auth_id & ", Now(), id_asunto, id_obra_generica, id_categoria, id_servicio, id_especificacion, id_material, plano, Observaciones, Null, Null 
 FROM gstpr_iso_isometricos WHERE id_isometrico = " & id_isometrico
 
-            myConexion.manipuladorDatos(sql)
+            Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+            cmd.Parameters.AddWithValue("@cod_nuevo_isometrico", cod_nuevo_isometrico)
+            cmd.ExecuteNonQuery()
             id_isometrico_resultado = myConexion.ultimo_id("gstpr_iso_isometricos")
 
             sql = "INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision, observaciones) VALUES (" & id_isometrico_resultado & ", 0, Now(), Null)"
@@ -1445,14 +1493,18 @@ Null, id_union_critica, id_tipo_conexion FROM gstpr_iso_union WHERE id_union = "
                 sql = "UPDATE " & tabla & " SET f_eliminar = Now(), e_eliminar = " & _auth_id & " WHERE " & campo_id & " = " & id_registro
                 myConexion.manipuladorDatos(sql)
                 sql = "INSERT INTO " & tabla & " (" & campo_cod & ",id_caracteristica, id_valor, valor, f_crear, e_crear) SELECT " & id_ & ", 
-            " & IIf(id_caracteristica = -1, "id_caracteristica", id_caracteristica) & ", " & IIf(id_valor = -1, "id_valor", id_valor) & ", '" & IIf(id_valor = -1, "valor", valor) & "', 
+            " & IIf(id_caracteristica = -1, "id_caracteristica", id_caracteristica) & ", " & IIf(id_valor = -1, "id_valor", id_valor) & ", @valor, 
             Now(), " & _auth_id & " FROM " & tabla & " WHERE " & campo_id & " = " & id_registro
-                myConexion.manipuladorDatos(sql)
+                Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                cmd.Parameters.AddWithValue("@valor", IIf(id_valor = -1, "valor", valor))
+                cmd.ExecuteNonQuery()
             Else
                 sql = "INSERT INTO " & tabla & " (" & campo_cod & ", id_caracteristica, id_valor, valor, f_crear, e_crear) VALUES (" & id_ & ", 
-            " & IIf(id_caracteristica = -1, "Null", id_caracteristica) & ", " & IIf(id_valor = -1, "Null", id_valor) & ", '" & IIf(id_valor = -1, "Null", valor) & "', 
+            " & IIf(id_caracteristica = -1, "Null", id_caracteristica) & ", " & IIf(id_valor = -1, "Null", id_valor) & ", @valor, 
             Now(), " & _auth_id & ")"
-                myConexion.manipuladorDatos(sql)
+                Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+                cmd.Parameters.AddWithValue("@valor", IIf(id_valor = -1, "Null", valor))
+                cmd.ExecuteNonQuery()
             End If
             myConexion.cerrarConexion()
         Catch ex As Exception
