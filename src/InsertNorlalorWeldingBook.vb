@@ -996,15 +996,18 @@ WHERE id_union = " & id_union & " AND id_cod_repeticion IS NULL AND fecha_elimin
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_system FROM gstpr_iso_system
-WHERE system = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
-        MyReader_as = myConexion.consulta(sql)
+WHERE system = @nombre AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_system (system, id_asunto, cliente, centro) VALUES ('" & nombre & "', " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_system (system, id_asunto, cliente, centro) VALUES (@nombre, " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_system")
         End If
         MyReader_as.Close()
@@ -1020,15 +1023,18 @@ WHERE system = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto =
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_unidad FROM gstpr_iso_unidad 
-WHERE unidad = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
-        MyReader_as = myConexion.consulta(sql)
+WHERE unidad = @nombre AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_unidad (unidad, id_asunto, cliente, centro) VALUES ('" & nombre & "', " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_unidad (unidad, id_asunto, cliente, centro) VALUES (@nombre, " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_unidad")
         End If
         MyReader_as.Close()
@@ -1044,15 +1050,18 @@ WHERE unidad = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto =
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_modulo FROM gstpr_iso_modulo
-WHERE modulo = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
-        MyReader_as = myConexion.consulta(sql)
+WHERE modulo = @nombre AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_modulo (modulo, id_asunto, cliente, centro) VALUES ('" & nombre & "', " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_modulo (modulo, id_asunto, cliente, centro) VALUES (@nombre, " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_modulo")
         End If
         MyReader_as.Close()
@@ -1068,15 +1077,18 @@ WHERE modulo = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto =
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_linea FROM gstpr_iso_linea
-WHERE linea = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
-        MyReader_as = myConexion.consulta(sql)
+WHERE linea = @nombre AND cliente = " & id_cliente & " AND id_asunto = " & asunto & " AND centro = " & _obra_generica
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_linea (linea, id_asunto, cliente, centro) VALUES ('" & nombre & "', " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_linea (linea, id_asunto, cliente, centro) VALUES (@nombre, " & asunto & ", " & id_cliente & ", " & _obra_generica & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_linea")
         End If
         MyReader_as.Close()
@@ -1092,15 +1104,18 @@ WHERE linea = '" & nombre & "' AND cliente = " & id_cliente & " AND id_asunto = 
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_hoja FROM gstpr_iso_hoja
-WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
-        MyReader_as = myConexion.consulta(sql)
+WHERE hoja = @nombre AND id_asunto = " & asunto
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_hoja (hoja, id_asunto, obra_generica) VALUES ('" & nombre & "', " & asunto & ", " & _obra_generica & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_hoja (hoja, id_asunto, obra_generica) VALUES (@nombre, " & asunto & ", " & _obra_generica & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_hoja")
         End If
         MyReader_as.Close()
@@ -1114,16 +1129,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_categoria FROM gstpr_iso_categoria
-    WHERE categoria = '" & nombre & "'"
+    WHERE categoria = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_categoria (categoria) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_categoria (categoria) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_categoria")
         End If
         MyReader_as.Close()
@@ -1137,16 +1155,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_servicio FROM gstpr_iso_servicio
-    WHERE servicio = '" & nombre & "'"
+    WHERE servicio = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_servicio (servicio) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_servicio (servicio) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_servicio")
         End If
         MyReader_as.Close()
@@ -1160,16 +1181,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_material FROM gstpr_iso_material
-    WHERE material = '" & nombre & "'"
+    WHERE material = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_material (material) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_material (material) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_material")
         End If
         MyReader_as.Close()
@@ -1183,16 +1207,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_especificacion FROM gstpr_iso_especificacion
-    WHERE especificacion = '" & nombre & "'"
+    WHERE especificacion = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_especificacion (especificacion) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_especificacion (especificacion) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_especificacion")
         End If
         MyReader_as.Close()
@@ -1208,15 +1235,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_tipo_aislamiento_isometrico FROM gstpr_iso_tipo_aislamiento
-    WHERE tipo_aislamiento = '" & nombre.Split("_"c)(0) & "' AND codigo_aislamiento = '" & nombre.Split("_"c)(1) & "'"
-        MyReader_as = myConexion.consulta(sql)
+    WHERE tipo_aislamiento = @tipo_aislamiento AND codigo_aislamiento = @codigo_aislamiento"
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@tipo_aislamiento", nombre.Split("_"c)(0))
+        cmd.Parameters.AddWithValue("@codigo_aislamiento", nombre.Split("_"c)(1))
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_tipo_aislamiento (tipo_aislamiento, codigo_aislamiento) VALUES ('" & nombre.Split("_"c)(0) & "', '" & nombre.Split("_"c)(1) & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_tipo_aislamiento (tipo_aislamiento, codigo_aislamiento) VALUES (@tipo_aislamiento, @codigo_aislamiento)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_tipo_aislamiento")
         End If
         MyReader_as.Close()
@@ -1230,16 +1261,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_espesor_aislamiento FROM gstpr_iso_espesor_aislamiento
-    WHERE espesor_aislamiento = '" & nombre & "'"
+    WHERE espesor_aislamiento = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_espesor_aislamiento (espesor_aislamiento) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_espesor_aislamiento (espesor_aislamiento) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_espesor_aislamiento")
         End If
         MyReader_as.Close()
@@ -1253,16 +1287,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_sec_ejecucion_isometrico FROM gstpr_iso_sec_ejecucion
-    WHERE sec_ejecucion = '" & nombre & "'"
+    WHERE sec_ejecucion = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_iso_sec_ejecucion (sec_ejecucion) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_iso_sec_ejecucion (sec_ejecucion) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_iso_sec_ejecucion")
         End If
         MyReader_as.Close()
@@ -1276,16 +1313,19 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
             myConexion.abrirConexion()
         End If
         Dim sql As String = "SELECT id_tipo_pieza FROM gstpr_prod_list_tipos_piezas
-    WHERE tipo_pieza = '" & nombre & "'"
+    WHERE tipo_pieza = @nombre"
         Dim MyReader_as As MySqlConnector.MySqlDataReader
-        MyReader_as = myConexion.consulta(sql)
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_prod_list_tipos_piezas (tipo_pieza) VALUES ('" & nombre & "')"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_prod_list_tipos_piezas (tipo_pieza) VALUES (@nombre)"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_prod_list_tipos_piezas")
         End If
         MyReader_as.Close()
@@ -1301,15 +1341,18 @@ WHERE hoja = '" & nombre & "' AND id_asunto = " & asunto
         Dim sql As String
         Dim MyReader_as As MySqlConnector.MySqlDataReader
         sql = "SELECT id_colada FROM gstpr_calidad_coladas
-    WHERE colada = '" & nombre & "' AND asunto = " & asunto
-        MyReader_as = myConexion.consulta(sql)
+    WHERE colada = @nombre AND asunto = " & asunto
+        Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion)
+        cmd.Parameters.AddWithValue("@nombre", nombre)
+        MyReader_as = cmd.ExecuteReader()
         If Not MyReader_as.HasRows Then
             myConexion.cerrarConexion()
             If Not myConexion.isOpen Then
                 myConexion.abrirConexion()
             End If
-            sql = "INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES ('" & nombre & "', " & tipo_colada & ", " & asunto & ")"
-            myConexion.manipuladorDatos(sql)
+            sql = "INSERT INTO gstpr_calidad_coladas (colada, tipo_colada, asunto) VALUES (@nombre, " & tipo_colada & ", " & asunto & ")"
+            cmd.CommandText = sql
+            cmd.ExecuteNonQuery()
             resultado = myConexion.ultimo_id("gstpr_calidad_coladas")
         End If
         MyReader_as.Close()

@@ -242,6 +242,17 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB12c_anadir_una_linea_con_comilla_a_la_lista()
+        Dim f = Abrir()
+        f.ComboBox6.Text = "LIN-O'NEIL"
+        f.Button31.PerformClick()
+        Esperar()
+        Dim id = Valor("SELECT id_linea FROM gstpr_iso_linea WHERE linea = @p0 AND id_asunto = @p1", "LIN-O'NEIL", idAsunto)
+        Assert.NotNull(id)
+        Assert.Equal(CInt(id), CInt(f.ComboBox6.SelectedValue))
+    End Sub
+
+    <Fact>
     Public Sub WB12_anadir_un_tipo_de_aislamiento()
         Dim f = Abrir()
         f.ComboBox1.Text = nombreAsunto & "_C1"
