@@ -1461,26 +1461,28 @@ Null, id_union_critica, id_tipo_conexion FROM gstpr_iso_union WHERE id_union = "
         If id_elemento = 1 Then
             tabla = "gstpr_wm_isometricos"
             campo_cod = "cod_isometrico"
-            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES ('" & codigo_elemento & "', Now(), " & _auth_id & ", " & id_asunto & ")"
+            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES (@codigo, Now(), " & _auth_id & ", " & id_asunto & ")"
         ElseIf id_elemento = 2 Then
             tabla = "gstpr_wm_circuitos"
             campo_cod = "cod_circuito"
-            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES ('" & codigo_elemento & "', Now(), " & _auth_id & ", " & id_asunto & ")"
+            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES (@codigo, Now(), " & _auth_id & ", " & id_asunto & ")"
         ElseIf id_elemento = 3 Then
             tabla = "gstpr_wm_uniones"
             campo_cod = "cod_union"
-            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", id_isometrico, f_crear, e_crear) VALUES ('" & codigo_elemento & "', " & id_isometrico & ", Now(), " & _auth_id & ")"
+            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", id_isometrico, f_crear, e_crear) VALUES (@codigo, " & id_isometrico & ", Now(), " & _auth_id & ")"
         ElseIf id_elemento = 7 Then
             tabla = "gstpr_wm_ordenes_fabricacion"
             campo_cod = "cod_orden_fabricacion"
-            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES ('" & codigo_elemento & "', Now(), " & _auth_id & ", " & id_asunto & ")"
+            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", f_crear, e_crear, id_asunto) VALUES (@codigo, Now(), " & _auth_id & ", " & id_asunto & ")"
         ElseIf id_elemento = 9 Then
             tabla = "gstpr_wm_tramos"
             campo_cod = "cod_tramo"
-            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", id_isometrico, f_crear, e_crear) VALUES ('" & codigo_elemento & "', " & id_isometrico & ", Now(), " & _auth_id & ")"
+            sql = "INSERT INTO " & tabla & " (" & campo_cod & ", id_isometrico, f_crear, e_crear) VALUES (@codigo, " & id_isometrico & ", Now(), " & _auth_id & ")"
         End If
         Try
-            myConexion.manipuladorDatos(sql)
+            Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
+            cmd.Parameters.AddWithValue("@codigo", codigo_elemento)
+            cmd.ExecuteNonQuery()
             'Recuperar el id_elemento y retornar su valor
             Dim id_elemento_creado As Integer = myConexion.ultimo_id(tabla)
             myConexion.cerrarConexion()

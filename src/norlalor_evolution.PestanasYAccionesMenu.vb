@@ -479,7 +479,7 @@ Partial Public Class norlalor_evolution
         If cod_iso = "" Then Exit Sub
         Dim asunto As Integer = CInt(BT_asunto.Tag)
         Dim ins As New InsertNorlalorWeldingBook(asunto, _auth_id, id_cliente_, id_ObraGenerica)
-        Dim nuevo As Integer = ins.wm_anadir_elemento(1, cod_iso.Replace("'", "''"), asunto, 0)
+        Dim nuevo As Integer = ins.wm_anadir_elemento(1, cod_iso, asunto, 0)
         ins.wm_anadir_estado(1, nuevo, 1, 1, -1, -1)
         Filas_sql("INSERT INTO gstpr_wm_datos_caracteristicas_isometrico (id_isometrico, id_caracteristica, id_valor, valor, f_crear, e_crear) SELECT @n, id_caracteristica, id_valor, valor, Now(), @a FROM gstpr_wm_datos_caracteristicas_isometrico WHERE f_eliminar IS NULL AND id_isometrico = @o", nuevo, _auth_id, ids(0))
         Filas_sql("INSERT INTO gstpr_wm_uniones (cod_union, id_isometrico, id_circuito, f_crear, e_crear) SELECT cod_union, @n, id_circuito, Now(), @a FROM gstpr_wm_uniones WHERE f_eliminar IS NULL AND id_isometrico = @o", nuevo, _auth_id, ids(0))

@@ -123,6 +123,8 @@ Public Class EvolutionTests
     Public Sub S6_tramear_añade_un_tramo_al_isometrico_seleccionado()
         ' wm_anadir_elemento reads the isometric's revision before adding a section
         Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, observaciones) VALUES (@p0, 0, @p1)", iso, "EVO" & emp)
+        ' a code with a quote, as Duplicar stores what the user types
+        Ejecutar("UPDATE gstpr_wm_isometricos SET cod_isometrico = @p0 WHERE id_isometrico = @p1", "ISO'" & emp, iso)
         Dim f = Abrir()
         f.Button2.PerformClick()
         Esperar()
@@ -134,7 +136,7 @@ Public Class EvolutionTests
         Invocar(f, "seleccionar_boton", bt, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
         f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Text = "AÑADIR").PerformClick()
         Esperar()
-        Assert.Equal("ISO-" & emp & "_T1", CStr(Valor("SELECT cod_tramo FROM gstpr_wm_tramos WHERE id_isometrico = @p0", iso)))
+        Assert.Equal("ISO'" & emp & "_T1", CStr(Valor("SELECT cod_tramo FROM gstpr_wm_tramos WHERE id_isometrico = @p0", iso)))
         Assert.Equal("primer tramo", CStr(Valor("SELECT c.valor FROM gstpr_wm_datos_caracteristicas_tramo c JOIN gstpr_wm_tramos t ON t.id_tramo = c.id_tramo WHERE t.id_isometrico = @p0 AND c.id_caracteristica = 92", iso)))
         ' CERRAR folds the editor away
         f.ObtenerControles(Of Button)(f.TCInicio.SelectedTab).First(Function(b) b.Text = "CERRAR").PerformClick()
