@@ -98,6 +98,9 @@ Partial Public Class Form_Produccion
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
         Dim conex As New Conexion
         Dim total As Integer = 0
+        ' The "Horas Día" summary (Button14) shows only four columns and no ids, so its rows are
+        ' neither modified, deleted nor followed to their order.
+        If Not DataGridView3.Columns.Contains("id_produccion") Then Exit Sub
         If MsgBox("Va a modificar las horas del empleado seleccionado, es correcto", MsgBoxStyle.YesNo, "MODIFICAR HORAS") = Windows.Forms.DialogResult.Yes Then
             For Each row In DataGridView3.SelectedRows
                 ' Cell indexes tie this code to the grid's column order: 6 is id_produccion, 2 is
@@ -148,6 +151,7 @@ Partial Public Class Form_Produccion
     End Sub
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         Dim conex As New Conexion
+        If Not DataGridView3.Columns.Contains("id_produccion") Then Exit Sub
         If MsgBox("Va a eliminar las horas del empleado seleccionado, es correcto", MsgBoxStyle.YesNo, "ELIMINAR HORAS") = Windows.Forms.DialogResult.Yes Then
             For Each row In DataGridView3.SelectedRows
                 Dim id As Integer = DataGridView3.Rows(row.index).Cells(6).Value
@@ -186,6 +190,7 @@ Partial Public Class Form_Produccion
         conex.cerrarConexion()
     End Sub
     Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellContentDoubleClick
+        If Not DataGridView3.Columns.Contains("id_produccion") Then Exit Sub
         Dim id_not As Integer = DataGridView3.Rows(e.RowIndex).Cells(7).Value
         ComboBox5.SelectedValue = id_not
     End Sub

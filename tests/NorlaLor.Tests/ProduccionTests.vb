@@ -179,6 +179,22 @@ Public Class ProduccionTests
     End Sub
 
     <Fact>
+    Public Sub A8_1_con_las_horas_del_dia_a_la_vista_modificar_eliminar_y_doble_clic_no_fallan()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.Button14.PerformClick() ' "Horas Día": one summary row per employee and hour type
+            fp.DataGridView3.Rows(0).Selected = True
+            fp.Button12.PerformClick()
+            fp.Button13.PerformClick()
+            Invocar(fp, "DataGridView3_CellContentDoubleClick", fp.DataGridView3, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub A10_cambia_la_descripcion_de_la_OT()
         Using d As New ProduccionDatos
             Dim fp = d.AbrirProduccion()
