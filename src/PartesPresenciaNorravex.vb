@@ -352,11 +352,11 @@ WHERE p.fecha_eliminar IS NULL AND n.id_asunto = " & Me.asunto & " And (p.estado
         ' Rows already in state Terminado are left out, so the sheet never overwrites them.
         adaptador.Fill(tabla01)
 
-        ' First pass: rows that already have a code are matched by date and supervisor, and both
-        ' code and state are taken from the sheet. IndexOf returns the first match, so several
+        ' First pass: rows without a code yet are matched by date and supervisor, and get the code
+        ' and state from the sheet and the assigned flag. IndexOf returns the first match, so several
         ' sheet rows with the same date and supervisor all map to the first of them.
         For Each fila In tabla01.Rows
-            If Not IsDBNull(fila("parte_presencia_norravex")) Then
+            If IsDBNull(fila("parte_presencia_norravex")) Then
                 Dim clave As String
                 clave = (Format(fila("fecha"), "yyyy-MM-dd") & "_" & fila("cod_supervisor"))
                 Dim elementIndex As Integer = Array.IndexOf(claves_fecha_linea, clave)
@@ -376,8 +376,8 @@ WHERE fecha_eliminar IS NULL AND id_parte_presencia_norravex= " & fila("id_parte
             End If
         Next
 
-        ' Second pass: matched by code alone, and only the state changes. It runs after the first
-        ' pass, so the state from the sheet row holding that code wins.
+        ' Second pass: rows that already had a code are matched by code alone, and only the state
+        ' changes.
         For Each fila In tabla01.Rows
             If Not IsDBNull(fila("parte_presencia_norravex")) Then
                 Dim clave As String
