@@ -310,7 +310,7 @@ GROUP BY p.parte_presencia_norravex) as z"
         Try
         excelapp.Workbooks.Add() 'Añade un libro
 
-        Resumen_Asunto.OpenFileDialog1.ShowDialog()
+        If Resumen_Asunto.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Dim ruta_excel As String
         ruta_excel = Resumen_Asunto.OpenFileDialog1.FileName
 

@@ -732,6 +732,24 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T16_5_2_cancelar_el_libro_de_Norravex_no_falla()
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 16
+        Esperar()
+        Respuesta = DialogResult.Yes
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                   If dlg Is Nothing Then Exit Sub
+                                   reloj.Stop()
+                                   dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                               End Sub
+        reloj.Start()
+        r.Button56.PerformClick() ' threw opening the dialog's file name after the cancel
+        Esperar()
+    End Sub
+
+    <Fact>
     Public Sub T16_8_informe_diario_de_OT_en_Word_y_PDF()
         Dim carpeta = "C:/GESTION_DE_PPRODUCCION_SOLVIREL/INFORMES_MANTENIMIENTO/CTR-1/" & DateAndTime.MonthName(11) & "-2026/20-11-2026"
         Try
