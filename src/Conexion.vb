@@ -41,12 +41,12 @@ Public Class Conexion
     End Function
 
     Public Function ultimo_id(tabla As String) As Long
-        Dim command As MySqlCommand = montadorSentencia("select auto_increment from information_schema.tables where TABLE_SCHEMA='intranet' and TABLE_NAME=@tabla")
-        command.Parameters.AddWithValue("@tabla", tabla)
+        ' El id que generó el último INSERT de esta conexión (tabla solo dice de qué tabla es), no el de otra sesión.
+        Dim command As MySqlCommand = montadorSentencia("SELECT LAST_INSERT_ID() AS id")
         Dim myDr As MySqlDataReader = command.ExecuteReader()
         Dim id As Long
         While myDr.Read()
-            id = Long.Parse(myDr.Item("auto_increment")) - 1
+            id = Long.Parse(myDr.Item("id"))
 
             ' Como no nos queremos comer más de una tupla, hacemos break.
             Exit While

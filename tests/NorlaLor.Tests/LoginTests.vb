@@ -120,4 +120,33 @@ Public Class LoginTests
             Ejecutar("DELETE FROM permission_user WHERE user_id = 5647 AND permission_id = (SELECT id FROM permissions WHERE slug = 'acceso_isometrico')")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub L5_la_sesion_es_la_propia_aunque_otro_puesto_entre_a_la_vez()
+        Dim emp = Unico(), otro = Unico()
+        Ejecutar("INSERT INTO empleados (cod_empleado, email) VALUES (@p0, 'luis.perez@empresa.example')", emp)
+        ' another workstation logs in as soon as this login has written its session row
+        Dim otroPuesto As New Threading.Thread(
+            Sub()
+                Dim fin = Now.AddSeconds(30)
+                Do While CInt(Valor("SELECT COUNT(*) FROM gstpr_acceso WHERE usuario = @p0", emp)) = 0 AndAlso Now < fin
+                Loop
+                Ejecutar("INSERT INTO gstpr_acceso (usuario, fecha_acceso) VALUES (@p0, Now())", otro)
+            End Sub)
+        Try
+            otroPuesto.Start()
+            Dim login = Formularios.Formulario_Acceso
+            login.Show()
+            login.email.Text = "luis.perez@empresa.example"
+            login.password.Text = "Clave.Prueba2"
+            login.btn_autenticar.PerformClick()
+            otroPuesto.Join()
+            Esperar()
+            Dim panel = Application.OpenForms.OfType(Of Form_Accesos_Directos)().Single()
+            Assert.Equal(CInt(Valor("SELECT id_acceso FROM gstpr_acceso WHERE usuario = @p0", emp)), panel.id_acceso)
+        Finally
+            Ejecutar("DELETE FROM gstpr_acceso WHERE usuario IN (@p0, @p1)", emp, otro)
+            Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", emp)
+        End Try
+    End Sub
 End Class
