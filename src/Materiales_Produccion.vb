@@ -78,7 +78,7 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
         End If
 
 
-        todosTipoMaterialesCliente.Clear()
+        todosTipoMaterialesCliente.Reset()
         todosTipoMaterialesCliente.Columns.Add("tipo", GetType(String))
         todosTipoMaterialesCliente.Rows.Add("Chapa")
         todosTipoMaterialesCliente.Rows.Add("Tuberia")
@@ -96,7 +96,7 @@ FROM gstpr_prod_list_material_cliente WHERE f_eliminar IS NULL " & cliente & " O
             conex.abrirConexion()
         End If
 
-        todosUnidadesMedida.Clear()
+        todosUnidadesMedida.Reset()
         todosUnidadesMedida.Columns.Add("tipo", GetType(String))
         todosUnidadesMedida.Rows.Add("Kg")
         todosUnidadesMedida.Rows.Add("Mts")
