@@ -42,6 +42,7 @@ Partial Public Class Form_Produccion
                 " & IIf(IsNothing(loto), "Null", loto) & ", " & _auth_id & ", Now())"
         'Insert:
         conexion_Base.manipuladorDatos(insertbd)
+        insertar_produccion = conexion_Base.ultimo_id("gstpr_prod_produccion")
         conexion_Base.cerrarConexion()
 
         'En lugar de leer un excel, instroducimos horas directamente y luego registramos el último responsable y jefe de equipo
@@ -254,17 +255,15 @@ Partial Public Class Form_Produccion
                 ' The improductive row goes first, with hr and hcl both equal to the improductive
                 ' hours and carrying the improductive code. The productive row then passes -1, so
                 ' it gets no code and no improductive observations.
-                insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_n_imp, hr_n_imp, id_codigo_improductivo, taller, nocturna, administracion, trat_termico, festivo,
+                id_produc_introd = insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_n_imp, hr_n_imp, id_codigo_improductivo, taller, nocturna, administracion, trat_termico, festivo,
                                     id_jefeequipo, id_tipo_hora_cliente, grabar, observ_admin, id_tnp, num_linea)
                 ' Si devuelve como ultimo id insertado el de improductivo vamos bien.
-                id_produc_introd = conexion_Base.ultimo_id("gstpr_prod_produccion")
             End If
             If hr_n > 0 Or hcl_n > 0 Then
-                insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_n, hcl_n, -1, taller, nocturna, administracion, trat_termico, festivo,
+                id_produc_introd = insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_n, hcl_n, -1, taller, nocturna, administracion, trat_termico, festivo,
                                     id_jefeequipo, id_tipo_hora_cliente, grabar, observ_admin, id_tnp, num_linea)
                 ' When both rows are inserted, id_produc_introd ends up holding the productive
                 ' row's id, and that id is what the standby row links to.
-                id_produc_introd = conexion_Base.ultimo_id("gstpr_prod_produccion")
             End If
             ' The combined hours are passed on. For example, 2 improductive plus 6 productive
             ' gives 8. Client-only hours do not trigger this.
@@ -313,15 +312,13 @@ hcl, id_tipohora, id_produccion) VALUES (" & not_parte & ", '" & escapar_sql(fec
 
             'Para permitir horas improductivas a los empleados sin tiempos detallados:
             If hr_e_imp > 0 Then  ' Desde el convertidor de Produccion viene un string No informado, por lo que no genera problemas
-                insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_e_imp, hr_e_imp, id_codigo_improductivo, taller, nocturna, administracion, trat_termico, festivo,
+                id_produc_introd = insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_e_imp, hr_e_imp, id_codigo_improductivo, taller, nocturna, administracion, trat_termico, festivo,
                                     id_jefeequipo, id_tipo_hora_cliente, grabar, observ_admin, id_tnp, num_linea)
                 ' Si devuelve como ultimo id insertado el de improductivo vamos bien.
-                id_produc_introd = conexion_Base.ultimo_id("gstpr_prod_produccion")
             End If
             If hr_e > 0 Or hcl_e > 0 Then
-                insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_e, hcl_e, -1, taller, nocturna, administracion, trat_termico, festivo,
+                id_produc_introd = insertar_produccion(not_parte, asunto_parte, fecha, permiso, subasunto_parte, id_empleado, id_tipohora_novita, hr_e, hcl_e, -1, taller, nocturna, administracion, trat_termico, festivo,
                                     id_jefeequipo, id_tipo_hora_cliente, grabar, observ_admin, id_tnp, num_linea)
-                id_produc_introd = conexion_Base.ultimo_id("gstpr_prod_produccion")
             End If
 
             If guardar_Cybenor = 1 And (hr_e_imp > 0 Or hr_e > 0) Then

@@ -61,6 +61,23 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A4_las_horas_de_reten_quedan_ligadas_a_su_linea_de_produccion()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            Elegir(fp.ComboBox1, d.Empleado)
+            fp.NumericUpDown1.Value = 8
+            Esperar(100)
+            fp.CheckBox7.Checked = True
+            fp.Button2.PerformClick()
+            Esperar(300)
+            Assert.Equal(CInt(Valor("SELECT id_produccion FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)),
+                         CInt(Valor("SELECT id_produccion FROM gstpr_prod_reten WHERE id_not = @p0", d.Ot)))
+        End Using
+    End Sub
+    <Fact>
     Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
         Using d As New ProduccionDatos(categoria:=False)
             Dim fp = d.AbrirProduccion()
