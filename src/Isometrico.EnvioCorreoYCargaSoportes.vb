@@ -293,6 +293,7 @@ Partial Public Class Isometrico
         For Each row In todosDatosSoportesProyecto2.Rows
             _id_diametro_ppal = row("id_diametro_ppal")
             ComboBox78.SelectedValue = row("id_soporte_standart")
+            todosvariantes = consultas_soportes.GetVariante(ComboBox78.SelectedValue)
 
             ComboBox84.DataSource = todosvariantes
             ComboBox84.DisplayMember = "nombre"
@@ -372,6 +373,7 @@ Partial Public Class Isometrico
 
             For Each row In todosDatosSoportesProyecto.Rows
                 ComboBox78.SelectedValue = row("id_soporte_standart")
+                todosvariantes = consultas_soportes.GetVariante(ComboBox78.SelectedValue)
 
                 ComboBox84.DataSource = todosvariantes
                 ComboBox84.DisplayMember = "nombre"

@@ -461,6 +461,32 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J5_3_un_soporte_de_proyecto_de_otro_soporte_standard_trae_sus_variantes()
+        Dim ids = k.CatalogoSoportes()
+        Dim otro = CInt(Valor("SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0", "ZA" & k.marca))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre) VALUES (@p0, @p1)", otro, "VA" & k.marca)
+        Dim variante_otro = CInt(Valor("SELECT id_variante_soporte FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", otro))
+        ' revision 0 on the other standard support, revision 1 (the one shown) on the catalogue's
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso, fecha_elimina) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10, Now()), (@p0, @p1, 1, @p5, @p6, @p4, 10, NULL)",
+                 "SOP" & k.marca, k.NuevoIsometrico(), otro, variante_otro, k.diametro, ids("soporte"), ids("variante"))
+        Try
+            Dim f = AbrirSoportes()
+            Esperar(1500)
+            k.Elegir(f, f.ComboBox78, otro, "ComboBox78_SelectedIndexChanged")
+            k.Elegir(f, f.ComboBox92, CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 AND revision_del_soporte = 1", "SOP" & k.marca)), "ComboBox92_SelectedIndexChanged")
+            Assert.Equal(ids("soporte"), CInt(f.ComboBox78.SelectedValue))
+            Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
+            f.NumericUpDown3.Controls.OfType(Of TextBox)().Single().Text = "0"
+            Esperar()
+            Assert.Equal(otro, CInt(f.ComboBox78.SelectedValue))
+            Assert.Equal(variante_otro, CInt(f.ComboBox84.SelectedValue))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", otro)
+            k.BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J5_16_planilla_de_soporte()
         Dim f = AbrirSoportes()
         IO.Directory.CreateDirectory("C:/temporal")
