@@ -21,14 +21,14 @@ Partial Public Class Isometrico
                 Dim no_id_zona As Boolean = IsNothing(DataGridView1.Rows(row.index).Cells(0).Value)
                 Dim ch_id_zona As String = IIf(no_id_zona.ToString, -1, DataGridView1.Rows(row.index).Cells(0).Value)
                 Dim id_isometrico As Long = ComboBox1.SelectedValue
-                Dim id_diametro As Long = IIf(DataGridView1.Rows(row.index).Cells(1).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(9).Value), -1, DataGridView1.Rows(row.index).Cells(9).Value))
-                Dim id_tipo_union As Long = IIf(DataGridView1.Rows(row.index).Cells(2).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(10).Value), -1, DataGridView1.Rows(row.index).Cells(10).Value))
-                Dim id_zona_trabajo As Long = IIf(DataGridView1.Rows(row.index).Cells(3).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(11).Value), -1, DataGridView1.Rows(row.index).Cells(11).Value))
-                Dim id_schedule As Long = IIf(DataGridView1.Rows(row.index).Cells(4).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(12).Value), -1, DataGridView1.Rows(row.index).Cells(12).Value))
-                Dim id_rating As Long = IIf(DataGridView1.Rows(row.index).Cells(5).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(13).Value), -1, DataGridView1.Rows(row.index).Cells(13).Value))
-                Dim id_material As Long = IIf(DataGridView1.Rows(row.index).Cells(6).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(14).Value), -1, DataGridView1.Rows(row.index).Cells(14).Value))
-                Dim id_circuito As Long = IIf(DataGridView1.Rows(row.index).Cells(7).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(15).Value), -1, DataGridView1.Rows(row.index).Cells(15).Value))
-                Dim spool As String = IIf(DataGridView1.Rows(row.index).Cells(8).Value.ToString = "", -1, IIf(IsNothing(DataGridView1.Rows(row.index).Cells(16).Value), -1, DataGridView1.Rows(row.index).Cells(16).Value))
+                Dim id_diametro As Long = IIf(DataGridView1.Rows(row.index).Cells(1).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(9).Value), -1, DataGridView1.Rows(row.index).Cells(9).Value))
+                Dim id_tipo_union As Long = IIf(DataGridView1.Rows(row.index).Cells(2).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(10).Value), -1, DataGridView1.Rows(row.index).Cells(10).Value))
+                Dim id_zona_trabajo As Long = IIf(DataGridView1.Rows(row.index).Cells(3).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(11).Value), -1, DataGridView1.Rows(row.index).Cells(11).Value))
+                Dim id_schedule As Long = IIf(DataGridView1.Rows(row.index).Cells(4).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(12).Value), -1, DataGridView1.Rows(row.index).Cells(12).Value))
+                Dim id_rating As Long = IIf(DataGridView1.Rows(row.index).Cells(5).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(13).Value), -1, DataGridView1.Rows(row.index).Cells(13).Value))
+                Dim id_material As Long = IIf(DataGridView1.Rows(row.index).Cells(6).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(14).Value), -1, DataGridView1.Rows(row.index).Cells(14).Value))
+                Dim id_circuito As Long = IIf(DataGridView1.Rows(row.index).Cells(7).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(15).Value), -1, DataGridView1.Rows(row.index).Cells(15).Value))
+                Dim spool As String = IIf(DataGridView1.Rows(row.index).Cells(8).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(16).Value), -1, DataGridView1.Rows(row.index).Cells(16).Value))
                 If Not cnx.isOpen Then
                     cnx.abrirConexion
                 End If

@@ -416,6 +416,23 @@ Public Class IsometricoMaterialesTests
         Assert.False(f.RadioButton44.Checked)
     End Sub
 
+    <Fact>
+    Public Sub T1h_guardar_una_union_con_un_diametro_que_no_esta_en_la_lista()
+        Dim iso = k.NuevoIsometrico()
+        Dim union = k.NuevaUnion(iso, "1")
+        Dim f = k.Seleccionar(k.Abrir(), iso)
+        f.ComboBox19.SelectedIndex = -1
+        f.ComboBox19.Text = "9" & k.marca
+        Invocar(f, "Label23_Click", f.Label23, EventArgs.Empty)
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(0).Selected = True
+        f.Button10.PerformClick()
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal({"Las uniones se han guardado según los datos indicados"}, Mensajes)
+        Assert.True(IsDBNull(Valor("SELECT id_diametro FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
     Private Function AbrirSoportes() As Isometrico
         Dim f = k.Abrir()
         f.TabControl1.SelectedTab = f.TabPage15
