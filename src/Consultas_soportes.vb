@@ -403,12 +403,13 @@ WHERE s.id_soporte_ingenieria = " & id_name
     End Function
     ''' <summary>
     ''' The uploads row is inserted first because its id names the remote file: id 57 gives
-    ''' "57.png". nombre_fichero is only stored in that row. If the SFTP step throws, the uploads
-    ''' row stays and the support is not relinked. The function always returns Nothing.
+    ''' "57.png". nombre_fichero, without extension, is stored in that row and names the local
+    ''' file: "S1" uploads S1.png from carpetita. If the SFTP step throws, the uploads row stays
+    ''' and the support is not relinked. The function always returns Nothing.
     ''' </summary>
     Public Function subir_imagenes(nombre_fichero As String, id_soporte As Integer)
         Dim fh_upload As String = DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss")
-        Dim nombre As String = ""
+        Dim nombre As String = nombre_fichero & ".png"
         Dim carpetita As String
         carpetita = "C:\Users\PC CASA\Documents\SOPORTES\soportes2\"
 

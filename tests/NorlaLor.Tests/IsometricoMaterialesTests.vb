@@ -504,6 +504,26 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub subir_imagenes_sube_el_fichero_de_su_carpeta_y_lo_enlaza_al_soporte()
+        Dim ids = k.CatalogoSoportes()
+        Dim local = "C:/Users/PC CASA/Documents/SOPORTES/soportes2/S" & k.marca & ".png"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(local))
+        Using b As New Bitmap(3, 3) : b.Save(local, Imaging.ImageFormat.Png) : End Using
+        Dim subida As Integer = -1
+        Try
+            Call New Consultas_soportes(k.asunto, k.empleado, k.cliente).subir_imagenes("S" & k.marca, ids("soporte"))
+            subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_ing_soportes_standar WHERE id_soporte_ingenieria = @p0", ids("soporte")))
+            Assert.Equal("S" & k.marca, CStr(Valor("SELECT nombre_fichero FROM uploads WHERE id = @p0", subida)))
+            Assert.Equal(IO.File.ReadAllBytes(local), IO.File.ReadAllBytes("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png"))
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png")
+            IO.File.Delete(local)
+            k.BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J5_16_planilla_de_soporte()
         Dim f = AbrirSoportes()
         IO.Directory.CreateDirectory("C:/temporal")
