@@ -163,7 +163,7 @@ Partial Public Class Isometrico
     End Sub
     Private Sub Button81_Click(sender As Object, e As EventArgs) Handles Button81.Click
         Dim consultas_new2 As New Consultas_soportes(_asunto, _auth_id, id_cliente)
-        todosDiametrosPlanillas = consultas_new2.GetDiametrosPlanillas(CType(ComboBox78.SelectedValue, Integer), CType(ComboBox78.SelectedValue, Integer))
+        todosDiametrosPlanillas = consultas_new2.GetDiametrosPlanillas(CType(ComboBox78.SelectedValue, Integer), CType(ComboBox84.SelectedValue, Integer))
         Panel36.Visible = True
         Dim aumenta_altura As Integer = 50
         ' One checkbox is added per row of tabla77, 25 px apart starting at y = 50. Its name

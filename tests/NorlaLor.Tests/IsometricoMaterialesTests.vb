@@ -504,6 +504,24 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J5_10_configurar_de_nuevo_marca_los_diametros_guardados_de_la_variante()
+        Dim ids = k.CatalogoSoportes()
+        Ejecutar("INSERT INTO gstpr_iso_ing_diametros_aplicacion (id_soporte, id_variante, id_diametro) VALUES (@p0, @p1, @p2)", ids("soporte"), ids("variante"), k.diametro)
+        Try
+            Dim f = AbrirSoportes()
+            Esperar(1500)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.Button81.PerformClick()
+            Assert.True(CType(f.Panel36.Controls("diametro_" & k.diametro), CheckBox).Checked)
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            k.BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub subir_imagenes_sube_el_fichero_de_su_carpeta_y_lo_enlaza_al_soporte()
         Dim ids = k.CatalogoSoportes()
         Dim local = "C:/Users/PC CASA/Documents/SOPORTES/soportes2/S" & k.marca & ".png"
