@@ -408,7 +408,7 @@ WHERE s.id_soporte_ingenieria = " & id_name
     ''' and the support is not relinked. The function always returns Nothing.
     ''' </summary>
     Public Function subir_imagenes(nombre_fichero As String, id_soporte As Integer)
-        Dim fh_upload As String = DateTime.Now.ToString("yyyy-MM-dd hh:mm:ss")
+        Dim fh_upload As String = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
         Dim nombre As String = nombre_fichero & ".png"
         Dim carpetita As String
         carpetita = "C:\Users\PC CASA\Documents\SOPORTES\soportes2\"
