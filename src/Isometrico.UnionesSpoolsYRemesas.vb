@@ -41,7 +41,7 @@ id_isometrico= " & ComboBox1.SelectedValue
 
                     ' Column 17 holds id_union. An empty cell is a joint not yet saved, so it gets
                     ' a message and is skipped while the other selected rows still go ahead.
-                    If IsNothing(DataGridView1.Rows(row.index).Cells(17).Value) Then
+                    If IsDBNull(DataGridView1.Rows(row.index).Cells(17).Value) Then
                         MsgBox("La union aun no ha sido creada, tiene que utilizar el botón de borrar")
                     Else
 

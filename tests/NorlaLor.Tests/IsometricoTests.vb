@@ -458,6 +458,21 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1i_eliminar_una_union_copiada_sin_guardar_avisa()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(1).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
+        Assert.Contains("La union aun no ha sido creada, tiene que utilizar el botón de borrar", Mensajes)
+    End Sub
+
+    <Fact>
     Public Sub T1k_crear_un_spool()
         Dim iso = NuevoIsometrico()
         Dim f = Seleccionar(Abrir(), iso)
