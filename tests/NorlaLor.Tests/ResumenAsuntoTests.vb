@@ -676,6 +676,8 @@ Public Class ResumenAsuntoTests
     <Fact>
     Public Sub T16_5_actualiza_partes_desde_el_libro_de_Norravex()
         Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado, parte_presencia_norravex, estado_parte_norravex) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L1', 8, 0, 913001, 1, 'PP-913001', 'Pendiente')", OT1)
+        ' a row with no code yet gets it, and the assigned flag, by date and supervisor
+        Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L2', 8, 0, 913001, 0)", OT1)
         Dim libro = IO.Path.Combine(IO.Path.GetTempPath(), "partes_913001.xlsx")
         Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
         Dim hoja = wb.CreateSheet("Partes")
@@ -695,36 +697,8 @@ Public Class ResumenAsuntoTests
             Esperar()
             Assert.Equal({"El proceso ha terminado"}, Mensajes.Skip(1).ToArray())
             Assert.Equal("Aceptado", Valor("SELECT estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1))
-        Finally
-            Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
-            IO.File.Delete(libro)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub T16_5_1_un_parte_sin_codigo_lo_recibe_por_fecha_y_supervisor()
-        Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L1', 8, 0, 913001, 0)", OT1)
-        Dim libro = IO.Path.Combine(IO.Path.GetTempPath(), "partes_913001.xlsx")
-        Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
-        Dim hoja = wb.CreateSheet("Partes")
-        hoja.CreateRow(0).CreateCell(0).SetCellValue("Parte")
-        Dim fila = hoja.CreateRow(1)
-        fila.CreateCell(0).SetCellValue("PP-913001") : fila.CreateCell(6).SetCellValue("Aceptado") : fila.CreateCell(7).SetCellValue("10/11/2026") : fila.CreateCell(8).SetCellValue("SUP1")
-        Using fs As New IO.FileStream(libro, IO.FileMode.Create)
-            wb.Write(fs)
-        End Using
-        Try
-            Dim r = Abrir()
-            r.TabControl1.SelectedIndex = 16
-            Esperar()
-            Respuesta = DialogResult.Yes
-            WeldingBookTests.ElegirFichero(libro)
-            r.Button56.PerformClick()
-            Esperar()
-            Dim t = Filas("SELECT asignado, parte_presencia_norravex, estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
-            Assert.Equal(1, CInt(t.Rows(0)("asignado")))
-            Assert.Equal("PP-913001", t.Rows(0)("parte_presencia_norravex"))
-            Assert.Equal("Aceptado", t.Rows(0)("estado_parte_norravex"))
+            Dim t = Filas("SELECT asignado, parte_presencia_norravex, estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0 AND linea = 'L2'", OT1)
+            Assert.Equal({"1", "PP-913001", "Aceptado"}, t.Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
         Finally
             Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
             IO.File.Delete(libro)
