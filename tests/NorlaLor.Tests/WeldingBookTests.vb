@@ -121,19 +121,6 @@ Public Class WeldingBookTests
     <Fact>
     Public Sub WB8_anadir_un_isometrico()
         Dim f = Abrir()
-        f.TextBox5.Text = "ISO-NUEVO"
-        f.TextBox8.Text = "0"
-        f.TextBox9.Text = "PL-9"
-        f.Button15.PerformClick()
-        Esperar()
-        Assert.Equal({"El isometrico ISO-NUEVO ha sido creado"}, Mensajes.ToArray())
-        Assert.Equal("PL-9", Valor("SELECT plano FROM gstpr_iso_isometricos WHERE cod_isometrico = 'ISO-NUEVO' AND id_asunto = @p0", idAsunto))
-        Assert.Equal(1, Rejilla(f.TableLayoutPanel7).Rows.Count)
-    End Sub
-
-    <Fact>
-    Public Sub WB8b_anadir_un_isometrico_con_comilla_en_el_codigo_y_el_plano()
-        Dim f = Abrir()
         f.TextBox5.Text = "ISO-O'NEIL"
         f.TextBox8.Text = "0"
         f.TextBox9.Text = "PL-O'NEIL"
@@ -141,6 +128,7 @@ Public Class WeldingBookTests
         Esperar()
         Assert.Equal({"El isometrico ISO-O'NEIL ha sido creado"}, Mensajes.ToArray())
         Assert.Equal("PL-O'NEIL", Valor("SELECT plano FROM gstpr_iso_isometricos WHERE cod_isometrico = @p0 AND id_asunto = @p1", "ISO-O'NEIL", idAsunto))
+        Assert.Equal(1, Rejilla(f.TableLayoutPanel7).Rows.Count)
     End Sub
 
     <Fact>
@@ -232,17 +220,6 @@ Public Class WeldingBookTests
 
     <Fact>
     Public Sub WB12_anadir_una_linea_a_la_lista()
-        Dim f = Abrir()
-        f.ComboBox6.Text = "LIN-NUEVA"
-        f.Button31.PerformClick()
-        Esperar()
-        Dim id = Valor("SELECT id_linea FROM gstpr_iso_linea WHERE linea = 'LIN-NUEVA' AND id_asunto = @p0", idAsunto)
-        Assert.NotNull(id)
-        Assert.Equal(CInt(id), CInt(f.ComboBox6.SelectedValue))
-    End Sub
-
-    <Fact>
-    Public Sub WB12c_anadir_una_linea_con_comilla_a_la_lista()
         Dim f = Abrir()
         f.ComboBox6.Text = "LIN-O'NEIL"
         f.Button31.PerformClick()
