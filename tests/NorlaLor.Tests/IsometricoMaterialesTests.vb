@@ -416,6 +416,23 @@ Public Class IsometricoMaterialesTests
         Assert.False(f.RadioButton44.Checked)
     End Sub
 
+    <Fact>
+    Public Sub T1h_guardar_una_union_con_un_diametro_que_no_esta_en_la_lista()
+        Dim iso = k.NuevoIsometrico()
+        Dim union = k.NuevaUnion(iso, "1")
+        Dim f = k.Seleccionar(k.Abrir(), iso)
+        f.ComboBox19.SelectedIndex = -1
+        f.ComboBox19.Text = "9" & k.marca
+        Invocar(f, "Label23_Click", f.Label23, EventArgs.Empty)
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(0).Selected = True
+        f.Button10.PerformClick()
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal({"Las uniones se han guardado según los datos indicados"}, Mensajes)
+        Assert.True(IsDBNull(Valor("SELECT id_diametro FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
     Private Function AbrirSoportes() As Isometrico
         Dim f = k.Abrir()
         f.TabControl1.SelectedTab = f.TabPage15
@@ -457,6 +474,70 @@ Public Class IsometricoMaterialesTests
             k.BorrarPlantillaSoporte(ids)
             k.BorrarCatalogoSoportes(ids)
             IO.File.Delete("C:/temporal/" & k.asunto & ".png")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_3_un_soporte_de_proyecto_de_otro_soporte_standard_trae_sus_variantes()
+        Dim ids = k.CatalogoSoportes()
+        Dim otro = CInt(Valor("SELECT id_soporte_ingenieria FROM gstpr_iso_ing_soportes_standar WHERE nombre_soporte = @p0", "ZA" & k.marca))
+        Ejecutar("INSERT INTO gstpr_iso_ing_variante_soportes (id_soporte, nombre) VALUES (@p0, @p1)", otro, "VA" & k.marca)
+        Dim variante_otro = CInt(Valor("SELECT id_variante_soporte FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", otro))
+        ' revision 0 on the other standard support, revision 1 (the one shown) on the catalogue's
+        Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso, fecha_elimina) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10, Now()), (@p0, @p1, 1, @p5, @p6, @p4, 10, NULL)",
+                 "SOP" & k.marca, k.NuevoIsometrico(), otro, variante_otro, k.diametro, ids("soporte"), ids("variante"))
+        Try
+            Dim f = AbrirSoportes()
+            Esperar(1500)
+            k.Elegir(f, f.ComboBox78, otro, "ComboBox78_SelectedIndexChanged")
+            k.Elegir(f, f.ComboBox92, CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0 AND revision_del_soporte = 1", "SOP" & k.marca)), "ComboBox92_SelectedIndexChanged")
+            Assert.Equal(ids("soporte"), CInt(f.ComboBox78.SelectedValue))
+            Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
+            f.NumericUpDown3.Controls.OfType(Of TextBox)().Single().Text = "0"
+            Esperar()
+            Assert.Equal(otro, CInt(f.ComboBox78.SelectedValue))
+            Assert.Equal(variante_otro, CInt(f.ComboBox84.SelectedValue))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_variante_soportes WHERE id_soporte = @p0", otro)
+            k.BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_10_configurar_de_nuevo_marca_los_diametros_guardados_de_la_variante()
+        Dim ids = k.CatalogoSoportes()
+        Ejecutar("INSERT INTO gstpr_iso_ing_diametros_aplicacion (id_soporte, id_variante, id_diametro) VALUES (@p0, @p1, @p2)", ids("soporte"), ids("variante"), k.diametro)
+        Try
+            Dim f = AbrirSoportes()
+            Esperar(1500)
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            f.Button81.PerformClick()
+            Assert.True(CType(f.Panel36.Controls("diametro_" & k.diametro), CheckBox).Checked)
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            k.BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub subir_imagenes_sube_el_fichero_de_su_carpeta_y_lo_enlaza_al_soporte()
+        Dim ids = k.CatalogoSoportes()
+        Dim local = "C:/Users/PC CASA/Documents/SOPORTES/soportes2/S" & k.marca & ".png"
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(local))
+        Using b As New Bitmap(3, 3) : b.Save(local, Imaging.ImageFormat.Png) : End Using
+        Dim subida As Integer = -1
+        Try
+            Call New Consultas_soportes(k.asunto, k.empleado, k.cliente).subir_imagenes("S" & k.marca, ids("soporte"))
+            subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_ing_soportes_standar WHERE id_soporte_ingenieria = @p0", ids("soporte")))
+            Assert.Equal("S" & k.marca, CStr(Valor("SELECT nombre_fichero FROM uploads WHERE id = @p0", subida)))
+            Assert.Equal(IO.File.ReadAllBytes(local), IO.File.ReadAllBytes("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png"))
+        Finally
+            Ejecutar("DELETE FROM uploads WHERE id = @p0", subida)
+            IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & subida & ".png")
+            IO.File.Delete(local)
+            k.BorrarCatalogoSoportes(ids)
         End Try
     End Sub
 

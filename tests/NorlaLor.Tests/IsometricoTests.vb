@@ -458,6 +458,21 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1i_eliminar_una_union_copiada_sin_guardar_avisa()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        f.DataGridView1.ClearSelection()
+        f.DataGridView1.Rows(1).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
+        Assert.Contains("La union aun no ha sido creada, tiene que utilizar el botón de borrar", Mensajes)
+    End Sub
+
+    <Fact>
     Public Sub T1k_crear_un_spool()
         Dim iso = NuevoIsometrico()
         Dim f = Seleccionar(Abrir(), iso)
@@ -1030,6 +1045,25 @@ Public Class IsometricoTests
         Esperar()
         Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
         Assert.Contains(f.Panel2.Controls.OfType(Of CheckBox)(), Function(c) c.Name.Contains(CStr(union)))
+    End Sub
+
+    <Fact>
+    Public Sub T5c_el_resultado_liberado_de_otra_union_no_libera_la_union()
+        Dim circ = NuevoCircuito()
+        Dim iso = NuevoIsometrico()
+        Dim pendiente = NuevaUnion(iso, "1")
+        Dim liberada = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET id_circuito = @p0 WHERE id_union IN (@p1, @p2)", circ, pendiente, liberada)
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
+        NuevaLinea(remesa, iso, pendiente, 1)
+        NuevaLinea(remesa, iso, liberada, 1)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_union, Resultado, liberado) VALUES (1, @p0, 1, 1)", liberada)
+        Dim f = Abrir()
+        f.TabControl1.SelectedTab = f.TabPage5
+        Esperar()
+        Elegir(f, f.ComboBox35, circ, "ComboBox35_SelectedIndexChanged")
+        Assert.Equal(Color.Red, CasillaDe(f.Panel2, "circckbox_" & pendiente & "_union_" & iso & "_").BackColor)
+        Assert.Equal(Color.Cyan, CasillaDe(f.Panel2, "circckbox_" & liberada & "_union_" & iso & "_").BackColor)
     End Sub
 
     <Fact>

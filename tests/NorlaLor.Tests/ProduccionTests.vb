@@ -61,6 +61,23 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A4_las_horas_de_reten_quedan_ligadas_a_su_linea_de_produccion()
+        Using d As New ProduccionDatos
+            Dim fp = d.AbrirProduccion()
+            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            Elegir(fp.ComboBox1, d.Empleado)
+            fp.NumericUpDown1.Value = 8
+            Esperar(100)
+            fp.CheckBox7.Checked = True
+            fp.Button2.PerformClick()
+            Esperar(300)
+            Assert.Equal(CInt(Valor("SELECT id_produccion FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)),
+                         CInt(Valor("SELECT id_produccion FROM gstpr_prod_reten WHERE id_not = @p0", d.Ot)))
+        End Using
+    End Sub
+    <Fact>
     Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
         Using d As New ProduccionDatos(categoria:=False)
             Dim fp = d.AbrirProduccion()
@@ -175,6 +192,22 @@ Public Class ProduccionTests
             fp.DataGridView3.Rows(0).Selected = True
             fp.Button13.PerformClick()
             Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A8_1_con_las_horas_del_dia_a_la_vista_modificar_eliminar_y_doble_clic_no_fallan()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
+            Dim fp = d.AbrirProduccion()
+            Elegir(fp.ComboBox5, d.Ot)
+            Elegir(fp.ComboBox16, d.Empleado)
+            fp.Button14.PerformClick() ' "Horas Día": one summary row per employee and hour type
+            fp.DataGridView3.Rows(0).Selected = True
+            fp.Button12.PerformClick()
+            fp.Button13.PerformClick()
+            Invocar(fp, "DataGridView3_CellContentDoubleClick", fp.DataGridView3, New DataGridViewCellEventArgs(0, 0))
+            Assert.Equal(1L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
         End Using
     End Sub
 

@@ -359,6 +359,20 @@ Public Class ResumenAsuntoTests
     End Sub
 
     <Fact>
+    Public Sub T9_4_por_jefes_de_equipo_una_OT_de_dos_jefes_cuenta_una_vez()
+        ' OT1 gets 6 h under a second team leader; its 100 € executed are split, not doubled.
+        Ejecutar("INSERT INTO gstpr_prod_produccion (id_produccion, fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, id_jefeequipo, administracion, Nocturno, festiva) VALUES (913004, '2026-11-12', @p1, @p0, 913001, 913001, 1, 6, 6, 'S', 913001, 0, 0, 0)", A, OT1)
+        Dim r = Abrir()
+        Pestaña(r, 9)
+        r.RadioButton51.Checked = True
+        r.Button18.PerformClick()
+        Esperar()
+        Assert.Empty(Mensajes)
+        Assert.Equal(Format(2D, "N"), r.TextBox59.Text)
+        Assert.Equal(Format(100D, "N") & " €", r.TextBox58.Text)
+    End Sub
+
+    <Fact>
     Public Sub T10_cumplimiento_de_carga_de_trabajo()
         Ejecutar("INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, fecha_n2, unidad) VALUES (@p0, '2026-11-01', '2026-11-10', '2026-11-20', 'T01'), (@p1, '2026-11-01', '2026-11-10', '2026-11-20', 'T02')", OT1, OT2)
         Try
@@ -662,6 +676,8 @@ Public Class ResumenAsuntoTests
     <Fact>
     Public Sub T16_5_actualiza_partes_desde_el_libro_de_Norravex()
         Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado, parte_presencia_norravex, estado_parte_norravex) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L1', 8, 0, 913001, 1, 'PP-913001', 'Pendiente')", OT1)
+        ' a row with no code yet gets it, and the assigned flag, by date and supervisor
+        Ejecutar("INSERT INTO gstpr_prod_partes_presencia_norravex (id_not, nombre_excel, fecha, linea, hcl_N, hcl_E, id_supervisor, asignado) VALUES (@p0, 'partes.xlsx', '2026-11-10', 'L2', 8, 0, 913001, 0)", OT1)
         Dim libro = IO.Path.Combine(IO.Path.GetTempPath(), "partes_913001.xlsx")
         Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
         Dim hoja = wb.CreateSheet("Partes")
@@ -681,10 +697,30 @@ Public Class ResumenAsuntoTests
             Esperar()
             Assert.Equal({"El proceso ha terminado"}, Mensajes.Skip(1).ToArray())
             Assert.Equal("Aceptado", Valor("SELECT estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1))
+            Dim t = Filas("SELECT asignado, parte_presencia_norravex, estado_parte_norravex FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0 AND linea = 'L2'", OT1)
+            Assert.Equal({"1", "PP-913001", "Aceptado"}, t.Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
         Finally
             Ejecutar("DELETE FROM gstpr_prod_partes_presencia_norravex WHERE id_not = @p0", OT1)
             IO.File.Delete(libro)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub T16_5_2_cancelar_el_libro_de_Norravex_no_falla()
+        Dim r = Abrir()
+        r.TabControl1.SelectedIndex = 16
+        Esperar()
+        Respuesta = DialogResult.Yes
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                   If dlg Is Nothing Then Exit Sub
+                                   reloj.Stop()
+                                   dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                               End Sub
+        reloj.Start()
+        r.Button56.PerformClick() ' threw opening the dialog's file name after the cancel
+        Esperar()
     End Sub
 
     <Fact>
