@@ -157,7 +157,6 @@ Partial Public Class Form_Produccion
                                                             existe_inc As Integer, incidencia As String, not_parte As Integer, asunto_parte As Integer, grabar As String, id_tnp As Integer)
 
 
-        Dim conexion_Base As New Conexion
         Dim conexion_Base2 As New Conexion
         Dim id_produc_introd As Integer
         Dim id_tipohora_novita As Integer
