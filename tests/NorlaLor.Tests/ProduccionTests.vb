@@ -35,14 +35,15 @@ Public Class ProduccionTests
         cb.SelectedValue = valor
     End Sub
 
-    ''' <summary>Choose subasunto, OT, employee and team leader, enter 8 normal hours and save (Button2).</summary>
-    Friend Shared Sub Grabar8Horas(d As ProduccionDatos, fp As NorlaLor.Form_Produccion)
+    ''' <summary>Choose subasunto, OT, employee and team leader, enter 8 normal hours (with reten, as standby hours too) and save (Button2).</summary>
+    Friend Shared Sub Grabar8Horas(d As ProduccionDatos, fp As NorlaLor.Form_Produccion, Optional reten As Boolean = False)
         fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
         Elegir(fp.ComboBox5, d.Ot)
         Elegir(fp.ComboBox16, d.Empleado)
         Elegir(fp.ComboBox1, d.Empleado)
         fp.NumericUpDown1.Value = 8
         Esperar(100)
+        If reten Then fp.CheckBox7.Checked = True
         fp.Button2.PerformClick()
         Esperar(300)
     End Sub
@@ -63,16 +64,7 @@ Public Class ProduccionTests
     <Fact>
     Public Sub A4_las_horas_de_reten_quedan_ligadas_a_su_linea_de_produccion()
         Using d As New ProduccionDatos
-            Dim fp = d.AbrirProduccion()
-            fp.Panel2.Controls.OfType(Of RadioButton)().First(Function(r) r.Text.StartsWith("SUB" & d.Id)).Checked = True
-            Elegir(fp.ComboBox5, d.Ot)
-            Elegir(fp.ComboBox16, d.Empleado)
-            Elegir(fp.ComboBox1, d.Empleado)
-            fp.NumericUpDown1.Value = 8
-            Esperar(100)
-            fp.CheckBox7.Checked = True
-            fp.Button2.PerformClick()
-            Esperar(300)
+            Grabar8Horas(d, d.AbrirProduccion(), reten:=True)
             Assert.Equal(CInt(Valor("SELECT id_produccion FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)),
                          CInt(Valor("SELECT id_produccion FROM gstpr_prod_reten WHERE id_not = @p0", d.Ot)))
         End Using
@@ -182,13 +174,19 @@ Public Class ProduccionTests
         End Using
     End Sub
 
+    ''' <summary>Today's 4 hours of the employee on the order, with the form showing them.</summary>
+    Private Shared Function AbrirConHorasDeHoy(d As ProduccionDatos) As NorlaLor.Form_Produccion
+        Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
+        Dim fp = d.AbrirProduccion()
+        Elegir(fp.ComboBox5, d.Ot)
+        Elegir(fp.ComboBox16, d.Empleado)
+        Return fp
+    End Function
+
     <Fact>
     Public Sub A8_elimina_las_horas_de_un_empleado_y_dia()
         Using d As New ProduccionDatos
-            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
-            Dim fp = d.AbrirProduccion()
-            Elegir(fp.ComboBox5, d.Ot)
-            Elegir(fp.ComboBox16, d.Empleado)
+            Dim fp = AbrirConHorasDeHoy(d)
             fp.DataGridView3.Rows(0).Selected = True
             fp.Button13.PerformClick()
             Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_prod_produccion WHERE id_empleado = @p0 AND fecha_elimina IS NULL", d.Empleado)))
@@ -198,10 +196,7 @@ Public Class ProduccionTests
     <Fact>
     Public Sub A8_1_con_las_horas_del_dia_a_la_vista_modificar_eliminar_y_doble_clic_no_fallan()
         Using d As New ProduccionDatos
-            Ejecutar("INSERT INTO gstpr_prod_produccion (fecha, id_not, id_asunto, id_subasunto, id_empleado, id_tipohora, hr, hcl, grabar_cliente, administracion) VALUES (CURDATE(), @p0, @p0, @p0, @p0, 1, 4, 4, 'S', 0)", d.Id)
-            Dim fp = d.AbrirProduccion()
-            Elegir(fp.ComboBox5, d.Ot)
-            Elegir(fp.ComboBox16, d.Empleado)
+            Dim fp = AbrirConHorasDeHoy(d)
             fp.Button14.PerformClick() ' "Horas Día": one summary row per employee and hour type
             fp.DataGridView3.Rows(0).Selected = True
             fp.Button12.PerformClick()
