@@ -146,6 +146,19 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB4b_resumen_de_uniones_por_spool_linea_y_circuito()
+        Dim iso = Isometrico("ISO-RES")
+        Dim u = UnionCompleta(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET spool = 71, id_circuito = 73 WHERE id_union = @p0", u)
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = 72 WHERE id_isometrico = @p0", iso)
+        Abrir()
+        Dim c As New ConsultasNorlalorWeldingBook(idAsunto, Usuario, 1, 1)
+        For filtro = 3 To 5
+            Assert.Equal(1, CInt(c.calculo_uniones_totales_requeridas(filtro, 68 + filtro, 1, -1, -1, -1).Rows(0)("Total")))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub WB3_vista_union_muestra_las_uniones_del_primer_isometrico()
         Dim iso = Isometrico("ISO-U")
         Union(iso, "2") : Union(iso, "1")
