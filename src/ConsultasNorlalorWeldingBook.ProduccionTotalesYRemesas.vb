@@ -225,14 +225,14 @@ FROM
                 seleccion = "i.id_isometrico = " & id_
                 select_end = " i.id_isometrico"
             Case 3
-                seleccion = "s.id_spool = " & id_
-                select_end = " s.id_spool"
+                seleccion = "u.spool = " & id_
+                select_end = " u.spool"
             Case 4
-                seleccion = "l.id_linea = " & id_
-                select_end = " l.id_linea"
+                seleccion = "i.id_linea = " & id_
+                select_end = " i.id_linea"
             Case 5
-                seleccion = "c.id_circuito = " & id_
-                select_end = " c.id_circuito"
+                seleccion = "u.id_circuito = " & id_
+                select_end = " u.id_circuito"
         End Select
         Dim filterMaterial As String
         If material = -1 Then

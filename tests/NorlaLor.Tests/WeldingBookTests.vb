@@ -155,6 +155,7 @@ Public Class WeldingBookTests
         Dim c As New ConsultasNorlalorWeldingBook(idAsunto, Usuario, 1, 1)
         For filtro = 3 To 5
             Assert.Equal(1, CInt(c.calculo_uniones_totales_requeridas(filtro, 68 + filtro, 1, -1, -1, -1).Rows(0)("Total")))
+            Assert.Equal(1, CInt(c.calculo_uniones_totales_fabricadas(filtro, 68 + filtro, -1, -1, -1).Rows(0)("Total")))
         Next
     End Sub
 
