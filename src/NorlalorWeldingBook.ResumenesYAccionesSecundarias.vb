@@ -402,11 +402,10 @@ Partial Class NorlalorWeldingBook
 
     Private Sub tb_cantidad_uniones_a_crear_TextChanged(sender As TextBox, e As EventArgs)
         If sender.Name.Contains("uniones_a_crear") Then
-            ' Convert.ToInt32 throws FormatException when the box is emptied or holds non-digits,
-            ' and OverflowException when the value is beyond the Int32 range.
-            cantidad = Convert.ToInt32(sender.Text)
+            ' A box that is emptied, holds non-digits or a value beyond the Int32 range gives 0.
+            Integer.TryParse(sender.Text, cantidad)
         ElseIf sender.Name.Contains("num_inicial") Then
-            inicial = Convert.ToInt32(sender.Text)
+            Integer.TryParse(sender.Text, inicial)
         End If
     End Sub
 

@@ -304,6 +304,20 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB14b_vaciar_la_cantidad_no_crea_uniones()
+        Dim iso = Isometrico("ISO-M0")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Dim cantidad = Control(Of TextBox)(f.TableLayoutPanel11, "uniones_a_crear")
+        cantidad.Text = "3" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", cantidad, EventArgs.Empty)
+        cantidad.Text = "" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", cantidad, EventArgs.Empty)
+        Boton(f.TableLayoutPanel11, "Crear_Uniones").PerformClick()
+        Esperar()
+        Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
     Public Sub WB15_configurar_el_tie_in_de_las_uniones_seleccionadas()
         Dim iso = Isometrico("ISO-C")
         Dim u1 = Union(iso, "1"), u2 = Union(iso, "2")
