@@ -27,69 +27,69 @@ Partial Public Class Isometrico
                 ' Welded joints are loaded checked and disabled, so only unchecked joints are
                 ' processed here.
                 If casilla_union.Checked = False Then
-                    Dim material1 As Integer = -1
-                    For Each ctrl2 As Control In Panel13.Controls
-                        If TypeOf ctrl2 Is TextBox Then
-                            ' Only enabled boxes are read. Boxes for assembled or welded joints
-                            ' are disabled and hold "id-date" text, which would not convert to
-                            ' Integer. A blank box becomes -1, which the queries turn into SQL
-                            ' Null.
-                            If ctrl2.Name = id_union & "_mat1_" And ctrl2.Enabled = True Then
-                                material1 = IIf(ctrl2.Text = "", -1, ctrl2.Text)
+                    Try
+                        Dim material1 As Integer = -1
+                        For Each ctrl2 As Control In Panel13.Controls
+                            If TypeOf ctrl2 Is TextBox Then
+                                ' Only enabled boxes are read. Boxes for assembled or welded joints
+                                ' are disabled and hold "id-date" text, which would not convert to
+                                ' Integer. A blank box becomes -1, which the queries turn into SQL
+                                ' Null.
+                                If ctrl2.Name = id_union & "_mat1_" And ctrl2.Enabled = True Then
+                                    material1 = IIf(ctrl2.Text = "", -1, ctrl2.Text)
+                                End If
                             End If
-                        End If
-                    Next
-                    Dim material2 As Integer = -1
-                    For Each ctrl3 As Control In Panel13.Controls
-                        If TypeOf ctrl3 Is TextBox Then
-                            If ctrl3.Name = id_union & "_mat2_" And ctrl3.Enabled = True Then
-                                material2 = IIf(ctrl3.Text = "", -1, ctrl3.Text)
+                        Next
+                        Dim material2 As Integer = -1
+                        For Each ctrl3 As Control In Panel13.Controls
+                            If TypeOf ctrl3 Is TextBox Then
+                                If ctrl3.Name = id_union & "_mat2_" And ctrl3.Enabled = True Then
+                                    material2 = IIf(ctrl3.Text = "", -1, ctrl3.Text)
+                                End If
                             End If
-                        End If
-                    Next
-                    Dim consulta_despiece As String = "Select 
+                        Next
+                        Dim consulta_despiece As String = "Select 
 SUM(cantidad) As cantidad
 From gstpr_prod_list_despiece
 Where pasa_a_despiece IS NULL AND id_resto IS NULL AND id_despiece = " & IIf(material1 = -1, "Null", material1)
-                    lect = cnx.consulta(consulta_despiece)
-                    Dim longitud_despiece_mat1 As Decimal
-                    While lect.Read
-                        longitud_despiece_mat1 = IIf(IsDBNull(lect("cantidad")), 0, lect("cantidad"))
-                    End While
-                    lect.Close()
-                    consulta_despiece = "Select
+                        lect = cnx.consulta(consulta_despiece)
+                        Dim longitud_despiece_mat1 As Decimal
+                        While lect.Read
+                            longitud_despiece_mat1 = IIf(IsDBNull(lect("cantidad")), 0, lect("cantidad"))
+                        End While
+                        lect.Close()
+                        consulta_despiece = "Select
 SUM(cantidad) As cantidad
 FROM gstpr_prod_list_despiece
 WHERE pasa_a_despiece IS NULL AND id_resto IS NULL AND id_despiece= " & IIf(material2 = -1, "Null", material2)
-                    lect = cnx.consulta(consulta_despiece)
-                    Dim longitud_despiece_mat2 As Decimal
-                    While lect.Read
-                        longitud_despiece_mat2 = IIf(IsDBNull(lect("cantidad")), 0, lect("cantidad"))
-                    End While
-                    lect.Close()
-                    Dim consulta_material1_asignado As String = "SELECT 
+                        lect = cnx.consulta(consulta_despiece)
+                        Dim longitud_despiece_mat2 As Decimal
+                        While lect.Read
+                            longitud_despiece_mat2 = IIf(IsDBNull(lect("cantidad")), 0, lect("cantidad"))
+                        End While
+                        lect.Close()
+                        Dim consulta_material1_asignado As String = "SELECT 
 COUNT(id_material1) as cuenta
 FROM gstpr_prod_list_asignacionmateriales
 WHERE id_material1= " & IIf(material1 = -1, "Null", material1)
-                    lect = cnx.consulta(consulta_material1_asignado)
-                    Dim count_mat1 As Decimal
-                    While lect.Read
-                        count_mat1 = IIf(IsDBNull(lect("cuenta")), 0, lect("cuenta"))
-                    End While
-                    lect.Close()
-                    Dim consulta_material2_asignado As String = "SELECT 
+                        lect = cnx.consulta(consulta_material1_asignado)
+                        Dim count_mat1 As Decimal
+                        While lect.Read
+                            count_mat1 = IIf(IsDBNull(lect("cuenta")), 0, lect("cuenta"))
+                        End While
+                        lect.Close()
+                        Dim consulta_material2_asignado As String = "SELECT 
 COUNT(id_material2) as cuenta
 FROM gstpr_prod_list_asignacionmateriales
 WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
-                    lect = cnx.consulta(consulta_material2_asignado)
-                    Dim count_mat2 As Decimal
-                    While lect.Read
-                        count_mat2 = IIf(IsDBNull(lect("cuenta")), 0, lect("cuenta"))
-                    End While
-                    lect.Close()
-                    ' A joint with both slots blank is skipped without touching the database.
-                    If Not (material1 = -1 And material2 = -1) Then
-                        Try
+                        lect = cnx.consulta(consulta_material2_asignado)
+                        Dim count_mat2 As Decimal
+                        While lect.Read
+                            count_mat2 = IIf(IsDBNull(lect("cuenta")), 0, lect("cuenta"))
+                        End While
+                        lect.Close()
+                        ' A joint with both slots blank is skipped without touching the database.
+                        If Not (material1 = -1 And material2 = -1) Then
                             ' A piece counts as used up when the joints already holding it number
                             ' at least its summed quantity. For example, pieces summing to 3 that
                             ' are already in 3 joints are full. A blank slot queries "= Null", so
@@ -212,13 +212,13 @@ WHERE id_material2= " & IIf(material2 = -1, "Null", material2)
                             ' current data.
                             rellenar_tabla_lista_materiales_por_desglose()
                             dibujar_estado_proyecto()
-                        Catch ex As Exception
-                            ' Every exception from this joint is reported with its own
-                            ' message. The loop then carries on with the next control.
-                            MsgBox("Error al asignar el material de la union " & nom & ": " & ex.Message)
-                            cnx.cerrarConexion()
-                        End Try
-                    End If
+                        End If
+                    Catch ex As Exception
+                        ' Every exception from this joint is reported with its own
+                        ' message. The loop then carries on with the next control.
+                        MsgBox("Error al asignar el material de la union " & nom & ": " & ex.Message)
+                        cnx.cerrarConexion()
+                    End Try
                 End If
             End If
         Next

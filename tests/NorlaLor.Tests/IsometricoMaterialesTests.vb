@@ -321,6 +321,33 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J3_12_un_texto_que_no_es_un_numero_no_impide_guardar_las_demas_uniones()
+        Dim iso = k.NuevoIsometrico()
+        k.NuevaUnion(iso, "1")
+        k.NuevaUnion(iso, "2")
+        Dim lista, colada As Integer
+        Dim pz = Pieza(ListaConElemento(iso, lista, colada))
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        ' the joint taken first gets a typed text, the next one the piece
+        Dim u = f.Panel13.Controls.OfType(Of CheckBox).Select(Function(c) CInt(c.Name.Split("_"c)(0))).ToArray()
+        f.Panel13.Controls(u(0) & "_mat1_").Text = "tubo"
+        f.Panel13.Controls(u(1) & "_mat1_").Text = CStr(pz)
+        Respuesta = MsgBoxResult.Yes
+        Mensajes.Clear()
+        Try
+            f.Button46.PerformClick()
+            Esperar()
+            Assert.Contains(Mensajes, Function(m) m.StartsWith("Error al asignar el material de la union"))
+            Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u(1))))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union IN (@p0, @p1)", u(0), u(1))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J3_12_una_union_solo_armada_no_toma_las_piezas_de_la_anterior()
         Dim iso = k.NuevoIsometrico()
         Dim u1 = k.NuevaUnion(iso, "1")
