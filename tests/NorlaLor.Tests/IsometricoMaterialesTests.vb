@@ -377,7 +377,10 @@ Public Class IsometricoMaterialesTests
     Public Sub J3_14_imprimir_la_lista_de_materiales()
         Dim iso = k.NuevoIsometrico()
         Dim lista, colada As Integer
-        ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(ListaConElemento(iso, lista, colada))
+        ' a piece of the element is material 1 of joint 1
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1) VALUES (@p0, @p1)", u1, pz)
         Dim f = k.AbrirMateriales(iso)
         f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
         f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
@@ -385,9 +388,11 @@ Public Class IsometricoMaterialesTests
         Mensajes.Clear()
         f.Button48.PerformClick()
         Esperar()
+        Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
         Assert.Equal("", String.Join("|", Mensajes))
         Dim fila = f.tabla03.Rows.Cast(Of DataRow).Single()
         Assert.Equal("tubo", CStr(fila("descripcion")))
+        Assert.Equal("1", fila("cod_union").ToString())
         ' The workbook left open in the visible Excel, as the user sees it: the newest file of My Documents\Excel
         Dim libro = IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Excel")).OrderBy(Function(l) IO.File.GetLastWriteTimeUtc(l)).Last()
         Dim app = CreateObject("Excel.Application")
