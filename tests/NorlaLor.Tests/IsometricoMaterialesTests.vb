@@ -430,6 +430,7 @@ Public Class IsometricoMaterialesTests
             Esperar()
             Assert.Empty(Mensajes)
             Assert.Equal(6D, CDec(f.tabla03.Rows.Cast(Of DataRow).Single()("largo1")))
+            Assert.Equal("tubo", f.tabla03.Rows(0)("material1").ToString())
             Assert.Equal("WS", f.localizacion)
         Finally
             Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
