@@ -262,6 +262,8 @@ Partial Public Class Isometrico
         End If
 
         Try
+            ' The inserts run in one transaction, so a box that fails leaves none of them stored.
+            cnx.mytrans = cnx.conexion.BeginTransaction()
             Dim combobox As ComboBox
             Dim sql As String
             Dim ctrl_base_combobox As String
@@ -321,6 +323,8 @@ Partial Public Class Isometrico
                 End If
             Next
 
+            cnx.mytrans.Commit()
+            cnx.mytrans = Nothing
             cnx.cerrarConexion()
 
             Dim componentes As Control
@@ -343,6 +347,8 @@ Partial Public Class Isometrico
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Text)
+            If cnx.mytrans IsNot Nothing Then cnx.mytrans.Rollback()
+            cnx.mytrans = Nothing
             cnx.cerrarConexion()
             Return
         End Try

@@ -2155,6 +2155,35 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J5_10_una_dimension_que_no_es_un_numero_no_guarda_ninguna()
+        Dim ids = CatalogoSoportes()
+        PlantillaSoporte(ids, diametro, "UPN80", 10)
+        PlantillaSoporte(ids, diametro, "UPN100", 20)
+        Ejecutar("INSERT INTO gstpr_iso_ing_diametros_aplicacion (id_soporte, id_variante, id_diametro) VALUES (@p0, @p1, @p2)", ids("soporte"), ids("variante"), diametro)
+        Try
+            Dim f = AbrirSoportes(NuevoIsometrico())
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            Invocar(f, "Button92_Click", f.Button92, EventArgs.Empty)
+            Esperar()
+            ' the first element's L is a number, the second's is not
+            Dim cajas = f.Panel42.Controls.OfType(Of TextBox)().ToArray()
+            cajas(0).Text = "12,5"
+            cajas(1).Text = "12,5 mm"
+            Mensajes.Clear()
+            f.Button98.PerformClick()
+            Esperar()
+            Assert.NotEmpty(Mensajes)
+            Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0 AND L = 12.5", ids("soporte"))))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            BorrarPlantillaSoporte(ids)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
     ''' <summary>The workbooks in My Documents (the home folder under Mono) whose name holds this test's mark.</summary>
     Friend Function LibrosDeLaPrueba() As String()
         Dim docs = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
