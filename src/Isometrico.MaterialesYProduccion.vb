@@ -5,7 +5,7 @@ Partial Public Class Isometrico
     Private Sub DataGridView22_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView22.CellClick
         ' Columns 13 to 15 are the action buttons (actions 14 to 16: add, modify, delete), and
         ' cells 0 to 12 of the row are read as its data.
-        If (e.ColumnIndex >= 13 And e.ColumnIndex <= 15) Then
+        If (e.ColumnIndex >= 13 And e.ColumnIndex <= 15) And e.RowIndex >= 0 Then
             Dim _columna As Integer = e.ColumnIndex
             Dim _id As String = DataGridView22.Rows(e.RowIndex).Cells(0).Value.ToString
             Dim _denominacion As String = DataGridView22.Rows(e.RowIndex).Cells(1).Value.ToString
@@ -267,7 +267,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     Private Sub DataGridView24_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView24.CellClick
         ' After the bound columns codigo, nombre and fecha_limite, indexes 3, 4 and 5 are the add,
         ' modify and delete buttons, in that order. The index is passed as the action.
-        If (e.ColumnIndex >= 3 And e.ColumnIndex <= 5) Then
+        If (e.ColumnIndex >= 3 And e.ColumnIndex <= 5) And e.RowIndex >= 0 Then
             Dim _columna As Integer = e.ColumnIndex
             Dim _id As String = DataGridView24.Rows(e.RowIndex).Cells(0).Value.ToString
             Dim _lista As String = DataGridView24.Rows(e.RowIndex).Cells(1).Value.ToString
@@ -290,7 +290,7 @@ RadioButton76.CheckedChanged, RadioButton77.CheckedChanged
     End Sub
 
     Private Sub DataGridView25_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView25.CellClick
-        If (e.ColumnIndex >= 0 AndAlso TypeOf DataGridView25.Columns(e.ColumnIndex) Is DataGridViewButtonColumn) Then
+        If (e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso TypeOf DataGridView25.Columns(e.ColumnIndex) Is DataGridViewButtonColumn) Then
             Dim id_lista_padre As Integer
             ' Exactly one first-level row must be selected. Its id is sent as the parent of the
             ' second-level list.

@@ -1899,6 +1899,18 @@ Public Class IsometricoTests
         Assert.True(IsDBNull(guardado("id_diametro_menor")))
     End Sub
 
+    <Fact>
+    Public Sub J7_2_J7_6_clic_en_la_cabecera_de_un_boton_no_hace_nada()
+        Dim f = AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        f.Button117.PerformClick()
+        Esperar()
+        For Each g In {f.DataGridView22, f.DataGridView24}
+            Invocar(f, g.Name & "_CellClick", g, New DataGridViewCellEventArgs(g.Columns("Modificar").Index, -1))
+        Next
+        Assert.Empty(Mensajes)
+    End Sub
+
     Private WithEvents contestador As Timer
     Private respuestaEscrita As String
 
