@@ -327,6 +327,7 @@ Partial Public Class Isometrico
                 fileStrem.Close()
             End If
         Next
+        objSftp.Disconnect()
     End Sub
 
 End Class

@@ -1571,6 +1571,20 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J5_11_descargar_cierra_su_conexion_SFTP()
+        Dim f = AbrirSoportes(NuevoIsometrico())
+        Dim antes = ConexionesSftp()
+        f.Button83.PerformClick()
+        Esperar()
+        Assert.Equal(antes, ConexionesSftp())
+    End Sub
+
+    ''' <summary>Established TCP connections of this machine to the SFTP port 222 (client side).</summary>
+    Private Shared Function ConexionesSftp() As Integer
+        Return {"/proc/net/tcp", "/proc/net/tcp6"}.Sum(Function(p) IO.File.ReadLines(p).Count(Function(l) l.Contains(":00DE 01 ")))
+    End Function
+
     Friend Function AbrirConfiguracion() As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage13
