@@ -37,21 +37,20 @@ WHERE dr.id_union= " & union & codigo_rep & tipo & " GROUP BY dr.id_tipo_ensayo"
             tabla48.Clear()
             dataAdapter.Fill(tabla48)
 
-            ' The 2050 start value is replaced by any earlier test date. With no rows it is kept,
-            ' and Rows(0) below throws, so the Catch runs and fecha_armado and fecha_soldado keep
-            ' their previous values.
+            ' The 2050 start value is replaced by any earlier test date. It is kept when there
+            ' are no rows or the batch has no test date yet.
             fecha_ensayo = "01/01/2050"
             For Each fila As Object In tabla48.Rows
-                If fila("fecha_ensayo") < fecha_ensayo Then
+                If Not IsDBNull(fila("fecha_ensayo")) AndAlso fila("fecha_ensayo") < fecha_ensayo Then
                     fecha_ensayo = fila("fecha_ensayo")
                 End If
             Next
 
             ' Only the first row is read because the production dates are joined on id_union,
             ' which is fixed by the WHERE clause, so every row carries the same values. A null
-            ' date becomes 01/01/2000.
-            fecha_armado = IIf(IsDBNull(tabla48.Rows(0).Item("fecha_armado")), "01/01/2000", tabla48.Rows(0).Item("fecha_armado"))
-            fecha_soldado = IIf(IsDBNull(tabla48.Rows(0).Item("fecha_soldado")), "01/01/2000", tabla48.Rows(0).Item("fecha_soldado"))
+            ' date, or no row at all, becomes 01/01/2000.
+            fecha_armado = If(tabla48.Rows.Count = 0 OrElse IsDBNull(tabla48.Rows(0).Item("fecha_armado")), "01/01/2000", tabla48.Rows(0).Item("fecha_armado"))
+            fecha_soldado = If(tabla48.Rows.Count = 0 OrElse IsDBNull(tabla48.Rows(0).Item("fecha_soldado")), "01/01/2000", tabla48.Rows(0).Item("fecha_soldado"))
 
             cnx.mytrans.Commit()
             cnx.cerrarConexion()

@@ -853,6 +853,32 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T3l_aceptar_varias_con_A_no_toma_la_fecha_de_soldadura_de_la_union_anterior()
+        Dim iso = NuevoIsometrico()
+        Dim tarde = NuevaUnion(iso, "1")
+        Dim union = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, tarde, 1)
+        NuevaLinea(remesa, iso, union, 1)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto, id_remesa) VALUES (@p0, @p1, @p2)", "INF" & marca, asunto, remesa)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        ' the first joint welded after the test date, the second before it and with an earlier rejected RX ATT result
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, fecha_soldado) VALUES (@p0, '2030-03-01'), (@p1, '2030-01-01')", tarde, union)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_informe, id_union, Resultado, liberado, id_revision_realizacion) VALUES (1, @p0, @p1, 0, 0, 1)", informe, union)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & tarde & "_union_").Checked = True
+        CasillaDe(f.Panel4, "circckbox_" & union & "_union_").Checked = True
+        Invocar(f, "Label159_Click", f.Label159, EventArgs.Empty)
+        Esperar()
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", tarde)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 1", union)))
+    End Sub
+
+    <Fact>
     Public Sub J1_1_consultar_las_uniones_de_una_remesa()
         Dim iso = NuevoIsometrico()
         Dim u1 = NuevaUnion(iso, "1")
