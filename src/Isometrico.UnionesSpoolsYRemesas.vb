@@ -181,8 +181,8 @@ s.fecha_trameado,
 e1.nombre_completo AS empleado_tramear_nombre,
 e2.nombre_completo AS responsable_ejecucion_nombre,
 COUNT(DISTINCT u.id_union) AS total_uniones,
-IF(p.fecha_armado is not null, COUNT(DISTINCT p.id_union),0) AS total_fabricadas,
-IF(p.fecha_soldado is not null, COUNT(DISTINCT p.id_union),0) AS total_soldadas,
+COUNT(DISTINCT IF(p.fecha_armado is not null, p.id_union, NULL)) AS total_fabricadas,
+COUNT(DISTINCT IF(p.fecha_soldado is not null, p.id_union, NULL)) AS total_soldadas,
 s.empleado_tramear,
 s.responsable_ejecucion,
 MIN(p.fecha_armado) AS arm_prim_union,
@@ -318,8 +318,8 @@ s.fecha_trameado,
 e1.nombre_completo AS empleado_tramear,
 e2.nombre_completo AS responsable_ejecucion,
 COUNT(DISTINCT u.id_union) AS total_uniones,
-IF(p.fecha_armado is not null, COUNT(DISTINCT p.id_union),0) AS total_fabricadas,
-IF(p.fecha_soldado is not null, COUNT(DISTINCT p.id_union),0) AS total_soldadas
+COUNT(DISTINCT IF(p.fecha_armado is not null, p.id_union, NULL)) AS total_fabricadas,
+COUNT(DISTINCT IF(p.fecha_soldado is not null, p.id_union, NULL)) AS total_soldadas
 FROM gstpr_iso_spool as s
 LEFT JOIN gstpr_iso_union as u on u.spool=s.id_spool
 LEFT JOIN gstpr_iso_produccion as p on p.id_union=u.id_union

@@ -506,6 +506,22 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1j_resumen_de_un_spool_con_una_union_armada_sin_soldar()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_spool (spool, id_isometrico) VALUES (@p0, @p1)", "SP" & marca, iso)
+        Dim spool = CInt(Valor("SELECT MAX(id_spool) FROM gstpr_iso_spool WHERE id_isometrico = @p0", iso))
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET spool = @p0 WHERE id_isometrico = @p1", spool, iso)
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, fecha_armado, fecha_soldado) VALUES (@p0, '2026-01-10', NULL), (@p1, '2026-01-11', '2026-01-13')", u1, u2)
+        Dim f = Seleccionar(Abrir(), iso)
+        Elegir(f, f.ComboBox47, spool, "ComboBox47_SelectedIndexChanged")
+        Assert.Equal({"2", "2", "0", "2", "1", "1"}, {f.TextBox21, f.TextBox14, f.TextBox12, f.TextBox15, f.TextBox13, f.TextBox10}.Select(Function(t) t.Text).ToArray())
+        Dim fila = CType(CType(f.DataGridView20.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(1L, Convert.ToInt64(fila("total_soldadas")))
+    End Sub
+
+    <Fact>
     Public Sub T1j_otro_isometrico_deja_en_blanco_los_empleados_del_spool()
         Dim iso = NuevoIsometrico("A-" & marca)
         Dim otro = NuevoIsometrico("B-" & marca)
