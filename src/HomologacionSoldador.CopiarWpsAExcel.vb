@@ -72,6 +72,11 @@ Partial Public Class HomologacionSoldador
                     ' are indexed from 1 and the column index is always 1. Its elements are
                     ' Object, so the string calls below are late-bound.
                     arreglo = ws.Range(ws.Cells(1, 1), ws.Cells(maximo, 1)).Value ' Inicia en la columna A desde la fila uno hasta la ultima
+                    ' A blank cell comes back as Nothing and a numeric one as a Double, which have no string
+                    ' calls; as text ("" for a blank) they match no label.
+                    For filas As Int32 = 1 To maximo Step 1
+                        arreglo(filas, 1) = arreglo(filas, 1) & ""
+                    Next
                     For filas As Int32 = 1 To maximo Step 1
                         ' Each row feeds at most one branch. The first label that matches wins, so
                         ' a more specific label must stay above any broader one it contains.

@@ -325,4 +325,34 @@ Public Class HomologacionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HS11_2_una_celda_vacia_o_numerica_en_la_columna_A_no_para_la_copia()
+        ' A WPS sheet with a blank row 2 and a number in row 3, before the sheet Datos_wps.
+        Dim origen = IO.Path.Combine(IO.Path.GetTempPath(), marca & "_wps2.xlsx")
+        Dim resumen = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "resultados_wps.xlsx")
+        Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+        Dim hoja = wb.CreateSheet("WPS15")
+        hoja.CreateRow(0).CreateCell(0).SetCellValue("WPS Nº 15")
+        hoja.CreateRow(2).CreateCell(0).SetCellValue(2024)
+        hoja.CreateRow(3).CreateCell(0).SetCellValue("Diseño D1")
+        wb.CreateSheet("Datos_wps")
+        Using fs As New IO.FileStream(origen, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+        Try
+            Dim f = Abrir()
+            WeldingBookTests.ElegirFichero(origen)
+            f.Button18.PerformClick()
+            Esperar()
+            Dim app = CreateObject("Excel.Application")
+            Dim datos = app.Workbooks.Open(resumen).Worksheets("Datos_wps")
+            Assert.Equal("15", CStr(datos.Cells(2, "AA").Value))
+            Assert.Equal("D1", CStr(datos.Cells(2, "AB").Value))
+            app.Quit()
+        Finally
+            IO.File.Delete(origen)
+            IO.File.Delete(resumen)
+        End Try
+    End Sub
+
 End Class
