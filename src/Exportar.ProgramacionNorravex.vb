@@ -108,12 +108,12 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
 
 
                 '****** cojo l ot y su fecha de programacion
+                ' posicion is the sheet row of ot, so a NUM. ST on several rows reads each row's own data.
+                Dim posicion As Integer = -1
                 For Each ot As String In vector_n_st
+                    posicion += 1
                     If Not IsNothing(ot) Then
                         Dim n_ot As String = ot
-                        ' IndexOf returns the first match. When a NUM. ST appears on several rows,
-                        ' every pass reads the first row's data and repeats its inserts.
-                        Dim posicion As Integer = Array.IndexOf(vector_n_st, n_ot)
                         Dim codigo_no_st As String = arr(posicion + 1, celda_n_st)
                         ' The date is rebuilt as yyyy-MM-dd so the plain string comparisons
                         ' against N+1 and N+2 below match. The cell must hold a date value.
@@ -198,6 +198,9 @@ WHERE fecha_eliminacion IS NULL AND n_ot IN (" + If(list_nst.Count = 0, "NULL", 
                             c.manipuladorDatos(sql)
 
                             Dim id_not As Integer = c.ultimo_id("gstpr_prod_not")
+                            ' Later rows of the same NUM. ST add their programming to this order.
+                            lista_n_ot.Add(n_ot)
+                            tabla01.Rows.Add(id_not, n_ot)
                             '**añado la programcion n+1 o n+2
                             If fecha_st = fecha_n1 Then
                                 sql = "INSERT INTO gstpr_prod_programacion_n1_n2 (id_not, fecha_carga, fecha_n1, unidad, empleado_crea, fecha_crea) VALUES (" & id_not & ", '" & Fecha_carga & "', '" & fecha_n1 & "', '" & MySqlHelper.EscapeString(If(unidad, "")) & "', " & _auth_id & ", now())"

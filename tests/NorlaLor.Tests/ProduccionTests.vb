@@ -677,9 +677,10 @@ Public Class ProduccionTests
 
     ''' <summary>
     ''' Writes the client's programming workbook of one OT (ST&lt;id&gt;, supervisor SUP&lt;id&gt;, start n1) to ruta and
-    ''' imports it with Button27, answering the load-date prompt with fechaTecleada.
+    ''' imports it with Button27, answering the load-date prompt with fechaTecleada. Given n2, a second row of the same
+    ''' ST starts on n2.
     ''' </summary>
-    Private Shared Sub ImportarProgramacion(d As ProduccionDatos, ruta As String, n1 As Date, fechaTecleada As String)
+    Private Shared Sub ImportarProgramacion(d As ProduccionDatos, ruta As String, n1 As Date, fechaTecleada As String, Optional n2 As Date = Nothing)
         Dim app = CreateObject("Excel.Application")
         Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
         Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
@@ -687,6 +688,7 @@ Public Class ProduccionTests
         For c = 0 To 6
             hoja.Cells(2, c + 1).Value = cabeceras(c)
             hoja.Cells(3, c + 1).Value = fila(c)
+            If n2 <> Nothing Then hoja.Cells(4, c + 1).Value = If(c = 4, n2, fila(c))
         Next
         hoja.Cells(1, 1).Value = "Programación"
         app.ActiveWorkbook.SaveAs(ruta)
@@ -716,6 +718,26 @@ Public Class ProduccionTests
                 IO.File.Delete(ruta)
                 Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_4_una_ST_en_dos_filas_crea_una_OT_con_la_N1_y_la_N2_de_cada_fila()
+        Using d As New ProduccionDatos
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                ImportarProgramacion(d, ruta, n1, Format(carga, "yyyy-MM-dd"), n1.AddDays(1))
+                Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM gstpr_prod_not WHERE id_asunto = @p0 AND n_ot = @p1", d.Id, "ST" & d.Id)))
+                Dim t = Filas("SELECT p.fecha_n1, p.fecha_n2 FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 ORDER BY p.fecha_n1 IS NULL", d.Id)
+                Assert.Equal(2, t.Rows.Count)
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+                Assert.Equal(n1.AddDays(1), CDate(t.Rows(1)("fecha_n2")))
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
             End Try
         End Using
     End Sub
