@@ -70,8 +70,9 @@ Partial Public Class HomologacionSoldador
                     Dim arreglo As Array
                     ' A multi-cell Value comes back as a 1-based two-dimensional array, so rows
                     ' are indexed from 1 and the column index is always 1. Its elements are
-                    ' Object, so the string calls below are late-bound.
-                    arreglo = ws.Range(ws.Cells(1, 1), ws.Cells(maximo, 1)).Value ' Inicia en la columna A desde la fila uno hasta la ultima
+                    ' Object, so the string calls below are late-bound. At least two rows are read, so an
+                    ' empty sheet or one of a single row also gives an array and not a lone value.
+                    arreglo = ws.Range(ws.Cells(1, 1), ws.Cells(Math.Max(maximo, 2), 1)).Value ' Inicia en la columna A desde la fila uno hasta la ultima
                     ' A blank cell comes back as Nothing and a numeric one as a Double, which have no string
                     ' calls; as text ("" for a blank) they match no label.
                     For filas As Int32 = 1 To maximo Step 1

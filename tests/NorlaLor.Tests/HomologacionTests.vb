@@ -327,7 +327,7 @@ Public Class HomologacionTests
 
     <Fact>
     Public Sub HS11_2_una_celda_vacia_o_numerica_en_la_columna_A_no_para_la_copia()
-        ' A WPS sheet with a blank row 2 and a number in row 3, before the sheet Datos_wps.
+        ' A WPS sheet with a blank row 2 and a number in row 3, and an empty sheet, before the sheet Datos_wps.
         Dim origen = IO.Path.Combine(IO.Path.GetTempPath(), marca & "_wps2.xlsx")
         Dim resumen = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "resultados_wps.xlsx")
         Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
@@ -335,6 +335,7 @@ Public Class HomologacionTests
         hoja.CreateRow(0).CreateCell(0).SetCellValue("WPS Nº 15")
         hoja.CreateRow(2).CreateCell(0).SetCellValue(2024)
         hoja.CreateRow(3).CreateCell(0).SetCellValue("Diseño D1")
+        wb.CreateSheet("Hoja vacía")
         wb.CreateSheet("Datos_wps")
         Using fs As New IO.FileStream(origen, IO.FileMode.Create)
             wb.Write(fs)
