@@ -288,14 +288,14 @@ WHERE d.id_prod_parte = " & id_parte & consulta
 
     End Sub
     ''' <summary>
-    ''' Counts only Buttons in the grid. A 45 px row is added only while fewer than 11 buttons
+    ''' Counts the controls in column 0 (the name buttons in TLP_nombres, the observation text boxes
+    ''' in TLP_observaciones), one per filled row. A 45 px row is added only while fewer than 11
     ''' exist, and the count from before any row is added is returned.
     ''' </summary>
     Public Function añadir_fila_empleado(ByVal tlp As TableLayoutPanel) As Integer
         Dim x As Integer = 0
         For Each ctrl As Control In tlp.Controls
-            If TypeOf ctrl Is Button Then
-                Dim btn As Button = DirectCast(ctrl, Button)
+            If tlp.GetColumn(ctrl) = 0 Then
                 x = x + 1
             End If
         Next

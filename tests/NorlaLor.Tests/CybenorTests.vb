@@ -52,6 +52,24 @@ Public Class CybenorTests
     End Sub
 
     <Fact>
+    Public Sub Y2_1_un_parte_de_13_empleados_da_a_cada_uno_su_fila_de_observaciones()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            Dim id = CInt(Valor("SELECT id_prod_parte FROM gstpr_prod_partes_horas WHERE responsable = @p0", d.Empleado))
+            Try
+                For k = 1 To 12
+                    Ejecutar("INSERT INTO empleados (cod_empleado, apellidos, nombre, nombre_completo) VALUES (@p0, 'Prueba', 'Otro', 'Otro Prueba')", d.Id * 100 + k)
+                    Ejecutar("INSERT INTO gstpr_prod_datos_partes_horas (id_prod_parte, cod_empleado, id_subasunto, id_not, id_tipo_hora, normales, conformado) VALUES (@p0, @p1, @p2, @p2, 1, 8, 0)", id, d.Id * 100 + k, d.Id)
+                Next
+                BotonParte(c, d).PerformClick()
+                Assert.Equal(13, c.TLP_observaciones.Controls.Cast(Of Control)().Select(Function(x) x.Name.Split("_"c).Last()).Distinct().Count())
+            Finally
+                Ejecutar("DELETE FROM empleados WHERE cod_empleado BETWEEN @p0 AND @p1", d.Id * 100 + 1, d.Id * 100 + 12)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Y5_anade_una_columna_de_subasunto_y_OT()
         Using d As New ProduccionDatos
             Dim c = Abrir(d)
