@@ -272,9 +272,9 @@ WHERE d.id_prod_parte = " & id_parte & consulta
         Dim cont_subasunto2 As Integer
 
         For Each r In tabla2.Rows
-            ' The first 11 sub-matter/work order pairs use existing columns 0 to 10, and later
+            ' The first 10 sub-matter/work order pairs use existing columns 0 to 9, and later
             ' ones add a column. Row 0 shows the sub-matter and row 1 the work order.
-            If cont_subasunto <= 10 Then
+            If cont_subasunto < 10 Then
                 cont_subasunto2 = cont_subasunto
                 cont_subasunto = cont_subasunto + 1
             Else
@@ -323,10 +323,10 @@ WHERE d.id_prod_parte = " & id_parte & consulta
     End Function
     ''' <summary>
     ''' Width is an Integer, so adding 87.4 rounds: a width of 500 becomes 587. The returned number
-    ''' is ColumnCount + 1, read before the change.
+    ''' is the new column's index, the ColumnCount read before the change.
     ''' </summary>
     Public Function añadir_columna_subasunto(ByVal tlp As TableLayoutPanel) As Integer
-        Dim no_col As Integer = tlp.ColumnCount + 1
+        Dim no_col As Integer = tlp.ColumnCount
         tlp.Width = tlp.Width + 87.4
         tlp.ColumnCount = tlp.ColumnCount + 1
         tlp.ColumnStyles.Add(New ColumnStyle(SizeType.Absolute, 87.4F))

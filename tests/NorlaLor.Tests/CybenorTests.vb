@@ -83,6 +83,17 @@ Public Class CybenorTests
             Assert.Contains("_" & d.Id & "_" & d.Id & "_TLP_subasuntos_BTT_", c.btn_nuevo_subasunto.Name)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Y5_1_la_columna_nueva_de_subasunto_recibe_sus_botones()
+        Using d As New ProduccionDatos
+            Dim c = Abrir(d)
+            BotonParte(c, d).PerformClick()
+            c.Button13.PerformClick()
+            Assert.Equal(c.TLP_subasuntos.ColumnCount - 1, c.TLP_subasuntos.GetColumn(c.btn_nuevo_subasunto))
+            Assert.Equal(c.TLP_subasuntos.ColumnCount - 1, c.TLP_subasuntos.GetColumn(c.btn_nuevo_not))
+        End Using
+    End Sub
     <Fact>
     Public Sub Y3_anade_un_empleado_al_parte()
         Using d As New ProduccionDatos
