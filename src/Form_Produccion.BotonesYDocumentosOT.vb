@@ -353,7 +353,8 @@ Partial Public Class Form_Produccion
     Private Sub Button_SubirDocumentacion(ByVal sender As System.Windows.Forms.Button, ByVal e As System.EventArgs)
         Dim myconexion As New Conexion
 
-        OpenFileDialog1.ShowDialog()
+        ' A cancel keeps the previous FileName, so it must not upload that file again.
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim full_path As String = OpenFileDialog1.FileName
         ' The name is the last path segment up to its first dot and the extension is the text

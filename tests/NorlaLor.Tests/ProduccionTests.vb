@@ -409,6 +409,43 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A20_1_cancelar_la_eleccion_del_fichero_no_vuelve_a_subir_el_anterior()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '1')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_documentacion_gestion (id_not, id_documento, requerido) VALUES (@p0, @p0, '1')", d.Id)
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "permiso_" & d.Id & ".pdf")
+            IO.File.WriteAllText(pdf, "%PDF-1.4 permiso")
+            Dim ultima = CInt(Valor("SELECT IFNULL(MAX(id), 0) FROM uploads"))
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Dim subir = fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt1")
+                WeldingBookTests.ElegirFichero(pdf)
+                subir.PerformClick()
+                Dim subido = Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Assert.False(IsDBNull(subido))
+                Dim reloj As New Timer With {.Interval = 100}
+                AddHandler reloj.Tick, Sub()
+                                           Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                           If dlg Is Nothing Then Exit Sub
+                                           reloj.Stop()
+                                           dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                       End Sub
+                reloj.Start()
+                subir.PerformClick()
+                Assert.Equal(subido, Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id))
+            Finally
+                For Each fila As DataRow In Filas("SELECT id FROM uploads WHERE id > @p0", ultima).Rows
+                    IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & fila("id").ToString & ".pdf")
+                Next
+                Ejecutar("DELETE FROM uploads WHERE id > @p0", ultima)
+                Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
+                IO.File.Delete(pdf)
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub A5_graba_a_la_vez_a_los_indirectos_de_la_obra()
         Using d As New ProduccionDatos
             Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET indirecto = 1 WHERE obra_generica = @p0", d.Obra)
