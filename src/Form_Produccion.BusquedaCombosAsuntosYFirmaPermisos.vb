@@ -247,10 +247,11 @@ Partial Public Class Form_Produccion
             todosnotNueva = consultas.GetNot_nueva()
 
             Dim fecha As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
-            ' The first order's code sets the price date; an asunto with no orders uses -1 (no order).
+            ' The first order's code sets the price date and the contract lines (ComboBox5 still
+            ' holds the previous asunto's orders); an asunto with no orders uses -1 (no order).
             Dim id_not = If(todosnot.Rows.Count > 0, todosnot.Rows(0)("codigo"), -1)
             Dim fecha_valor As String = fecha_valor_preciario(id_not, fecha)
-            todoslineaContrato = consultas.GetLineasContrato(ComboBox5.SelectedValue, fecha, fecha_valor)
+            todoslineaContrato = consultas.GetLineasContrato(id_not, fecha, fecha_valor)
 
             ComboBox5.DataSource = todosnot
             ComboBox5.DisplayMember = ("nombre")
