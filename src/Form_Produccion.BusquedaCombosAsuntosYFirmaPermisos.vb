@@ -138,10 +138,13 @@ Partial Public Class Form_Produccion
             Dim txt As String = combo.Text
             Dim consultas As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
             ' Assigning DataSource replaces the typed text, so it is put back and the caret moved
-            ' to its end so typing can continue.
+            ' to its end so typing can continue. The handler is detached meanwhile, as both raise
+            ' TextChanged again and would recurse without end.
+            RemoveHandler ComboBox20.TextChanged, AddressOf ComboBox20_TextChanged
             combo.DataSource = consultas.GetFiltrocombobox_(todostipoImproductivos, txt)
             combo.Text = txt
             combo.Select(combo.Text.Length, 0)
+            AddHandler ComboBox20.TextChanged, AddressOf ComboBox20_TextChanged
         End If
     End Sub
 

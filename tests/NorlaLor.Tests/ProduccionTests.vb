@@ -70,6 +70,19 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A4_1_teclear_en_el_codigo_improductivo_deja_el_texto_tecleado()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_codigo_improductivo (id_cod_improductivo, definicion, id_cliente) VALUES (@p0, 'Espera de material', 1)", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.ComboBox20.Text = "llu"
+                Assert.Equal("llu", fp.ComboBox20.Text)
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_codigo_improductivo WHERE id_cod_improductivo = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
         Using d As New ProduccionDatos(categoria:=False)
             Dim fp = d.AbrirProduccion()
