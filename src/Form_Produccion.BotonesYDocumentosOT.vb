@@ -405,6 +405,7 @@ Partial Public Class Form_Produccion
             SFTP.BufferSize = 4096
             SFTP.UploadFile(fichero_stream, id_upload & "." & extension)
             fichero_stream.Close()
+            SFTP.Disconnect()
 
             'FIN CODIGO FTP
 
@@ -510,6 +511,7 @@ Partial Public Class Form_Produccion
                 End If
             End If
         Next
+        SFTP.Disconnect()
     End Sub
 
     Private Sub formulario_documentacion_ot()

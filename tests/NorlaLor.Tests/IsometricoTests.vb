@@ -1623,7 +1623,7 @@ Public Class IsometricoTests
     End Sub
 
     ''' <summary>Established TCP connections of this machine to the SFTP port 222 (client side).</summary>
-    Private Shared Function ConexionesSftp() As Integer
+    Friend Shared Function ConexionesSftp() As Integer
         Return {"/proc/net/tcp", "/proc/net/tcp6"}.Sum(Function(p) IO.File.ReadLines(p).Count(Function(l) l.Contains(":00DE 01 ")))
     End Function
 

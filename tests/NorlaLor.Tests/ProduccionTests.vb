@@ -422,7 +422,7 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
-    Public Sub A20_1_cancelar_la_eleccion_del_fichero_no_vuelve_a_subir_el_anterior()
+    Public Sub A20_1_subir_y_descargar_cierran_su_conexion_y_cancelar_no_vuelve_a_subir()
         Using d As New ProduccionDatos
             Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '1')", d.Id)
             Ejecutar("INSERT INTO gstpr_prod_documentacion_gestion (id_not, id_documento, requerido) VALUES (@p0, @p0, '1')", d.Id)
@@ -433,8 +433,10 @@ Public Class ProduccionTests
                 Dim fp = d.AbrirProduccion()
                 Elegir(fp.ComboBox5, d.Ot)
                 Dim subir = fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt1")
+                Dim conexiones = IsometricoTests.ConexionesSftp()
                 WeldingBookTests.ElegirFichero(pdf)
                 subir.PerformClick()
+                Assert.Equal(conexiones, IsometricoTests.ConexionesSftp())
                 Dim subido = Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
                 Assert.False(IsDBNull(subido))
                 Dim reloj As New Timer With {.Interval = 100}
@@ -447,6 +449,8 @@ Public Class ProduccionTests
                 reloj.Start()
                 subir.PerformClick()
                 Assert.Equal(subido, Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id))
+                fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt2").PerformClick()
+                Assert.Equal(conexiones, IsometricoTests.ConexionesSftp())
             Finally
                 For Each fila As DataRow In Filas("SELECT id FROM uploads WHERE id > @p0", ultima).Rows
                     IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & fila("id").ToString & ".pdf")
