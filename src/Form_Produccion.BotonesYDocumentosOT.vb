@@ -353,7 +353,8 @@ Partial Public Class Form_Produccion
     Private Sub Button_SubirDocumentacion(ByVal sender As System.Windows.Forms.Button, ByVal e As System.EventArgs)
         Dim myconexion As New Conexion
 
-        OpenFileDialog1.ShowDialog()
+        ' A cancel keeps the previous FileName, so it must not upload that file again.
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim full_path As String = OpenFileDialog1.FileName
         ' The name is the last path segment up to its first dot and the extension is the text
@@ -404,6 +405,7 @@ Partial Public Class Form_Produccion
             SFTP.BufferSize = 4096
             SFTP.UploadFile(fichero_stream, id_upload & "." & extension)
             fichero_stream.Close()
+            SFTP.Disconnect()
 
             'FIN CODIGO FTP
 
@@ -509,6 +511,7 @@ Partial Public Class Form_Produccion
                 End If
             End If
         Next
+        SFTP.Disconnect()
     End Sub
 
     Private Sub formulario_documentacion_ot()

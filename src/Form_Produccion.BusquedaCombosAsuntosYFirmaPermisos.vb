@@ -138,10 +138,13 @@ Partial Public Class Form_Produccion
             Dim txt As String = combo.Text
             Dim consultas As New Consultas_Form_Produccion(asunto, _auth_id, id_cliente)
             ' Assigning DataSource replaces the typed text, so it is put back and the caret moved
-            ' to its end so typing can continue.
+            ' to its end so typing can continue. The handler is detached meanwhile, as both raise
+            ' TextChanged again and would recurse without end.
+            RemoveHandler ComboBox20.TextChanged, AddressOf ComboBox20_TextChanged
             combo.DataSource = consultas.GetFiltrocombobox_(todostipoImproductivos, txt)
             combo.Text = txt
             combo.Select(combo.Text.Length, 0)
+            AddHandler ComboBox20.TextChanged, AddressOf ComboBox20_TextChanged
         End If
     End Sub
 
@@ -247,10 +250,11 @@ Partial Public Class Form_Produccion
             todosnotNueva = consultas.GetNot_nueva()
 
             Dim fecha As String = DateTimePicker1.Value.ToString("yyyy-MM-dd")
-            ' The first order's code sets the price date; an asunto with no orders uses -1 (no order).
+            ' The first order's code sets the price date and the contract lines (ComboBox5 still
+            ' holds the previous asunto's orders); an asunto with no orders uses -1 (no order).
             Dim id_not = If(todosnot.Rows.Count > 0, todosnot.Rows(0)("codigo"), -1)
             Dim fecha_valor As String = fecha_valor_preciario(id_not, fecha)
-            todoslineaContrato = consultas.GetLineasContrato(ComboBox5.SelectedValue, fecha, fecha_valor)
+            todoslineaContrato = consultas.GetLineasContrato(id_not, fecha, fecha_valor)
 
             ComboBox5.DataSource = todosnot
             ComboBox5.DisplayMember = ("nombre")

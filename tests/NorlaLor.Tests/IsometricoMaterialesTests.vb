@@ -321,6 +321,33 @@ Public Class IsometricoMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub J3_12_un_texto_que_no_es_un_numero_no_impide_guardar_las_demas_uniones()
+        Dim iso = k.NuevoIsometrico()
+        k.NuevaUnion(iso, "1")
+        k.NuevaUnion(iso, "2")
+        Dim lista, colada As Integer
+        Dim pz = Pieza(ListaConElemento(iso, lista, colada))
+        Dim f = k.AbrirMateriales(iso)
+        f.RadioButton34.Checked = False
+        f.RadioButton34.Checked = True
+        Esperar()
+        ' the joint taken first gets a typed text, the next one the piece
+        Dim u = f.Panel13.Controls.OfType(Of CheckBox).Select(Function(c) CInt(c.Name.Split("_"c)(0))).ToArray()
+        f.Panel13.Controls(u(0) & "_mat1_").Text = "tubo"
+        f.Panel13.Controls(u(1) & "_mat1_").Text = CStr(pz)
+        Respuesta = MsgBoxResult.Yes
+        Mensajes.Clear()
+        Try
+            f.Button46.PerformClick()
+            Esperar()
+            Assert.Contains(Mensajes, Function(m) m.StartsWith("Error al asignar el material de la union"))
+            Assert.Equal(pz, CInt(Valor("SELECT id_material1 FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u(1))))
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union IN (@p0, @p1)", u(0), u(1))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J3_12_una_union_solo_armada_no_toma_las_piezas_de_la_anterior()
         Dim iso = k.NuevoIsometrico()
         Dim u1 = k.NuevaUnion(iso, "1")
@@ -350,7 +377,10 @@ Public Class IsometricoMaterialesTests
     Public Sub J3_14_imprimir_la_lista_de_materiales()
         Dim iso = k.NuevoIsometrico()
         Dim lista, colada As Integer
-        ListaConElemento(iso, lista, colada)
+        Dim pz = Pieza(ListaConElemento(iso, lista, colada))
+        ' a piece of the element is material 1 of joint 1
+        Dim u1 = k.NuevaUnion(iso, "1")
+        Ejecutar("INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1) VALUES (@p0, @p1)", u1, pz)
         Dim f = k.AbrirMateriales(iso)
         f.Panel14.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Isométrico").Checked = True
         f.Panel15.Controls.OfType(Of RadioButton).First(Function(r) r.Text = "Solicitado").Checked = True
@@ -358,9 +388,11 @@ Public Class IsometricoMaterialesTests
         Mensajes.Clear()
         f.Button48.PerformClick()
         Esperar()
+        Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)
         Assert.Equal("", String.Join("|", Mensajes))
         Dim fila = f.tabla03.Rows.Cast(Of DataRow).Single()
         Assert.Equal("tubo", CStr(fila("descripcion")))
+        Assert.Equal("1", fila("cod_union").ToString())
         ' The workbook left open in the visible Excel, as the user sees it: the newest file of My Documents\Excel
         Dim libro = IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Excel")).OrderBy(Function(l) IO.File.GetLastWriteTimeUtc(l)).Last()
         Dim app = CreateObject("Excel.Application")
@@ -398,6 +430,7 @@ Public Class IsometricoMaterialesTests
             Esperar()
             Assert.Empty(Mensajes)
             Assert.Equal(6D, CDec(f.tabla03.Rows.Cast(Of DataRow).Single()("largo1")))
+            Assert.Equal("tubo", f.tabla03.Rows(0)("material1").ToString())
             Assert.Equal("WS", f.localizacion)
         Finally
             Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u1)

@@ -506,6 +506,22 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1j_resumen_de_un_spool_con_una_union_armada_sin_soldar()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_spool (spool, id_isometrico) VALUES (@p0, @p1)", "SP" & marca, iso)
+        Dim spool = CInt(Valor("SELECT MAX(id_spool) FROM gstpr_iso_spool WHERE id_isometrico = @p0", iso))
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Ejecutar("UPDATE gstpr_iso_union SET spool = @p0 WHERE id_isometrico = @p1", spool, iso)
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, fecha_armado, fecha_soldado) VALUES (@p0, '2026-01-10', NULL), (@p1, '2026-01-11', '2026-01-13')", u1, u2)
+        Dim f = Seleccionar(Abrir(), iso)
+        Elegir(f, f.ComboBox47, spool, "ComboBox47_SelectedIndexChanged")
+        Assert.Equal({"2", "2", "0", "2", "1", "1"}, {f.TextBox21, f.TextBox14, f.TextBox12, f.TextBox15, f.TextBox13, f.TextBox10}.Select(Function(t) t.Text).ToArray())
+        Dim fila = CType(CType(f.DataGridView20.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(1L, Convert.ToInt64(fila("total_soldadas")))
+    End Sub
+
+    <Fact>
     Public Sub T1j_otro_isometrico_deja_en_blanco_los_empleados_del_spool()
         Dim iso = NuevoIsometrico("A-" & marca)
         Dim otro = NuevoIsometrico("B-" & marca)
@@ -850,6 +866,32 @@ Public Class IsometricoTests
         Dim nuevos = Filas("SELECT id_revision_realizacion FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 1", union)
         Assert.Equal(1, nuevos.Rows.Count)
         Assert.Equal(3, CInt(nuevos.Rows(0)("id_revision_realizacion")))
+    End Sub
+
+    <Fact>
+    Public Sub T3l_aceptar_varias_con_A_no_toma_la_fecha_de_soldadura_de_la_union_anterior()
+        Dim iso = NuevoIsometrico()
+        Dim tarde = NuevaUnion(iso, "1")
+        Dim union = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3), NuevoLaboratorio())
+        NuevaLinea(remesa, iso, tarde, 1)
+        NuevaLinea(remesa, iso, union, 1)
+        Ejecutar("INSERT INTO gstpr_iso_informe (informe, asunto, id_remesa) VALUES (@p0, @p1, @p2)", "INF" & marca, asunto, remesa)
+        Dim informe = CInt(Valor("SELECT id_informe FROM gstpr_iso_informe WHERE asunto = @p0", asunto))
+        ' the first joint welded after the test date, the second before it and with an earlier rejected RX ATT result
+        Ejecutar("INSERT INTO gstpr_iso_produccion (id_union, fecha_soldado) VALUES (@p0, '2030-03-01'), (@p1, '2030-01-01')", tarde, union)
+        Ejecutar("INSERT INTO gstpr_calidad_resultados_ensayos (id_ensayo, id_informe, id_union, Resultado, liberado, id_revision_realizacion) VALUES (1, @p0, @p1, 0, 0, 1)", informe, union)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.ComboBox54.SelectedValue = informe
+        f.Button55.PerformClick()
+        Esperar()
+        CasillaDe(f.Panel4, "circckbox_" & tarde & "_union_").Checked = True
+        CasillaDe(f.Panel4, "circckbox_" & union & "_union_").Checked = True
+        Invocar(f, "Label159_Click", f.Label159, EventArgs.Empty)
+        Esperar()
+        Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0", tarde)))
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_calidad_resultados_ensayos WHERE id_union = @p0 AND Resultado = 1", union)))
     End Sub
 
     <Fact>
@@ -1571,6 +1613,20 @@ Public Class IsometricoTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J5_11_descargar_cierra_su_conexion_SFTP()
+        Dim f = AbrirSoportes(NuevoIsometrico())
+        Dim antes = ConexionesSftp()
+        f.Button83.PerformClick()
+        Esperar()
+        Assert.Equal(antes, ConexionesSftp())
+    End Sub
+
+    ''' <summary>Established TCP connections of this machine to the SFTP port 222 (client side).</summary>
+    Friend Shared Function ConexionesSftp() As Integer
+        Return {"/proc/net/tcp", "/proc/net/tcp6"}.Sum(Function(p) IO.File.ReadLines(p).Count(Function(l) l.Contains(":00DE 01 ")))
+    End Function
+
     Friend Function AbrirConfiguracion() As Isometrico
         Dim f = Abrir()
         f.TabControl1.SelectedTab = f.TabPage13
@@ -1899,6 +1955,18 @@ Public Class IsometricoTests
         Assert.True(IsDBNull(guardado("id_diametro_menor")))
     End Sub
 
+    <Fact>
+    Public Sub J7_2_J7_6_clic_en_la_cabecera_de_un_boton_no_hace_nada()
+        Dim f = AbrirMaterialesProduccion()
+        f.Button100.PerformClick()
+        f.Button117.PerformClick()
+        Esperar()
+        For Each g In {f.DataGridView22, f.DataGridView24}
+            Invocar(f, g.Name & "_CellClick", g, New DataGridViewCellEventArgs(g.Columns("Modificar").Index, -1))
+        Next
+        Assert.Empty(Mensajes)
+    End Sub
+
     Private WithEvents contestador As Timer
     Private respuestaEscrita As String
 
@@ -2151,6 +2219,35 @@ Public Class IsometricoTests
             Ejecutar("DELETE FROM gstpr_iso_ing_prontuario WHERE id_prontuario = @p0", prontuario)
             Ejecutar("DELETE FROM gstpr_iso_ing_variables_elementos_soporte WHERE id_tipo_elemento = @p0", tipo)
             Ejecutar("DELETE FROM gstpr_iso_ing_tipos_elementos_soportes WHERE id_tipo_elemento = @p0", tipo)
+            BorrarCatalogoSoportes(ids)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J5_10_una_dimension_que_no_es_un_numero_no_guarda_ninguna()
+        Dim ids = CatalogoSoportes()
+        PlantillaSoporte(ids, diametro, "UPN80", 10)
+        PlantillaSoporte(ids, diametro, "UPN100", 20)
+        Ejecutar("INSERT INTO gstpr_iso_ing_diametros_aplicacion (id_soporte, id_variante, id_diametro) VALUES (@p0, @p1, @p2)", ids("soporte"), ids("variante"), diametro)
+        Try
+            Dim f = AbrirSoportes(NuevoIsometrico())
+            f.ComboBox78.SelectedValue = ids("soporte")
+            Esperar()
+            f.ComboBox84.SelectedValue = ids("variante")
+            Invocar(f, "Button92_Click", f.Button92, EventArgs.Empty)
+            Esperar()
+            ' the first element's L is a number, the second's is not
+            Dim cajas = f.Panel42.Controls.OfType(Of TextBox)().ToArray()
+            cajas(0).Text = "12,5"
+            cajas(1).Text = "12,5 mm"
+            Mensajes.Clear()
+            f.Button98.PerformClick()
+            Esperar()
+            Assert.NotEmpty(Mensajes)
+            Assert.Equal(0L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_ing_dimensiones_elementos_soportes WHERE id_soporte = @p0 AND L = 12.5", ids("soporte"))))
+        Finally
+            Ejecutar("DELETE FROM gstpr_iso_ing_diametros_aplicacion WHERE id_soporte = @p0", ids("soporte"))
+            BorrarPlantillaSoporte(ids)
             BorrarCatalogoSoportes(ids)
         End Try
     End Sub

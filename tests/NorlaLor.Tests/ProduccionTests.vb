@@ -70,6 +70,19 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A4_1_teclear_en_el_codigo_improductivo_deja_el_texto_tecleado()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_codigo_improductivo (id_cod_improductivo, definicion, id_cliente) VALUES (@p0, 'Espera de material', 1)", d.Id)
+            Try
+                Dim fp = d.AbrirProduccion()
+                fp.ComboBox20.Text = "llu"
+                Assert.Equal("llu", fp.ComboBox20.Text)
+            Finally
+                Ejecutar("DELETE FROM gstpr_prod_codigo_improductivo WHERE id_cod_improductivo = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub A6_un_empleado_sin_categoria_la_recibe_en_Tipo_mo_solvirel()
         Using d As New ProduccionDatos(categoria:=False)
             Dim fp = d.AbrirProduccion()
@@ -409,6 +422,47 @@ Public Class ProduccionTests
         End Using
     End Sub
     <Fact>
+    Public Sub A20_1_subir_y_descargar_cierran_su_conexion_y_cancelar_no_vuelve_a_subir()
+        Using d As New ProduccionDatos
+            Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '1')", d.Id)
+            Ejecutar("INSERT INTO gstpr_prod_documentacion_gestion (id_not, id_documento, requerido) VALUES (@p0, @p0, '1')", d.Id)
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "permiso_" & d.Id & ".pdf")
+            IO.File.WriteAllText(pdf, "%PDF-1.4 permiso")
+            Dim ultima = CInt(Valor("SELECT IFNULL(MAX(id), 0) FROM uploads"))
+            Try
+                Dim fp = d.AbrirProduccion()
+                Elegir(fp.ComboBox5, d.Ot)
+                Dim subir = fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt1")
+                Dim conexiones = IsometricoTests.ConexionesSftp()
+                WeldingBookTests.ElegirFichero(pdf)
+                subir.PerformClick()
+                Assert.Equal(conexiones, IsometricoTests.ConexionesSftp())
+                Dim subido = Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Assert.False(IsDBNull(subido))
+                Dim reloj As New Timer With {.Interval = 100}
+                AddHandler reloj.Tick, Sub()
+                                           Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                           If dlg Is Nothing Then Exit Sub
+                                           reloj.Stop()
+                                           dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                       End Sub
+                reloj.Start()
+                subir.PerformClick()
+                Assert.Equal(subido, Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id))
+                fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt2").PerformClick()
+                Assert.Equal(conexiones, IsometricoTests.ConexionesSftp())
+            Finally
+                For Each fila As DataRow In Filas("SELECT id FROM uploads WHERE id > @p0", ultima).Rows
+                    IO.File.Delete("/var/www/html/portalSolvirel/uploads/darwing/" & fila("id").ToString & ".pdf")
+                Next
+                Ejecutar("DELETE FROM uploads WHERE id > @p0", ultima)
+                Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
+                Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
+                IO.File.Delete(pdf)
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub A5_graba_a_la_vez_a_los_indirectos_de_la_obra()
         Using d As New ProduccionDatos
             Ejecutar("UPDATE gstpr_prod_empleadosmeisa SET indirecto = 1 WHERE obra_generica = @p0", d.Obra)
@@ -677,9 +731,10 @@ Public Class ProduccionTests
 
     ''' <summary>
     ''' Writes the client's programming workbook of one OT (ST&lt;id&gt;, supervisor SUP&lt;id&gt;, start n1) to ruta and
-    ''' imports it with Button27, answering the load-date prompt with fechaTecleada.
+    ''' imports it with Button27, answering the load-date prompt with fechaTecleada. Given n2, a second row of the same
+    ''' ST starts on n2.
     ''' </summary>
-    Private Shared Sub ImportarProgramacion(d As ProduccionDatos, ruta As String, n1 As Date, fechaTecleada As String)
+    Private Shared Sub ImportarProgramacion(d As ProduccionDatos, ruta As String, n1 As Date, fechaTecleada As String, Optional n2 As Date = Nothing)
         Dim app = CreateObject("Excel.Application")
         Dim hoja = app.Workbooks.Add().Sheets("Hoja1")
         Dim cabeceras = {"COORDINADOR", "NUM. ST", "DESCRIPCION", "TAG", "FECHA INICIO PROGR.", "T. ACT.", "UNIDAD"}
@@ -687,6 +742,7 @@ Public Class ProduccionTests
         For c = 0 To 6
             hoja.Cells(2, c + 1).Value = cabeceras(c)
             hoja.Cells(3, c + 1).Value = fila(c)
+            If n2 <> Nothing Then hoja.Cells(4, c + 1).Value = If(c = 4, n2, fila(c))
         Next
         hoja.Cells(1, 1).Value = "Programación"
         app.ActiveWorkbook.SaveAs(ruta)
@@ -716,6 +772,26 @@ Public Class ProduccionTests
                 IO.File.Delete(ruta)
                 Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_supervisores WHERE id_supervisor = @p0", d.Id)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A19_4_una_ST_en_dos_filas_crea_una_OT_con_la_N1_y_la_N2_de_cada_fila()
+        Using d As New ProduccionDatos
+            Dim carga = Date.Today.AddDays(-7)
+            Dim n1 = If(carga.AddDays(1).DayOfWeek = DayOfWeek.Saturday, carga.AddDays(3), carga.AddDays(1))
+            Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "programacion_" & d.Id & ".xlsx")
+            Try
+                ImportarProgramacion(d, ruta, n1, Format(carga, "yyyy-MM-dd"), n1.AddDays(1))
+                Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM gstpr_prod_not WHERE id_asunto = @p0 AND n_ot = @p1", d.Id, "ST" & d.Id)))
+                Dim t = Filas("SELECT p.fecha_n1, p.fecha_n2 FROM gstpr_prod_not AS n INNER JOIN gstpr_prod_programacion_n1_n2 AS p ON p.id_not = n.id_not WHERE n.id_asunto = @p0 ORDER BY p.fecha_n1 IS NULL", d.Id)
+                Assert.Equal(2, t.Rows.Count)
+                Assert.Equal(n1, CDate(t.Rows(0)("fecha_n1")))
+                Assert.Equal(n1.AddDays(1), CDate(t.Rows(1)("fecha_n2")))
+            Finally
+                IO.File.Delete(ruta)
+                Ejecutar("DELETE p FROM gstpr_prod_programacion_n1_n2 AS p INNER JOIN gstpr_prod_not AS n ON n.id_not = p.id_not WHERE n.id_asunto = @p0", d.Id)
             End Try
         End Using
     End Sub

@@ -146,6 +146,20 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB4b_resumen_de_uniones_por_spool_linea_y_circuito()
+        Dim iso = Isometrico("ISO-RES")
+        Dim u = UnionCompleta(iso, "1")
+        Ejecutar("UPDATE gstpr_iso_union SET spool = 71, id_circuito = 73 WHERE id_union = @p0", u)
+        Ejecutar("UPDATE gstpr_iso_isometricos SET id_linea = 72 WHERE id_isometrico = @p0", iso)
+        Abrir()
+        Dim c As New ConsultasNorlalorWeldingBook(idAsunto, Usuario, 1, 1)
+        For filtro = 3 To 5
+            Assert.Equal(1, CInt(c.calculo_uniones_totales_requeridas(filtro, 68 + filtro, 1, -1, -1, -1).Rows(0)("Total")))
+            Assert.Equal(1, CInt(c.calculo_uniones_totales_fabricadas(filtro, 68 + filtro, -1, -1, -1).Rows(0)("Total")))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub WB3_vista_union_muestra_las_uniones_del_primer_isometrico()
         Dim iso = Isometrico("ISO-U")
         Union(iso, "2") : Union(iso, "1")
@@ -287,6 +301,20 @@ Public Class WeldingBookTests
         Esperar()
         Assert.Equal({"Se han creado 3 uniones, desde la 10 hasta la 12"}, Mensajes.ToArray())
         Assert.Equal({"10", "11", "12"}, Filas("SELECT cod_union FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY id_union", iso).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WB14b_vaciar_la_cantidad_no_crea_uniones()
+        Dim iso = Isometrico("ISO-M0")
+        Dim f = Abrir()
+        f.Button5.PerformClick()
+        Esperar()
+        Dim cantidad = Control(Of TextBox)(f.TableLayoutPanel11, "uniones_a_crear")
+        cantidad.Text = "3" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", cantidad, EventArgs.Empty)
+        cantidad.Text = "" : Invocar(f, "tb_cantidad_uniones_a_crear_TextChanged", cantidad, EventArgs.Empty)
+        Boton(f.TableLayoutPanel11, "Crear_Uniones").PerformClick()
+        Esperar()
+        Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
     End Sub
 
     <Fact>
