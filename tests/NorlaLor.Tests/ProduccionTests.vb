@@ -439,14 +439,7 @@ Public Class ProduccionTests
                 Assert.Equal(conexiones, IsometricoTests.ConexionesSftp())
                 Dim subido = Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
                 Assert.False(IsDBNull(subido))
-                Dim reloj As New Timer With {.Interval = 100}
-                AddHandler reloj.Tick, Sub()
-                                           Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                                           If dlg Is Nothing Then Exit Sub
-                                           reloj.Stop()
-                                           dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
-                                       End Sub
-                reloj.Start()
+                WeldingBookTests.CancelarFichero()
                 subir.PerformClick()
                 Assert.Equal(subido, Valor("SELECT id_upload FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id))
                 fp.Panel8.Controls.OfType(Of Button)().Single(Function(b) b.Name = d.Id & "_bt2").PerformClick()

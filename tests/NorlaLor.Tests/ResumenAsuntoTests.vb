@@ -711,14 +711,7 @@ Public Class ResumenAsuntoTests
         r.TabControl1.SelectedIndex = 16
         Esperar()
         Respuesta = DialogResult.Yes
-        Dim reloj As New Timer With {.Interval = 100}
-        AddHandler reloj.Tick, Sub()
-                                   Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
-                                   If dlg Is Nothing Then Exit Sub
-                                   reloj.Stop()
-                                   dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
-                               End Sub
-        reloj.Start()
+        WeldingBookTests.CancelarFichero()
         r.Button56.PerformClick() ' threw opening the dialog's file name after the cancel
         Esperar()
     End Sub

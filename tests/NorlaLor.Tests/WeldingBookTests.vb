@@ -535,6 +535,18 @@ Public Class WeldingBookTests
         t.Start()
     End Sub
 
+    ''' <summary>Cancels the next file dialog that opens.</summary>
+    Friend Shared Sub CancelarFichero()
+        Dim reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim dlg = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                                   If dlg Is Nothing Then Exit Sub
+                                   reloj.Stop()
+                                   dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                               End Sub
+        reloj.Start()
+    End Sub
+
     <Fact>
     Public Sub WB24_subir_ver_y_descargar_el_plano_del_isometrico()
         Dim iso = Isometrico("ISO-DOC")
