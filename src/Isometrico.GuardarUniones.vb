@@ -9,7 +9,7 @@ Partial Public Class Isometrico
             If Not cnx.isOpen Then
                 cnx.abrirConexion
             End If
-            Dim consulta2 As String = "SELECT max(revision) AS revis, id_revision FROM gstpr_iso_revision WHERE id_isometrico= " & ComboBox1.SelectedValue
+            Dim consulta2 As String = "SELECT revision AS revis, id_revision FROM gstpr_iso_revision WHERE id_isometrico= " & ComboBox1.SelectedValue & " ORDER BY revision DESC, id_revision DESC LIMIT 1"
             Dim dr2 As MySqlConnector.MySqlDataReader = cnx.consulta(consulta2)
             Do While dr2.Read
                 id_revision = dr2.Item("id_revision")
@@ -18,7 +18,11 @@ Partial Public Class Isometrico
             cnx.cerrarConexion
             For Each row As Object In DataGridView1.Rows
                 Dim fecha As Date = DateTimePicker26.Value
-                Dim no_id_zona As Boolean = IsNothing(DataGridView1.Rows(row.index).Cells(0).Value)
+                Dim no_id_zona As Boolean = IsNothing(DataGridView1.Rows(row.index).Cells(0).Value) OrElse IsDBNull(DataGridView1.Rows(row.index).Cells(0).Value)
+                If no_id_zona Then
+                    MsgBox("Hay una union sin código, no se ha guardado")
+                    Continue For
+                End If
                 Dim ch_id_zona As String = IIf(no_id_zona.ToString, -1, DataGridView1.Rows(row.index).Cells(0).Value)
                 Dim id_isometrico As Long = ComboBox1.SelectedValue
                 Dim id_diametro As Long = IIf(DataGridView1.Rows(row.index).Cells(1).Value.ToString = "", -1, IIf(IsDBNull(DataGridView1.Rows(row.index).Cells(9).Value), -1, DataGridView1.Rows(row.index).Cells(9).Value))

@@ -23,10 +23,10 @@ Partial Public Class Isometrico
 
 
                 Dim id_revision_elim As Integer = -1
-                ' With no GROUP BY this aggregate returns a single row. The loop keeps the last
-                ' id_revision it reads, and -1 survives only if no row is read.
-                Dim txt_revision As String = "SELECT max(revision) AS revis, id_revision FROM gstpr_iso_revision WHERE 
-id_isometrico= " & ComboBox1.SelectedValue
+                ' The latest revision is the highest one. With no revision no row is read and -1
+                ' stays, which is written as Null.
+                Dim txt_revision As String = "SELECT revision AS revis, id_revision FROM gstpr_iso_revision WHERE 
+id_isometrico= " & ComboBox1.SelectedValue & " ORDER BY revision DESC, id_revision DESC LIMIT 1"
 
                 Dim lector_revision As MySqlDataReader = cnx.consulta(txt_revision)
                 While lector_revision.Read

@@ -444,6 +444,31 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1h_guardar_uniones_las_enlaza_con_la_ultima_revision()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "1")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_creacion FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_uniones_copiadas_sin_codigo_avisa_y_no_las_guarda()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        f.Button11.PerformClick()
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal({"Hay una union sin código, no se ha guardado", "Hay una union sin código, no se ha guardado", "Las uniones se han guardado según los datos indicados"}, Mensajes)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
     Public Sub T1i_eliminar_uniones_seleccionadas()
         Dim iso = NuevoIsometrico()
         Dim union = NuevaUnion(iso, "1")
@@ -454,6 +479,32 @@ Public Class IsometricoTests
         f.Button51.PerformClick()
         Esperar()
         Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1i_eliminar_uniones_marca_la_ultima_revision()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.Rows(0).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
+        Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_eliminacion FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1i_eliminar_uniones_de_un_isometrico_sin_revisiones()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("DELETE FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso)
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.Rows(0).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
         Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
     End Sub
 
