@@ -331,6 +331,8 @@ Partial Public Class Isometrico
         todosdatosfabricacion = consultas_soportes.GetCargarDatosFabricacion(IdRevisionSoporte, _id_diametro_ppal, ComboBox92.Text)
 
         pintar_elemento_en_formulario()
+        ' The latest revision is shown, so the warning of an older one goes.
+        Label260.Visible = False
 
         AddHandler ComboBox78.SelectedIndexChanged, AddressOf ComboBox78_SelectedIndexChanged
 
@@ -338,7 +340,8 @@ Partial Public Class Isometrico
     End Sub
 
     ''' <summary>
-    ''' Compares the typed revision with the highest stored one. Equal leaves everything as is.
+    ''' Compares the typed revision with the highest stored one. Equal shows the latest revision
+    ''' again, as choosing the support does.
     ''' Lower loads that revision and shows a warning; with a maximum of 3, entering 2 loads
     ''' revision 2 and the label reads "(3)". Higher shows an error and puts the maximum back.
     ''' </summary>
@@ -352,6 +355,7 @@ Partial Public Class Isometrico
         sender.Value = Val(sender.Text)
 
         If (MaximaRevision = sender.Value) Then
+            ComboBox92_SelectedIndexChanged(ComboBox92, EventArgs.Empty)
         ElseIf (MaximaRevision > sender.Value) Then
 
             Label260.BackColor = Color.Yellow
@@ -401,7 +405,8 @@ Partial Public Class Isometrico
         Else
             MsgBox("La revision introducida no existe")
             ' Writing the text raises TextChanged again. The value now equals the maximum, so that
-            ' call takes the empty branch and does not loop.
+            ' call shows the latest revision, which sets the value with this handler detached, and
+            ' does not loop.
             NumericUpDown3.Text = MaximaRevision
             Label260.BackColor = SystemColors.Window
             Label260.Visible = False

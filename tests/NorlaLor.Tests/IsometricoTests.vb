@@ -1570,6 +1570,12 @@ Public Class IsometricoTests
             Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
             Assert.Equal(300D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
             Assert.Equal("4,00", f.TextBox59.Text)
+            ' back to 2, the latest: its values again and no warning
+            caja.Text = "2"
+            Esperar()
+            Assert.False(f.Label260.Visible)
+            Assert.Equal(600D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("5,00", f.TextBox59.Text)
             Assert.Empty(Mensajes)
         Finally
             BorrarElementoDeSoporte(ids)
