@@ -461,7 +461,9 @@ Out:
             cnx.mytrans.Commit()
             cnx.cerrarConexion()
         Catch ex As Exception
-            cnx.mytrans.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+            ' A transaction already committed or rolled back has no connection.
+            If cnx.mytrans IsNot Nothing AndAlso cnx.mytrans.Connection IsNot Nothing Then cnx.mytrans.Rollback()
         End Try
     End Sub
 
@@ -524,7 +526,9 @@ Out:
             cnx.mytrans.Commit()
             cnx.cerrarConexion()
         Catch ex As Exception
-            cnx.mytrans.Rollback()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+            ' A transaction already committed or rolled back has no connection.
+            If cnx.mytrans IsNot Nothing AndAlso cnx.mytrans.Connection IsNot Nothing Then cnx.mytrans.Rollback()
         End Try
     End Sub
 

@@ -1171,6 +1171,13 @@ Public Class IsometricoTests
         Esperar()
         ' the file as "Añadir" (Button15) queues it from its open-file dialog
         f.ListBox1.Items.Add(pdf)
+        ' first while another program holds the file: the error is shown and the report keeps no upload
+        Using abierto As New IO.FileStream(pdf, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            f.Button32.PerformClick()
+            Esperar()
+        End Using
+        Assert.Contains(pdf, Assert.Single(Mensajes))
+        Assert.True(IsDBNull(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)))
         f.Button32.PerformClick()
         Esperar()
         Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
@@ -1196,6 +1203,14 @@ Public Class IsometricoTests
         IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
         Dim f = AbrirEnsayos()
         f.ComboBox54.SelectedValue = informe
+        ' first while another program holds the file: the error is shown and the report keeps no upload
+        Using abierto As New IO.FileStream(pdf, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            WeldingBookTests.ElegirFichero(pdf)
+            f.Button38.PerformClick()
+            Esperar()
+        End Using
+        Assert.Contains(pdf, Assert.Single(Mensajes))
+        Assert.True(IsDBNull(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)))
         WeldingBookTests.ElegirFichero(pdf)
         f.Button38.PerformClick()
         Esperar()
