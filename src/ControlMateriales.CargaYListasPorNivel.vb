@@ -137,7 +137,7 @@ Partial Public Class ControlMateriales
                 ' Rows are split on the clipboard text line breaks. Trim then strips any line feed
                 ' or spaces left at the row ends.
                 For Each row As String In Clipboard.GetText.Split(ControlChars.CrLf)
-                    Dim CellsText() As String = row.Trim.Split(ControlChars.Tab)
+                    Dim CellsText() As String = row.Trim(" "c, ControlChars.Cr, ControlChars.Lf).Split(ControlChars.Tab)
                     ' A pasted row is added only if its tab-separated cell count equals the column
                     ' count of the list the grid shows. Other rows are skipped without a message.
                     If CellsText.Length = todoslistaMateriales.Columns.Count Then

@@ -496,7 +496,11 @@ WHERE id_material = " & numero(id_material)
         If MsgBox("Va a Añadir/modificar/eliminar una lista de mariales (de " & nivel & "º nivel) a la base de datos, quiere continuar", MsgBoxStyle.YesNoCancel) = vbYes Then
             If nivel = 1 Then
                 If accion = 3 Then
-                    If GetExisteMaterial(lista_materiales, lista_materiales) = 0 Then
+                    ' A list already exists when one of the same name, not deleted, is in the same asunto.
+                    Dim existe As New MySqlCommand("SELECT COUNT(*) FROM gstpr_prod_list_listademateriales WHERE f_eliminar IS NULL AND id_asunto = @id_asunto AND lista_materiales = @lista", conex.conexion)
+                    existe.Parameters.AddWithValue("@id_asunto", numero(asunto_l))
+                    existe.Parameters.AddWithValue("@lista", lista_materiales)
+                    If existe.ExecuteScalar() = 0 Then
                         consulta = "INSERT INTO gstpr_prod_list_listademateriales (lista_materiales, id_asunto, id_usuario, fecha_limite, id_isometrico, fecha_creacion) VALUES ('" + escapar(lista_materiales) + "', 
 " + numero(asunto_l) + ", " + _auth_id + ", " & IIf(fecha_limite = "#", "Null", "'" & escapar(fecha_limite) & "'") & ", " & IIf(id_isometrico = -1, "Null", id_isometrico) & ", Now())"
                         conex.manipuladorDatos(consulta)
@@ -542,7 +546,11 @@ fecha_limite = " & IIf(fecha_limite = "#", "Null", "'" & escapar(fecha_limite) &
                 '2ºnivel
             ElseIf nivel = 2 Then
                 If accion = 3 Then
-                    If GetExisteMaterial(lista_materiales, lista_materiales) = 0 Then
+                    ' A second-level list already exists when one of the same name, not deleted, is under the same parent list.
+                    Dim existe As New MySqlCommand("SELECT COUNT(*) FROM gstpr_prod_list_listademateriales_2_nivel WHERE f_eliminar IS NULL AND id_lista_original = @id_lista_original AND lista_materiales2 = @lista", conex.conexion)
+                    existe.Parameters.AddWithValue("@id_lista_original", lista_original)
+                    existe.Parameters.AddWithValue("@lista", lista_materiales)
+                    If existe.ExecuteScalar() = 0 Then
                         consulta = "INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, solvirel_cliente, id_lista_original, id_proveeor, albaran, e_crear, f_crear) VALUES ('" + escapar(lista_materiales) + "', 
 " & IIf(origenlistamateriales = "Null", "Null", "'" & escapar(origenlistamateriales) & "'") & ", " & lista_original & ", " & IIf(proveedor = -1, "Null", proveedor) & ", " & IIf(albaran = "" OrElse albaran = -1, "Null", albaran) & ", " + _auth_id + ", Now())"
                         conex.manipuladorDatos(consulta)

@@ -91,6 +91,10 @@ Public Class ControlMaterialesTests
         Clipboard.SetText(String.Join(vbTab, {"0", "MC-" & A, "Codo pegado", A, "0", "Accesorio", 1, A, A, 1, 1, 6, "Uds"}) & vbCrLf)
         Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
         Assert.Equal(2, f.DataGridView22.Rows.Count)
+        ' A row whose last cell (the unit) is empty is added too.
+        Clipboard.SetText(String.Join(vbTab, {"0", "MC2-" & A, "Codo sin unidad", A, "0", "Accesorio", 1, A, A, 1, 1, 6, ""}) & vbCrLf)
+        Invocar(f, "DataGridView22_KeyDown", f.DataGridView22, New KeyEventArgs(Keys.Control Or Keys.V))
+        Assert.Equal(3, f.DataGridView22.Rows.Count)
         f.TextBox63.Text = "tubo"
         Assert.Equal(1, f.DataGridView22.Rows.Count)
         f.TextBox63.Text = "brida"
@@ -131,6 +135,18 @@ Public Class ControlMaterialesTests
     End Sub
 
     <Fact>
+    Public Sub C5_lista_de_primer_nivel_repetida_no_se_crea()
+        Lista("Acopio")
+        Dim f = Abrir()
+        f.TextBox64.Text = "Acopio"
+        f.Button101.PerformClick()
+        Assert.Contains("Acción no permitida, lista de material ya existe", Mensajes)
+        f.TextBox64.Text = "MAT-" & A   ' the code of a material, not of a list
+        f.Button101.PerformClick()
+        Assert.Equal("Acopio,MAT-" & A, Valor("SELECT GROUP_CONCAT(lista_materiales ORDER BY lista_materiales) FROM gstpr_prod_list_listademateriales WHERE id_asunto = @p0", A))
+    End Sub
+
+    <Fact>
     Public Sub C6_lista_de_segundo_nivel_se_elimina_bajo_su_padre()
         Dim padre = Lista("Padre")
         Ejecutar("INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, id_lista_original) VALUES ('Hija', @p0)", padre)
@@ -162,6 +178,19 @@ Public Class ControlMaterialesTests
         Dim origen = f.DataGridView25.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells("nombre").Value), Function(r) CStr(r.Cells("Origen").Value))
         Assert.Equal("Interna", origen("Hija interna"))
         Assert.Equal("Cliente", origen("Hija"))
+    End Sub
+
+    <Fact>
+    Public Sub C6_lista_de_segundo_nivel_repetida_no_se_anade()
+        Dim padre = Lista("Padre")
+        Ejecutar("INSERT INTO gstpr_prod_list_listademateriales_2_nivel (lista_materiales2, id_lista_original) VALUES ('Hija', @p0)", padre)
+        Dim f = Abrir()
+        f.Button117.PerformClick()
+        f.DataGridView24.Rows(0).Selected = True
+        Clic(f.DataGridView25, 0, f.DataGridView25.Columns("Añadir").Index)
+        f.DataGridView25.Rows(0).Cells("nombre").Value = "MAT-" & A   ' the code of a material, not of a list
+        Clic(f.DataGridView25, 0, f.DataGridView25.Columns("Añadir").Index)
+        Assert.Equal("Hija,MAT-" & A, Valor("SELECT GROUP_CONCAT(lista_materiales2 ORDER BY lista_materiales2) FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre))
     End Sub
 
     <Fact>
