@@ -468,7 +468,7 @@ GROUP BY o." & campo_definicion_original
                     Dim Sqlcommand As String
                     Sqlcommand = "INSERT INTO gstpr_chkl_respuestas_por_linea (id_lineas_chkl, respuesta, empleado_crear, fecha_crear) VALUES (" & id_linea & ", '" & EscaparTexto(respuesta) & "', " & _auth_id & ", Now())"
                     conexion.manipuladorDatos(Sqlcommand)
-                    ultimo_id = conexion.ultimo_id("gstpr_chkl_lineas")
+                    ultimo_id = conexion.ultimo_id("gstpr_chkl_respuestas_por_linea")
                     mensaje = "La respuesta_tipo " & respuesta & " ha sido creada"
                     Insert_Respuestas = ultimo_id
                 Catch ex As Exception
@@ -482,8 +482,8 @@ GROUP BY o." & campo_definicion_original
                     conexion.manipuladorDatos(Sqlcommand)
                     Sqlcommand = "INSERT INTO gstpr_chkl_respuestas_por_linea (id_lineas_chkl, respuesta, empleado_crear, fecha_crear) VALUES (" & id_linea & ", '" & EscaparTexto(respuesta) & "', " & _auth_id & ", Now())"
                     conexion.manipuladorDatos(Sqlcommand)
-                    ultimo_id = conexion.ultimo_id("gstpr_chkl_capitulos")
-                    Sqlcommand = "UPDATE gstpr_chkl_respuestas_por_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_lineas_chkl = " & ultimo_id & " WHERE fecha_eliminar = Now() AND id_lineas_chkl = " & id_linea
+                    ultimo_id = conexion.ultimo_id("gstpr_chkl_respuestas_por_linea")
+                    Sqlcommand = "UPDATE gstpr_chkl_respuestas_por_linea SET empleado_modificar = " & _auth_id & ", fecha_modificar = Now(), id_lineas_chkl = " & id_linea & " WHERE fecha_eliminar = Now() AND id_lineas_chkl = " & id_linea
                     conexion.manipuladorDatos(Sqlcommand)
                     mensaje = "La respuesta_tipo " & respuesta & " ha sido modificada"
                     conexion.cerrarConexion()

@@ -138,6 +138,8 @@ Public Class CheckListTests
         f.ComboBox12.Text = "Conforme"
         f.Button36.PerformClick()
         Assert.Equal({"Conforme", "Incorrecto"}, Vivos("SELECT respuesta FROM gstpr_chkl_respuestas_por_linea WHERE id_lineas_chkl = @p0 AND fecha_eliminar IS NULL ORDER BY respuesta", Lin))
+        ' The replaced answer stays on its line.
+        Assert.Equal(Lin, CInt(Valor("SELECT id_lineas_chkl FROM gstpr_chkl_respuestas_por_linea WHERE id_respuestas_posibles_chkl = @p0", correcto)))
         Dim incorrecto = CInt(Valor("SELECT id_respuestas_posibles_chkl FROM gstpr_chkl_respuestas_por_linea WHERE id_lineas_chkl = @p0 AND respuesta = 'Incorrecto'", Lin))
         Elige(f.ComboBox12, incorrecto)
         f.Button37.PerformClick()
