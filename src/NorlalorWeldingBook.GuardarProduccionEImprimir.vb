@@ -458,8 +458,9 @@ Partial Public Class NorlalorWeldingBook
             nombregrupo = "asunto_" & asunto_ & "isometrico_" & TextBox1.Text
         End If
 
-        If TextBox4.Text = "" Then
+        If TextBox4.Text = "" And (imprimir_NormalReducido = 1 Or imprimir_IsoCircuitoLineaSpool = 1) Then
             MsgBox("Introduce un isometrico")
+            Exit Sub
         End If
         Dim _exportar As New Exportar(id_asunto_, _auth_id, id_cliente_)
 
@@ -504,8 +505,9 @@ Partial Public Class NorlalorWeldingBook
 
 
 
-        If TextBox4.Text = "" Then
+        If TextBox4.Text = "" And imprimir_IsoCircuitoLineaSpool = 1 Then
             MsgBox("Introduce un isometrico")
+            Exit Sub
         End If
         Dim _exportar As New Exportar(id_asunto_, _auth_id, id_cliente_)
 

@@ -649,6 +649,29 @@ Public Class WeldingBookTests
     End Sub
 
     <Fact>
+    Public Sub WB23b_imprimir_por_isometrico_sin_isometrico_no_exporta()
+        Dim f = Abrir()
+        f.Button11.PerformClick()
+        Dim panel = f.SplitContainer13.Panel1
+        Boton(panel, "btn2_imprimir_total_iso_linea_circuito").PerformClick()
+        ' Scope "Isometrico" with no isometric chosen: the warning only. The folder dialog of the one export below is cancelled.
+        CancelarFichero()
+        Boton(panel, "btn3_imprimir").PerformClick()
+        Esperar()
+        Assert.Equal({"Introduce un isometrico"}, Mensajes.ToArray())
+        Mensajes.Clear()
+        Boton(panel, "btn4_imprimir").PerformClick()
+        Esperar()
+        Assert.Equal({"Introduce un isometrico"}, Mensajes.ToArray())
+        Mensajes.Clear()
+        ' Scope "Total" (the whole asunto) needs no isometric
+        Boton(panel, "btn2_imprimir_total_iso_linea_circuito").PerformClick()
+        Boton(panel, "btn3_imprimir").PerformClick()
+        Esperar()
+        Assert.DoesNotContain("Introduce un isometrico", Mensajes)
+    End Sub
+
+    <Fact>
     Public Sub WB16c_fabricacion_guarda_el_tubero_y_la_fecha()
         Dim iso = Isometrico("ISO-TUB")
         Dim u = UnionCompleta(iso, "1")
