@@ -635,7 +635,7 @@ VALUES (@cod_spool, " & IIf(empleado_tramear = -1, "Null", empleado_tramear) & "
         'Realiza el alta de las uniones
         Dim revision As Integer = -1
         Dim ultima_rev As MySqlConnector.MySqlDataReader
-        Dim sql_rev As String = "SELECT max(revision) AS revis, id_revision FROM gstpr_iso_revision WHERE id_isometrico= " & id_isometrico
+        Dim sql_rev As String = "SELECT revision AS revis, id_revision FROM gstpr_iso_revision WHERE id_isometrico= " & id_isometrico & " ORDER BY revision DESC, id_revision DESC LIMIT 1"
         ultima_rev = myConexion.consulta(sql_rev)
         While ultima_rev.Read
             revision = ultima_rev("id_revision")

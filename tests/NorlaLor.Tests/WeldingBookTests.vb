@@ -290,6 +290,7 @@ Public Class WeldingBookTests
     <Fact>
     Public Sub WB14_crear_uniones_en_bloque()
         Dim iso = Isometrico("ISO-M")
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, Now())", iso)
         Dim f = Abrir()
         f.Button5.PerformClick()
         Esperar()
@@ -301,6 +302,8 @@ Public Class WeldingBookTests
         Esperar()
         Assert.Equal({"Se han creado 3 uniones, desde la 10 hasta la 12"}, Mensajes.ToArray())
         Assert.Equal({"10", "11", "12"}, Filas("SELECT cod_union FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY id_union", iso).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+        ' The joints are created in the isometric's latest revision
+        Assert.Equal(Valor("SELECT MAX(id_revision) FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso).ToString, Valor("SELECT GROUP_CONCAT(DISTINCT id_revision_creacion) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso).ToString)
     End Sub
 
     <Fact>
