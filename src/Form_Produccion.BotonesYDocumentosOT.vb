@@ -270,6 +270,8 @@ Partial Public Class Form_Produccion
         Dim id_documento As Integer = sender.Name.Split(CType("_", Char))(0)
 
         Dim consulta As Consultas_Form_Produccion
+        ' The colour the box had before the click, put back when nothing could be saved.
+        Dim color_anterior As Color = sender.BackColor
 
         If Not myconexion.isOpen() Then
             myconexion.abrirConexion()
@@ -339,6 +341,11 @@ Partial Public Class Form_Produccion
                     End If
                 End If
 
+            Else
+                ' Any other error saved nothing, so the box goes back to how it was before the click.
+                sender.Checked = Not sender.Checked
+                sender.BackColor = color_anterior
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End If
 
         Catch ex As Exception
