@@ -307,15 +307,14 @@ WHERE d.id_prod_parte = " & id_parte & consulta
         Return x
     End Function
     ''' <summary>
-    ''' Always returns 10. It drops all row styles and trims columns down to 10 while AutoScroll is
-    ''' off.
+    ''' Always returns 10. It drops all row styles and trims the rows added for an earlier timesheet,
+    ''' down to the 11 rows of the designer, while AutoScroll is off.
     ''' </summary>
     Public Function eliminar_fila_empleado(ByVal tlp As TableLayoutPanel) As Integer
         tlp.RowStyles.Clear()
         tlp.AutoScroll = False
-        While tlp.ColumnCount > 10
-            tlp.ColumnCount = tlp.ColumnCount - 1
-            tlp.ColumnStyles.RemoveAt(tlp.ColumnCount - 1)
+        While tlp.RowCount > 11
+            tlp.RowCount = tlp.RowCount - 1
         End While
         tlp.AutoScroll = True
 
@@ -333,15 +332,14 @@ WHERE d.id_prod_parte = " & id_parte & consulta
         Return no_col
     End Function
     ''' <summary>
-    ''' Always returns 10. It drops all column styles and trims rows down to 11 while AutoScroll is
-    ''' off.
+    ''' Always returns 10. It drops all column styles and trims the columns added for an earlier
+    ''' timesheet, down to the 10 columns of the designer, while AutoScroll is off.
     ''' </summary>
     Public Function eliminar_columna_subasunto(ByVal tlp As TableLayoutPanel) As Integer
         tlp.ColumnStyles.Clear()
         tlp.AutoScroll = False
-        While tlp.RowCount > 11
-            tlp.RowCount = tlp.RowCount - 1
-            tlp.RowStyles.RemoveAt(tlp.RowCount - 1)
+        While tlp.ColumnCount > 10
+            tlp.ColumnCount = tlp.ColumnCount - 1
         End While
         tlp.AutoScroll = True
 

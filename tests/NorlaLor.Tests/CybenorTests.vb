@@ -92,6 +92,8 @@ Public Class CybenorTests
             c.Button13.PerformClick()
             Assert.Equal(c.TLP_subasuntos.ColumnCount - 1, c.TLP_subasuntos.GetColumn(c.btn_nuevo_subasunto))
             Assert.Equal(c.TLP_subasuntos.ColumnCount - 1, c.TLP_subasuntos.GetColumn(c.btn_nuevo_not))
+            BotonParte(c, d).PerformClick()
+            Assert.Equal(10, c.TLP_subasuntos.ColumnCount)
         End Using
     End Sub
     <Fact>
@@ -106,6 +108,8 @@ Public Class CybenorTests
             Assert.False(c.Panel3.Visible)
             Assert.Equal("Prueba, Operario", c.btn_nuevo_empleado.Text)
             Assert.StartsWith(d.Empleado & "_Prueba, Operario_", c.btn_nuevo_empleado.Name)
+            BotonParte(c, d).PerformClick()
+            Assert.Equal(11, c.TLP_nombres.RowCount)
         End Using
     End Sub
 
