@@ -471,6 +471,7 @@ Public Class IsometricoTests
     <Fact>
     Public Sub T1i_eliminar_uniones_seleccionadas()
         Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
         Dim union = NuevaUnion(iso, "1")
         Dim f = Seleccionar(Abrir(), iso)
         f.DataGridView1.ClearSelection()
@@ -480,18 +481,7 @@ Public Class IsometricoTests
         Esperar()
         Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
         Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
-    End Sub
-
-    <Fact>
-    Public Sub T1i_eliminar_uniones_marca_la_ultima_revision()
-        Dim iso = NuevoIsometrico()
-        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
-        Dim union = NuevaUnion(iso, "1")
-        Dim f = Seleccionar(Abrir(), iso)
-        f.DataGridView1.Rows(0).Selected = True
-        AceptarConOK()
-        f.Button51.PerformClick()
-        Esperar()
+        ' stamped with the latest revision
         Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_eliminacion FROM gstpr_iso_union WHERE id_union = @p0", union)))
     End Sub
 

@@ -409,6 +409,14 @@ Public Class ProduccionTests
                 Dim fp = d.AbrirProduccion()
                 Elegir(fp.ComboBox5, d.Ot)
                 Dim ck = fp.Panel8.Controls.OfType(Of CheckBox)().Single(Function(c) c.Name = d.Id & "_ck")
+                ' first while the database refuses the row: the box goes back and the error is shown
+                Ejecutar("CREATE TRIGGER prueba_" & d.Id & " BEFORE INSERT ON gstpr_prod_documentacion_gestion FOR EACH ROW BEGIN IF NEW.id_not = " & d.Id & " THEN SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Tabla bloqueada'; END IF; END")
+                ck.Checked = True
+                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
+                Ejecutar("DROP TRIGGER prueba_" & d.Id)
+                Assert.False(ck.Checked)
+                Assert.Equal(Color.Salmon, ck.BackColor)
+                Assert.Contains("Tabla bloqueada", Mensajes)
                 ck.Checked = True
                 Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
                 Assert.Equal("1", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
@@ -416,6 +424,7 @@ Public Class ProduccionTests
                 Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
                 Assert.Equal("0", Valor("SELECT requerido FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0 AND id_documento = @p0", d.Id).ToString)
             Finally
+                Ejecutar("DROP TRIGGER IF EXISTS prueba_" & d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
             End Try
@@ -452,26 +461,6 @@ Public Class ProduccionTests
                 Ejecutar("DELETE FROM gstpr_prod_documentacion_gestion WHERE id_not = @p0", d.Id)
                 Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
                 IO.File.Delete(pdf)
-            End Try
-        End Using
-    End Sub
-    <Fact>
-    Public Sub A20_2_si_la_base_rechaza_el_documento_la_casilla_vuelve_atras_y_avisa()
-        Using d As New ProduccionDatos
-            Ejecutar("INSERT INTO gstpr_prod_documento_ot (id_documento, nombre_documento, asunto, requerido) VALUES (@p0, 'Permiso de trabajo', @p0, '0')", d.Id)
-            Ejecutar("CREATE TRIGGER prueba_" & d.Id & " BEFORE INSERT ON gstpr_prod_documentacion_gestion FOR EACH ROW BEGIN IF NEW.id_not = " & d.Id & " THEN SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Tabla bloqueada'; END IF; END")
-            Try
-                Dim fp = d.AbrirProduccion()
-                Elegir(fp.ComboBox5, d.Ot)
-                Dim ck = fp.Panel8.Controls.OfType(Of CheckBox)().Single(Function(c) c.Name = d.Id & "_ck")
-                ck.Checked = True
-                Invocar(fp, "CheckBox_documentacion", ck, EventArgs.Empty)
-                Assert.False(ck.Checked)
-                Assert.Equal(Color.Salmon, ck.BackColor)
-                Assert.Contains("Tabla bloqueada", Mensajes)
-            Finally
-                Ejecutar("DROP TRIGGER IF EXISTS prueba_" & d.Id)
-                Ejecutar("DELETE FROM gstpr_prod_documento_ot WHERE id_documento = @p0", d.Id)
             End Try
         End Using
     End Sub
