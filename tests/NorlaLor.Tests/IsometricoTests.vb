@@ -444,8 +444,34 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub T1h_guardar_uniones_las_enlaza_con_la_ultima_revision()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
+        Dim f = Seleccionar(Abrir(), iso)
+        GenerarFilas(f, "1", "1")
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_creacion FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
+    Public Sub T1h_guardar_uniones_copiadas_sin_codigo_avisa_y_no_las_guarda()
+        Dim iso = NuevoIsometrico()
+        NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cod_union")
+        f.Button11.PerformClick()
+        f.Button11.PerformClick()
+        f.Button8.PerformClick()
+        Esperar()
+        Assert.Equal({"Hay una union sin código, no se ha guardado", "Hay una union sin código, no se ha guardado", "Las uniones se han guardado según los datos indicados"}, Mensajes)
+        Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
+    End Sub
+
+    <Fact>
     Public Sub T1i_eliminar_uniones_seleccionadas()
         Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
         Dim union = NuevaUnion(iso, "1")
         Dim f = Seleccionar(Abrir(), iso)
         f.DataGridView1.ClearSelection()
@@ -454,6 +480,21 @@ Public Class IsometricoTests
         f.Button51.PerformClick()
         Esperar()
         Assert.Equal(empleado, CInt(Valor("SELECT id_empleado_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
+        ' stamped with the latest revision
+        Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_eliminacion FROM gstpr_iso_union WHERE id_union = @p0", union)))
+    End Sub
+
+    <Fact>
+    Public Sub T1i_eliminar_uniones_de_un_isometrico_sin_revisiones()
+        Dim iso = NuevoIsometrico()
+        Ejecutar("DELETE FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso)
+        Dim union = NuevaUnion(iso, "1")
+        Dim f = Seleccionar(Abrir(), iso)
+        f.DataGridView1.Rows(0).Selected = True
+        AceptarConOK()
+        f.Button51.PerformClick()
+        Esperar()
         Assert.False(IsDBNull(Valor("SELECT fecha_eliminar FROM gstpr_iso_union WHERE id_union = @p0", union)))
     End Sub
 
@@ -1120,6 +1161,13 @@ Public Class IsometricoTests
         Esperar()
         ' the file as "Añadir" (Button15) queues it from its open-file dialog
         f.ListBox1.Items.Add(pdf)
+        ' first while another program holds the file: the error is shown and the report keeps no upload
+        Using abierto As New IO.FileStream(pdf, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            f.Button32.PerformClick()
+            Esperar()
+        End Using
+        Assert.Contains(pdf, Assert.Single(Mensajes))
+        Assert.True(IsDBNull(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)))
         f.Button32.PerformClick()
         Esperar()
         Dim subida = CInt(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe))
@@ -1145,6 +1193,14 @@ Public Class IsometricoTests
         IO.File.WriteAllText(pdf, "%PDF-1.4 " & marca)
         Dim f = AbrirEnsayos()
         f.ComboBox54.SelectedValue = informe
+        ' first while another program holds the file: the error is shown and the report keeps no upload
+        Using abierto As New IO.FileStream(pdf, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            WeldingBookTests.ElegirFichero(pdf)
+            f.Button38.PerformClick()
+            Esperar()
+        End Using
+        Assert.Contains(pdf, Assert.Single(Mensajes))
+        Assert.True(IsDBNull(Valor("SELECT id_upload FROM gstpr_iso_informe WHERE id_informe = @p0", informe)))
         WeldingBookTests.ElegirFichero(pdf)
         f.Button38.PerformClick()
         Esperar()
@@ -1519,6 +1575,12 @@ Public Class IsometricoTests
             Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
             Assert.Equal(300D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
             Assert.Equal("4,00", f.TextBox59.Text)
+            ' back to 2, the latest: its values again and no warning
+            caja.Text = "2"
+            Esperar()
+            Assert.False(f.Label260.Visible)
+            Assert.Equal(600D, Decimal.Parse(CajaDelElemento(f, ids, ids("L") & "_L").Text))
+            Assert.Equal("5,00", f.TextBox59.Text)
             Assert.Empty(Mensajes)
         Finally
             BorrarElementoDeSoporte(ids)

@@ -290,6 +290,7 @@ Public Class WeldingBookTests
     <Fact>
     Public Sub WB14_crear_uniones_en_bloque()
         Dim iso = Isometrico("ISO-M")
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, Now())", iso)
         Dim f = Abrir()
         f.Button5.PerformClick()
         Esperar()
@@ -301,6 +302,8 @@ Public Class WeldingBookTests
         Esperar()
         Assert.Equal({"Se han creado 3 uniones, desde la 10 hasta la 12"}, Mensajes.ToArray())
         Assert.Equal({"10", "11", "12"}, Filas("SELECT cod_union FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY id_union", iso).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+        ' The joints are created in the isometric's latest revision
+        Assert.Equal(Valor("SELECT MAX(id_revision) FROM gstpr_iso_revision WHERE id_isometrico = @p0", iso).ToString, Valor("SELECT GROUP_CONCAT(DISTINCT id_revision_creacion) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso).ToString)
     End Sub
 
     <Fact>
@@ -646,6 +649,29 @@ Public Class WeldingBookTests
         Finally
             IO.Directory.Delete(carpeta, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub WB23b_imprimir_por_isometrico_sin_isometrico_no_exporta()
+        Dim f = Abrir()
+        f.Button11.PerformClick()
+        Dim panel = f.SplitContainer13.Panel1
+        Boton(panel, "btn2_imprimir_total_iso_linea_circuito").PerformClick()
+        ' Scope "Isometrico" with no isometric chosen: the warning only. The folder dialog of the one export below is cancelled.
+        CancelarFichero()
+        Boton(panel, "btn3_imprimir").PerformClick()
+        Esperar()
+        Assert.Equal({"Introduce un isometrico"}, Mensajes.ToArray())
+        Mensajes.Clear()
+        Boton(panel, "btn4_imprimir").PerformClick()
+        Esperar()
+        Assert.Equal({"Introduce un isometrico"}, Mensajes.ToArray())
+        Mensajes.Clear()
+        ' Scope "Total" (the whole asunto) needs no isometric
+        Boton(panel, "btn2_imprimir_total_iso_linea_circuito").PerformClick()
+        Boton(panel, "btn3_imprimir").PerformClick()
+        Esperar()
+        Assert.DoesNotContain("Introduce un isometrico", Mensajes)
     End Sub
 
     <Fact>
