@@ -417,6 +417,7 @@ Public Class IsometricoTests
     <Fact>
     Public Sub T1h_guardar_uniones_avisa_por_correo()
         Dim iso = NuevoIsometrico()
+        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
         Formularios.Formulario_Acceso.usuario = "ana.garcia"
         Formularios.Formulario_Acceso.contraseña = "Clave.Prueba1"
         Dim buzon = "/var/lib/norlalor/correo/new"
@@ -428,6 +429,8 @@ Public Class IsometricoTests
         Dim uniones = Filas("SELECT cod_union, id_diametro, id_tipo_union, pulgadas_equivalentes FROM gstpr_iso_union WHERE id_isometrico = @p0 ORDER BY cod_union", iso)
         Assert.Equal({"1", "2"}, uniones.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cod_union"))).ToArray())
         Assert.Equal(4.5D, CDec(uniones.Rows(0)("pulgadas_equivalentes")))
+        ' linked to the latest revision
+        Assert.Equal(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso).ToString, Valor("SELECT GROUP_CONCAT(DISTINCT id_revision_creacion) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso).ToString)
         Assert.Equal(2, IO.Directory.GetFiles(buzon).Count(Function(m) IO.File.ReadAllText(m).Contains("Subject: nueva union ASUNTO " & marca)))
     End Sub
 
@@ -441,17 +444,6 @@ Public Class IsometricoTests
         Esperar()
         Assert.Equal(1L, Convert.ToInt64(Valor("SELECT COUNT(*) FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
         Assert.Equal(2, CInt(Valor("SELECT id_tipo_union FROM gstpr_iso_union WHERE id_union = @p0", union)))
-    End Sub
-
-    <Fact>
-    Public Sub T1h_guardar_uniones_las_enlaza_con_la_ultima_revision()
-        Dim iso = NuevoIsometrico()
-        Ejecutar("INSERT INTO gstpr_iso_revision (id_isometrico, revision, fecha_revision) VALUES (@p0, 1, CURDATE())", iso)
-        Dim f = Seleccionar(Abrir(), iso)
-        GenerarFilas(f, "1", "1")
-        f.Button8.PerformClick()
-        Esperar()
-        Assert.Equal(CInt(Valor("SELECT id_revision FROM gstpr_iso_revision WHERE id_isometrico = @p0 AND revision = 1", iso)), CInt(Valor("SELECT id_revision_creacion FROM gstpr_iso_union WHERE id_isometrico = @p0", iso)))
     End Sub
 
     <Fact>
