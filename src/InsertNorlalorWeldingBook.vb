@@ -305,8 +305,8 @@ id_asunto, id_obra_generica, empleado_anular, fecha_anular) VALUES (@numero_circ
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, 
 fecha_crear, id_asunto, id_obra_generica) Select @numero_circuito, " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
-" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
-" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
+" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "tipo_prueba", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
+" & IIf(fecha_prueba = "#", "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
 FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
                     Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
                     cmd.Parameters.AddWithValue("@numero_circuito", numero_circuito)
@@ -351,8 +351,8 @@ FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
                     myConexion.manipuladorDatos(sql)
                     sql = "INSERT INTO gstpr_calidad_circuitos (numero_circuito, agrupacion_01, agrupacion_02, presion, tipo_prueba, prueba_realizada, fecha_prueba, observaciones, empleado_crear, 
 fecha_crear, id_asunto, id_obra_generica) Select @numero_circuito, " & IIf(agrupacion_1 = "-1", "agrupacion_01", "'" & agrupacion_1 & "'") & ", " & IIf(agrupacion_2 = "-1", "agrupacion_02", "'" & agrupacion_2 & "'") & ",
-" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "presion", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
-" & IIf(prueba_realizada = -1, "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
+" & IIf(presion = "#", "presion", "@presion") & ", " & IIf(tipo_prueba = -1, "tipo_prueba", tipo_prueba) & ", " & IIf(prueba_realizada = -1, "prueba_realizada", prueba_realizada) & ", 
+" & IIf(fecha_prueba = "#", "fecha_prueba", "'" & fecha_prueba & "'") & ", " & IIf(Observaciones = "#", "observaciones", "@observaciones") & ", " & _auth_id & ", Now(), id_asunto, id_obra_generica 
 FROM gstpr_calidad_circuitos WHERE id_circuito = " & id_circuito
                     Dim cmd As New MySqlConnector.MySqlCommand(sql, myConexion.conexion, myConexion.mytrans)
                     cmd.Parameters.AddWithValue("@numero_circuito", numero_circuito)

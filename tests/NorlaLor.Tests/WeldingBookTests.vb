@@ -521,6 +521,19 @@ Public Class WeldingBookTests
         Assert.Equal(1, CInt(Valor("SELECT prueba_realizada FROM gstpr_calidad_circuitos WHERE numero_circuito = 'CIR-P' AND id_asunto = @p0 ORDER BY id_circuito DESC LIMIT 1", idAsunto)))
     End Sub
 
+    <Fact>
+    Public Sub WB25b_modificar_y_desanular_un_circuito_conservan_tipo_y_fecha_de_prueba()
+        Ejecutar("INSERT INTO gstpr_calidad_circuitos (numero_circuito, presion, tipo_prueba, fecha_prueba, id_asunto, id_obra_generica) VALUES ('CIR-M', '10 bar', 2, '2026-01-05', @p0, 1)", idAsunto)
+        Dim f = Abrir()
+        Dim ins As New InsertNorlalorWeldingBook(idAsunto, Usuario, 1, 1)
+        Dim fila = "SELECT CONCAT_WS('|', tipo_prueba, presion, prueba_realizada, fecha_prueba) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0 AND fecha_eliminar IS NULL"
+        ' A result (1) with the test type (-1) and date ("#") left as they are
+        Assert.Equal("El circuito CIR-M ha sido modificado", ins.circuito(2, CInt(Valor("SELECT MAX(id_circuito) FROM gstpr_calidad_circuitos WHERE id_asunto = @p0", idAsunto)), "CIR-M", "-1", "-1", "#", "12 bar", -1, "#", 1, -1, "#"))
+        Assert.Equal("2|12 bar|1|2026-01-05", Valor(fila, idAsunto))
+        Assert.Equal("El circuito CIR-M ha sido desanulado", ins.circuito(5, CInt(f.TextBox6.Text), "CIR-M", "-1", "-1", "#", "#", -1, "#", 1, -1, "#"))
+        Assert.Equal("2|12 bar|1|2026-01-05", Valor(fila, idAsunto))
+    End Sub
+
     ''' <summary>Answers the next open-file dialog with the given file (Mono's dialog: its first combo is the file name).</summary>
     Friend Shared Sub ElegirFichero(ruta As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
