@@ -192,8 +192,8 @@ LEFT JOIN asuntos AS a ON a.id_asunto=o.id_asunto"
 
 
         ' The loop below starts a new header each time orden, the isometric key or id_union
-        ' differs from the previous row, so the rows are expected to arrive grouped by test, then
-        ' isometric, then union; the query itself has no ORDER BY.
+        ' differs from the previous row, so the query orders the rows by test, then isometric, then
+        ' union.
         consulta = "SELECT dr.id_tipo_ensayo, m.material, te.orden, te.nombre_ensayo, i.id_isometrico, u.id_union, u.id_tipo_union, cr.cod_repeticion, i.cod_isometrico, u.cod_union, t.tipo_union, d.diametro_pulgadas, rr.cod_repeticion AS id_cod_repeticion, r.fecha_ensayo, dr.id_ensayo_union, r.id_remesa, d.placas FROM gstpr_calidad_datos_remesa AS dr
 LEFT JOIN gstpr_calidad_remesas AS r ON r.id_remesa=dr.remesa
 LEFT JOIN gstpr_iso_union AS u ON u.id_union=dr.id_union
@@ -204,7 +204,7 @@ LEFT JOIN gstpr_calidad_tipos_ensayos AS te ON te.id_ensayo=dr.id_tipo_ensayo
 LEFT JOIN gstpr_iso_diametros AS d ON d.id_diametro=u.id_diametro
 LEFT JOIN gstpr_iso_repeticion_ensayos AS rr ON rr.id_union=u.id_union
 LEFT JOIN gstpr_iso_codigo_repeticion AS cr ON cr.id_cod_repeticion=rr.cod_repeticion
-WHERE dr.remesa= " & remesa
+WHERE dr.remesa= " & remesa & " ORDER BY te.orden, i.id_isometrico, u.id_union"
 
         Dim dataAdapter = New MySqlDataAdapter(consulta, cnx.conexion)
         tabla40.Clear()

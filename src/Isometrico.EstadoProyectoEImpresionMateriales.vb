@@ -38,7 +38,7 @@ le2.id_estado as estado_mat2,
 IF(IF(p.fecha_soldado IS NOT NULL,p.id_union, 0) > IF(p.fecha_armado is not null, p.id_union, 0), IF(p.fecha_soldado is not null, p.id_union, null), IF(p.fecha_armado is not null, p.id_union,null)) as armados,
 IF(p.fecha_soldado is not null, p.id_union,null) as soldados,
 if(le1.id_estado= 4 and le2.id_estado = 4, la.id_union, null) as mat_completos,
-if((le1.id_estado = 2 and le2.id_estado = 2) or (le1.id_estado = 3 and le2.id_estado = 3) or (le1.id_estado = 2 and le2.id_estado = 3) or (le1.id_estado = 3 and le2.id_estado = 2) or (le1.id_estado = 2 and le2.id_estado = 4) or (le1.id_estado = 4 and le2.id_estado = 2), la.id_union, null) as prev_entrega,
+if((le1.id_estado = 2 and le2.id_estado = 2) or (le1.id_estado = 3 and le2.id_estado = 3) or (le1.id_estado = 2 and le2.id_estado = 3) or (le1.id_estado = 3 and le2.id_estado = 2) or (le1.id_estado = 2 and le2.id_estado = 4) or (le1.id_estado = 4 and le2.id_estado = 2) or (le1.id_estado = 3 and le2.id_estado = 4) or (le1.id_estado = 4 and le2.id_estado = 3), la.id_union, null) as prev_entrega,
 if(le1.id_estado= 1 or le2.id_estado = 1, la.id_union, null) as pte_materiales
 FROM
 gstpr_iso_union as u

@@ -288,15 +288,27 @@ Public Class IsometricoMaterialesTests
     Public Sub J3_11_J3_13_panel_de_uniones_y_avance_del_isometrico()
         Dim iso = k.NuevoIsometrico()
         Dim u1 = k.NuevaUnion(iso, "1")
-        k.NuevaUnion(iso, "2")
-        Dim f = k.AbrirMateriales(iso)
-        f.RadioButton34.Checked = False
-        f.RadioButton34.Checked = True
-        Esperar()
-        Assert.NotNull(f.Panel13.Controls(u1 & "_union_"))
-        Assert.NotNull(f.Panel13.Controls(u1 & "_mat1_"))
-        Assert.Equal(2, f.Panel13.Controls.OfType(Of CheckBox).Count())
-        Assert.NotEmpty(f.DataGridView11.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow))
+        Dim u2 = k.NuevaUnion(iso, "2")
+        ' joint 2's materials: one claimed (3), one received (4)
+        Dim lista, colada As Integer
+        Dim e1 = ListaConElemento(iso, lista, colada)
+        Ejecutar("INSERT INTO gstpr_prod_list_elementosdelalista (id_lista, id_material, cantidad) SELECT id_lista, id_material, cantidad FROM gstpr_prod_list_elementosdelalista WHERE id_elementos_lista = @p0", e1)
+        Dim e2 = CInt(Valor("SELECT MAX(id_elementos_lista) FROM gstpr_prod_list_elementosdelalista WHERE id_lista = @p0", lista))
+        Ejecutar("INSERT INTO gstpr_prod_list_estadoselementos (id_elemento, id_estado, fecha) VALUES (@p0, 3, CURDATE()), (@p1, 4, CURDATE())", e1, e2)
+        Ejecutar("INSERT INTO gstpr_prod_list_asignacionmateriales (id_union, id_material1, id_material2) VALUES (@p0, @p1, @p2)", u2, Pieza(e1), Pieza(e2))
+        Try
+            Dim f = k.AbrirMateriales(iso)
+            f.RadioButton34.Checked = False
+            f.RadioButton34.Checked = True
+            Esperar()
+            Assert.NotNull(f.Panel13.Controls(u1 & "_union_"))
+            Assert.NotNull(f.Panel13.Controls(u1 & "_mat1_"))
+            Assert.Equal(2, f.Panel13.Controls.OfType(Of CheckBox).Count())
+            Dim fila = CType(CType(f.DataGridView11.DataSource, BindingSource).DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) CInt(r("id_isometrico")) = iso)
+            Assert.Equal({1L, 1L}, {Convert.ToInt64(fila("prev_entrega")), Convert.ToInt64(fila("sin_asignar"))})
+        Finally
+            Ejecutar("DELETE FROM gstpr_prod_list_asignacionmateriales WHERE id_union = @p0", u2)
+        End Try
     End Sub
 
     <Fact>

@@ -944,6 +944,25 @@ Public Class IsometricoTests
     End Sub
 
     <Fact>
+    Public Sub J1_1_lineas_de_una_remesa_guardadas_sin_agrupar_por_ensayo()
+        Dim iso = NuevoIsometrico()
+        Dim u1 = NuevaUnion(iso, "1")
+        Dim u2 = NuevaUnion(iso, "2")
+        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
+        NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 1)
+        NuevaLinea(remesa, iso, u2, 16)
+        Dim f = AbrirEnsayos()
+        f.ComboBox22.SelectedValue = remesa
+        f.Button34.PerformClick()
+        Esperar()
+        ' one header a test, in test order, with its joints under it
+        Dim controles = f.Panel4.Controls.Cast(Of Control)().OrderBy(Function(c) c.Top).ToList()
+        Assert.Equal({"Visual", "RxATT"}, controles.OfType(Of Label)().Select(Function(l) l.Text).ToArray())
+        Assert.Equal({u1, u2, u2}, controles.Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub T3p_mover_lineas_a_otra_remesa()
         Dim iso = NuevoIsometrico()
         Dim union = NuevaUnion(iso, "1")
