@@ -45,7 +45,7 @@ Public Class Consultas_Cybenor
         ' 90 days ago. The label looks like "Surname, Name_15", with the code after the
         ' underscore.
         Dim query As String = "SELECT concat(e.apellidos, ', ', e.nombre, '_', e.cod_empleado) AS nombre, e.cod_empleado as codigo FROM empleados as e
-LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos GROUP BY cod_empleado)
+LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos WHERE cod_empleado = e.cod_empleado)
 WHERE hc.f_baja IS NULL or hc.f_baja >DATE_SUB(now(),INTERVAL 90 DAY) ORDER BY nombre"
         Dim command As MySqlDataAdapter
         command = New MySqlDataAdapter(query, c.conexion)

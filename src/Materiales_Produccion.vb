@@ -459,7 +459,8 @@ WHERE id_material = " & numero(id_material)
         End If
 
         Dim v_id_listas As New ArrayList
-        Dim listas As String = Nothing
+        ' Stays NULL, which matches no list, when the first-level grid has no rows.
+        Dim listas As String = "NULL"
         ' The first-level grid of the form that asks (Isometrico passes its own; ControlMateriales by default).
         For Each c As DataGridViewRow In If(listas_1_nivel, ControlMateriales.DataGridView24).Rows
             Dim valor As String = c.Cells("codigo").Value

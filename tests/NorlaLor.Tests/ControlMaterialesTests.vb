@@ -191,6 +191,10 @@ Public Class ControlMaterialesTests
         f.DataGridView25.Rows(0).Cells("nombre").Value = "MAT-" & A   ' the code of a material, not of a list
         Clic(f.DataGridView25, 0, f.DataGridView25.Columns("Añadir").Index)
         Assert.Equal("Hija,MAT-" & A, Valor("SELECT GROUP_CONCAT(lista_materiales2 ORDER BY lista_materiales2) FROM gstpr_prod_list_listademateriales_2_nivel WHERE id_lista_original = @p0", padre))
+        ' A name that no first-level list has leaves that grid empty; the second level then lists none.
+        f.TextBox64.Text = "Lista nueva " & A
+        f.Button119.PerformClick()
+        Assert.Equal(0, f.DataGridView25.Rows.Count)
     End Sub
 
     <Fact>

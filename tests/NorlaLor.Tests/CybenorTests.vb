@@ -100,9 +100,16 @@ Public Class CybenorTests
     Public Sub Y3_anade_un_empleado_al_parte()
         Using d As New ProduccionDatos
             Dim c = Abrir(d)
+            ' An earlier contract, ended 30 days ago, starts on the date of another employee's latest contract.
+            Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta, f_baja) VALUES (@p0, '2019-01-01', DATE_SUB(CURDATE(), INTERVAL 30 DAY)), (@p1, '2019-01-01', NULL)", d.Empleado, d.Id * 100 + 1)
             BotonParte(c, d).PerformClick()
-            c.Button12.PerformClick()
+            Try
+                c.Button12.PerformClick()
+            Finally
+                Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado = @p0", d.Id * 100 + 1)
+            End Try
             Assert.True(c.Panel3.Visible)
+            Assert.Equal(1, c.ComboBox8.Items.Cast(Of DataRowView)().Count(Function(r) CInt(r("codigo")) = d.Empleado))
             ProduccionTests.Elegir(c.ComboBox8, d.Empleado)
             c.Button11.PerformClick()
             Assert.False(c.Panel3.Visible)
