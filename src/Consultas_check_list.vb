@@ -88,6 +88,7 @@ Public Class Consultas_check_list
         Dim Sqlcommand As String
         Sqlcommand = "SELECT id_check_list FROM gstpr_chkl_check_list WHERE check_list = '" & EscaparTexto(check_list) & "'"
         dattareader = conexion.consulta(Sqlcommand)
+        existe = False
         While dattareader.Read()
             existe = IIf(IsDBNull(dattareader("id_check_list")), False, True)
         End While
@@ -104,6 +105,7 @@ Public Class Consultas_check_list
         Dim Sqlcommand As String
         Sqlcommand = "SELECT id_tablas_referencia_chkl FROM gstpr_chkl_check_list WHERE id_check_list = " & id_check_list
         dattareader = conexion.consulta(Sqlcommand)
+        existe_valor = 0
         While dattareader.Read()
             existe_valor = IIf(IsDBNull(dattareader("id_tablas_referencia_chkl")), -1, dattareader("id_tablas_referencia_chkl"))
         End While

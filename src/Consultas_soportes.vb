@@ -519,6 +519,7 @@ WHERE s.nombre = '" & EscaparSql(nombre) & "' " & where
                 End While
                 dataReader.Close()
             End If
+            con.cerrarConexion()
         End If
         Return MaximaRevision
     End Function
@@ -543,6 +544,7 @@ WHERE s.nombre = '" & EscaparSql(nombre) & "' " & where
             IdRevisionSoporte = dataReader.Item("id_soporte")
         End While
         dataReader.Close()
+        con.cerrarConexion()
         Return IdRevisionSoporte
     End Function
     ''' <summary>

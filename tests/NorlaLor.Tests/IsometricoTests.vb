@@ -1552,8 +1552,11 @@ Public Class IsometricoTests
         Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET id_codigo_union = @p0 WHERE id_soporte = @p1", union, ultima)
         Try
             Dim f = AbrirSoportes(iso)
+            Dim conexiones = ConexionesBd()
             f.ComboBox92.SelectedValue = ultima
             Esperar()
+            ' the support's revision and its id are looked up on connections that are closed again
+            Assert.Equal(conexiones, ConexionesBd())
             Assert.Equal(ids("soporte"), CInt(f.ComboBox78.SelectedValue))
             Assert.Equal(ids("clase"), CInt(f.ComboBox81.SelectedValue))
             Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
@@ -1698,6 +1701,13 @@ Public Class IsometricoTests
     ''' <summary>Established TCP connections of this machine to the SFTP port 222 (client side).</summary>
     Friend Shared Function ConexionesSftp() As Integer
         Return {"/proc/net/tcp", "/proc/net/tcp6"}.Sum(Function(p) IO.File.ReadLines(p).Count(Function(l) l.Contains(":00DE 01 ")))
+    End Function
+
+    ''' <summary>Sessions of the program's database user on the server, once the pool has closed its idle ones.</summary>
+    Friend Shared Function ConexionesBd() As Integer
+        MySqlConnector.MySqlConnection.ClearAllPools()
+        Esperar()
+        Return CInt(Valor("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER = 'app.user'"))
     End Function
 
     Friend Function AbrirConfiguracion() As Isometrico
