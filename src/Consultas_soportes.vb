@@ -76,7 +76,7 @@ Public Class Consultas_soportes
         ' left within the last 90 days are still listed. nombre has the form "surname, first
         ' name_code".
         Dim consulta As String = "SELECT concat(e.apellidos, ', ', e.nombre, '_', e.cod_empleado) AS nombre, e.cod_empleado as codigo FROM empleados as e
-LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos GROUP BY cod_empleado)
+LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos WHERE cod_empleado = e.cod_empleado)
 WHERE hc.f_baja IS NULL or hc.f_baja > DATE_SUB(now(),INTERVAL 90 DAY) ORDER BY nombre"
         Dim dataAdaptertodosEmpleados1 As New MySqlConnector.MySqlDataAdapter(consulta, con.conexion)
         todosEmpleados1.Clear()
@@ -90,7 +90,7 @@ WHERE hc.f_baja IS NULL or hc.f_baja > DATE_SUB(now(),INTERVAL 90 DAY) ORDER BY 
             con.abrirConexion()
         End If
         Dim consulta As String = "SELECT concat(e.apellidos, ', ', e.nombre, '_', e.cod_empleado) AS nombre, e.cod_empleado as codigo FROM empleados as e
-LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos GROUP BY cod_empleado)
+LEFT JOIN historico_contratos as hc on hc.cod_empleado=e.cod_empleado AND hc.f_alta IN (SELECT max(f_alta) FROM historico_contratos WHERE cod_empleado = e.cod_empleado)
 WHERE hc.f_baja IS NULL or hc.f_baja > DATE_SUB(now(),INTERVAL 90 DAY) ORDER BY nombre"
         Dim dataAdaptertodosempleados2 As New MySqlConnector.MySqlDataAdapter(consulta, con.conexion)
         todosEmpleados2.Clear()

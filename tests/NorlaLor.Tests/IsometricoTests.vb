@@ -1328,10 +1328,15 @@ Public Class IsometricoTests
         Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
                  "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
         Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        ' an earlier contract, ended 30 days ago, starts on the date of the pipe fitter's latest contract
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta, f_baja) VALUES (@p0, '2019-01-01', DATE_SUB(CURDATE(), INTERVAL 30 DAY)), (@p0, '2020-01-01', NULL), (@p1, '2019-01-01', NULL)", empleado, tubero)
         Try
             Dim f = AbrirSoportes(iso)
             f.ComboBox92.SelectedValue = soporte
             Esperar()
+            ' each employee is listed once, on the latest contract of his own
+            Assert.Equal(1, f.ComboBox86.Items.Cast(Of DataRowView)().Count(Function(r) CInt(r("codigo")) = empleado))
+            Assert.Equal(1, f.ComboBox87.Items.Cast(Of DataRowView)().Count(Function(r) CInt(r("codigo")) = empleado))
             Poner(f.ComboBox86, empleado)
             Poner(f.ComboBox87, tubero)
             f.DateTimePicker17.Value = New Date(2027, 3, 4)
@@ -1351,6 +1356,7 @@ Public Class IsometricoTests
             Assert.Equal(New Date(2027, 3, 4), f.DateTimePicker17.Value.Date)
         Finally
             Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado IN (@p0, @p1)", empleado, tubero)
             Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
             BorrarCatalogoSoportes(ids)
         End Try
