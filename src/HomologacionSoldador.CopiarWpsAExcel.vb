@@ -317,7 +317,9 @@ Partial Public Class HomologacionSoldador
             Dim destinof As String
             destinof = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\resultados_wps.xlsx"
             ' Saving through the sheet saves the whole workbook under the new name in My
-            ' Documents. The chosen file is left as it was on disk.
+            ' Documents. The chosen file is left as it was on disk. A result of an earlier run is
+            ' replaced without the overwrite prompt, which the hidden application could not show.
+            xlApp.DisplayAlerts = False
             xlWs.SaveAs(destinof)  'libro con la informacion que se va a modificar que esta en la carpeta destino
             xlWb.Close()
         End If

@@ -392,7 +392,7 @@ WHERE fecha_eliminacion IS NULL AND id_linea_valoracion = " & id_linea_valoracio
 
             Dim id_valoracion As Integer = IIf(ComboBox9.Text = "", -1, ComboBox9.SelectedValue)
 
-            Dim consulta_1 As String = "SELECT max(revision) AS orden, id_revision_valoracion FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion
+            Dim consulta_1 As String = "SELECT max(revision) AS orden, (SELECT id_revision_valoracion FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion & " ORDER BY revision DESC, id_revision_valoracion DESC LIMIT 1) AS id_revision_valoracion FROM gstpr_prod_revision_valoraciones WHERE fecha_eliminacion IS NULL AND id_valoracion = " & id_valoracion
 
             Dim reader As MySqlDataReader
 

@@ -266,6 +266,10 @@ Public Class NOTClienteTests
         Assert.Equal(1.5D, CDec(l.Rows(0)("horas")))
         Assert.Equal(1, f.DataGridView3.Rows.Count)
         Assert.Equal("1,5", f.TextBox23.Text)
+        ' With revision 0 chosen, the latest revision (1) is chosen again.
+        f.ComboBox18.SelectedIndex = 1
+        Invocar(f, "orden_revision_valoraciones")
+        Assert.Equal("1", f.ComboBox18.Text)
         ' A click on a column header (row -1) loads nothing.
         Invocar(f, "DataGridView3_CellClick", f.DataGridView3, New DataGridViewCellEventArgs(0, -1))
     End Sub
