@@ -934,23 +934,7 @@ Public Class IsometricoTests
         Dim u2 = NuevaUnion(iso, "2")
         Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
         NuevaLinea(remesa, iso, u1, 16)
-        NuevaLinea(remesa, iso, u2, 16)
-        Dim f = AbrirEnsayos()
-        f.ComboBox22.SelectedValue = remesa
-        f.Button34.PerformClick()
-        Esperar()
-        Dim uniones = f.Panel4.Controls.OfType(Of CheckBox)().Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToList()
-        Assert.Equal({u1, u2}, uniones.OrderBy(Function(x) x).ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub J1_1_lineas_de_una_remesa_guardadas_sin_agrupar_por_ensayo()
-        Dim iso = NuevoIsometrico()
-        Dim u1 = NuevaUnion(iso, "1")
-        Dim u2 = NuevaUnion(iso, "2")
-        Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
-        NuevaLinea(remesa, iso, u1, 16)
-        NuevaLinea(remesa, iso, u2, 1)
+        NuevaLinea(remesa, iso, u2, 1)   ' lines saved ungrouped by test
         NuevaLinea(remesa, iso, u2, 16)
         Dim f = AbrirEnsayos()
         f.ComboBox22.SelectedValue = remesa
