@@ -934,13 +934,16 @@ Public Class IsometricoTests
         Dim u2 = NuevaUnion(iso, "2")
         Dim remesa = NuevaRemesa("R" & marca, New Date(2030, 2, 3))
         NuevaLinea(remesa, iso, u1, 16)
+        NuevaLinea(remesa, iso, u2, 1)   ' lines saved ungrouped by test
         NuevaLinea(remesa, iso, u2, 16)
         Dim f = AbrirEnsayos()
         f.ComboBox22.SelectedValue = remesa
         f.Button34.PerformClick()
         Esperar()
-        Dim uniones = f.Panel4.Controls.OfType(Of CheckBox)().Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToList()
-        Assert.Equal({u1, u2}, uniones.OrderBy(Function(x) x).ToArray())
+        ' one header a test, in test order, with its joints under it
+        Dim controles = f.Panel4.Controls.Cast(Of Control)().OrderBy(Function(c) c.Top).ToList()
+        Assert.Equal({"Visual", "RxATT"}, controles.OfType(Of Label)().Select(Function(l) l.Text).ToArray())
+        Assert.Equal({u1, u2, u2}, controles.Where(Function(c) c.Name.Contains("_union_")).Select(Function(c) CInt(c.Name.Split("_"c)(1))).ToArray())
     End Sub
 
     <Fact>
@@ -1309,10 +1312,15 @@ Public Class IsometricoTests
         Ejecutar("INSERT INTO gstpr_iso_sop_soportes_proyecto (nombre, id_isometrico, revision_del_soporte, id_soporte_standart, id_variante, id_diametro_ppal, peso) VALUES (@p0, @p1, 0, @p2, @p3, @p4, 10), (@p5, @p1, 0, @p2, @p3, @p4, 10)",
                  "SOP0" & marca, iso, ids("soporte"), ids("variante"), diametro, "SOP" & marca)
         Dim soporte = CInt(Valor("SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE nombre = @p0", "SOP" & marca))
+        ' an earlier contract, ended 30 days ago, starts on the date of the pipe fitter's latest contract
+        Ejecutar("INSERT INTO historico_contratos (cod_empleado, f_alta, f_baja) VALUES (@p0, '2019-01-01', DATE_SUB(CURDATE(), INTERVAL 30 DAY)), (@p0, '2020-01-01', NULL), (@p1, '2019-01-01', NULL)", empleado, tubero)
         Try
             Dim f = AbrirSoportes(iso)
             f.ComboBox92.SelectedValue = soporte
             Esperar()
+            ' each employee is listed once, on the latest contract of his own
+            Assert.Equal(1, f.ComboBox86.Items.Cast(Of DataRowView)().Count(Function(r) CInt(r("codigo")) = empleado))
+            Assert.Equal(1, f.ComboBox87.Items.Cast(Of DataRowView)().Count(Function(r) CInt(r("codigo")) = empleado))
             Poner(f.ComboBox86, empleado)
             Poner(f.ComboBox87, tubero)
             f.DateTimePicker17.Value = New Date(2027, 3, 4)
@@ -1332,6 +1340,7 @@ Public Class IsometricoTests
             Assert.Equal(New Date(2027, 3, 4), f.DateTimePicker17.Value.Date)
         Finally
             Ejecutar("DELETE FROM gstpr_iso_sop_orden_fabricacion WHERE id_soporte IN (SELECT id_soporte FROM gstpr_iso_sop_soportes_proyecto WHERE id_isometrico = @p0)", iso)
+            Ejecutar("DELETE FROM historico_contratos WHERE cod_empleado IN (@p0, @p1)", empleado, tubero)
             Ejecutar("DELETE FROM empleados WHERE cod_empleado = @p0", tubero)
             BorrarCatalogoSoportes(ids)
         End Try
@@ -1533,8 +1542,11 @@ Public Class IsometricoTests
         Ejecutar("UPDATE gstpr_iso_sop_soportes_proyecto SET id_codigo_union = @p0 WHERE id_soporte = @p1", union, ultima)
         Try
             Dim f = AbrirSoportes(iso)
+            Dim conexiones = ConexionesBd()
             f.ComboBox92.SelectedValue = ultima
             Esperar()
+            ' the support's revision and its id are looked up on connections that are closed again
+            Assert.Equal(conexiones, ConexionesBd())
             Assert.Equal(ids("soporte"), CInt(f.ComboBox78.SelectedValue))
             Assert.Equal(ids("clase"), CInt(f.ComboBox81.SelectedValue))
             Assert.Equal(ids("variante"), CInt(f.ComboBox84.SelectedValue))
@@ -1679,6 +1691,13 @@ Public Class IsometricoTests
     ''' <summary>Established TCP connections of this machine to the SFTP port 222 (client side).</summary>
     Friend Shared Function ConexionesSftp() As Integer
         Return {"/proc/net/tcp", "/proc/net/tcp6"}.Sum(Function(p) IO.File.ReadLines(p).Count(Function(l) l.Contains(":00DE 01 ")))
+    End Function
+
+    ''' <summary>Sessions of the program's database user on the server, once the pool has closed its idle ones.</summary>
+    Friend Shared Function ConexionesBd() As Integer
+        MySqlConnector.MySqlConnection.ClearAllPools()
+        Esperar()
+        Return CInt(Valor("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER = 'app.user'"))
     End Function
 
     Friend Function AbrirConfiguracion() As Isometrico
